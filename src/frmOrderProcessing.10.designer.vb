@@ -1,0 +1,71 @@
+Partial Class frmOrderProcessing
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnConvertToJob As System.Windows.Forms.Button
+    Friend WithEvents lblQuotation As System.Windows.Forms.Label
+    Friend WithEvents lblFOC As System.Windows.Forms.Label
+    Friend WithEvents chkHighlightAlerters As System.Windows.Forms.CheckBox
+    Friend WithEvents tmrRefreshJIP As System.Windows.Forms.Timer
+    Friend WithEvents chkJCI As System.Windows.Forms.CheckBox
+    Friend WithEvents lblNCRQuality As System.Windows.Forms.Label
+    Friend WithEvents lblDateFormat As System.Windows.Forms.Label
+    Friend WithEvents txtAOGPrice As System.Windows.Forms.TextBox
+    Friend WithEvents chkRoHS As System.Windows.Forms.CheckBox
+    Friend WithEvents txtSpecNotes As System.Windows.Forms.TextBox
+    Friend WithEvents btnUpdateBatch As System.Windows.Forms.Button
+    Friend WithEvents btnPrevious As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents tmrScroll As System.Windows.Forms.Timer
+    Friend WithEvents btnSplitOrder As System.Windows.Forms.Button
+    Friend WithEvents txtJigging As System.Windows.Forms.TextBox
+    Friend WithEvents btnClearUnprinted As System.Windows.Forms.Button
+
+    Friend WithEvents chkAllJobs As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProcessQty As System.Windows.Forms.TextBox
+    Friend WithEvents lblProcessQty As System.Windows.Forms.Label
+    Friend WithEvents lblSurfaceArea As System.Windows.Forms.Label
+    Friend WithEvents txtSurfaceArea As System.Windows.Forms.TextBox
+    Friend WithEvents txtWidth As System.Windows.Forms.TextBox
+    Friend WithEvents txtHeight As System.Windows.Forms.TextBox
+    Friend WithEvents lblHeight As System.Windows.Forms.Label
+    Friend WithEvents txtLength As System.Windows.Forms.TextBox
+    Friend WithEvents lblWidth As System.Windows.Forms.Label
+    Friend WithEvents lblLength As System.Windows.Forms.Label
+    Friend WithEvents txtWeight As System.Windows.Forms.TextBox
+    Friend WithEvents lblWeight As System.Windows.Forms.Label
+    Friend WithEvents lblReviewPrice As System.Windows.Forms.Label
+    Friend WithEvents pnlHighLight As System.Windows.Forms.Panel
+    Friend WithEvents lblPJob As System.Windows.Forms.Label
+    Friend WithEvents lblPSpec As System.Windows.Forms.Label
+    Friend WithEvents lblPFin As System.Windows.Forms.Label
+    Friend WithEvents lblPKey As System.Windows.Forms.Label
+    Friend WithEvents tmrDoPartPrompts As System.Windows.Forms.Timer
+    Friend WithEvents tabPartInfo As System.Windows.Forms.TabControl
+    Friend WithEvents tabPartInfo1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabPartNotes As System.Windows.Forms.TabPage
+    Friend WithEvents lblLoadTime As System.Windows.Forms.Label
+    Friend WithEvents txtLoadTime As System.Windows.Forms.TextBox
+    Friend WithEvents lblJigLoad As System.Windows.Forms.Label
+    Friend WithEvents lblJigQty As System.Windows.Forms.Label
+    Friend WithEvents txtJigLoad As System.Windows.Forms.TextBox
+    Friend WithEvents txtJigQty As System.Windows.Forms.TextBox
+    Friend WithEvents lblProcessingSummary As System.Windows.Forms.Label
+    Friend WithEvents picPartPic As System.Windows.Forms.PictureBox
+    Friend WithEvents colJobRecID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents chkBookOutRow As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents colJobNo As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents COLORED As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colPart As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colOrderQty As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colProcessedQty As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colFinish As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colBatchText1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colBatchText2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colPacked As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCOC As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCoyId As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colBIQ As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents COLPID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents chkSubCon As System.Windows.Forms.CheckBox
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmOrderProcessing
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkMinJobCharge As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFOC As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPricePer As System.Windows.Forms.TextBox
+    Friend WithEvents chkKeepPartDetails As System.Windows.Forms.CheckBox
+    Friend WithEvents lblOrderNo As System.Windows.Forms.Label
+    Friend WithEvents txtJobNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtMJCNo As System.Windows.Forms.TextBox
+    Friend WithEvents lblDept As System.Windows.Forms.Label
+    Friend WithEvents lblSpecification As System.Windows.Forms.Label
+    Friend WithEvents lblPricePer As System.Windows.Forms.Label
+    Friend WithEvents lblPrice As System.Windows.Forms.Label
+    Friend WithEvents lblProcessedQty As System.Windows.Forms.Label
+    Friend WithEvents lblUnits As System.Windows.Forms.Label
+    Friend WithEvents lblUrgency As System.Windows.Forms.Label
+    Friend WithEvents lblTextQty As System.Windows.Forms.Label
+    Friend WithEvents txtOrderDate As System.Windows.Forms.TextBox
+    Friend WithEvents chkCertificate As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDelayed As System.Windows.Forms.Label
+    Friend WithEvents btnBookIn As System.Windows.Forms.Button
+    Friend WithEvents pnlRecList As System.Windows.Forms.Panel
+    Friend WithEvents lstRecList As System.Windows.Forms.ListBox
+    Friend WithEvents chkAnyPartOfName As System.Windows.Forms.CheckBox
+    Friend WithEvents tmrPnlRecListInvisible As System.Windows.Forms.Timer
+    Friend WithEvents lblMainFinish As System.Windows.Forms.Label
+    Friend WithEvents txtFinish As System.Windows.Forms.TextBox
+    Friend WithEvents dgvJobHistory As System.Windows.Forms.DataGridView
+    Friend WithEvents chkInvoiceFOC As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlQtyPrice As System.Windows.Forms.Panel
+    Friend WithEvents lblOrderQty As System.Windows.Forms.Label
+    Friend WithEvents lblPart As System.Windows.Forms.Label
+    Friend WithEvents cboDept As System.Windows.Forms.ComboBox
+    Friend WithEvents lblJobNo As System.Windows.Forms.Label
+    Friend WithEvents txtOrderValue As System.Windows.Forms.TextBox
+    Friend WithEvents txtJobValue As System.Windows.Forms.TextBox
+    Friend WithEvents tabProcessDetails As System.Windows.Forms.TabControl
+    Friend WithEvents tabTreatments As System.Windows.Forms.TabPage
+    Friend WithEvents dgvTreatments As System.Windows.Forms.DataGridView
+    Friend WithEvents btnAddFinish As System.Windows.Forms.Button
+    Friend WithEvents btnAddPart As System.Windows.Forms.Button
+    Friend WithEvents btnAddCustomer As System.Windows.Forms.Button
+    Friend WithEvents cboUnits As System.Windows.Forms.ComboBox
+    Friend WithEvents picPartPhoto As System.Windows.Forms.PictureBox
+    Friend WithEvents btnOpenPhoto As System.Windows.Forms.Button
+    Friend WithEvents cboJigging As System.Windows.Forms.ComboBox
+    Friend WithEvents cboSubstrate As System.Windows.Forms.ComboBox
+    Friend WithEvents txtPhotoFile As System.Windows.Forms.TextBox
+    Friend WithEvents lblLastProcessed As System.Windows.Forms.Label
+    Friend WithEvents txtLastProcessed As System.Windows.Forms.TextBox
+    Friend WithEvents filPartPhoto As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents btnSavePartDetails As System.Windows.Forms.Button
+    Friend WithEvents btnSavePhoto As System.Windows.Forms.Button
+    Friend WithEvents cboDelayed As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmOrderProcessing
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnPrintMJC As System.Windows.Forms.Button
+    Friend WithEvents btnPrintJobSheet As System.Windows.Forms.Button
+    Friend WithEvents btnNextJob As System.Windows.Forms.Button
+    Friend WithEvents btnNewOrder As System.Windows.Forms.Button
+    Friend WithEvents btnCloseMJC As System.Windows.Forms.Button
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents dtpDateReq As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpDateScheduled As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtUserName As System.Windows.Forms.TextBox
+    Friend WithEvents lblUserName As System.Windows.Forms.Label
+    Friend WithEvents btnAddSpecification As System.Windows.Forms.Button
+    Friend WithEvents btnAddDept As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteJob As System.Windows.Forms.Button
+    Friend WithEvents btnAddUpdateTreatment As System.Windows.Forms.Button
+    Friend WithEvents cboTreatmentProcess As System.Windows.Forms.ComboBox
+    Friend WithEvents txtPos As System.Windows.Forms.TextBox
+    Friend WithEvents btnAddTreatmentProcess As System.Windows.Forms.Button
+    Friend WithEvents dgvAttachedDocuments As System.Windows.Forms.DataGridView
+    Friend WithEvents lblDocumentPath As System.Windows.Forms.Label
+    Friend WithEvents lblDocumentNotes As System.Windows.Forms.Label
+    Friend WithEvents lblDocument As System.Windows.Forms.Label
+    Friend WithEvents lblDocumentType As System.Windows.Forms.Label
+    Friend WithEvents cboDocumentType As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDocumentNotes As System.Windows.Forms.TextBox
+    Friend WithEvents txtDocumentPath As System.Windows.Forms.TextBox
+    Friend WithEvents txtDocument As System.Windows.Forms.TextBox
+    Friend WithEvents btnAttachNewDocument As System.Windows.Forms.Button
+    Friend WithEvents pnlAttachedDocuments As System.Windows.Forms.Panel
+    Friend WithEvents btnDeleteDocument As System.Windows.Forms.Button
+    Friend WithEvents btnEditDocument As System.Windows.Forms.Button
+    Friend WithEvents btnOpenDocument As System.Windows.Forms.Button
+    Friend WithEvents btnPrintDocument As System.Windows.Forms.Button
+    Friend WithEvents btnAddUpdateDocument As System.Windows.Forms.Button
+    Friend WithEvents btnCancelDocument As System.Windows.Forms.Button
+    Friend WithEvents btnChangeDocument As System.Windows.Forms.Button
+    Friend WithEvents filAttachedDocuments As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents pnlBookOut As System.Windows.Forms.Panel
+    Friend WithEvents lblBookOutQty As System.Windows.Forms.Label
+    Friend WithEvents lblRemainingQty As System.Windows.Forms.Label
+    Friend WithEvents txtRemainingQty As System.Windows.Forms.TextBox
+    Friend WithEvents txtBookOutQty As System.Windows.Forms.TextBox
+    Friend WithEvents lblOrderedQty As System.Windows.Forms.Label
+    Friend WithEvents txtOrderedQty As System.Windows.Forms.TextBox
+    Friend WithEvents chkJobComplete As System.Windows.Forms.CheckBox
+    Friend WithEvents btnBookOut As System.Windows.Forms.Button
+    Friend WithEvents dgvBatches As System.Windows.Forms.DataGridView
+    Friend WithEvents btnConsiderComplete As System.Windows.Forms.Button
+    Friend WithEvents txtBatchText1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblPacked As System.Windows.Forms.Label
+    Friend WithEvents cboPacked As System.Windows.Forms.ComboBox
+    Friend WithEvents txtBatchText2 As System.Windows.Forms.TextBox
+    Friend WithEvents btnPrintBatchCard As System.Windows.Forms.Button
+    Friend WithEvents pnlMJCorOrder As System.Windows.Forms.Panel
+End Class

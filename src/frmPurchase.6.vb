@@ -1,0 +1,64 @@
+Imports System.Data.OleDb
+Imports System.Security.Permissions
+
+Partial Public Class frmPurchase
+    Inherits System.Windows.Forms.Form
+
+    Private Sub GetRecIDAttached()
+        Dim con As New OleDbConnection
+        Dim cmd As New OleDbDataAdapter
+        Dim dt As New DataTable
+        con.ConnectionString = ValdaviaDBCS
+        ' OleDb binds ? placeholders by position, so the parameter name added below is not used
+        ' for matching.
+        Dim strQuery As String = "SELECT COUNT(ID) FROM REFERENCE_TABLE WHERE ATTCODE='PO' AND REC_ID=?"
+        cmd = New OleDb.OleDbDataAdapter(strQuery, con)
+        cmd.SelectCommand.Parameters.AddWithValue("@REC_ID", AttRecId)
+        cmd.Fill(dt)
+        cmd.Update(dt)
+        Dim myCount As Int16 = dt(0)(0) + 0
+        btnAttachments.Text = "Attachments (" & CStr(myCount) & ")"
+        con.Close()
+        con.Dispose()
+
+    End Sub
+    Private Sub txtEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub txtSupplier_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' For an Integer, Nothing equals 0, so this exits when CoyRecID is 0.
+        If CoyRecID = Nothing Then
+            Exit Sub
+        Else
+        End If
+        If Login = True Then
+            ' Mid is 1-based, so this reads the 17th character of LoginAuth; a "0" there blocks
+            ' supplier edits, and the check only runs when Login is True.
+            If Mid(LoginAuth, 17, 1) = "0" Then
+                MsgBox("You do Not have permission to add Or edit suppliers!" & vbCrLf &
+                       "Contact your system administrator.", vbCritical, "Access Denied")
+                Exit Sub
+            End If
+        Else
+        End If
+        frmCompany.MdiParent = mdiValdavia
+        CoyType = "SUPPLIER"
+        AddCompanyTo = "PURCHASE"
+        frmCompany.Show()
+
+    End Sub
+
+    Private Sub btnRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        If dtpRec.Visible = True Then
+            dtpRec.Visible = False
+            Exit Sub
+        Else
+            dtpRec.Visible = True
+            ' Each reopen resets the picker to the current date and time.
+            dtpRec.Value = Now()
+        End If
+
+    End Sub
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class mdiValdavia
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents HelpMenu As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents AboutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents FileMenu As ToolStripMenuItem
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents EditMenu As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents mnuSettings As ToolStripMenuItem
+    Friend WithEvents ReportsMenu As ToolStripMenuItem
+    Friend WithEvents pnlModules As Panel
+    Friend WithEvents btnQuotation As Button
+    Friend WithEvents btnDispatch As Button
+    Friend WithEvents btnOrders As Button
+    Friend WithEvents btnPurchase As Button
+    Friend WithEvents btnStock As Button
+    Friend WithEvents btnChemical As Button
+    Friend WithEvents btnQuality As Button
+    Friend WithEvents btnInvoice As Button
+    Friend WithEvents LogOutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents tsmCustomer As ToolStripMenuItem
+    Friend WithEvents tsmSystemAdmin As ToolStripMenuItem
+    Friend WithEvents SuppliersToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PartsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FinishesSpecificationsProcessesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DepartmentsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents stsValdavia As StatusStrip
+    Friend WithEvents tssPrinter As ToolStripStatusLabel
+    Friend WithEvents tsmDatabase As ToolStripMenuItem
+    Friend WithEvents tcbReports As ToolStripComboBox
+    Friend WithEvents tsmAllReports As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents tmrReport As Timer
+    Friend WithEvents BackUpToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents tsmTrainingDB As ToolStripMenuItem
+    Friend WithEvents tsmDBStatus As ToolStripTextBox
+    Friend WithEvents tsmUpdateCheck As ToolStripMenuItem
+    Friend WithEvents tsmTrialVersion As ToolStripMenuItem
+    Friend WithEvents JobTurnaroundUrgencyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BackgroundToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents sfdFiles As SaveFileDialog
+    Friend WithEvents StartQuickBookToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents btnMachine As Button
+    Friend WithEvents tsmPrintDocuments As ToolStripMenuItem
+End Class
