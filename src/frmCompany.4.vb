@@ -15,7 +15,7 @@ Partial Public Class frmCompany
         DA.SelectCommand.Parameters.AddWithValue("?", CoyType)
         DA.Fill(DT)
         DA.Update(DT)
-        Dim Attachments As Int16 = DT(0).Item(0) + 0
+        Dim Attachments As Int16 = DT.Rows(0).Item(0) + 0
         btnAttachments.Text = "Attachments (" & Attachments & ")"
         OleDbConnection1.Close()
         OleDbConnection1.Dispose()

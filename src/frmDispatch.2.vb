@@ -147,7 +147,7 @@ Partial Public Class frmDispatch
         da = New OleDbDataAdapter(SQL, cn)
         da.Fill(dt)
         da.Update(dt)
-        AttRecId = dt(0)(0) + 0
+        AttRecId = dt.Rows(0)(0) + 0
         cn.Close()
         cn.Dispose()
 
@@ -165,7 +165,7 @@ Partial Public Class frmDispatch
         da = New OleDbDataAdapter(SQL, cn)
         da.Fill(dt)
         da.Update(dt)
-        AttCount = dt(0)(0) + 0
+        AttCount = dt.Rows(0)(0) + 0
 
         btnAttachments.Text = "Attachments (" & AttCount & ")"
 

@@ -67,4 +67,10 @@ Partial Class frmDispatch
     Friend WithEvents colPostCode As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colCountry As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colNotes As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnDefaultAddress As System.Windows.Forms.Button
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents btnReset As System.Windows.Forms.Button
+    Friend WithEvents lblMove As System.Windows.Forms.Label
+    Friend WithEvents lblClose As System.Windows.Forms.Label
+    Friend WithEvents lblAttachPDF As System.Windows.Forms.Label
 End Class

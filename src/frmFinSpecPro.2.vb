@@ -654,7 +654,7 @@ Partial Public Class frmFinSpecPro
         da2 = New OleDbDataAdapter(SQL, OLEDBConn)
         da2.Fill(dt)
         da2.Update(dt)
-        AttRecId = 0 + dt(0)(0)
+        AttRecId = 0 + dt.Rows(0)(0)
         OLEDBConn.Close()
         OLEDBConn.Dispose()
     End Sub

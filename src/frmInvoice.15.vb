@@ -577,7 +577,7 @@ Partial Public Class frmInvoice
             SQLAdapter.Update(dt)
             ' If no row matches, dt(0) throws and the empty Catch leaves AttRecId at the 0 set by
             ' the caller.
-            AttRecId = dt(0)(0) + 0
+            AttRecId = dt.Rows(0)(0) + 0
 
             dbConn.Close()
             dbConn.Dispose()

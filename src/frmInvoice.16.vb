@@ -24,7 +24,7 @@ Partial Public Class frmInvoice
 
         Dim NoOfAttached As Int16
         ' COUNT always returns one row, so ds(0)(0) exists even when there are no attachments.
-        NoOfAttached = ds(0)(0) + 0
+        NoOfAttached = ds.Rows(0)(0) + 0
         btnAttachments.Text = "Attachments (" & NoOfAttached & ")"
         connection.Close()
         connection.Dispose()

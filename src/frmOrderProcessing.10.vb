@@ -495,10 +495,10 @@ Partial Public Class frmOrderProcessing
             FinishFreeForm = FinishDataTable.Rows(0).Item(1) + ""
 
             ' FrozenProcess was reset at the start, so it stays False when no finish matches.
-            If FinishDataTable(0)(2) + "" = "FROZEN PROCESS" Then FrozenProcess = True Else FrozenProcess = False
+            If FinishDataTable.Rows(0)(2) + "" = "FROZEN PROCESS" Then FrozenProcess = True Else FrozenProcess = False
 
             ' RoHS is only ever ticked here. A finish without RoHS leaves the box as it was.
-            If FinishDataTable(0)(3) = 1 Then
+            If FinishDataTable.Rows(0)(3) = 1 Then
                 chkRoHS.Checked = True
             End If
         Else

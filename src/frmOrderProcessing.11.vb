@@ -66,7 +66,7 @@ Partial Public Class frmOrderProcessing
         daT.Update(dsT)
         ' COUNT always returns exactly one row, so row 0 exists. A count above 32767 does not fit
         ' in a Short.
-        Dim CLX As Short = dsT(0)(0) + 0
+        Dim CLX As Short = dsT.Rows(0)(0) + 0
 
         ' Blue underlined text with a count marks that documents are attached. Clearing the
         ' underline by masking keeps any bold or italic style.
@@ -94,7 +94,7 @@ Partial Public Class frmOrderProcessing
         daT = New OleDbDataAdapter(SQL, cnT)
         daT.Fill(dsT)
         daT.Update(dsT)
-        Dim CLX As Short = dsT(0)(0) + 0
+        Dim CLX As Short = dsT.Rows(0)(0) + 0
 
         If CLX > 0 Then
             lblCustomer.Text = "Customer (" & CLX & ")"
@@ -120,7 +120,7 @@ Partial Public Class frmOrderProcessing
         daT = New OleDbDataAdapter(SQL, cnT)
         daT.Fill(dsT)
         daT.Update(dsT)
-        Dim CLX As Short = dsT(0)(0) + 0
+        Dim CLX As Short = dsT.Rows(0)(0) + 0
 
         If CLX > 0 Then
             lblOrderNo.Text = "Order (" & CLX & ")"
@@ -146,7 +146,7 @@ Partial Public Class frmOrderProcessing
         daT = New OleDbDataAdapter(SQL, cnT)
         daT.Fill(dsT)
         daT.Update(dsT)
-        Dim CLX As Short = dsT(0)(0) + 0
+        Dim CLX As Short = dsT.Rows(0)(0) + 0
 
         If CLX > 0 Then
             lblPart.Text = "Part (" & CLX & ")"

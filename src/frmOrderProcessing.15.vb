@@ -221,37 +221,37 @@ Partial Public Class frmOrderProcessing
 		DatConn.Open()
 		DatAdapter = New OleDbDataAdapter(SQL, DatConn)
 		DatAdapter.Fill(DatTable)
-		txtDocumentPath.Text = DatTable(0)(1) + ""
-		txtDocument.Text = DatTable(0)(2) + ""
+		txtDocumentPath.Text = DatTable.Rows(0)(1) + ""
+		txtDocument.Text = DatTable.Rows(0)(2) + ""
 
-		cboDocumentType.Text = DatTable(0)(3) + ""
-		txtDocumentNotes.Text = DatTable(0)(4) + ""
+		cboDocumentType.Text = DatTable.Rows(0)(3) + ""
+		txtDocumentNotes.Text = DatTable.Rows(0)(4) + ""
 
 		' These checks run in order, so if several IDs are set, an order (REC_ID) wins over a job,
 		' and a job wins over a part.
-		If DatTable(0)(5) > 0 Then
+		If DatTable.Rows(0)(5) > 0 Then
 			radAttJob.Checked = False
 			radAttPart.Checked = True
 			radPO.Checked = False
 		End If
-		If DatTable(0)(6) > 0 Then
+		If DatTable.Rows(0)(6) > 0 Then
 			radAttPart.Checked = False
 			radAttJob.Checked = True
 			radPO.Checked = False
 		End If
-		If DatTable(0)(8) > 0 Then
+		If DatTable.Rows(0)(8) > 0 Then
 			radAttPart.Checked = False
 			radAttJob.Checked = False
 			radPO.Checked = True
 		End If
 
 		' JIMG codes: 0 none, 1 main photo, 2 picture 2, 3 picture 3, 4 jigging, 5 packing.
-		If DatTable(0)(7) = 1 Then chkMainPhoto.Checked = True Else chkMainPhoto.Checked = False
-		If DatTable(0)(7) = 2 Then chkPic2.Checked = True Else chkPic2.Checked = False
-		If DatTable(0)(7) = 3 Then chkPic3.Checked = True Else chkPic3.Checked = False
+		If DatTable.Rows(0)(7) = 1 Then chkMainPhoto.Checked = True Else chkMainPhoto.Checked = False
+		If DatTable.Rows(0)(7) = 2 Then chkPic2.Checked = True Else chkPic2.Checked = False
+		If DatTable.Rows(0)(7) = 3 Then chkPic3.Checked = True Else chkPic3.Checked = False
 
-		If DatTable(0)(7) = 4 Then chkJigging.Checked = True Else chkJigging.Checked = False
-		If DatTable(0)(7) = 5 Then chkPacking.Checked = True Else chkPacking.Checked = False
+		If DatTable.Rows(0)(7) = 4 Then chkJigging.Checked = True Else chkJigging.Checked = False
+		If DatTable.Rows(0)(7) = 5 Then chkPacking.Checked = True Else chkPacking.Checked = False
 
 
 		Dim FilePath As String = txtDocumentPath.Text

@@ -460,7 +460,7 @@ Partial Public Class frmOrderProcessing
         cmd.Fill(DBTable)
         cmd.Update(DBTable)
         ' COUNT always returns one row. The value must fit in a Short, which holds at most 32767.
-        RecCount = DBTable(0)(0) + 0
+        RecCount = DBTable.Rows(0)(0) + 0
         btnAttachments.Text = "Attachments (" & RecCount & ")"
         DBCon.Close()
         DBCon.Dispose()

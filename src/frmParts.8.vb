@@ -57,7 +57,7 @@ Partial Public Class frmParts
         dbCommand = New OleDbDataAdapter(SQL, oleDBConn)
         dbCommand.Fill(dTable)
         dbCommand.Update(dTable)
-        dRow = dTable(0)
+        dRow = dTable.Rows(0)
         ' COUNT always returns exactly one row, so row 0 exists even when there are no
         ' attachments.
         RecCt = dRow(0) + 0

@@ -519,7 +519,7 @@ Partial Public Class frmPurchase
         AttAdp.Fill(AttDT)
         AttAdp.Update(AttDT)
         ' Adding 0 converts the first row's ID to a number.
-        AttRecId = AttDT(0)(0) + 0
+        AttRecId = AttDT.Rows(0)(0) + 0
         AttCon.Close()
         AttCon.Dispose()
     End Sub

@@ -16,7 +16,7 @@ Partial Public Class frmPurchase
         cmd.SelectCommand.Parameters.AddWithValue("@REC_ID", AttRecId)
         cmd.Fill(dt)
         cmd.Update(dt)
-        Dim myCount As Int16 = dt(0)(0) + 0
+        Dim myCount As Int16 = dt.Rows(0)(0) + 0
         btnAttachments.Text = "Attachments (" & CStr(myCount) & ")"
         con.Close()
         con.Dispose()

@@ -1,5 +1,26 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPurchase
     Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        ' This call is required by the designer.
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1369,4 +1390,64 @@ Partial Class frmPurchase
         Me.ResumeLayout(False)
 
     End Sub
+
+    Friend WithEvents tabPurcahsing As System.Windows.Forms.TabControl
+    Friend WithEvents tabPurcahseOrder As System.Windows.Forms.TabPage
+    Friend WithEvents btnRec As System.Windows.Forms.Button
+    Friend WithEvents lblRec As System.Windows.Forms.Label
+    Friend WithEvents lblDate As System.Windows.Forms.Label
+    Friend WithEvents lblFAO As System.Windows.Forms.Label
+    Friend WithEvents lblVATPercent As System.Windows.Forms.Label
+    Friend WithEvents lblVATRate As System.Windows.Forms.Label
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents lblVAT As System.Windows.Forms.Label
+    Friend WithEvents lblDateReq As System.Windows.Forms.Label
+    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents lblOrderValue As System.Windows.Forms.Label
+    Friend WithEvents txtVatRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtVAT As System.Windows.Forms.TextBox
+    Friend WithEvents lblOrderPlacedBy As System.Windows.Forms.Label
+    Friend WithEvents lblType As System.Windows.Forms.Label
+    Friend WithEvents lblOrderType As System.Windows.Forms.Label
+    Friend WithEvents lblOrderLines As System.Windows.Forms.Label
+    Friend WithEvents lblOrderMethod As System.Windows.Forms.Label
+    Friend WithEvents lblReference As System.Windows.Forms.Label
+    Friend WithEvents cboOrderType As System.Windows.Forms.ComboBox
+    Friend WithEvents tabSupplierDetails As System.Windows.Forms.TabControl
+    Friend WithEvents lblSearchSupplier As System.Windows.Forms.Label
+    Friend WithEvents lblNotes As System.Windows.Forms.Label
+    Friend WithEvents lblReApproveDate As System.Windows.Forms.Label
+    Friend WithEvents lblEmail As System.Windows.Forms.Label
+    Friend WithEvents lblPhone As System.Windows.Forms.Label
+    Friend WithEvents lblAccNo As System.Windows.Forms.Label
+    Friend WithEvents lblCreditLimit As System.Windows.Forms.Label
+    Friend WithEvents lblApprovedDate As System.Windows.Forms.Label
+    Friend WithEvents lblMinOrderCharge As System.Windows.Forms.Label
+    Friend WithEvents lblCreditTerms As System.Windows.Forms.Label
+    Friend WithEvents lblVATNo As System.Windows.Forms.Label
+    Friend WithEvents lblLastOrderDate As System.Windows.Forms.Label
+    Friend WithEvents btnDuplicateOrder As System.Windows.Forms.Button
+    Friend WithEvents lblStockLevel As System.Windows.Forms.Label
+    Friend WithEvents btnResetPurchase As System.Windows.Forms.Button
+    Friend WithEvents lblOrderNotes As System.Windows.Forms.Label
+    Friend WithEvents lblUnitQty As System.Windows.Forms.Label
+    Friend WithEvents cboFAO As System.Windows.Forms.ComboBox
+    Friend WithEvents btnDeleteItem As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents btnAddItem As System.Windows.Forms.Button
+    Friend WithEvents lblLineTotal As System.Windows.Forms.Label
+    Friend WithEvents lblPricePer As System.Windows.Forms.Label
+    Friend WithEvents lblPrice As System.Windows.Forms.Label
+    Friend WithEvents lblQty As System.Windows.Forms.Label
+    Friend WithEvents lblItemLine As System.Windows.Forms.Label
+    Friend WithEvents tabPurchaseList As System.Windows.Forms.TabPage
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents lblSearchRecord As System.Windows.Forms.Label
+    Friend WithEvents btnSearch As System.Windows.Forms.Button
+    Friend WithEvents btnEditPurchase As System.Windows.Forms.Button
+    Friend WithEvents lblPurchaseOrdersSince As System.Windows.Forms.Label
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents pnlAttachPDF As System.Windows.Forms.Panel
+    Friend WithEvents lblAttachPDF As System.Windows.Forms.Label
+    Friend WithEvents tmrAttachPDFtoEmail As System.Windows.Forms.Timer
 End Class

@@ -11,8 +11,13 @@ Partial Public Class frmPurchase
     Dim ProdRecID As Long
     Dim ProductPrice As Single, ProductPricePer As Single
     Dim ProductQtyUnit As Single
-    Dim SupplierAddress() As String
+    Dim SupplierAddress(7) As String
     Dim OnStop As Int16
+    Dim ItemRecID As Long
+    Dim TextItem As String
+    Dim StockItemID As Long
+    Dim StockName As String, StockCode As String, StockPAX As String
+    Dim PDFEmail As Short
 
     Friend WithEvents txtOrderDate As System.Windows.Forms.TextBox
     Friend WithEvents txtOrderNo As System.Windows.Forms.TextBox

@@ -254,10 +254,10 @@ Partial Public Class frmQuality
         da1 = New OleDbDataAdapter(SelectDocument, DocumentConn)
         da1.Fill(ds4)
         ' Indexes follow the SELECT: 1 REF_PATH, 2 REF_FILE, 3 DOC_TYPE, 4 NOTES.
-        txtDocumentPath.Text = ds4(0)(1) & ""
-        txtDocument.Text = ds4(0)(2) & ""
-        cboDocumentType.Text = ds4(0)(3) & ""
-        txtDocumentNotes.Text = ds4(0)(4) & ""
+        txtDocumentPath.Text = ds4.Rows(0)(1) & ""
+        txtDocument.Text = ds4.Rows(0)(2) & ""
+        cboDocumentType.Text = ds4.Rows(0)(3) & ""
+        txtDocumentNotes.Text = ds4.Rows(0)(4) & ""
         DocumentToOpen = ServerPath & txtDocumentPath.Text & txtDocument.Text
 
         ' InStr returns a position, and any non-zero value counts as True. ".DOCX" names also
@@ -530,7 +530,7 @@ Partial Public Class frmQuality
         da3 = New OleDbDataAdapter(SelectString, cn)
         da3.Fill(ds3)
         da3.Update(ds3)
-        AttRecId = ds3(0)(0) + 0
+        AttRecId = ds3.Rows(0)(0) + 0
         cn.Close()
         cn.Dispose()
     End Sub
@@ -547,7 +547,7 @@ Partial Public Class frmQuality
         da3.Fill(ds3)
         da3.Update(ds3)
         ' COUNT always returns one row, so row 0 exists even when there are no attachments.
-        CertAttached = ds3(0)(0) + 0
+        CertAttached = ds3.Rows(0)(0) + 0
         btnCertAtt.Text = "Attachments (" & CertAttached & ")"
         cn.Close()
         cn.Dispose()

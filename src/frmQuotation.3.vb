@@ -162,7 +162,7 @@ Partial Public Class frmQuotation
         da = New OleDbDataAdapter(SQL, conn)
         da.Fill(dt)
         da.Update(dt)
-        AttRecId = dt(0)(0) + 0
+        AttRecId = dt.Rows(0)(0) + 0
         conn.Close()
         conn.Dispose()
     End Sub
@@ -176,7 +176,7 @@ Partial Public Class frmQuotation
         da.Fill(dt)
         da.Update(dt)
         ' Int16 holds counts up to 32767.
-        Dim NoDocs As Int16 = dt(0)(0) + 0
+        Dim NoDocs As Int16 = dt.Rows(0)(0) + 0
         btnAttachments.Text = "Attachments (" & NoDocs & ")"
         conn.Close()
         conn.Dispose()

@@ -7,7 +7,23 @@ Partial Public Class frmQuotation
     Inherits System.Windows.Forms.Form
 
 #Region "VARIABLES"
-
+    Dim QuoteRecID As Long
+    Dim QuoteNo As Long
+    Dim ItemRecID As Long
+    Dim OriginalDate As String
+    Dim ValidDays As Integer
+    Dim SelectFromList As String
+    Dim GetCustomerOn As Boolean
+    Dim GetPartOn As Boolean
+    Dim GetFinishOn As Boolean
+    Dim GetSpecOn As Boolean
+    Dim DocumentType As String = "Quotation.dXof"
+    Dim PageOrientation As String
+    Dim PrinterTray As String
+    Dim RecordMax, SelectedRecords As Short
+    Dim ListStart, ListFinish As Short
+    Dim PDFEmail As Short
+    Dim QU_CNP As Point = New Point(82, 54)
 #End Region
 
 #Region "FUNCTIONS AND PROCEDURES"

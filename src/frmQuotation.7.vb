@@ -40,10 +40,10 @@ Partial Public Class frmQuotation
         adoAdp.Fill(dt)
         ' dt(0) relies on the ID still existing in REFERENCE_TABLE. Concatenating with "" turns a
         ' DBNull field into an empty string.
-        txtDocumentPath.Text = dt(0)(1) & ""
-        txtDocument.Text = dt(0)(2) & ""
-        cboDocumentType.Text = dt(0)(3) & ""
-        txtDocumentNotes.Text = dt(0)(4) & ""
+        txtDocumentPath.Text = dt.Rows(0)(1) & ""
+        txtDocument.Text = dt.Rows(0)(2) & ""
+        cboDocumentType.Text = dt.Rows(0)(3) & ""
+        txtDocumentNotes.Text = dt.Rows(0)(4) & ""
         ' Stored paths are relative to ServerPath and end with a backslash, so the full name is
         ' ServerPath, then the folder, then the file.
         DocumentToOpen = ServerPath & txtDocumentPath.Text & txtDocument.Text

@@ -1,5 +1,26 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmQuotation
     Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        ' This call is required by the designer.
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1594,4 +1615,39 @@ Partial Class frmQuotation
 
     End Sub
 
+    Friend WithEvents tabQuotation As System.Windows.Forms.TabControl
+    Friend WithEvents tabQuote As System.Windows.Forms.TabPage
+    Friend WithEvents dgvQuoteItems As System.Windows.Forms.DataGridView
+    Friend WithEvents lblQuotationText As System.Windows.Forms.Label
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents btnReset As System.Windows.Forms.Button
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents chkPrintPreview As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSelectedRecords As System.Windows.Forms.Label
+    Friend WithEvents btnSaveQuotation As System.Windows.Forms.Button
+    Friend WithEvents lblQuotationNotes As System.Windows.Forms.Label
+    Friend WithEvents lblFAO As System.Windows.Forms.Label
+    Friend WithEvents lblFrom As System.Windows.Forms.Label
+    Friend WithEvents lblTel As System.Windows.Forms.Label
+    Friend WithEvents lblFax As System.Windows.Forms.Label
+    Friend WithEvents lblEmail As System.Windows.Forms.Label
+    Friend WithEvents btnDeleteItem As System.Windows.Forms.Button
+    Friend WithEvents btnAddItem As System.Windows.Forms.Button
+    Friend WithEvents btnAddSpecification As System.Windows.Forms.Button
+    Friend WithEvents btnAddFinish As System.Windows.Forms.Button
+    Friend WithEvents btnAddPart As System.Windows.Forms.Button
+    Friend WithEvents btnAddCustomer As System.Windows.Forms.Button
+    Friend WithEvents lblItemNote As System.Windows.Forms.Label
+    Friend WithEvents lblSpecification As System.Windows.Forms.Label
+    Friend WithEvents lblFinish As System.Windows.Forms.Label
+    Friend WithEvents lblPart As System.Windows.Forms.Label
+    Friend WithEvents lblCustomer As System.Windows.Forms.Label
+    Friend WithEvents txtPart As System.Windows.Forms.TextBox
+    Friend WithEvents chkKeepFinish As System.Windows.Forms.CheckBox
+    Friend WithEvents tabQuoteHistory As System.Windows.Forms.TabPage
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents lblQuotationSinceDate As System.Windows.Forms.Label
+    Friend WithEvents tmrPnlRecListInvisible As System.Windows.Forms.Timer
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ppdPrintPreview As System.Windows.Forms.PrintPreviewDialog
 End Class

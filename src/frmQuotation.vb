@@ -41,7 +41,7 @@ Partial Public Class frmQuotation
     Dim CoyRecID As Integer
     Dim QuotationSinceDate As Date
     Dim QuotationWhere As String
-    Dim CustomerAddress As String()
+    Dim CustomerAddress(7) As String
     Dim CoySettingString As String
 
     Private Sub WritePDFini()

@@ -121,6 +121,23 @@ Partial Public Class frmSettings
         AdminRegistry()
     End Sub
 
+    ''' <summary>
+    ''' Marks this program to run as administrator for the Windows user of this workstation, in
+    ''' the compatibility layers key that Windows reads when it starts a program, so that it can
+    ''' write to LocalPath where that folder needs raised rights. It takes effect at the next start.
+    ''' </summary>
+    Private Sub AdminRegistry()
+        Try
+            Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows NT\CurrentVersion\AppCompatFlags\Layers")
+                regKey.SetValue(Application.ExecutablePath, "~ RUNASADMIN")
+            End Using
+            MsgBox("Valdavia will run as administrator from its next start on this workstation.", vbInformation, "Admin Registry")
+        Catch ex As Exception
+            btnAdminRegistry.Enabled = True
+            MsgBox("Unable to write to the registry." & vbNewLine & ex.Message, vbCritical, "Admin Registry")
+        End Try
+    End Sub
+
     Private Sub btnSaveOptions_Click(sender As Object, e As EventArgs) Handles btnSaveOptions.Click
         ReplaceIllegalChar(Me)
         SaveOptions()

@@ -4,6 +4,8 @@ Imports System.Data.OleDb
 Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 
+    Private SQL As String
+
 #Region "Load"
     Private Sub LoadSettingsData()
         Dim s As String
@@ -377,6 +379,26 @@ Partial Public Class frmSettings
 
     End Sub
 
+
+    ''' <summary>
+    ''' Lists the turnaround names of REFERENCE_TABLE in cboAlerter. The one chosen is saved as
+    ''' SETTINGS.ALERTERS, the urgency that job lists highlight and job sheets print.
+    ''' </summary>
+    Private Sub GetTurnarounds()
+        SQL = "SELECT REF_NAME FROM REFERENCE_TABLE WHERE REF_TYPE='TURNAROUND' ORDER BY REF_NAME"
+        Dim DBConn As New OleDbConnection
+        Dim DBDA As New OleDbDataAdapter
+        Dim DBDT As New DataTable
+        DBConn.ConnectionString = ValdaviaDBCS
+        DBConn.Open()
+        DBDA = New OleDbDataAdapter(SQL, DBConn)
+        DBDA.Fill(DBDT)
+        For c As Integer = 0 To DBDT.Rows.Count - 1
+            cboAlerter.Items.Add(DBDT.Rows(c).Item(0))
+        Next
+        DBConn.Close()
+        DBConn.Dispose()
+    End Sub
 
     Private Sub GetSageDSNs()
         cboSageDSN.Items.Clear()

@@ -352,7 +352,7 @@ Partial Public Class frmStockSupplies
         ClubAdd.Fill(ADODbDataSet)
         ClubAdd.Update(ADODbDataSet)
         ' COUNT ALWAYS RETURNS ONE ROW, SO ROW 0 EXISTS EVEN WHEN NOTHING IS ATTACHED.
-        Dim RecId As Int16 = ADODbDataSet(0)(0) + 0
+        Dim RecId As Int16 = ADODbDataSet.Rows(0)(0) + 0
         btnAttachments.Text = "Attachments (" & RecId & ")"
         ADODbConnect.Close()
         ADODbConnect.Dispose()
@@ -373,7 +373,7 @@ Partial Public Class frmStockSupplies
         Dim ClubAdd As New OleDbDataAdapter(SQL, ADODbConnect)
         ClubAdd.Fill(ADODbDataSet)
         ClubAdd.Update(ADODbDataSet)
-        Dim RecId As Int16 = ADODbDataSet(0)(0) + 0
+        Dim RecId As Int16 = ADODbDataSet.Rows(0)(0) + 0
         btnAttachDocs.Text = "Attachments (" & RecId & ")"
         ADODbConnect.Close()
         ADODbConnect.Dispose()

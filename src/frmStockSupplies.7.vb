@@ -67,10 +67,10 @@ Partial Public Class frmStockSupplies
         daDoc.Fill(dtDoc)
 
         ' Adding "" turns a DBNull column into an empty string for the text box.
-        txtDocumentPath.Text = dtDoc(0)(1) + ""
-        txtDocument.Text = dtDoc(0)(2) + ""
-        cboDocumentType.Text = dtDoc(0)(3) + ""
-        txtDocumentNotes.Text = dtDoc(0)(4) + ""
+        txtDocumentPath.Text = dtDoc.Rows(0)(1) + ""
+        txtDocument.Text = dtDoc.Rows(0)(2) + ""
+        cboDocumentType.Text = dtDoc.Rows(0)(3) + ""
+        txtDocumentNotes.Text = dtDoc.Rows(0)(4) + ""
 
         DocumentToOpen = ServerPath & txtDocumentPath.Text & txtDocument.Text
 

@@ -361,7 +361,7 @@ Partial Public Class mdiValdavia
     End Function
 
 
-    Private Sub mdiValdavia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mdiValdavia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This reflects the process, not Windows: a 32-bit process on 64-bit Windows reports 32
         ' here and in the build label.

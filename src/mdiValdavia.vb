@@ -134,7 +134,7 @@ Partial Public Class mdiValdavia
             MsgBox("There was a problem backing up the database.", MsgBoxStyle.Exclamation, "Back Up")
         End Try
     End Sub
-    Private Sub mdiValdavia_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub mdiValdavia_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Response As MsgBoxResult
 
         ' A backup is offered only when AutoBackUp is on and the training database is not
