@@ -1,6 +1,10 @@
 Partial Public Class frmDispatch
     Inherits System.Windows.Forms.Form
 
+    Private CustomerOnStop As Boolean
+    Private DispactedSinceDate As Date
+    Private DispatchedWhere As String
+
     Friend WithEvents colSettings As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colMainEmail As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colStrapLine As System.Windows.Forms.DataGridViewTextBoxColumn

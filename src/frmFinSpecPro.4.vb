@@ -9,6 +9,11 @@ Partial Public Class frmFinSpecPro
     Private SQL As String
     Private ProcessRecID As Long
     Private SubConID As Long
+    Private FinishRecID, SpecRecID, ProRecID, FinishID, SpecID, ProcessID, LinkID As Long
+    Private LastFinishRecID, LastSpecRecID, LastProcessRecID As Long
+    Private ProcessMode, FinishType As String
+    Private Flinks, Slinks, Jlinks, Plinks, FinSpecCount As Integer
+    Private FinishExists As Boolean
 
     Private Sub DeleteProcessSpecLinks()
 

@@ -18,6 +18,7 @@ Partial Public Class frmPurchase
     Dim StockItemID As Long
     Dim StockName As String, StockCode As String, StockPAX As String
     Dim PDFEmail As Short
+    Dim EmailBody As String
 
     Friend WithEvents txtOrderDate As System.Windows.Forms.TextBox
     Friend WithEvents txtOrderNo As System.Windows.Forms.TextBox

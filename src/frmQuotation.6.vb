@@ -23,6 +23,7 @@ Partial Public Class frmQuotation
     Dim RecordMax, SelectedRecords As Short
     Dim ListStart, ListFinish As Short
     Dim PDFEmail As Short
+    Dim EmailBody As String
     Dim QU_CNP As Point = New Point(82, 54)
 #End Region
 

@@ -5,6 +5,10 @@ Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 
     Private SQL As String
+    Private RefID As Long
+    Private RefType, UserPermissionString, DataProvider, DataSource, EmailSettings As String
+    Private OutputType(9) As String
+    Private DBConnectionOK As Boolean
 
 #Region "Load"
     Private Sub LoadSettingsData()

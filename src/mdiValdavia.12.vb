@@ -360,8 +360,9 @@ Partial Public Class mdiValdavia
         End If
 
         ' The tick handler resets the text to "Select", which raises TextChanged again; this check
-        ' stops that reset from starting a second report run.
-        If tcbReports.Text = "Select" Then Exit Sub
+        ' stops that reset from starting a second report run. Mono raises TextChanged before the
+        ' box holds the new text (empty then), which names no report either.
+        If tcbReports.Text = "Select" OrElse tcbReports.Text = "" Then Exit Sub
 
         CopyUniverseFile()
         ConfigureODBC()

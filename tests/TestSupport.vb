@@ -1,0 +1,79 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: a new database made from the shipped schema for each test, the program's
+''' globals pointed at it, and an answerer for the message boxes the code raises.
+''' </summary>
+Friend Module TestSupport
+
+    Friend Function NewDatabase() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "valdavia-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim db As String = Path.Combine(dir, "ObmeRen.accdb")
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "ObmeRen.sql"))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        ValdaviaDBCS = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & db & ";Persist Security Info=False;"
+        DPX_DataSource = "Data Source=" & db
+        LocalPath = dir & "/"
+        DatabasePath = dir & "/"
+        BackUpPath = dir & "/Backups/"
+        Directory.CreateDirectory(BackUpPath)
+        Return dir
+    End Function
+
+    ''' <summary>Runs SQL with ? values straight on the test database, beside the program.</summary>
+    Friend Function Query(ByVal sql As String, ParamArray values() As Object) As DataTable
+        Dim db As String = Split(Split(ValdaviaDBCS, "Data Source=")(1), ";")(0)
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & db)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = sql
+                For Each v As Object In values
+                    cmd.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter With {.Value = v})
+                Next
+                Dim dt As New DataTable
+                dt.Load(cmd.ExecuteReader())
+                Return dt
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>The texts of the message boxes answered since the last Answer call.</summary>
+    Friend Messages As New List(Of String)
+    Private Answers As New Queue(Of DialogResult)
+    Private WithEvents Watcher As Timer
+
+    ''' <summary>
+    ''' Answers the next message boxes, in order, with these results (OK once they run out), and
+    ''' keeps their texts in Messages.
+    ''' </summary>
+    Friend Sub Answer(ParamArray results() As DialogResult)
+        Messages.Clear()
+        Answers = New Queue(Of DialogResult)(results)
+        If Watcher Is Nothing Then Watcher = New Timer With {.Interval = 50}
+        Watcher.Start()
+    End Sub
+
+    Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+            Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+            f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+        Next
+    End Sub
+
+    ''' <summary>Lets the form's timers and queued events run for a while.</summary>
+    Friend Sub Pump(Optional ByVal milliseconds As Integer = 200)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+End Module
