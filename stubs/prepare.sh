@@ -17,3 +17,6 @@ key() {  # key PATH VALUE: the default value of HKLM\PATH
 }
 key 'SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID' "$clsid"
 key "SOFTWARE\\Classes\\CLSID\\$clsid\\InprocServer32" /usr/lib/mono/4.5/Mono.Data.Sqlite.dll
+# the Sage accounts ODBC data source (stubs/sage/odbc.sh), as CheckSageDSN looks for it
+mkdir -p "$app/registry/LocalMachine/software/odbc/odbc.ini/odbc data sources"
+printf '<values>\n  <value name="SageLine50" type="string">SQLite3</value>\n</values>\n' > "$app/registry/LocalMachine/software/odbc/odbc.ini/odbc data sources/values.xml"
