@@ -272,9 +272,12 @@ Partial Public Class mdiValdavia
             'Database file is missing
             If File.Exists(LocalPath & "ObmeRen.accdb") Then
                 Try
-                    ' From here on ValdaviaDBCS points at the local copy in LocalPath for the rest
-                    ' of the session. ValdaviaDBCSbu still holds the configured string.
+                    ' From here on ValdaviaDBCS, DPX_DataSource and DatabasePath point at the local
+                    ' copy in LocalPath for the rest of the session. ValdaviaDBCSbu still holds the
+                    ' configured string.
                     modValdavia.ValdaviaDBCS = modValdavia.DPX_Provider & ";Data source=" & modValdavia.LocalPath & "ObmeRen.accdb;" & modValdavia.DPX_SecurityInfo & ";"
+                    modValdavia.DPX_DataSource = "Data Source=" & modValdavia.LocalPath & "ObmeRen.accdb"
+                    modValdavia.DatabasePath = modValdavia.LocalPath
                     DBconnection.ConnectionString = modValdavia.ValdaviaDBCS
                     Dim DBstate As OleDbDataAdapter = New OleDbDataAdapter(dbSet, DBconnection)
                     DBstate.Fill(DBsource)

@@ -565,10 +565,6 @@ Partial Public Class mdiValdavia
 
         GetOptionsAndSettings()
 
-        If UseBMPLogoFirst = False Then
-            GetLogos()
-        End If
-
         GetLocalReports()
 
         GetLocalDocuments()
@@ -591,6 +587,10 @@ Partial Public Class mdiValdavia
             SyncOutputFolder(Path.Combine(ServerPath, "Shared\ObmeRen\Output"), Path.Combine(LocalPath, "Output"))
         Else
             DPXOutputPath = LocalPath & "Output\"
+        End If
+
+        If UseBMPLogoFirst = False Then
+            GetLogos()
         End If
 
         ZeroFinishCheck()

@@ -1,6 +1,71 @@
 ''' <summary>The start and the main window's jobs (mdiValdavia, frmLogin).</summary>
 Public Class StartTests
 
+    Private Function Main() As mdiValdavia
+        Return ObmeRen.My.MyProject.Forms.mdiValdavia
+    End Function
+
+    ''' <summary>
+    ''' Starts the main window as the README's start lays it out: the local info file beside the
+    ''' program pointing at a new database, the provider's keys in Mono's registry. The start's
+    ''' boxes (build expiry, .NET question, update check) are answered OK, No, OK.
+    ''' </summary>
+    Private Function StartProgram(Optional ByVal loginMode As String = "1111111100", Optional ByVal atLogin As Action = Nothing) As mdiValdavia
+        Dim dir As String = NewDatabase()
+        ' The program reads its folder as AppDomain.BaseDirectory with a closing separator, as a
+        ' program's own domain has it; the test domain's lacks one.
+        Dim setup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
+        If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
+        Dim app As String = AppDomain.CurrentDomain.BaseDirectory
+        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).
+            Replace("{APPDIR}", dir).Replace("Login Mode=1111111100", "Login Mode=" & loginMode))
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
+        Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\CLSID\" & clsid & "\InprocServer32").SetValue("", GetType(Mono.Data.Sqlite.SqliteConnection).Assembly.Location)
+        Answer(DialogResult.OK, DialogResult.No, DialogResult.OK)
+        Dim m As mdiValdavia = Main()
+        m.Show()
+        Pump(1500)
+        Return m
+    End Function
+
+    Private Sub Quit(ByVal m As mdiValdavia)
+        Answer(DialogResult.Yes, DialogResult.Yes)
+        m.Close()
+        m.Dispose()
+        ObmeRen.My.MyProject.Forms.mdiValdavia = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsTheMainWindowAndRegistersTheWorkstation()
+        Dim m As mdiValdavia = StartProgram()
+        Try
+            Assert.True(m.Visible)
+            Assert.True(m.Opacity > 0)
+            Assert.True(m.btnQuotation.Visible And m.btnInvoice.Visible)
+            Assert.Contains(Messages, Function(t) t.Contains("must update"))
+            Assert.Equal(1, Query("SELECT COUNT(*) FROM REFERENCE_TABLE WHERE REF_TYPE='WORKSTATION'").Rows(0)(0))
+            Assert.True(TrialVersion)
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
+    <Theory>
+    <InlineData("btnTracking", "frmJobTracking")>
+    <InlineData("btnDispatch", "frmDispatch")>
+    Public Sub ModuleButtonOpensItsWindow(ByVal button As String, ByVal window As String)
+        Dim m As mdiValdavia = StartProgram()
+        Try
+            CType(m.pnlModules.Controls(button), Button).PerformClick()
+            Pump(300)
+            Assert.Equal(window, m.ActiveMdiChild.GetType().Name)
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LoginSetsTheUserAndItsRights()
         NewDatabase()
