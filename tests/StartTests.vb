@@ -10,7 +10,7 @@ Public Class StartTests
     ''' program pointing at a new database, the provider's keys in Mono's registry. The start's
     ''' boxes (build expiry, .NET question, update check) are answered OK, No, OK.
     ''' </summary>
-    Private Function StartProgram(Optional ByVal loginMode As String = "1111111100", Optional ByVal atLogin As Action = Nothing) As mdiValdavia
+    Private Function StartProgram(Optional ByVal loginMode As String = "1111111100", Optional ByVal beforeStart As Action = Nothing) As mdiValdavia
         Dim dir As String = NewDatabase()
         ' The program reads its folder as AppDomain.BaseDirectory with a closing separator, as a
         ' program's own domain has it; the test domain's lacks one.
@@ -23,6 +23,7 @@ Public Class StartTests
         Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
         Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
         Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\CLSID\" & clsid & "\InprocServer32").SetValue("", GetType(Mono.Data.Sqlite.SqliteConnection).Assembly.Location)
+        If beforeStart IsNot Nothing Then beforeStart()
         Answer(DialogResult.OK, DialogResult.No, DialogResult.OK)
         Dim m As mdiValdavia = Main()
         m.Show()
@@ -64,6 +65,66 @@ Public Class StartTests
         Finally
             Quit(m)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoginModeAsksForAUserAndShowsOnlyItsButtons()
+        WhenShown(Of frmLogin)(Sub(f)
+                                   f.txtUsername.Text = "ANNE"
+                                   f.txtPassword.Text = "pw"
+                                   f.btnLogin.PerformClick()
+                               End Sub)
+        Dim m As mdiValdavia = StartProgram("1111111101", Sub() Query("INSERT INTO USERS (USERNAME, USER_PASSWORD, PERMISSIONS) VALUES ('ANNE', 'pw', '1000000000')"))
+        Try
+            Assert.Equal("ANNE", User)
+            Assert.True(m.btnQuotation.Visible)
+            Assert.False(m.btnOrders.Visible Or m.btnInvoice.Visible)
+            ' Log out, then in as another user with other rights.
+            Query("INSERT INTO USERS (USERNAME, USER_PASSWORD, PERMISSIONS) VALUES ('BEN', 'pw2', '0000000100')")
+            WhenShown(Of frmLogin)(Sub(f)
+                                       f.txtUsername.Text = "BEN"
+                                       f.txtPassword.Text = "pw2"
+                                       f.btnLogin.PerformClick()
+                                   End Sub)
+            m.LogOutToolStripMenuItem.PerformClick()
+            Assert.Equal("BEN", User)
+            Assert.StartsWith("LAST LOGGED IN", Query("SELECT [LOGIN] FROM USERS WHERE USERNAME='ANNE'").Rows(0)(0).ToString())
+            Assert.False(m.btnQuotation.Visible)
+            Assert.True(m.btnInvoice.Visible)
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TrainingDatabaseIsCopiedUsedAndLeft()
+        Dim m As mdiValdavia = StartProgram()
+        Try
+            Dim live As String = ValdaviaDBCS
+            Answer(DialogResult.OK)
+            m.tsmTrainingDB.PerformClick()
+            Assert.True(File.Exists(LocalPath & "Training/dpx_trng.accdb"))
+            Assert.Contains("dpx_trng.accdb", ValdaviaDBCS)
+            Assert.True(m.tsmDBStatus.Visible)
+            Answer(DialogResult.OK)
+            m.tsmTrainingDB.PerformClick()
+            Assert.Equal(live, ValdaviaDBCS)
+            Assert.False(m.tsmDBStatus.Visible)
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExitWithAutomaticBackUpCopiesTheDatabase()
+        Dim m As mdiValdavia = StartProgram(beforeStart:=Sub() Query("UPDATE SETTINGS SET SETTINGS_STRING=? WHERE ID=1", StrDup(35, "0"c) & "1" & StrDup(28, "0"c)))
+        Assert.True(AutoBackUp)
+        Answer(DialogResult.Yes, DialogResult.OK)
+        m.ExitToolStripMenuItem.PerformClick()
+        Assert.True(File.Exists(BackUpPath & "dpx_" & Format(Now, "yyMMdd") & ".accdb"))
+        Assert.Contains(Messages, Function(t) t.Contains("back up the database"))
+        m.Dispose()
+        ObmeRen.My.MyProject.Forms.mdiValdavia = Nothing
     End Sub
 
     <Fact>

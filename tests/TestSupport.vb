@@ -59,8 +59,22 @@ Friend Module TestSupport
         Watcher.Start()
     End Sub
 
+    Private Dialogs As New Dictionary(Of String, Action(Of Form))
+
+    ''' <summary>Once a window of this type is shown (a dialog), runs the action on it.</summary>
+    Friend Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
+        Dialogs(GetType(T).Name) = Sub(f) action(CType(f, T))
+        If Watcher Is Nothing Then Watcher = New Timer With {.Interval = 50}
+        Watcher.Start()
+    End Sub
+
     Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Visible AndAlso Dialogs.ContainsKey(f.GetType().Name) Then
+                Dim act As Action(Of Form) = Dialogs(f.GetType().Name)
+                Dialogs.Remove(f.GetType().Name)
+                act(f)
+            End If
             If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
             Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
