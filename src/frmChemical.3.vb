@@ -347,13 +347,14 @@ Partial Public Class frmChemical
 
         If SRecID = 0 Then
             ' All selection keys are zeroed before the insert. AddSolution then sets SRecID to the
-            ' new REC_ID.
+            ' new REC_ID, which is zeroed again so that the next save adds rather than overwrites.
             CRecID = 0
             SRecID = 0
 
             PRecID = 0
             PCID = 0
             AddSolution()
+            SRecID = 0
 
             dgvSolutionChemistry.DataSource = Nothing
             txtSolutionName.Text = ""
@@ -421,7 +422,8 @@ Partial Public Class frmChemical
         If prDs.Rows.Count > 0 Then
             CID = prDs.Rows(0)(0)
         Else
-            ' When nothing matches, CID keeps its earlier value and only this message is shown.
+            ' When nothing matches, CID is set to 0 so that nothing is saved with another chemical's ID.
+            CID = 0
             MsgBox("Can not find this product in the database. Please select from selection or add in Chemicals tab then select from list")
         End If
 

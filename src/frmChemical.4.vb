@@ -12,6 +12,7 @@ Partial Public Class frmChemical
         End If
         ReplaceIllegalChar(pnlProcessChemistry)
         GetChemicalID()
+        If CID = 0 Then Exit Sub
         ' A PCID of 0 adds a new chemistry row; otherwise the existing row is updated.
         If PCID = 0 Then
             AddProcessChemistry()
@@ -397,6 +398,8 @@ Partial Public Class frmChemical
             RemoveAnalysis()
             AddAnalysis()
         End If
+        ' The saved analysis is no longer being edited, so a later save cannot remove it.
+        ANNo = 0
         btnDeleteAnalysisRecord.Enabled = False
         btnPrint.Enabled = True
         RefreshAnalysis()

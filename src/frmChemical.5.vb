@@ -34,21 +34,28 @@ Partial Public Class frmChemical
 
         'Now Fill the table with the information collected
         For i = 0 To objDatatable.Rows.Count - 1
-            dgvChemicalsToAnalyse.Rows(i).Cells(0).Value = objDatatable.Rows(i)(0)
+            ' Each stored row goes onto the grid row of its own chemical (the grid is sorted by
+            ' name, the stored rows by ID); a chemical no longer in the solution is left out.
+            Dim r As Integer = -1
+            For Each gr As DataGridViewRow In dgvChemicalsToAnalyse.Rows
+                If UCase(gr.Cells(2).Value & "") = UCase(objDatatable.Rows(i)(2) & "") Then r = gr.Index
+            Next
+            If r < 0 Then Continue For
+            dgvChemicalsToAnalyse.Rows(r).Cells(0).Value = objDatatable.Rows(i)(0)
 
             ' Appending "" turns a DBNull text field into an empty string; numeric fields are
             ' copied as they are, DBNull included.
-            dgvChemicalsToAnalyse.Rows(i).Cells(2).Value = objDatatable.Rows(i)(2) & ""
+            dgvChemicalsToAnalyse.Rows(r).Cells(2).Value = objDatatable.Rows(i)(2) & ""
             ' RESULT goes to cell 7, which CalculateAdditions reads as the value to compare with
             ' the range.
-            dgvChemicalsToAnalyse.Rows(i).Cells(7).Value = objDatatable.Rows(i)(3)
-            dgvChemicalsToAnalyse.Rows(i).Cells(8).Value = objDatatable.Rows(i)(4) & ""
-            dgvChemicalsToAnalyse.Rows(i).Cells(10).Value = objDatatable.Rows(i)(5)
-            dgvChemicalsToAnalyse.Rows(i).Cells(11).Value = objDatatable.Rows(i)(6) & ""
-            dgvChemicalsToAnalyse.Rows(i).Cells(9).Value = objDatatable.Rows(i)(7) & ""
-            dgvChemicalsToAnalyse.Rows(i).Cells(12).Value = objDatatable.Rows(i)(8)
-            dgvChemicalsToAnalyse.Rows(i).Cells(13).Value = objDatatable.Rows(i)(9) & ""
-            dgvChemicalsToAnalyse.Rows(i).Cells(14).Value = objDatatable.Rows(i)(10) & ""
+            dgvChemicalsToAnalyse.Rows(r).Cells(7).Value = objDatatable.Rows(i)(3)
+            dgvChemicalsToAnalyse.Rows(r).Cells(8).Value = objDatatable.Rows(i)(4) & ""
+            dgvChemicalsToAnalyse.Rows(r).Cells(10).Value = objDatatable.Rows(i)(5)
+            dgvChemicalsToAnalyse.Rows(r).Cells(11).Value = objDatatable.Rows(i)(6) & ""
+            dgvChemicalsToAnalyse.Rows(r).Cells(9).Value = objDatatable.Rows(i)(7) & ""
+            dgvChemicalsToAnalyse.Rows(r).Cells(12).Value = objDatatable.Rows(i)(8)
+            dgvChemicalsToAnalyse.Rows(r).Cells(13).Value = objDatatable.Rows(i)(9) & ""
+            dgvChemicalsToAnalyse.Rows(r).Cells(14).Value = objDatatable.Rows(i)(10) & ""
 
         Next
 

@@ -4,7 +4,7 @@ Partial Public Class frmParts
     Inherits System.Windows.Forms.Form
 
 #Region "Form Load and Size"
-    Private Sub frmParts_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmParts_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Call GetSubstrate()
         Call GetUnits()
@@ -28,6 +28,11 @@ Partial Public Class frmParts
             chkSearchMode.Enabled = False
         End If
 
+        ' Under Mono a grid bound before its handle exists rebuilds its columns when it is first
+        ' shown, losing the widths and hidden columns set in code, so the two bound grids get
+        ' their handles before any binding.
+        Dim GridHandle As IntPtr = dgvParts.Handle
+        GridHandle = dgvJobHistory.Handle
         dgvParts.DataSource = Nothing
 
         ' Needs txtCustomer filled first, so it comes after the copy from the calling form.
@@ -310,13 +315,13 @@ Partial Public Class frmParts
         ThisConn.Dispose()
     End Sub
 #End Region
-    Private Sub pnlRecList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub pnlRecList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlRecList.Paint
     End Sub
-    Private Sub pnlRecList_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub pnlRecList_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlRecList.Resize
         lstRecList.Height = pnlRecList.Height
         lstRecList.Width = pnlRecList.Width
     End Sub
-    Private Sub txtCustomer_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomer_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomer.GotFocus
         ' The lookup runs only while this box has focus. Text set from code, such as on load or
         ' from a list click, does not open the list.
         GetCustomerOn = True
@@ -325,12 +330,12 @@ Partial Public Class frmParts
     ''' Hiding is left to the timer, so a click on the list still arrives while RecordListSearch is
     ''' "CUSTOMER". The tick clears it.
     ''' </summary>
-    Private Sub txtCustomer_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomer_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomer.LostFocus
         GetCustomerOn = False
         RecordListSearch = "CUSTOMER"
         tmrPnlRecListInvisible.Enabled = True
     End Sub
-    Private Sub txtCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomer.TextChanged
         If txtCustomer.Text <> "" Then
             txtCustomer.BackColor = Color.LightGreen
         Else
@@ -443,13 +448,13 @@ Partial Public Class frmParts
         End If
 
     End Sub
-    Private Sub tmrPnlRecListInvisible_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tmrPnlRecListInvisible_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPnlRecListInvisible.Tick
         pnlRecList.Visible = False
         pnlRecList2.Visible = False
         tmrPnlRecListInvisible.Enabled = False
         RecordListSearch = ""
     End Sub
-    Private Sub lstRecList_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstRecList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstRecList.Click
         If RecordListSearch = "CUSTOMER" Then
             ' With UniPartToCPart set or Change Customer checked, the part fields are kept while
             ' the customer changes.

@@ -32,7 +32,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub btnOpenPhoto_Click(sender As Object, e As EventArgs)
+    Private Sub btnOpenPhoto_Click(sender As Object, e As EventArgs) Handles btnOpenPhoto.Click
         filPartPhoto.Filter = "Photos|*.jpg;*.bmp;*.gif"
         filPartPhoto.InitialDirectory = PicturePath
         filPartPhoto.ShowDialog()
@@ -455,7 +455,7 @@ Partial Public Class frmParts
         AddPartProfile = False
     End Sub
 
-    Private Sub btnAddUpdatePart_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddUpdatePart_Click(sender As Object, e As EventArgs) Handles btnAddUpdatePart.Click
         DlbClkPart = 0
         ' The field flashes red while the message is open, then stays light pink to mark the
         ' missing material.

@@ -275,10 +275,11 @@ Partial Public Class frmParts
         GetCR()
 
         GetJobProfile()
+        GetRecordAttachments()
 
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
         Me.Dispose()
     End Sub
@@ -300,10 +301,12 @@ Partial Public Class frmParts
         btnAddUpdatePart.Enabled = True
 
         ' With PartID back at 0, the next PartSelected takes the ID from the grid instead of
-        ' reloading this part.
+        ' reloading this part; with JobProfileID at 0 a new part's profile is inserted, not
+        ' written over this part's.
         CustomerRecID = 0
         PartRecID = 0
         PartID = 0
+        JobProfileID = 0
 
         txtPricePer.Text = "1"
         txtPrice.Text = "0.00"
@@ -378,7 +381,7 @@ Partial Public Class frmParts
     ''' ResetPart zeroes CustomerRecID. When AddPartTo is set, the customer is saved first and
     ''' restored afterwards so new parts stay on that customer. Otherwise both end up empty and 0.
     ''' </summary>
-    Private Sub btnReset_Click(sender As Object, e As EventArgs)
+    Private Sub btnReset_Click(sender As Object, e As EventArgs) Handles btnReset.Click
 
         Dim CustomerStr As String = ""
         Dim CustomerID As Long = 0
@@ -396,13 +399,13 @@ Partial Public Class frmParts
 
     End Sub
 
-    Private Sub txtPartName_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtPartName_GotFocus(sender As Object, e As EventArgs) Handles txtPartName.GotFocus
 
         If chkSearchMode.Checked = True Then GetPartsOn = True
 
     End Sub
 
-    Private Sub txtPartName_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtPartName_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPartName.KeyPress
 
         ' This only warns. e.Handled is not set, so the key is still entered.
         If chkSearchMode.Checked = False And (txtCustomer.Text = "" Or CustomerRecID = 0) And chkUniversalPart.Checked = False Then
@@ -414,14 +417,14 @@ Partial Public Class frmParts
 
     End Sub
 
-    Private Sub txtPartName_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtPartName_LostFocus(sender As Object, e As EventArgs) Handles txtPartName.LostFocus
         GetPartsOn = False
         tmrPnlRecListInvisible.Enabled = True
         RecordListSearch = "PARTS"
 
     End Sub
 
-    Private Sub txtPartName_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPartName_TextChanged(sender As Object, e As EventArgs) Handles txtPartName.TextChanged
 
         If chkSearchMode.Checked = True Then
             ' The search list is placed directly under the name box and is 100 wider.
@@ -445,15 +448,15 @@ Partial Public Class frmParts
 
     End Sub
 
-    Private Sub lstRecList_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lstRecList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstRecList.SelectedIndexChanged
 
     End Sub
 
-    Private Sub chkSearchMode_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSearchMode_CheckedChanged(sender As Object, e As EventArgs) Handles chkSearchMode.CheckedChanged
         If chkSearchMode.Checked = True Then txtPartName.Focus()
     End Sub
 
-    Private Sub btnClearPhoto_Click(sender As Object, e As EventArgs)
+    Private Sub btnClearPhoto_Click(sender As Object, e As EventArgs) Handles btnClearPhoto.Click
 
         ' Only the file name is cleared. Nothing is done to the file itself.
         If txtPhotoFile.Text <> "" Then
@@ -465,7 +468,7 @@ Partial Public Class frmParts
 
     End Sub
 
-    Private Sub txtPartNo_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtPartNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPartNo.KeyPress
 
         If chkSearchMode.Checked = False And (txtCustomer.Text = "" Or CustomerRecID = 0) And chkUniversalPart.Checked = False Then
             MsgBox("Please add or select a customer before creating a part.", vbExclamation, "Customer Required")
@@ -476,11 +479,11 @@ Partial Public Class frmParts
 
     End Sub
 
-    Private Sub txtPartNo_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPartNo_TextChanged(sender As Object, e As EventArgs) Handles txtPartNo.TextChanged
 
     End Sub
 
-    Private Sub txtPartRef_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtPartRef_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPartRef.KeyPress
 
         If chkSearchMode.Checked = False And (txtCustomer.Text = "" Or CustomerRecID = 0) And chkUniversalPart.Checked = False Then
             MsgBox("Please add or select a customer before creating a part.", vbExclamation, "Customer Required")
@@ -491,11 +494,11 @@ Partial Public Class frmParts
 
     End Sub
 
-    Private Sub txtPartRef_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPartRef_TextChanged(sender As Object, e As EventArgs) Handles txtPartRef.TextChanged
 
     End Sub
 
-    Private Sub txtPrice_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtPrice_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPrice.KeyPress
 
         If chkSearchMode.Checked = False And (txtCustomer.Text = "" Or CustomerRecID = 0) And chkUniversalPart.Checked = False Then
             MsgBox("Please add or select a customer before creating a part.", vbExclamation, "Customer Required")

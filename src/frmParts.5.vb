@@ -44,12 +44,12 @@ Partial Public Class frmParts
         End Try
     End Sub
 
-    Private Sub chkShowAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkShowAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowAll.CheckedChanged
         btnRefreshList.Enabled = True
         btnRefreshList.BackColor = Color.Goldenrod
     End Sub
 
-    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         RecordListSearch = ""
         btnDelete.Enabled = False
         chkChangeCustomer.Checked = False
@@ -66,7 +66,7 @@ Partial Public Class frmParts
         lblPart.Text = txtCustomer.Text & " - " & txtPartNo.Text.Replace("&", "&&") & " " & txtPartName.Text.Replace("&", "&&")
     End Sub
 
-    Private Sub dgvParts_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvParts_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvParts.CellContentClick
         If AddPartTo = "QUOTATION" Or AddPartTo = "ORDERS" Then
             btnEdit.Enabled = False
         Else
@@ -94,7 +94,7 @@ Partial Public Class frmParts
         End Try
     End Sub
 
-    Private Sub btnRefreshList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefreshList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshList.Click
         ' Goldenrod marks the list as out of date after a filter change. This colour marks it
         ' refreshed.
         btnRefreshList.BackColor = Color.LightSteelBlue
@@ -107,7 +107,7 @@ Partial Public Class frmParts
         If chkPhotoList.Checked Then RefreshPhotoList()
     End Sub
 
-    Private Sub dgvParts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dgvParts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvParts.Click
         If AddPartTo = "QUOTATION" Or AddPartTo = "ORDERS" Then
             btnEdit.Enabled = False
         Else
@@ -115,7 +115,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub dgvParts_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dgvParts_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvParts.DoubleClick
         RecordListSearch = ""
         chkSearchMode.Checked = False
         If AddPartTo = "" Or AddPartTo = "ADDED" Then
@@ -130,12 +130,12 @@ Partial Public Class frmParts
         tabParts.SelectTab(0)
     End Sub
 
-    Private Sub chkShowUniversalParts_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkShowUniversalParts_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowUniversalParts.CheckedChanged
         btnRefreshList.BackColor = Color.Goldenrod
         btnRefreshList.Enabled = True
     End Sub
 
-    Private Sub chkUniversalPart_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkUniversalPart_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUniversalPart.CheckedChanged
         ' A universal part has no single customer, so changing customer is turned off.
         If chkUniversalPart.Checked = True Then
             chkChangeCustomer.Checked = False
@@ -145,17 +145,17 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkUniversalPart_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        If txtCustomer.Text <> "UNIVERSAL PART" & chkUniversalPart.Checked Then
+    Private Sub chkUniversalPart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUniversalPart.Click
+        If txtCustomer.Text <> "UNIVERSAL PART" And chkUniversalPart.Checked Then
             txtCustomer.Text = ""
             UniPartToCPart = 1
         End If
     End Sub
 
-    Private Sub chkChangeCustomer_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkChangeCustomer_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkChangeCustomer.CheckedChanged
     End Sub
 
-    Private Sub chkChangeCustomer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkChangeCustomer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkChangeCustomer.Click
         ' Blanks the customer so a new one has to be chosen. A zero CustomerRecID means none is
         ' chosen yet.
         If chkChangeCustomer.Checked = True Then
@@ -202,7 +202,7 @@ Partial Public Class frmParts
         cn.Dispose()
     End Sub
 
-    Private Sub txtFinish_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtFinish_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFinish.GotFocus
         ' One panel serves both finish and specification, so it is moved under whichever box gets
         ' focus.
         pnlRecList2.Width = txtFinish.Width
@@ -210,11 +210,11 @@ Partial Public Class frmParts
         pnlRecList2.Left = txtFinish.Left
     End Sub
 
-    Private Sub txtFinish_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtFinish_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFinish.KeyPress
         GetProfile = False
     End Sub
 
-    Private Sub txtFinish_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtFinish_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFinish.LostFocus
         ' SelectFromList is set when the box loses focus. Clicking the list takes focus, so this
         ' runs before lstRecList2_Click reads it.
         tmrPnlRecListInvisible.Enabled = True
@@ -226,7 +226,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub txtFinish_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtFinish_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFinish.TextChanged
         If Len(txtFinish.Text) < 1 Then
             txtFinish.BackColor = Color.LightYellow
         Else
@@ -236,7 +236,7 @@ Partial Public Class frmParts
         GetFinish()
     End Sub
 
-    Private Sub lstRecList2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lstRecList2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstRecList2.Click
         GetProfile = False
         ' Chooses the target from the box that last lost focus.
         Select Case SelectFromList
@@ -339,9 +339,9 @@ Partial Public Class frmParts
             End If
             ' Only JOB rows keep their REC1_ID. Finish and specification rows get 0 there.
             If dt.Rows(i)(7) & "" = "JOB" Then
-                dgvTreatments.Rows.Add("1", dt.Rows(i)(0), dt.Rows(i)(1) & "", dt.Rows(i)(2) & "", dt.Rows(i)(3) & "", dt.Rows(i)(4) & "", dt.Rows(i)(5), dt.Rows(i)(6), dt.Rows(i)(7) & "", dt.Rows(i)(8), dt.Rows(i)(9) & "")
+                dgvTreatments.Rows.Add(True, dt.Rows(i)(0), dt.Rows(i)(1) & "", dt.Rows(i)(2) & "", dt.Rows(i)(3) & "", dt.Rows(i)(4) & "", dt.Rows(i)(5), dt.Rows(i)(6), dt.Rows(i)(7) & "", dt.Rows(i)(8), dt.Rows(i)(9) & "")
             Else
-                dgvTreatments.Rows.Add("1", dt.Rows(i)(0), dt.Rows(i)(1) & "", dt.Rows(i)(2) & "", dt.Rows(i)(3) & "", dt.Rows(i)(4) & "", 0, dt.Rows(i)(6), dt.Rows(i)(7) & "", dt.Rows(i)(8), dt.Rows(i)(9) & "")
+                dgvTreatments.Rows.Add(True, dt.Rows(i)(0), dt.Rows(i)(1) & "", dt.Rows(i)(2) & "", dt.Rows(i)(3) & "", dt.Rows(i)(4) & "", 0, dt.Rows(i)(6), dt.Rows(i)(7) & "", dt.Rows(i)(8), dt.Rows(i)(9) & "")
             End If
         Next
         cn.Close()
@@ -407,7 +407,7 @@ Partial Public Class frmParts
         da.Fill(dt)
         If dt.Rows.Count > 0 Then
             ' A newly added step has 0 in REC1_ID and in the link ID.
-            dgvTreatments.Rows.Add("1", txtPos.Text, dt.Rows(0)(0), dt.Rows(0)(1), dt.Rows(0)(2), dt.Rows(0)(3), "0", dt.Rows(0)(4), dt.Rows(0)(3), "0", dt.Rows(0)(5))
+            dgvTreatments.Rows.Add(True, txtPos.Text, dt.Rows(0)(0), dt.Rows(0)(1), dt.Rows(0)(2), dt.Rows(0)(3), "0", dt.Rows(0)(4), "JOB", "0", dt.Rows(0)(5))
         End If
         cn.Close()
         cn.Dispose()
@@ -433,7 +433,7 @@ Partial Public Class frmParts
         cn.Dispose()
     End Sub
 
-    Private Sub btnAddUpdateTreatment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAddUpdateTreatment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddUpdateTreatment.Click
         ' An empty or non-numeric position starts at 100.
         If Val(txtPos.Text) = 0 Then
             txtPos.Text = "100"
@@ -470,11 +470,11 @@ Partial Public Class frmParts
         cn.Dispose()
     End Sub
 
-    Private Sub btnRefreshTreatmentProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefreshTreatmentProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshTreatmentProcess.Click
         Call GetTreatments()
     End Sub
 
-    Private Sub pnlRecList2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pnlRecList2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlRecList2.Resize
         ' Keeps the list filling the panel when its height changes with the match count.
         lstRecList2.Height = pnlRecList2.Height
         lstRecList2.Width = pnlRecList2.Width
@@ -512,17 +512,17 @@ Partial Public Class frmParts
         cn.Dispose()
     End Sub
 
-    Private Sub txtSpecification_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSpecification_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSpecification.GotFocus
         pnlRecList2.Width = txtSpecification.Width
         pnlRecList2.Top = txtSpecification.Top + txtSpecification.Height
         pnlRecList2.Left = txtSpecification.Left
     End Sub
 
-    Private Sub txtSpecification_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSpecification_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSpecification.KeyPress
         GetProfile = False
     End Sub
 
-    Private Sub txtSpecification_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSpecification_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSpecification.LostFocus
         tmrPnlRecListInvisible.Enabled = True
         SelectFromList = "SPECIFICATION"
         If Len(txtSpecification.Text) < 1 Then
@@ -532,7 +532,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub txtSpecification_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSpecification_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSpecification.TextChanged
         If GetProfile = True Then Exit Sub
         GetSpecifications()
     End Sub

@@ -110,12 +110,12 @@ Partial Public Class frmParts
         mycon.Dispose()
     End Sub
 
-    Private Sub cboDept_Click(sender As Object, e As EventArgs)
+    Private Sub cboDept_Click(sender As Object, e As EventArgs) Handles cboDept.Click
         ' A user click clears GetProfile, so later text changes look up the department again.
         GetProfile = False
     End Sub
 
-    Private Sub cboDept_TextChanged(sender As Object, e As EventArgs)
+    Private Sub cboDept_TextChanged(sender As Object, e As EventArgs) Handles cboDept.TextChanged
         ' While a profile is loading, GetProfile is True. Text set by GetProfileDept then
         ' keeps the DeptRecID read from the row.
         If GetProfile = False Then
@@ -123,7 +123,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub btnUpdate_Click(sender As Object, e As EventArgs)
+    Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         ReplaceIllegalChar(tabJobProfile)
         ' A part with no saved record has no PartRecID to key the profile on. The user is sent
         ' to the part tab, and the flag marks a profile waiting to be added.
@@ -326,9 +326,9 @@ Partial Public Class frmParts
     End Sub
 
     ''' <summary>
-    ''' Each grid row becomes at most one statement. Cells(0) is the tick (1 or 0), Cells(1) the
-    ''' position, Cells(3) the notes, Cells(7) the treatment, Cells(8) the link type and
-    ''' Cells(9) the LINK_TABLE ID (0 when not stored).
+    ''' Each grid row becomes at most one statement. Cells(0) is the tick (True or False; Mono's
+    ''' grid shows only a Boolean as ticked), Cells(1) the position, Cells(3) the notes, Cells(7)
+    ''' the treatment, Cells(8) the link type and Cells(9) the LINK_TABLE ID (0 when not stored).
     ''' </summary>
     Private Sub UpdateTreatments()
         Dim t As Single
@@ -345,7 +345,7 @@ Partial Public Class frmParts
                 del = dgvTreatments.Rows(r).Cells(6).Value
                 ' Insert applies only when the row is ticked and Cells(9) and Cells(6) are
                 ' both 0. The three cases cannot overlap, and a row matching none is skipped.
-                If dgvTreatments.Rows(r).Cells(0).Value = 1 And dgvTreatments.Rows(r).Cells(9).Value = 0 And dgvTreatments.Rows(r).Cells(6).Value = 0 Then
+                If CBool(dgvTreatments.Rows(r).Cells(0).Value) = True And dgvTreatments.Rows(r).Cells(9).Value = 0 And dgvTreatments.Rows(r).Cells(6).Value = 0 Then
                     'add new treatment
 
                     SQL = "INSERT INTO LINK_TABLE (POS, LINK_TYPE, REC1_ID, REC2_ID, NOTES) VALUES(" & dgvTreatments.Rows(r).Cells(1).Value & ", 'JOB'" & ", " & JobProfileID & ", " & dgvTreatments.Rows(r).Cells(7).Value & ", ?)"
@@ -354,13 +354,13 @@ Partial Public Class frmParts
 
                 ' Only JOB links are deleted or amended, so rows of any other link type stay
                 ' as they are.
-                If dgvTreatments.Rows(r).Cells(0).Value = 0 And dgvTreatments.Rows(r).Cells(9).Value > 0 And dgvTreatments.Rows(r).Cells(8).Value = "JOB" Then
+                If CBool(dgvTreatments.Rows(r).Cells(0).Value) = False And dgvTreatments.Rows(r).Cells(9).Value > 0 And dgvTreatments.Rows(r).Cells(8).Value = "JOB" Then
                     'delete treatment
                     SQL = "DELETE FROM LINK_TABLE WHERE LINK_TYPE='JOB' AND ID=" & dgvTreatments.Rows(r).Cells(9).Value
                     notes = Nothing
                 End If
                 ' When amending, REC1_ID is rewritten from Cells(6), not from JobProfileID.
-                If dgvTreatments.Rows(r).Cells(0).Value = 1 And dgvTreatments.Rows(r).Cells(6).Value > 0 And dgvTreatments.Rows(r).Cells(8).Value = "JOB" Then
+                If CBool(dgvTreatments.Rows(r).Cells(0).Value) = True And dgvTreatments.Rows(r).Cells(6).Value > 0 And dgvTreatments.Rows(r).Cells(8).Value = "JOB" Then
                     'amend
                     SQL = "UPDATE LINK_TABLE SET POS=" & dgvTreatments.Rows(r).Cells(1).Value & "," & "LINK_TYPE='JOB'," & "REC1_ID=" & dgvTreatments.Rows(r).Cells(6).Value & ", " & "REC2_ID=" & dgvTreatments.Rows(r).Cells(7).Value & ", " & "NOTES=?" & " WHERE ID=" & dgvTreatments.Rows(r).Cells(9).Value
                     notes = dgvTreatments.Rows(r).Cells(3).Value & ""
@@ -413,7 +413,7 @@ Partial Public Class frmParts
         mycon.Dispose()
     End Sub
 
-    Private Sub btnResetJobProfile_Click(sender As Object, e As EventArgs)
+    Private Sub btnResetJobProfile_Click(sender As Object, e As EventArgs) Handles btnResetJobProfile.Click
         ResetJobProfile()
         AddPartProfile = False
         lblProfileToAdd.Visible = AddPartProfile
@@ -423,15 +423,15 @@ Partial Public Class frmParts
         txtClone.Text = ""
     End Sub
 
-    Private Sub btnJobProfile_Click(sender As Object, e As EventArgs)
+    Private Sub btnJobProfile_Click(sender As Object, e As EventArgs) Handles btnJobProfile.Click
         tabParts.SelectTab(2)
     End Sub
 
-    Private Sub btnEditPart_Click(sender As Object, e As EventArgs)
+    Private Sub btnEditPart_Click(sender As Object, e As EventArgs) Handles btnEditPart.Click
         tabParts.SelectTab(0)
     End Sub
 
-    Private Sub btnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         Dim ans As MsgBoxResult
         ans = MsgBox("Are you sure you want to delete this part?", vbQuestion + vbYesNo, "Delete Part")
         If ans = vbYes Then
@@ -452,11 +452,11 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub dgvParts_SelectionChanged(sender As Object, e As EventArgs)
+    Private Sub dgvParts_SelectionChanged(sender As Object, e As EventArgs) Handles dgvParts.SelectionChanged
         GetPartPhoto()
     End Sub
 
-    Private Sub chkPhotoList_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkPhotoList_CheckedChanged(sender As Object, e As EventArgs) Handles chkPhotoList.CheckedChanged
         picPartPic.Visible = False
         dgvPartPhotos.Visible = chkPhotoList.Checked
         If chkPhotoList.Checked = True Then
@@ -464,11 +464,11 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub dgvPartPhotos_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvPartPhotos_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPartPhotos.CellContentClick
 
     End Sub
 
-    Private Sub dgvPartPhotos_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub dgvPartPhotos_DoubleClick(sender As Object, e As EventArgs) Handles dgvPartPhotos.DoubleClick
         RecordListSearch = ""
         chkSearchMode.Checked = False
         ' An empty AddPartTo or "ADDED" means the part is not being picked for another
@@ -489,7 +489,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkApprovalsReq_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkApprovalsReq_CheckedChanged(sender As Object, e As EventArgs) Handles chkApprovalsReq.CheckedChanged
         ' A "held" or "can do" box is usable only while its requirement is ticked. Unticking
         ' the requirement clears it, so it cannot stay set on its own. The handlers below
         ' follow the same rule.
@@ -501,7 +501,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkSpecReq_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSpecReq_CheckedChanged(sender As Object, e As EventArgs) Handles chkSpecReq.CheckedChanged
         If chkSpecReq.Checked = True Then
             chkSpecHeld.Enabled = True
         Else
@@ -510,7 +510,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkPartDrg_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkPartDrg_CheckedChanged(sender As Object, e As EventArgs) Handles chkPartDrg.CheckedChanged
         If chkPartDrg.Checked = True Then
             chkDrwgHeld.Enabled = True
         Else
@@ -537,7 +537,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkTestReq_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkTestReq_CheckedChanged(sender As Object, e As EventArgs) Handles chkTestReq.CheckedChanged
         If chkTestReq.Checked = True Then
             chkTestCanDo.Enabled = True
         Else
@@ -555,7 +555,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkMask_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkMask_CheckedChanged(sender As Object, e As EventArgs) Handles chkMask.CheckedChanged
         If chkMask.Checked = True Then
             chkMaskCD.Enabled = True
         Else
@@ -564,7 +564,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkHT_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkHT_CheckedChanged(sender As Object, e As EventArgs) Handles chkHT.CheckedChanged
         If chkHT.Checked = True Then
             chkHTCD.Enabled = True
         Else
@@ -573,7 +573,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkSubCon_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSubCon_CheckedChanged(sender As Object, e As EventArgs) Handles chkSubCon.CheckedChanged
         If chkSubCon.Checked = True Then
             chkSCCD.Enabled = True
         Else
@@ -582,7 +582,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkCR_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkCR_CheckedChanged(sender As Object, e As EventArgs) Handles chkCR.CheckedChanged
         If chkCR.Checked = True Then
             ' The colour only shows the state; nothing else depends on it.
             chkCR.ForeColor = Color.DarkGreen

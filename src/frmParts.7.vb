@@ -109,6 +109,8 @@ Partial Public Class frmParts
         End If
         If Mid(CRStr, 19, 1) = "1" Then
             chkSubCon.Checked = True
+        Else
+            chkSubCon.Checked = False
         End If
         If Mid(CRStr, 20, 1) = "1" Then
             chkSCCD.Checked = True
@@ -582,14 +584,14 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub lstRecList2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lstRecList2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstRecList2.SelectedIndexChanged
     End Sub
 
     Private Sub chkClone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkClone.CheckedChanged
         txtClone.Visible = chkClone.Checked
     End Sub
 
-    Private Sub chkReviewPrice_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkReviewPrice_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkReviewPrice.CheckedChanged
 
     End Sub
 
@@ -604,7 +606,7 @@ Partial Public Class frmParts
         End If
     End Sub
 
-    Private Sub chkITAR_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkITAR_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkITAR.CheckedChanged
 
     End Sub
 

@@ -112,7 +112,8 @@ Partial Public Class frmPurchase
         With dgvItemLines
             .Columns(0).Visible = False
             .Columns(1).Width = 400 : .Columns(2).Width = 60 : .Columns(3).Width = 50 : .Columns(4).Width = 60
-            .Columns(5).Width = 45 : .Columns(6).Width = 50 : .Columns(7).Width = 550 : .Columns(8).Width = 0 : .Columns(8).Visible = False
+            ' Column 8 takes its MinimumWidth, as .NET makes of 0; Mono refuses a width below it.
+            .Columns(5).Width = 45 : .Columns(6).Width = 50 : .Columns(7).Width = 550 : .Columns(8).Width = .Columns(8).MinimumWidth : .Columns(8).Visible = False
             .Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -157,18 +158,18 @@ Partial Public Class frmPurchase
         GetItemNotes()
     End Sub
 
-    Private Sub pnlRecList_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub pnlRecList_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlRecList.Resize
         lstRecList.Height = pnlRecList.Height
         lstRecList.Width = pnlRecList.Width
     End Sub
 
-    Private Sub tmrPnlRecListInvisible_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tmrPnlRecListInvisible_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrPnlRecListInvisible.Tick
         ' The timer fires once; it disables itself before hiding the list.
         tmrPnlRecListInvisible.Enabled = False
         pnlRecList.Visible = False
     End Sub
 
-    Private Sub txtItemLine_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtItemLine_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtItemLine.TextChanged
 
         ' An empty item line is highlighted yellow to show the field still needs input.
         If Len(txtItemLine.Text) < 1 Then
@@ -192,7 +193,7 @@ Partial Public Class frmPurchase
             End If
         End If
     End Sub
-    Private Sub lstRecList_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lstRecList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lstRecList.Click
         ' Only supplier lookups copy the chosen text into txtSupplier.
         If RecordType = "SUPPLIER" Then
             txtSupplier.Text = lstRecList.Text
@@ -275,7 +276,7 @@ Partial Public Class frmPurchase
         ReplaceIllegalChar(tabPurcahseOrder)
         Dim sSQL As String
         sSQL = "UPDATE ORDERS SET ORDER_VALUE=" & Val(txtOrderValue.Text) & ", VAT=" & Val(txtVatRate.Text) & ", ORDER_METHOD=?, ORDER_PLACED_BY=?," & _
-            " ORDER_NO=?, NOTES=?, ORDER_TYPE=?, DATE_REQ=FORMAT(#" & dtpDateReq.Text & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
+            " ORDER_NO=?, NOTES=?, ORDER_TYPE=?, DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
 
         Dim DplateCon As New OleDbConnection
         Dim DPlateCmd As New OleDbDataAdapter
@@ -330,8 +331,9 @@ Partial Public Class frmPurchase
     End Sub
     Private Sub CreatePurchaseOrder()
         Dim sSQL As String
-        ' The new order's ID is one above the highest PURCHASE order ID.
-        sSQL = "SELECT MAX(REC_ID) FROM ORDERS WHERE ORDER_TYPE='PURCHASE'"
+        ' The new order's ID is one above the highest purchase, requisition or cancelled order ID,
+        ' as these share ORDERED_ITEMS.ORDER_ID and the UPDATEs by REC_ID.
+        sSQL = "SELECT MAX(REC_ID) FROM ORDERS WHERE ORDER_TYPE='PURCHASE' OR ORDER_TYPE='REQUISITION' OR ORDER_TYPE='CANCELLED'"
         Dim DplateCon As New OleDbConnection
         Dim DPlateCmd As New OleDbDataAdapter
         Dim DplateDs As New DataTable
@@ -355,7 +357,7 @@ Partial Public Class frmPurchase
         ' The parameters bind in column order: type, method, placed by, notes, then ORDER_NO,
         ' which is filled from txtOrderRef.
         sSQL = "INSERT INTO ORDERS" & "(REC_ID, ORDER_DATE, ORDER_TYPE, COY_ID, ORDER_VALUE, VAT, ORDER_METHOD, ORDER_PLACED_BY, NOTES, ORDER_NO, DATE_REQ) " & "" & _
-            "VALUES(" & OrderRecID & ", FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & dtpDateReq.Text & "#,'MM/dd/yyyy HH:mm'))"
+            "VALUES(" & OrderRecID & ", FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'))"
 
         ' This reuses the same connection and table. Fill opens and closes the connection itself.
         DplateAdp = New OleDbDataAdapter(sSQL, DplateCon)
@@ -371,7 +373,7 @@ Partial Public Class frmPurchase
         ' The supplier's LAST_ORDER is stamped only when a new order header is created.
         UpdateSupplierOrderDate()
     End Sub
-    Private Sub btnAddItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnAddItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddItem.Click
 
         If CoyRecID = 0 Or txtSupplier.Text = "" Then
             MsgBox("You need to select a supplier!", vbExclamation, "Item")
@@ -424,7 +426,7 @@ Partial Public Class frmPurchase
         lblOrderLines.Text = dgvItemLines.Rows.Count & " item lines on " & Pages & " page(s)"
     End Sub
 
-    Private Sub btnDeleteItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnDeleteItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDeleteItem.Click
         If ItemRecID = 0 Then Exit Sub
 
         DeleteItem()
@@ -433,7 +435,7 @@ Partial Public Class frmPurchase
         btnDeleteItem.Enabled = False
         btnAddItem.Text = "Add item"
     End Sub
-    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSave.Click
         ' Saving is blocked while the account is on stop.
         If OnStop = 1 Then
             MsgBox("You cannot proceed while this account is on stop.", vbCritical, "On Stop")
@@ -454,18 +456,18 @@ Partial Public Class frmPurchase
         GetRecordAttachments()
     End Sub
 
-    Private Sub dtpPurchaseDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtpPurchaseDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpPurchaseDate.ValueChanged
         RefreshOrders()
     End Sub
 
-    Private Sub dgvOrderList_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvOrderList_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOrderList.CellClick
         btnEditPurchase.Enabled = False
         If dgvOrderList.Rows.Count = 0 Then Exit Sub
         If dgvOrderList.CurrentRow.Cells(0).Value Is System.DBNull.Value Then Exit Sub
         btnEditPurchase.Enabled = True
     End Sub
 
-    Private Sub btnEditPurchase_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnEditPurchase_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEditPurchase.Click
         Call OrderSelected()
         dtpRec.Visible = False
         If CanPDFAttach = 1 And cboOrderType.Text = "PURCHASE" Then
@@ -474,7 +476,7 @@ Partial Public Class frmPurchase
             btnEmailPDF.Enabled = False
         End If
     End Sub
-    Private Sub dgvItemLines_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvItemLines_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvItemLines.CellClick
         If dgvItemLines.Rows.Count = 0 Then Exit Sub
         If dgvItemLines.CurrentRow.Cells(0).Value Is System.DBNull.Value Then Exit Sub
         btnEditPurchase.Enabled = True
@@ -499,7 +501,7 @@ Partial Public Class frmPurchase
         End If
     End Sub
 
-    Private Sub txtUnitQty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtUnitQty_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUnitQty.TextChanged
         Call CalculateValueOfItem()
     End Sub
 End Class

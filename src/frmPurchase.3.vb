@@ -22,17 +22,31 @@ Partial Public Class frmPurchase
     ' ========================================================
     '       FORM ESTIMATING ROUTINES
     ' ========================================================
-    Private Sub txtQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQty.TextChanged
         ' Any change to quantity, price or price-per recalculates the item value.
         CalculateValueOfItem()
     End Sub
 
-    Private Sub txtPrice_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPrice_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrice.TextChanged
         CalculateValueOfItem()
     End Sub
 
-    Private Sub txtPricePer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPricePer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPricePer.TextChanged
         CalculateValueOfItem()
+    End Sub
+
+    ' ========================================================
+    '       FORM LOAD
+    ' ========================================================
+    Private Sub frmPurchase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Setting the type also sets DocumentType, the template GetPrinterSettings reads.
+        cboOrderType.Items.Add("PURCHASE")
+        cboOrderType.Items.Add("REQUISITION")
+        cboOrderType.Text = "PURCHASE"
+        GetVATRate()
+        CheckZeroPer()
+        GetPrinterSettings()
+        ResetPurchase()
     End Sub
 
     ' ========================================================
@@ -87,7 +101,7 @@ Partial Public Class frmPurchase
         dtpRec.Visible = False
 
     End Sub
-    Private Sub btnResetPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnResetPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetPurchase.Click
         ResetPurchase()
     End Sub
 
@@ -97,9 +111,9 @@ Partial Public Class frmPurchase
     Dim OrderRecID As Long
     Dim PageOrientation As String
     Dim PrinterTray As String
-    Dim RecordMax As Short
+    Dim RecordMax As Short = 12 ' lines per page unless the template has a RECO line
     Dim Pages As Short
-    Dim Page As Short
+    Dim Page As Short = 1 ' the page PrintStuff draws next, from 1
     Dim DocumentType As String
     Dim ListStart As Short
     Dim ListFinish As Short
@@ -145,7 +159,7 @@ Partial Public Class frmPurchase
     '       use Printer.inf and the doc type
     '       to get a printer if one is set
     ' ========================================================
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         ' Accounts on stop are refused before any printer lookup or dialog is shown.
         If OnStop = 1 Then
             MsgBox("You cannot proceed while this account is on stop.", MsgBoxStyle.Critical, "On Stop")

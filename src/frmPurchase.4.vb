@@ -85,6 +85,7 @@ Partial Public Class frmPurchase
             If Mid(UCase(sText), 1, 3) = "BOX" Then sFunction = 10 'Draw Box with variable penstyle
             If Mid(UCase(sText), 1, 4) = "PARA" Then sFunction = 11 'Draw Text with variable textbrush
             If Mid(UCase(sText), 1, 4) = "EMAI" Then sFunction = 12 'Draw emailbody text with variable textbrush
+            If Mid(UCase(sText), 1, 4) = "WRAP" Then sFunction = 13 'Draw text wrapped in a box
 
             Select Case sFunction
                     'Draw Text with variable maximum length  textbrush

@@ -155,12 +155,12 @@ Partial Public Class frmPurchase
         SR.Dispose()
     End Sub
     '----------------------------------------A-------------------
-    Private Sub btnDuplicateOrder_Click(sender As Object, e As EventArgs)
+    Private Sub btnDuplicateOrder_Click(sender As Object, e As EventArgs) Handles btnDuplicateOrder.Click
 
 
     End Sub
     '----------------------------------------
-    Private Sub chkPrintPreview_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkPrintPreview_CheckedChanged(sender As Object, e As EventArgs) Handles chkPrintPreview.CheckedChanged
         '----------------------------------------
         If chkPrintPreview.Checked Then
             btnPrint.Enabled = True
@@ -172,37 +172,40 @@ Partial Public Class frmPurchase
         End If
     End Sub
     '----------------------------------------
-    Private Sub radBoth_Click(sender As Object, e As EventArgs)
+    Private Sub radBoth_Click(sender As Object, e As EventArgs) Handles radBoth.Click
         '----------------------------------------
         RefreshOrders()
     End Sub
     '----------------------------------------
-    Private Sub radRequisitions_Click(sender As Object, e As EventArgs)
+    Private Sub radRequisitions_Click(sender As Object, e As EventArgs) Handles radRequisitions.Click
         '----------------------------------------
         RefreshOrders()
     End Sub
     '----------------------------------------
-    Private Sub radPurchase_Click(sender As Object, e As EventArgs)
+    Private Sub radPurchase_Click(sender As Object, e As EventArgs) Handles radPurchase.Click
         '----------------------------------------
         RefreshOrders()
     End Sub
     '----------------------------------------
-    Private Sub cboOrderMethod_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboOrderMethod_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboOrderMethod.SelectedIndexChanged
         '----------------------------------------
 
     End Sub
     '----------------------------------------
-    Private Sub cboOrderType_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboOrderType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboOrderType.SelectedIndexChanged
         '----------------------------------------
 
     End Sub
     '----------------------------------------
-    Private Sub cboOrderType_TextChanged(sender As Object, e As EventArgs)
+    Private Sub cboOrderType_TextChanged(sender As Object, e As EventArgs) Handles cboOrderType.TextChanged, cboOrderType.SelectedIndexChanged
         '----------------------------------------
+        ' Also run on SelectedIndexChanged: Mono raises no TextChanged when a DropDownList's item changes.
         If cboOrderType.Text = "PURCHASE" Then
             lblType.Text = "P"
+            DocumentType = OutPutFile(7)
         Else
             lblType.Text = "R"
+            DocumentType = OutPutFile(12)
         End If
         ' This only ever disables the email button; nothing here enables it.
         If CanPDFAttach = 1 And cboOrderType.Text = "PURCHASE" Then
@@ -211,7 +214,7 @@ Partial Public Class frmPurchase
         End If
     End Sub
     '----------------------------------------
-    Private Sub btnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         '----------------------------------------
         If MsgBox("Are you sure you want to cancel this requisition / purchase order?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Cancel Order") = MsgBoxResult.Yes Then
             CancelOrder()
@@ -233,7 +236,7 @@ Partial Public Class frmPurchase
 
     End Sub
     '----------------------------------------
-    Private Sub tmrAttachPDFtoEmail_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrAttachPDFtoEmail_Tick(sender As Object, e As EventArgs) Handles tmrAttachPDFtoEmail.Tick
         '----------------------------------------
         'Show the email
         tmrAttachPDFtoEmail.Enabled = False ' causes a single event to be raised
@@ -265,7 +268,7 @@ Partial Public Class frmPurchase
         EmailTimeCon.Close()
         EmailTimeCon.Dispose()
     End Sub
-    Private Sub btnEmailPDF_Click(sender As Object, e As EventArgs)
+    Private Sub btnEmailPDF_Click(sender As Object, e As EventArgs) Handles btnEmailPDF.Click
 
         Dim PrinterX As String
         Dim PrintX As Integer
@@ -320,8 +323,9 @@ Partial Public Class frmPurchase
                 CurrentPrinter = PDoc.PrinterSettings.PrinterName
                 PDoc.PrinterSettings.PrinterName = PDFPrinterName
                 ' This path must match EmailAttFile in MakePDFEmail, because that file is what
-                ' gets attached.
-                PDoc.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\PurchaseOrder" & txtOrderNo.Text & ".pdf"
+                ' gets attached. Mono's printing writes the file under the name as given, so the
+                ' folder separators are made the system's own.
+                PDoc.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\PurchaseOrder" & txtOrderNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 PDoc.PrinterSettings.PrintToFile = True
                 PDoc.Print()
                 PDoc.PrinterSettings.PrinterName = CurrentPrinter
@@ -337,7 +341,7 @@ Partial Public Class frmPurchase
         tmrAttachPDFtoEmail.Enabled = True
     End Sub
     '----------------------------------------
-    Private Sub chkShowAll_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkShowAll_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowAll.CheckedChanged
         '----------------------------------------
         If chkShowAll.Checked Then
             dtpPurchaseDate.Visible = False
@@ -442,28 +446,28 @@ Partial Public Class frmPurchase
     End Sub
 
     '----------------------------------------
-    Private Sub cboFAO_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboFAO_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboFAO.SelectedIndexChanged
         '----------------------------------------
 
     End Sub
     '----------------------------------------
-    Private Sub cboFAO_TextChanged(sender As Object, e As EventArgs)
+    Private Sub cboFAO_TextChanged(sender As Object, e As EventArgs) Handles cboFAO.TextChanged
         '----------------------------------------
         GetContactDetails()
     End Sub
-    Private Sub btnSearch_Click(sender As Object, e As EventArgs)
+    Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
         SearchRecord()
     End Sub
 
-    Private Sub btnRefresh_Click(sender As Object, e As EventArgs)
+    Private Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
         txtSearch.Text = ""
         RefreshOrders()
     End Sub
-    Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs) Handles txtSearch.TextChanged
 
 
     End Sub
-    Private Sub txtSearch_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtSearch_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtSearch.KeyPress
 
 
         If e.KeyChar = ChrW(Keys.Enter) Then
@@ -481,7 +485,7 @@ Partial Public Class frmPurchase
 
     End Sub
     '-----------------------------
-    Private Sub btnAttachments_Click(sender As Object, e As EventArgs)
+    Private Sub btnAttachments_Click(sender As Object, e As EventArgs) Handles btnAttachments.Click
         '-----------------------------
         AttCode = "PO"
         ' Closing the default instance first means ShowDialog opens a fresh form that picks up the

@@ -22,10 +22,10 @@ Partial Public Class frmPurchase
         con.Dispose()
 
     End Sub
-    Private Sub txtEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEmail.TextChanged
     End Sub
 
-    Private Sub txtSupplier_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtSupplier_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSupplier.DoubleClick
         ' For an Integer, Nothing equals 0, so this exits when CoyRecID is 0.
         If CoyRecID = Nothing Then
             Exit Sub
@@ -48,7 +48,7 @@ Partial Public Class frmPurchase
 
     End Sub
 
-    Private Sub btnRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRec.Click
 
         If dtpRec.Visible = True Then
             dtpRec.Visible = False

@@ -226,16 +226,16 @@ Partial Public Class frmPurchase
     End Sub
 
     ''' <summary>
-    ''' Offers the highest purchase REC_ID plus one, padded to five digits, so a maximum of 123
-    ''' gives "00124". A NULL maximum (no purchase orders yet) gives "00001". The number is only
-    ''' displayed; nothing is written here.
+    ''' Offers the highest purchase, requisition or cancelled REC_ID plus one, padded to five
+    ''' digits, so a maximum of 123 gives "00124". A NULL maximum (no such orders yet) gives
+    ''' "00001". The number is only displayed; nothing is written here.
     ''' </summary>
     Private Sub GetNextOrderNo()
         Dim SQL As String
         Dim NextID As Long
         NextID = 0
 
-        SQL = "SELECT MAX(REC_ID) FROM ORDERS WHERE ORDER_TYPE='PURCHASE'"
+        SQL = "SELECT MAX(REC_ID) FROM ORDERS WHERE ORDER_TYPE='PURCHASE' OR ORDER_TYPE='REQUISITION' OR ORDER_TYPE='CANCELLED'"
         Dim Data As OleDbDataAdapter, DSet As DataTable
         Dim Conn As OleDbConnection = New OleDbConnection
         Data = New OleDbDataAdapter
@@ -262,7 +262,7 @@ Partial Public Class frmPurchase
         txtOrderDate.Text = Now
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
         Me.Dispose()
     End Sub
@@ -271,7 +271,7 @@ Partial Public Class frmPurchase
     ''' GetRecord is True only while the box has focus, so text set by code does not open the lookup
     ''' list.
     ''' </summary>
-    Private Sub txtSupplier_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSupplier_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSupplier.GotFocus
         GetRecord = True
     End Sub
 
@@ -279,13 +279,13 @@ Partial Public Class frmPurchase
     ''' RecordType tells GetRecordDetail which lookup to run. It is cleared to empty there
     ''' afterwards.
     ''' </summary>
-    Private Sub txtSupplier_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSupplier_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSupplier.LostFocus
         GetRecord = False
         tmrPnlRecListInvisible.Enabled = True
         RecordType = "SUPPLIER"
     End Sub
 
-    Private Sub txtSupplier_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSupplier_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSupplier.TextChanged
         ' An empty supplier box is highlighted yellow.
         If Len(txtSupplier.Text) < 1 Then
             txtSupplier.BackColor = Color.LightYellow
@@ -338,6 +338,8 @@ Partial Public Class frmPurchase
             da.SelectCommand.Parameters.AddWithValue("?", txtSupplier.Text)
             da.Fill(DSet)
             CoyRecID = DSet.Rows(0).Item(0)
+            ' Contacts first: clearing the FAO blanks the phone and email that are filled below.
+            Call GetSupplierContacts()
             txtAddress.Text = ""
             If CoyRecID > 0 Then
                 chkSearchOrdHist.Enabled = True
@@ -447,8 +449,6 @@ Partial Public Class frmPurchase
             chkStrapline.Checked = True
         End If
 
-        Call GetSupplierContacts()
-
     End Sub
 
     ''' <summary>
@@ -505,11 +505,11 @@ Partial Public Class frmPurchase
         Conn.Dispose()
     End Sub
 
-    Private Sub txtItemLine_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtItemLine_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtItemLine.GotFocus
         GetRecord = True
     End Sub
 
-    Private Sub txtItemLine_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtItemLine_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtItemLine.LostFocus
         GetRecord = False
         tmrPnlRecListInvisible.Enabled = True
         RecordType = "PRODUCT"

@@ -8,7 +8,7 @@ Partial Public Class frmQuotation
     Inherits Form
 
 
-    Private Sub frmQuotation_Load(sender As Object, e As EventArgs)
+    Private Sub frmQuotation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CheckQuotationExpiry()
         Me.Top = 0
         Me.Left = 0
@@ -217,11 +217,11 @@ Partial Public Class frmQuotation
             btnAddSpecification.Enabled = False
         End If
     End Sub
-    Private Sub txtCustomer_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtCustomer_GotFocus(sender As Object, e As EventArgs) Handles txtCustomer.GotFocus
         GetCustomerOn = True
         SelectFromList = "CUSTOMER"
     End Sub
-    Private Sub txtCustomer_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtCustomer_LostFocus(sender As Object, e As EventArgs) Handles txtCustomer.LostFocus
         GetCustomerOn = False
         ' The list is hidden by a timer rather than here, because clicking the list is what takes
         ' focus away and that click must still reach lstRecList_Click.
@@ -232,7 +232,7 @@ Partial Public Class frmQuotation
             txtCustomer.BackColor = Color.White
         End If
     End Sub
-    Private Sub txtCustomer_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtCustomer_TextChanged(sender As Object, e As EventArgs) Handles txtCustomer.TextChanged
         If Len(txtCustomer.Text) < 1 Then
             txtCustomer.BackColor = Color.LightYellow
         Else
@@ -247,7 +247,7 @@ Partial Public Class frmQuotation
             GetCustomers()
         End If
     End Sub
-    Private Sub lstRecList_Click(sender As Object, e As EventArgs)
+    Private Sub lstRecList_Click(sender As Object, e As EventArgs) Handles lstRecList.Click
         Select Case SelectFromList
             Case "CUSTOMER"
                 txtCustomer.Text = lstRecList.Text
@@ -463,14 +463,14 @@ Partial Public Class frmQuotation
         GetPriceBook()
         GetAttachedDocuments()
     End Sub
-    Private Sub pnlRecList_Resize(sender As Object, e As EventArgs)
+    Private Sub pnlRecList_Resize(sender As Object, e As EventArgs) Handles pnlRecList.Resize
         lstRecList.Height = pnlRecList.Height
         lstRecList.Width = pnlRecList.Width
     End Sub
-    Private Sub txtPart_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtPart_GotFocus(sender As Object, e As EventArgs) Handles txtPart.GotFocus
         GetPartOn = True
     End Sub
-    Private Sub txtPart_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtPart_LostFocus(sender As Object, e As EventArgs) Handles txtPart.LostFocus
         GetPartOn = False
         tmrPnlRecListInvisible.Enabled = True
         ' Set when leaving the box, since a click on the list comes after the box loses focus. The
@@ -482,7 +482,7 @@ Partial Public Class frmQuotation
             txtPart.BackColor = Color.White
         End If
     End Sub
-    Private Sub txtPart_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPart_TextChanged(sender As Object, e As EventArgs) Handles txtPart.TextChanged
         If Len(txtPart.Text) < 1 Then
             txtPart.BackColor = Color.LightYellow
         Else
@@ -495,11 +495,11 @@ Partial Public Class frmQuotation
             GetParts()
         End If
     End Sub
-    Private Sub tmrPnlRecListInvisible_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrPnlRecListInvisible_Tick(sender As Object, e As EventArgs) Handles tmrPnlRecListInvisible.Tick
         tmrPnlRecListInvisible.Enabled = False
         pnlRecList.Visible = False
     End Sub
-    Private Sub btnAddCustomer_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddCustomer_Click(sender As Object, e As EventArgs) Handles btnAddCustomer.Click
         If Login = True Then
             ' Character 9 of LoginAuth is the customer permission; parts use 11, finishes 13 and
             ' specifications 14. When Login is not True, no check is made.
@@ -521,7 +521,7 @@ Partial Public Class frmQuotation
         ' effect.
         GetCustomerRecID()
     End Sub
-    Private Sub btnAddPart_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddPart_Click(sender As Object, e As EventArgs) Handles btnAddPart.Click
         ' Resolved first so the CoyRecID test below reflects the current customer text.
         GetCustomerRecID()
         If Login = True Then
@@ -544,14 +544,14 @@ Partial Public Class frmQuotation
         End Try
         GetPartRecID()
     End Sub
-    Private Sub txtFinish_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtFinish_GotFocus(sender As Object, e As EventArgs) Handles txtFinish.GotFocus
         GetFinishOn = True
         ' pnlRecList is shared by all four lookup boxes and moves under whichever one is in use.
         pnlRecList.Width = txtFinish.Width
         pnlRecList.Top = txtFinish.Top + txtFinish.Height
         pnlRecList.Left = txtFinish.Left
     End Sub
-    Private Sub txtFinish_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtFinish_LostFocus(sender As Object, e As EventArgs) Handles txtFinish.LostFocus
         GetFinishOn = False
         tmrPnlRecListInvisible.Enabled = True
         SelectFromList = "FINISH"
@@ -561,7 +561,7 @@ Partial Public Class frmQuotation
             txtFinish.BackColor = Color.White
         End If
     End Sub
-    Private Sub txtFinish_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtFinish_TextChanged(sender As Object, e As EventArgs) Handles txtFinish.TextChanged
         If Len(txtFinish.Text) < 1 Then
             txtFinish.BackColor = Color.LightYellow
         Else
@@ -609,13 +609,13 @@ Partial Public Class frmQuotation
             pnlRecList.Visible = False
         End If
     End Sub
-    Private Sub txtSpecification_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtSpecification_GotFocus(sender As Object, e As EventArgs) Handles txtSpecification.GotFocus
         GetSpecOn = True
         pnlRecList.Width = txtSpecification.Width
         pnlRecList.Top = txtSpecification.Top + txtSpecification.Height
         pnlRecList.Left = txtSpecification.Left
     End Sub
-    Private Sub txtSpecification_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtSpecification_LostFocus(sender As Object, e As EventArgs) Handles txtSpecification.LostFocus
         GetSpecOn = False
         tmrPnlRecListInvisible.Enabled = True
         SelectFromList = "SPECIFICATION"
@@ -625,7 +625,7 @@ Partial Public Class frmQuotation
             txtSpecification.BackColor = Color.White
         End If
     End Sub
-    Private Sub txtSpecification_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtSpecification_TextChanged(sender As Object, e As EventArgs) Handles txtSpecification.TextChanged
         If GetSpecOn = True Then
             GetSpecifications()
         End If
@@ -669,7 +669,7 @@ Partial Public Class frmQuotation
             pnlRecList.Visible = False
         End If
     End Sub
-    Private Sub btnAddFinish_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddFinish_Click(sender As Object, e As EventArgs) Handles btnAddFinish.Click
         If Login = True Then
             If Mid(LoginAuth, 13, 1) = "0" Then
                 MsgBox("You do not have permission to add finishes!" & vbCrLf & "Contact your system administrator.", MsgBoxStyle.Critical, "Access Denied")
@@ -681,7 +681,7 @@ Partial Public Class frmQuotation
         frmFinSpecPro.ShowDialog()
         GetFinishRecID()
     End Sub
-    Private Sub btnAddSpecification_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddSpecification_Click(sender As Object, e As EventArgs) Handles btnAddSpecification.Click
         If Login = True Then
             If Mid(LoginAuth, 14, 1) = "0" Then
                 MsgBox("You do not have permission to add specifications!" & vbCrLf & "Contact your system administrator.", MsgBoxStyle.Critical, "Access Denied")
@@ -693,7 +693,7 @@ Partial Public Class frmQuotation
         frmFinSpecPro.ShowDialog()
         GetSpecRecID()
     End Sub
-    Private Sub cboFAO_TextChanged(sender As Object, e As EventArgs)
+    Private Sub cboFAO_TextChanged(sender As Object, e As EventArgs) Handles cboFAO.TextChanged
         GetContactDetails()
     End Sub
 End Class

@@ -272,11 +272,11 @@ Partial Public Class frmQuotation
         btnSaveQuotation.Enabled = True
     End Sub
 
-    Private Sub dtpQuotationSinceDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtpQuotationSinceDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpQuotationSinceDate.ValueChanged
         RefreshQuotations()
     End Sub
 
-    Private Sub btnAddItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnAddItem_Click(sender As System.Object, e As System.EventArgs) Handles btnAddItem.Click
         pnlPriceBook.Visible = False
         ' Comparing with Nothing matches the type's default, which is zero for a numeric id.
         If CoyRecID = Nothing Then
@@ -428,15 +428,15 @@ Partial Public Class frmQuotation
 
     End Sub
 
-    Private Sub dgvQuotations_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvQuotations_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvQuotations.CellContentClick
         btnEdit.Enabled = True
     End Sub
 
-    Private Sub dgvQuotations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dgvQuotations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvQuotations.Click
         btnEdit.Enabled = True
     End Sub
 
-    Private Sub btnEdit_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnEdit_Click(sender As System.Object, e As System.EventArgs) Handles btnEdit.Click
         ' The form is cleared before the selected quotation is loaded, so no values carry over
         ' from the previous quotation.
         ResetQuotation()
@@ -451,11 +451,11 @@ Partial Public Class frmQuotation
         End If
     End Sub
 
-    Private Sub dgvQuoteItems_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvQuoteItems_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvQuoteItems.CellContentClick
         QuoteItemSelected()
     End Sub
 
-    Private Sub dgvQuoteItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dgvQuoteItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvQuoteItems.Click
         QuoteItemSelected()
     End Sub
 
@@ -520,12 +520,12 @@ Partial Public Class frmQuotation
         btnCopyJ.Enabled = False
     End Sub
 
-    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         ResetQuotation()
 
     End Sub
 
-    Private Sub btnSaveQuotation_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnSaveQuotation_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveQuotation.Click
         ReplaceIllegalChar(tabQuote)
         ' An empty part box means no pending item. Otherwise the user confirms saving without the
         ' item still in the boxes.
@@ -546,13 +546,13 @@ Partial Public Class frmQuotation
         End If
     End Sub
 
-    Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
         Me.Close()
         Me.Dispose()
 
     End Sub
 
-    Private Sub btnDeleteItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnDeleteItem_Click(sender As System.Object, e As System.EventArgs) Handles btnDeleteItem.Click
         If MsgBox("Are you sure you want to delete this quotation item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Item?") = MsgBoxResult.No Then Exit Sub
         ' Only quotation-type price rows can match, so other PRICE_BOOK entries with the same
         ' REC_ID are kept.

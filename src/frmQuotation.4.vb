@@ -3,7 +3,7 @@ Partial Public Class frmQuotation
 
     Private TextItem As String
     Private Pages As Int16
-    Private Page As Int16
+    Private Page As Int16 = 1
 
     Friend WithEvents txtQuotationNo As System.Windows.Forms.TextBox
     Friend WithEvents txtQuoteBy As System.Windows.Forms.TextBox

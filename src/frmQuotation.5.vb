@@ -322,7 +322,7 @@ Partial Public Class frmQuotation
                             Next cnt
 
                         Case "PARTISS" 'used in invoice notes
-                            ColCount = 15
+                            ColCount = 16
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
                                 dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & ""
@@ -374,12 +374,8 @@ Partial Public Class frmQuotation
                         Case "UNITS"
                             ColCount = 7
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
-                                ' Only rows whose column 0 equals 1 are listed here, so this list
-                                ' can be shorter than the others on the same page.
-                                If dgvQuoteItems.Rows(cnt).Cells(0).Value = 1 Then
-                                    ListCount = ListCount + 1
-                                    dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
-                                End If
+                                ListCount = ListCount + 1
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
                             Next cnt
 
                         Case "QTYUNITS"

@@ -29,9 +29,9 @@ Partial Public Class frmQuotation
 
 #Region "FUNCTIONS AND PROCEDURES"
     ''' <summary>
-    ''' Reads Printer.inf as DOCNAME=PRINTER lines up to a line reading END, in any case. A line
-    ''' matches when DocumentType equals its name plus ".DXOF", ignoring case. If several lines
-    ''' match, the last one wins.
+    ''' Reads Printer.inf as DOCNAME=PRINTER lines up to a line reading END, in any case, or to the
+    ''' end of the file. A line matches when DocumentType equals its name plus ".DXOF", ignoring
+    ''' case. If several lines match, the last one wins.
     ''' </summary>
     Private Sub GetDocPrinter()
         Try
@@ -43,6 +43,7 @@ Partial Public Class frmQuotation
             Dim Pos As Short = 0
             While UCase(a) <> "END"
                 a = sr.ReadLine
+                If a Is Nothing Then Exit While
                 Pos = InStr(a, "=")
                 DocName = ""
                 PrtName = ""
@@ -64,7 +65,7 @@ Partial Public Class frmQuotation
         End Try
     End Sub
 
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Dim PrtSpec As Boolean = False
         ' Preview skips the Printer.inf lookup and keeps whatever CurrentPrinter already holds.
         If chkPrintPreview.Checked = False Then GetDocPrinter()
@@ -191,7 +192,7 @@ Partial Public Class frmQuotation
         srPrinter.Dispose()
     End Sub
 
-    Private Sub lstRecList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lstRecList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstRecList.SelectedIndexChanged
     End Sub
 
     Private Sub tmrPanelMove_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPanelMove.Tick
@@ -301,8 +302,9 @@ Partial Public Class frmQuotation
                 CurrentPrinter = PrintDoc2.PrinterSettings.PrinterName
                 PrintDoc2.PrinterSettings.PrinterName = PDFPrinterName
                 ' This path must stay the same as EmailAttFile in MakePDFEmail, or the email
-                ' attaches a file that was never written.
-                PrintDoc2.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\" & "Quotation" & txtQuotationNo.Text & ".pdf"
+                ' attaches a file that was never written. Mono's printing writes the file under the
+                ' name as given, so the folder separators are made the system's own.
+                PrintDoc2.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\" & "Quotation" & txtQuotationNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 PrintDoc2.PrinterSettings.PrintToFile = True
                 ' Print returns once the job is spooled. The PDF may not be written yet, so the
                 ' email waits for tmrAttachPDFtoEmail.
@@ -362,11 +364,11 @@ Partial Public Class frmQuotation
         PDFEmail = 0
     End Sub
 
-    Private Sub lblQuotationNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblQuotationNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuotationNotes.Click
 
     End Sub
 
-    Private Sub lblQuotationText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblQuotationText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuotationText.Click
 
     End Sub
 
@@ -383,7 +385,7 @@ Partial Public Class frmQuotation
         RefreshQuotations()
     End Sub
 
-    Private Sub txtQuotationDate_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtQuotationDate_LostFocus(sender As Object, e As EventArgs) Handles txtQuotationDate.LostFocus
         Try
             ' CDate uses the current culture's date format. Invalid text puts OriginalDate back.
             Dim TestDate As Date = CDate(txtQuotationDate.Text)

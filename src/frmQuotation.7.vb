@@ -315,6 +315,12 @@ Partial Public Class frmQuotation
         Call RefreshQuotations()
     End Sub
 
+    Private Sub tabQuotation_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabQuotation.SelectedIndexChanged
+        ' Mono binds a grid on a hidden tab page only when the page shows, losing the hidden columns,
+        ' widths and colours set before, so the list is laid out again once its page shows.
+        If tabQuotation.SelectedTab Is tabQuoteHistory Then RefreshQuotations()
+    End Sub
+
     Private Sub txtSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged
 
     End Sub

@@ -66,7 +66,7 @@ Partial Public Class frmStockSupplies
         tabStockSupplies.Width = Me.Width - 6
     End Sub
 
-    Private Sub frmStockSupplies_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmStockSupplies_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         RefreshStock()
         GetSuppliers()

@@ -109,7 +109,7 @@ Partial Public Class frmStockSupplies
         dgvStockLevel.Columns(15).Visible = False
         dgvStockLevel.Columns(16).Width = 60
         dgvStockLevel.Columns(17).Width = 110
-        dgvStockLevel.Columns(18).Width = 0
+        dgvStockLevel.Columns(18).Width = 5
         dgvStockLevel.Columns(18).Visible = False  'COMMON NAME
         dgvStockLevel.Columns(19).Visible = False
         dgvStockLevel.Columns(20).Visible = False
@@ -207,8 +207,8 @@ Partial Public Class frmStockSupplies
         Dim Quest As String = ""
         For i As Integer = 0 To dgvOrderedItems.Rows.Count - 1
             ' Only ticked rows with a positive book-in quantity are checked and booked.
-            If dgvOrderedItems.Rows(i).Cells(0).Value > 0 And dgvOrderedItems.Rows(i).Cells(8).Value > 0 Then
-                If dgvOrderedItems.Rows(i).Cells(10).Value > (dgvOrderedItems.Rows(i).Cells(6).Value - dgvOrderedItems.Rows(i).Cells(10).Value) Then
+            If dgvOrderedItems.Rows(i).Cells(0).Value <> 0 And dgvOrderedItems.Rows(i).Cells(8).Value > 0 Then
+                If dgvOrderedItems.Rows(i).Cells(8).Value > (dgvOrderedItems.Rows(i).Cells(6).Value - dgvOrderedItems.Rows(i).Cells(10).Value) Then
                     Quest &= "Line item " & i + 1 & " book in value is greater than oder qty minus already stocked qty from this order" & vbCrLf
                 End If
             End If
@@ -222,7 +222,7 @@ Partial Public Class frmStockSupplies
         ' The row's values go into form-level fields that AddPurchasedStock reads, so all of them
         ' must be set before the call.
         For i = 0 To dgvOrderedItems.Rows.Count - 1
-            If dgvOrderedItems.Rows(i).Cells(0).Value > 0 And dgvOrderedItems.Rows(i).Cells(8).Value > 0 Then
+            If dgvOrderedItems.Rows(i).Cells(0).Value <> 0 And dgvOrderedItems.Rows(i).Cells(8).Value > 0 Then
                 ProductRecID = Val(dgvOrderedItems.Rows(i).Cells(1).Value)
                 OrderRecID = Val(dgvOrderedItems.Rows(i).Cells(2).Value)
                 ItemQty = Val(dgvOrderedItems.Rows(i).Cells(8).Value)
@@ -474,7 +474,7 @@ Partial Public Class frmStockSupplies
         RefreshStockTransactions()
     End Sub
 
-    Private Sub chkExpiry_Click(sender As Object, e As EventArgs)
+    Private Sub chkExpiry_Click(sender As Object, e As EventArgs) Handles chkExpiry.Click
         If chkExpiry.Checked Then
             dtpExpiry.Enabled = True
         Else
@@ -482,7 +482,7 @@ Partial Public Class frmStockSupplies
         End If
     End Sub
 
-    Private Sub chkUseBy_Click(sender As Object, e As EventArgs)
+    Private Sub chkUseBy_Click(sender As Object, e As EventArgs) Handles chkUseBy.Click
         If chkUseBy.Checked Then
             dtpUseBy.Enabled = True
         Else

@@ -80,7 +80,7 @@ Partial Public Class frmStockSupplies
         da.Fill(dt)
         dgvAttachedDocuments.DataSource = dt
 
-        If dt.Rows.Count > 0 Then
+        If ProductRecID > 0 Then
             pnlDocuments.Visible = True
         Else
             pnlDocuments.Visible = False
@@ -100,13 +100,14 @@ Partial Public Class frmStockSupplies
 
     Private Sub dgvStockLevel_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvStockLevel.CellClick
         GetStockBatchNo()
+        GetAttachedDocs()
     End Sub
 
     ''' <summary>
     ''' Re-queries on every keystroke or selection, so txtBatchQty always matches the batch text
     ''' currently shown.
     ''' </summary>
-    Private Sub cboBatchNo_TextChanged(sender As Object, e As EventArgs) Handles cboBatchNo.TextChanged
+    Private Sub cboBatchNo_TextChanged(sender As Object, e As EventArgs) Handles cboBatchNo.TextChanged, cboBatchNo.SelectedIndexChanged
         GetBatchQtys()
     End Sub
 
@@ -158,7 +159,7 @@ Partial Public Class frmStockSupplies
             ' The batch checks apply only while the batch list is shown, which
             ' btnRemoveStock_Click allows only when the list has items.
             If cboBatchNo.Text = "" And cboBatchNo.Items.Count > 0 And cboBatchNo.Visible = True Then
-                MsgBox("You must enter a qty less then the batch qty!", MsgBoxStyle.Information, "Remove Stock")
+                MsgBox("You must select a batch no.!", MsgBoxStyle.Information, "Remove Stock")
                 cboBatchNo.Focus()
                 Exit Sub
             End If

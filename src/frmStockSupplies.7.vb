@@ -142,6 +142,8 @@ Partial Public Class frmStockSupplies
 
         filAttachedDocuments.InitialDirectory = ServerPath
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the checks below read it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
 
         If filAttachedDocuments.FileName <> "" Then
             ' Only files under ServerPath are accepted, because only the part after it is stored
@@ -289,6 +291,8 @@ Partial Public Class frmStockSupplies
     Private Sub btnChangeDocument_Click(sender As System.Object, e As System.EventArgs) Handles btnChangeDocument.Click
         filAttachedDocuments.InitialDirectory = ServerPath
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the checks below read it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
 
         If filAttachedDocuments.FileName <> "" Then
             If InStr(filAttachedDocuments.FileName, ServerPath) = 0 Then

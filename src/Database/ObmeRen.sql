@@ -763,7 +763,8 @@ VALUES (1, '', '', '', '', '', '', '', '',
   '', '10000000', 3500, 90, 365, '', '', '2025-01-01 00:00:00',
   '');
 
--- The finish and the department with record number 0 ("none"), as ZeroFinishCheck
--- (AddZeroFinish) and ZeroDeptCheck look for them.
+-- The finish, specification and department with record number 0 ("none"), as ZeroFinishCheck
+-- (AddZeroFinish), CheckDuplicateSpec and ZeroDeptCheck look for them.
 INSERT INTO FINISH (FINISH, REC_ID) VALUES ('[NONE]', 0);
+INSERT INTO SPECIFICATIONS (SPECIFICATION, REC_ID, FINISH_ID) VALUES ('[NONE]', 0, 0);
 INSERT INTO DEPARTMENTS (DEPT, REC_ID) VALUES ('[NONE]', 0);
