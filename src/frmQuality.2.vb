@@ -10,7 +10,7 @@ Partial Public Class frmQuality
   ''' Start-up order matters: the NCR lists are reset and filled before the record count and the
   ''' signature lookup run.
   ''' </summary>
-  Private Sub frmQuality_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub frmQuality_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Me.Top = 0
     Me.Left = 0
     pnlCustomerNotes.Location = CC_CNP
@@ -43,6 +43,7 @@ Partial Public Class frmQuality
     txtCertificateDate.Text = Now
     OriginalDate = txtCertificateDate.Text
 
+    DocumentType = OutPutFile(5)
     GetPrinterSettings()
     GetReportDate()
     ' With no logged-in user the field stays editable and falls back to the Windows account name
@@ -64,6 +65,7 @@ Partial Public Class frmQuality
     End If
 
     txtDC.Text = DocumentChar
+    GetReleases()
 
     If CanPDFAttach = 1 Then
       btnEmailPDF.Visible = True

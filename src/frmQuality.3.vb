@@ -207,6 +207,7 @@ Partial Public Class frmQuality
         If txtCertificateDate.Text = OriginalDate Then
             txtCertificateDate.Text = Now
         End If
+        CertandDate = txtCertificateDate.Text
         ' The date goes in as a literal with # delimiters in month/day/year order with 24-hour
         ' time, so the stored value does not depend on the machine's regional settings.
         CreateSQL = "INSERT INTO CERTIFICATES" & _
@@ -690,7 +691,7 @@ Partial Public Class frmQuality
         ' reuses the text, notes, signature and stamp currently on the form.
         For CoyLoop = 0 To dgvCustomers.Rows.Count - 1
             CoyRecID = 0
-            If dgvCustomers.Rows(CoyLoop).Cells(1).Value = 1 Then
+            If CBool(dgvCustomers.Rows(CoyLoop).Cells(1).Value) Then
                 CoyRecID = dgvCustomers.Rows(CoyLoop).Cells(0).Value
 
                 CreateCertificate()

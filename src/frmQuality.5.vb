@@ -11,6 +11,9 @@ Partial Public Class frmQuality
     Private Sub GetSelectedCount()
         SelectedRecords = 0
         For BatchRows = 0 To dgvBatches.Rows.Count - 1
+            ' Mono's check box cell shows only True/False or a CheckState, and a click leaves True/False:
+            ' each tick is kept as a CheckState, which shows as ticked or not and counts as 1 or 0.
+            dgvBatches.Rows(BatchRows).Cells(0).Value = If(CBool(dgvBatches.Rows(BatchRows).Cells(0).Value), CheckState.Checked, CheckState.Unchecked)
             If dgvBatches.Rows(BatchRows).Cells(0).Value = 1 Then
                 SelectedRecords += 1
             End If

@@ -7,10 +7,10 @@ Partial Public Class frmQuality
         Dim Index As Integer
         For Index = 0 To dgvCustomers.Rows.Count - 1
             If chkSelectAll.Checked = True Then
-                dgvCustomers.Rows(Index).Cells(1).Value = "1"
+                dgvCustomers.Rows(Index).Cells(1).Value = CheckState.Checked
                 btnSaveCertificate.Enabled = True
             Else
-                dgvCustomers.Rows(Index).Cells(1).Value = "0"
+                dgvCustomers.Rows(Index).Cells(1).Value = CheckState.Unchecked
                 btnSaveCertificate.Enabled = False
             End If
         Next
@@ -105,15 +105,16 @@ Partial Public Class frmQuality
     Private Sub GetCoyRecID()
         Dim sSQL As String
         ' INSTR returns a position, and Jet treats any non-zero result as true, so only companies
-        ' whose type contains CUSTOMER match. Both sides are upper-cased to make the name match
-        ' case-insensitive.
-        sSQL = "SELECT ID, ACC_REF, NOTES, MAIN_EMAIL FROM COMPANIES WHERE INSTR(COMPANY_TYPE,'CUSTOMER')" & " AND UCASE(COMPANY_NAME)=?"
+        ' whose type contains CUSTOMER or SUPPLIER, as the radio buttons choose, match. Both sides
+        ' are upper-cased to make the name match case-insensitive.
+        sSQL = "SELECT ID, ACC_REF, NOTES, MAIN_EMAIL FROM COMPANIES WHERE INSTR(COMPANY_TYPE,?)" & " AND UCASE(COMPANY_NAME)=?"
 
         Dim objDBConnection1 As New OleDb.OleDbConnection
         Dim objDBAdapter1 As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         objDBConnection1.ConnectionString = ValdaviaDBCS
         objDBAdapter1 = New OleDb.OleDbDataAdapter(sSQL, objDBConnection1)
+        objDBAdapter1.SelectCommand.Parameters.AddWithValue("?", If(radCust.Checked, "CUSTOMER", "SUPPLIER"))
         objDBAdapter1.SelectCommand.Parameters.AddWithValue("?", UCase(txtNCRCompany.Text))
         objDBAdapter1.Fill(dt)
 
@@ -228,8 +229,8 @@ Partial Public Class frmQuality
         Dim sSQL As String
         sSQL = "INSERT INTO NCR(" _
         & "NCR_USER, NCR_TYPE, NCR_REF, COY_ID, JOB_ID, PART_ID, QTY, SUBJECT, NON_CONFORMANCE, CONTAINMENT, ROOT_CAUSE," _
-        & " CORRECTIVE_ACTION, STATUS, REVIEW_DATE, REVIEW_NOTES, EFFECTIVE_DATE, REVIEW_FREQ, LAST_UPDATE," _
-        & " NC_CODE, RC_CODE, CA_CODE" _
+        & " CORRECTIVE_ACTION, STATUS, NCR_DATE, REVIEW_NOTES, EFFECTIVE_DATE, REVIEW_FREQ, LAST_UPDATE," _
+        & " NC_CODE, RC_CODE, CA_CODE, REVIEW_DATE, NEXT_REVIEW" _
         & " ) VALUES(" _
         & "?, ?, ?, " & NCRCoyID & ", " & NCRJID _
                     & ", " & NCRPartID & ", " & Val(txtNCRQty.Text) & ", " _
@@ -246,7 +247,7 @@ Partial Public Class frmQuality
                    & Format(Now(), "dd/MM/yyyy HH:mm:ss") & " (CREATED)'," _
                    & "?, " _
                 & "?, " _
-               & "? )"
+               & "?, #" & Format(dtpLastReview.Value, "MM/dd/yyyy HH:mm:ss") & "#, #" & Format(dtpNextReview.Value, "MM/dd/yyyy HH:mm:ss") & "# )"
         Dim objDBConnection1 As New OleDb.OleDbConnection
         Dim objDBAdapter1 As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable

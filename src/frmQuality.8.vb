@@ -530,7 +530,7 @@ Partial Public Class frmQuality
         da3 = New OleDbDataAdapter(SelectString, cn)
         da3.Fill(ds3)
         da3.Update(ds3)
-        AttRecId = ds3.Rows(0)(0) + 0
+        If ds3.Rows.Count > 0 Then AttRecId = ds3.Rows(0)(0) + 0
         cn.Close()
         cn.Dispose()
     End Sub

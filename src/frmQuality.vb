@@ -64,11 +64,7 @@ Partial Public Class frmQuality
     ''' dated record.
     ''' </summary>
     Private CertificateSince As Date
-    ''' <summary>
-    ''' Stays Nothing until an array is assigned. Reading Length or an element before then throws
-    ''' NullReferenceException, and UBound throws ArgumentNullException.
-    ''' </summary>
-    Private CustomerAddress() As String
+    Private CustomerAddress(7) As String
     Private TextItem As String
     ''' <summary>
     ''' String fields start as Nothing. VB's = operator treats Nothing as equal to "", but calling a
@@ -84,7 +80,7 @@ Partial Public Class frmQuality
     ''' </summary>
     Private RecordMax As Short
     Private Pages As Short
-    Private Page As Short
+    Private Page As Short = 1
     Private SelectedRecords As Short
     Private ListStart As Short
     Private ListFinish As Short
