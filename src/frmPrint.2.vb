@@ -3,7 +3,7 @@ Partial Public Class frmPrint
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub frmPrint_Load(sender As Object, e As EventArgs)
+    Private Sub frmPrint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Get all jobs/certs/delivery notes/invoices from tables to print
 
         chkPrintJobcards.Checked = True

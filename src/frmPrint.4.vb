@@ -160,7 +160,7 @@ Partial Public Class frmPrint
             Case "SUBSTRATE", "METAL", "MATERIAL"
                 TextItem = dgvJobs.Rows(Row).Cells(16).Value + ""
             Case "PARTPROCESSNOTES"
-                TextItem = dgvJobs.Rows(Row).Cells(26).Value + ""
+                TextItem = dgvJobs.Rows(Row).Cells(19).Value + ""
             Case "PARTNOTES"
                 TextItem = dgvJobs.Rows(Row).Cells(24).Value + ""
             Case "LASTPROCESSED"

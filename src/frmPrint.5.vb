@@ -256,8 +256,7 @@ Partial Public Class frmPrint
 
     Private Sub GetPages()
         ' The layout file is named by DocumentType under DPXOutputPath. It is read until a line
-        ' reading ENDF in any case, or until the first free-form OPER block; the loop has no other
-        ' exit.
+        ' reading ENDF in any case, the first free-form OPER block, or the end of the file.
         Dim sr As StreamReader = New StreamReader(DPXOutputPath & DocumentType)
         Dim sml As String = ""
 
@@ -281,6 +280,7 @@ Partial Public Class frmPrint
         While UCase(sml) <> "ENDF"
             PenColor = Color.Black
             sml = sr.ReadLine
+            If sml Is Nothing Then Exit While
             Prct = 0
             FrmBinCount = 0
             strippedtext = ""

@@ -95,7 +95,6 @@ Partial Public Class frmPrint
 			End Try
 		Next
 
-		' This marks every unprinted job, not only the rows in the grid.
 		JobcardsPrinted()
 		GetJobs()   'These seem to be clearing so lets have them back please
 
@@ -107,16 +106,19 @@ Partial Public Class frmPrint
 		Dim Cnn As OleDb.OleDbConnection
 		Dim dtb As DataTable
 
-		q = "UPDATE JOBS SET PRINTED=1 WHERE PRINTED=0"
+		q = "UPDATE JOBS SET PRINTED=1 WHERE PRINTED=0 AND ID=?"
 		Cnn = New OleDb.OleDbConnection
 		Dta = New OleDb.OleDbDataAdapter
 		dtb = New DataTable
 		Cnn.ConnectionString = ValdaviaDBCS
-		Dta = New OleDb.OleDbDataAdapter(q, Cnn)
-		' Fill runs the UPDATE statement. The table it returns is empty, so the Update call has no
-		' rows to send.
-		Dta.Fill(dtb)
-		Dta.Update(dtb)
+		' Only the rows in the grid, the ones just handled, are marked. Fill runs the UPDATE
+		' statement. The table it returns is empty, so the Update call has no rows to send.
+		For r = 0 To dgvJobs.Rows.Count - 1
+			Dta = New OleDb.OleDbDataAdapter(q, Cnn)
+			Dta.SelectCommand.Parameters.AddWithValue("ID", dgvJobs.Rows(r).Cells(0).Value)
+			Dta.Fill(dtb)
+			Dta.Update(dtb)
+		Next
 		Cnn.Close()
 		Cnn.Dispose()
 
@@ -166,14 +168,17 @@ Partial Public Class frmPrint
 		Dim Cnn As OleDb.OleDbConnection
 		Dim dtb As DataTable
 
-		q = "UPDATE CERTIFICATES SET PRINTED=1 WHERE PRINTED=0"
+		q = "UPDATE CERTIFICATES SET PRINTED=1 WHERE PRINTED=0 AND CERT_ID=?"
 		Cnn = New OleDb.OleDbConnection
 		Dta = New OleDb.OleDbDataAdapter
 		dtb = New DataTable
 		Cnn.ConnectionString = ValdaviaDBCS
-		Dta = New OleDb.OleDbDataAdapter(q, Cnn)
-		Dta.Fill(dtb)
-		Dta.Update(dtb)
+		For r = 0 To dgvCertificates.Rows.Count - 1
+			Dta = New OleDb.OleDbDataAdapter(q, Cnn)
+			Dta.SelectCommand.Parameters.AddWithValue("CERT_ID", Val(dgvCertificates.Rows(r).Cells(0).Value))
+			Dta.Fill(dtb)
+			Dta.Update(dtb)
+		Next
 		Cnn.Close()
 		Cnn.Dispose()
 
@@ -220,14 +225,17 @@ Partial Public Class frmPrint
 		Dim Cnn As OleDb.OleDbConnection
 		Dim dtb As DataTable
 
-		q = "UPDATE DISPATCHED SET PRINTED=1 WHERE PRINTED=0"
+		q = "UPDATE DISPATCHED SET PRINTED=1 WHERE PRINTED=0 AND REC_ID=?"
 		Cnn = New OleDb.OleDbConnection
 		Dta = New OleDb.OleDbDataAdapter
 		dtb = New DataTable
 		Cnn.ConnectionString = ValdaviaDBCS
-		Dta = New OleDb.OleDbDataAdapter(q, Cnn)
-		Dta.Fill(dtb)
-		Dta.Update(dtb)
+		For r = 0 To dgvDispatched.Rows.Count - 1
+			Dta = New OleDb.OleDbDataAdapter(q, Cnn)
+			Dta.SelectCommand.Parameters.AddWithValue("REC_ID", dgvDispatched.Rows(r).Cells(0).Value)
+			Dta.Fill(dtb)
+			Dta.Update(dtb)
+		Next
 		Cnn.Close()
 		Cnn.Dispose()
 	End Sub
@@ -272,14 +280,17 @@ Partial Public Class frmPrint
 		Dim Cnn As OleDb.OleDbConnection
 		Dim dtb As DataTable
 
-		q = "UPDATE INVOICES SET PRINTED=1 WHERE PRINTED=0"
+		q = "UPDATE INVOICES SET PRINTED=1 WHERE PRINTED=0 AND REC_ID=?"
 		Cnn = New OleDb.OleDbConnection
 		Dta = New OleDb.OleDbDataAdapter
 		dtb = New DataTable
 		Cnn.ConnectionString = ValdaviaDBCS
-		Dta = New OleDb.OleDbDataAdapter(q, Cnn)
-		Dta.Fill(dtb)
-		Dta.Update(dtb)
+		For r = 0 To dgvInvoices.Rows.Count - 1
+			Dta = New OleDb.OleDbDataAdapter(q, Cnn)
+			Dta.SelectCommand.Parameters.AddWithValue("REC_ID", dgvInvoices.Rows(r).Cells(0).Value)
+			Dta.Fill(dtb)
+			Dta.Update(dtb)
+		Next
 		Cnn.Close()
 		Cnn.Dispose()
 
@@ -293,14 +304,17 @@ Partial Public Class frmPrint
 
 		' Emailed invoices use the values 10 and 11, so they stay apart from the 0 and 1 used for
 		' printed ones.
-		q = "UPDATE INVOICES SET PRINTED=11 WHERE PRINTED=10"
+		q = "UPDATE INVOICES SET PRINTED=11 WHERE PRINTED=10 AND REC_ID=?"
 		Cnn = New OleDb.OleDbConnection
 		Dta = New OleDb.OleDbDataAdapter
 		dtb = New DataTable
 		Cnn.ConnectionString = ValdaviaDBCS
-		Dta = New OleDb.OleDbDataAdapter(q, Cnn)
-		Dta.Fill(dtb)
-		Dta.Update(dtb)
+		For r = 0 To dgvEmails.Rows.Count - 1
+			Dta = New OleDb.OleDbDataAdapter(q, Cnn)
+			Dta.SelectCommand.Parameters.AddWithValue("REC_ID", dgvEmails.Rows(r).Cells(0).Value)
+			Dta.Fill(dtb)
+			Dta.Update(dtb)
+		Next
 		Cnn.Close()
 		Cnn.Dispose()
 
@@ -317,9 +331,10 @@ Partial Public Class frmPrint
 		Dim pd As New System.Drawing.Printing.PrintDocument
 		TR = New StreamReader(DPXOutputPath & DocumentType)
 
-		' The template is read up to a line that says ENDF, in any case.
+		' The template is read up to a line that says ENDF, in any case, or to its end.
 		While UCase(varLine) <> "ENDF"
 			varLine = TR.ReadLine
+			If varLine Is Nothing Then Exit While
 			If Mid(UCase(varLine), 1, 4) = "PRIN" Then
 				If InStr(UCase(varLine), "TRAY") Then
 					' The tray name is the text after "{", up to 50 characters, with "}" removed.
@@ -428,6 +443,7 @@ Partial Public Class frmPrint
 			StartPos = 0
 			While UCase(varLine) <> "END"
 				varLine = TR.ReadLine
+				If varLine Is Nothing Then Exit While
 				StartPos = InStr(varLine, "=")
 				varDocType = ""
 				varDocPrinter = ""

@@ -43,8 +43,11 @@ Partial Public Class frmPrint
 
         If chkEmailInvoices.Checked Then
             lblEmailing.Text = "Preparing invoices to email. DO NOT CLOSE!"
+            tmrStartEmail.Enabled = True
         End If
 
+        ' Refreshing starts again now, or once the invoices are e-mailed (tmrEmail_Tick).
+        DoingSomething = chkEmailInvoices.Checked
         tmrRefresh.Enabled = True
 
     End Sub
@@ -208,6 +211,18 @@ Partial Public Class frmPrint
             btnPrint.Enabled = True
 
         End If
+
+    End Sub
+
+    Private Sub chkEmailInvoices_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEmailInvoices.CheckedChanged
+
+        chkPrintJobcards_CheckedChanged(sender, e)
+
+    End Sub
+
+    Private Sub chkAllCustomers_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAllCustomers.CheckedChanged
+
+        GetInvoices()
 
     End Sub
 
@@ -712,6 +727,9 @@ Partial Public Class frmPrint
             ' afterwards.
             CurrentPrinter = pdLabel.PrinterSettings.PrinterName
             pdLabel.PrinterSettings.PrinterName = "PDF995"
+            ' The PDF goes to the file WritePDFini names and MakePDFEmail attaches.
+            pdLabel.PrinterSettings.PrintFileName = Strings.Replace(LocalPath & "Output\" & "Invoice " & EmailINVNo & ".pdf", "\", IO.Path.DirectorySeparatorChar)
+            pdLabel.PrinterSettings.PrintToFile = True
             pdLabel.Print()
             pdLabel.PrinterSettings.PrinterName = CurrentPrinter
 
@@ -803,6 +821,55 @@ Partial Public Class frmPrint
         End If
 
         pbrEmail.Visible = False
+
+    End Sub
+
+    Private Sub tmrStartEmail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStartEmail.Tick
+
+        tmrStartEmail.Enabled = False
+        SendInvoicesByEmail()
+
+    End Sub
+
+    Private Sub tmrEmail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrEmail.Tick
+
+        ' One invoice a tick; MakePDFEmail turns the timer back on once its e-mail is sent.
+        tmrEmail.Enabled = False
+
+        If InvoiceRow < InvoiceCount Then
+
+            Row = InvoiceRow
+            EmailINVNo = dgvEmails.Rows(Row).Cells(1).Value
+            CustomerEmail = dgvEmails.Rows(Row).Cells(47).Value & ""
+
+            GetEmailItems()
+            If dgvEmailItems.Rows.Count > 0 Then
+                Pages = Int((dgvEmailItems.Rows.Count / RecordMax) + 0.999)
+            Else
+                Pages = 1
+            End If
+            Page = 1
+
+            InvoiceRow = InvoiceRow + 1
+            pbrEmail.Value = InvoiceRow
+
+            SendEmails()
+
+        Else
+
+            InvoicesEmailed()
+            GetEmailInvoices()
+            lblEmailing.Text = ""
+            DoingSomething = False
+
+        End If
+
+    End Sub
+
+    Private Sub tmrSendEmail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSendEmail.Tick
+
+        tmrSendEmail.Enabled = False
+        MakePDFEmail()
 
     End Sub
 

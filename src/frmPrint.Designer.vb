@@ -1051,7 +1051,7 @@ Partial Class frmPrint
         Me.chkEmailInvoices.Checked = True
         Me.chkEmailInvoices.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkEmailInvoices.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.chkEmailInvoices.Location = New System.Drawing.Point(10, 165)
+        Me.chkEmailInvoices.Location = New System.Drawing.Point(15, 95)
         Me.chkEmailInvoices.Name = "chkEmailInvoices"
         Me.chkEmailInvoices.Size = New System.Drawing.Size(139, 19)
         Me.chkEmailInvoices.TabIndex = 26
@@ -1294,7 +1294,7 @@ Partial Class frmPrint
         '
         'pbrEmail
         '
-        Me.pbrEmail.Location = New System.Drawing.Point(10, 205)
+        Me.pbrEmail.Location = New System.Drawing.Point(15, 135)
         Me.pbrEmail.Name = "pbrEmail"
         Me.pbrEmail.Size = New System.Drawing.Size(250, 10)
         Me.pbrEmail.TabIndex = 29
@@ -1307,7 +1307,7 @@ Partial Class frmPrint
         '
         Me.lblEmailing.AutoSize = True
         Me.lblEmailing.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblEmailing.Location = New System.Drawing.Point(10, 190)
+        Me.lblEmailing.Location = New System.Drawing.Point(15, 118)
         Me.lblEmailing.Name = "lblEmailing"
         Me.lblEmailing.Size = New System.Drawing.Size(0, 13)
         Me.lblEmailing.TabIndex = 0
@@ -1326,7 +1326,7 @@ Partial Class frmPrint
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(687, 126)
+        Me.ClientSize = New System.Drawing.Size(687, 150)
         Me.Controls.Add(Me.chkAllCustomers)
         Me.Controls.Add(Me.lblEmailing)
         Me.Controls.Add(Me.pbrEmail)

@@ -20,3 +20,6 @@ key "SOFTWARE\\Classes\\CLSID\\$clsid\\InprocServer32" /usr/lib/mono/4.5/Mono.Da
 # the Sage accounts ODBC data source (stubs/sage/odbc.sh), as CheckSageDSN looks for it
 mkdir -p "$app/registry/LocalMachine/software/odbc/odbc.ini/odbc data sources"
 printf '<values>\n  <value name="SageLine50" type="string">SQLite3</value>\n</values>\n' > "$app/registry/LocalMachine/software/odbc/odbc.ini/odbc data sources/values.xml"
+# the PDF printer driver's settings folder (PDF995, whose queue here is cups-pdf); the code writes
+# its pdf995.ini at "C:\Program Files\pdf995\res", which MONO_IOMAP=all resolves below this folder
+mkdir -p "$app/C:/Program Files/pdf995/res"
