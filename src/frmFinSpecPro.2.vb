@@ -90,6 +90,8 @@ Partial Public Class frmFinSpecPro
         Dim OLEDBConn As New OleDbConnection
         Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
+        ' A reloaded stage list has no stage selected, so a stage of the other list is not updated.
+        LinkID = 0
 
         Select Case ProcessMode
             Case "FINISH"
@@ -249,6 +251,7 @@ Partial Public Class frmFinSpecPro
             AddFinishTo = ""
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
 
         If AddFinishTo = "QUOTATION" Then
@@ -257,6 +260,7 @@ Partial Public Class frmFinSpecPro
             AddFinishTo = ""
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
 
         RefreshFinishes()
@@ -581,7 +585,7 @@ Partial Public Class frmFinSpecPro
             ' This sets SpecRecID, which is written into the INSERT below, so it must run before
             ' the SQL string is built.
             GetNextSpecRecID()
-            btnAddFinProcesses.Enabled = True
+            btnAddSpecProcesses.Enabled = True
             ' The new specification is tied to the current finish through FINISH_ID. The UPDATE
             ' leaves FINISH_ID unchanged.
             SQL = "INSERT INTO SPECIFICATIONS (SPECIFICATION, NOTES, FINISH_ID, REC_ID, FREEFORM) " _
@@ -617,6 +621,7 @@ Partial Public Class frmFinSpecPro
             AddSpecTo = ""
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
 
         If AddSpecTo = "QUOTATION" Then
@@ -624,6 +629,7 @@ Partial Public Class frmFinSpecPro
             AddSpecTo = ""
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
 
         GetRecordAttachments()

@@ -177,6 +177,7 @@ Partial Public Class frmFinSpecPro
             frmOrderProcessing.cboTreatmentProcess.Items.Add(txtProcessName.Text & " (" & cboProcessType.Text & ")")
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
 
         RefreshProcesses()
@@ -597,7 +598,7 @@ Partial Public Class frmFinSpecPro
         btnAddUpdateFinish.Enabled = False
 
         'Add the finish
-        SQL = "INSERT INTO FINISH (FINISH, FINISH_DESC, NOTES, REC_ID, FINISH_TYPE, FREEFORM)  VALUES (?,?,?," & FinishRecID & ", '" & FinishType & "',?)"
+        SQL = "INSERT INTO FINISH (FINISH, FINISH_DESC, NOTES, REC_ID, FINISH_TYPE, FREEFORM, ROHS)  VALUES (?,?,?," & FinishRecID & ", '" & FinishType & "',?,?)"
 
         Dim cnDFinishA As New OleDb.OleDbConnection
         Dim adoDFinishA As New OleDb.OleDbDataAdapter
@@ -610,6 +611,7 @@ Partial Public Class frmFinSpecPro
         adoDFinishA.SelectCommand.Parameters.AddWithValue("@FINISH_DESC", txtFinishDesc.Text)
         adoDFinishA.SelectCommand.Parameters.AddWithValue("@NOTES", txtFinishNotes.Text)
         adoDFinishA.SelectCommand.Parameters.AddWithValue("@FREEFORM", txtFinishFreeForm.Text)
+        adoDFinishA.SelectCommand.Parameters.AddWithValue("@ROHS", If(chkRoHS.Checked, 1, 0))
         adoDFinishA.Fill(datDFinishA)
         adoDFinishA.Update(datDFinishA)
 

@@ -16,11 +16,11 @@ Partial Public Class frmFinSpecPro
 
 #Region " FinishAndSpecification.vb  Finish & Specification Processing"
 
-    Private Sub frmFinSpecPro_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmFinSpecPro_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Me.Dispose()
     End Sub
 
-    Private Sub frmFinishesAndSpecifications_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmFinishesAndSpecifications_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This is the default until a finish is chosen; FinishSelected overwrites it from the
         ' record.
@@ -85,6 +85,8 @@ Partial Public Class frmFinSpecPro
         End If
         ' The POM tab is removed in every mode.
         tabPOM.Dispose()
+        ' Mono shows no page once the selected one is disposed, so the first page left is shown.
+        tabFinishesSpecifications.SelectedTab.Show()
     End Sub
 
     Private Sub RefreshFinishes()
@@ -231,7 +233,8 @@ Partial Public Class frmFinSpecPro
     End Sub
 
     Private Sub ProcessSelected()
-        If dgvProcesses.Rows.Count = 0 Then Exit Sub
+        ' Under Mono the grid also raises SelectionChanged while it is refilled, with no current row.
+        If dgvProcesses.Rows.Count = 0 OrElse dgvProcesses.CurrentRow Is Nothing Then Exit Sub
         ' Rows without an ID are ignored, so no process fields are loaded.
         If dgvProcesses.CurrentRow.Cells(0).Value Is System.DBNull.Value Then Exit Sub
         ProcessID = dgvProcesses.CurrentRow.Cells(0).Value
