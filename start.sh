@@ -17,7 +17,7 @@ fi
 
 [ -f "$app/ObmeRen.exe" ] && [ "${VALDAVIA_NO_BUILD:-}" ] || dotnet build "$top/src/ObmeRen.vbproj" -c Release -nologo -v q
 bash "$top/stubs/prepare.sh" "$app"
-for s in printers.sh mailserver.sh sage/odbc.sh; do
+for s in printers.sh mailserver.sh sage/odbc.sh aiservice.sh; do
     [ -f "$top/stubs/$s" ] && bash "$top/stubs/$s"
 done
 

@@ -82,19 +82,21 @@ Public Class frmAttachments
     End Sub
 
     Private Sub btnAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttach.Click
-        ofdAttach.InitialDirectory = ServerPath
+        ' ServerPath ends with "\"; the dialog gives the file name with this system's separator.
+        Dim Server As String = ServerPath.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
+        ofdAttach.InitialDirectory = Server
         ofdAttach.FileName = ""
         If ofdAttach.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim Filename As String = ofdAttach.FileName
 
         ' Only the part after ServerPath is stored, and ServerPath is put in front again to open
         ' the document, so the file must be under ServerPath.
-        If InStr(Filename, ServerPath) = 0 Then
+        If InStr(Filename, Server) = 0 Then
             MsgBox("The attached document file path must include '" & ServerPath & "'", MsgBoxStyle.Exclamation, "Attached Documents")
             Exit Sub
         End If
         Dim RefFile As String = System.IO.Path.GetFileName(Filename)
-        Dim RefPath As String = Replace(Filename, ServerPath, "")
+        Dim RefPath As String = Replace(Filename, Server, "")
         RefPath = Microsoft.VisualBasic.Left(RefPath, Len(RefPath) - Len(RefFile))
 
         Dim SQL As String = "INSERT INTO REFERENCE_TABLE (REF_TYPE, REF_FILE, REF_PATH, DOC_TYPE, NOTES, " & RecordColumn() & ", ATTCODE) " &

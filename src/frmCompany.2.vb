@@ -5,7 +5,7 @@ Imports System.Data.Sql
 Partial Public Class frmCompany
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCompany_Load(sender As Object, e As System.EventArgs)
+    Private Sub frmCompany_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         Me.Top = 0
         Me.Left = 0
@@ -104,11 +104,9 @@ Partial Public Class frmCompany
 
         If Login = True And CoyType = "CUSTOMER" Then
             ' Mid is 1-based, so this reads the tenth character of LoginAuth. A "0" there locks
-            ' the stop checkbox and leaves the load here, so nothing below runs: no accounts
-            ' password, ledger tab, button rights, preselection or company list refresh.
+            ' the stop checkbox; the rest of the load still runs.
             If Mid(LoginAuth, 10, 1) = "0" Then
                 ckbStop.Enabled = False
-                Exit Sub
             End If
         End If
 
@@ -312,9 +310,9 @@ Partial Public Class frmCompany
 
             If DPXPDelTable.Rows.Count = 0 Then
                 ' Cells are read by position, so the SELECT column order in GetSageCustomers must
-                ' line up with dgvCTA's columns after its first one, which always gets 1. Thirteen
-                ' ledger values follow, ACCOUNT_REF first.
-                Me.dgvCTA.Rows.Add(1, Me.dgvSage.Rows(i).Cells(0).Value, Me.dgvSage.Rows(i).Cells(1).Value, Me.dgvSage.Rows(i).Cells(2).Value, Me.dgvSage.Rows(i).Cells(3).Value, Me.dgvSage.Rows(i).Cells(4).Value, Me.dgvSage.Rows(i).Cells(5).Value, Me.dgvSage.Rows(i).Cells(6).Value, Me.dgvSage.Rows(i).Cells(7).Value, Me.dgvSage.Rows(i).Cells(8).Value, Me.dgvSage.Rows(i).Cells(9).Value, Me.dgvSage.Rows(i).Cells(10).Value, Me.dgvSage.Rows(i).Cells(11).Value, Me.dgvSage.Rows(i).Cells(12).Value)
+                ' line up with dgvCTA's columns after its first one, which always starts ticked
+                ' (True: Mono shows 1 unticked). Thirteen ledger values follow, ACCOUNT_REF first.
+                Me.dgvCTA.Rows.Add(True, Me.dgvSage.Rows(i).Cells(0).Value, Me.dgvSage.Rows(i).Cells(1).Value, Me.dgvSage.Rows(i).Cells(2).Value, Me.dgvSage.Rows(i).Cells(3).Value, Me.dgvSage.Rows(i).Cells(4).Value, Me.dgvSage.Rows(i).Cells(5).Value, Me.dgvSage.Rows(i).Cells(6).Value, Me.dgvSage.Rows(i).Cells(7).Value, Me.dgvSage.Rows(i).Cells(8).Value, Me.dgvSage.Rows(i).Cells(9).Value, Me.dgvSage.Rows(i).Cells(10).Value, Me.dgvSage.Rows(i).Cells(11).Value, Me.dgvSage.Rows(i).Cells(12).Value)
 
             End If
         Next

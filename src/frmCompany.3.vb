@@ -24,8 +24,8 @@ Partial Public Class frmCompany
             ' throws.
             pbrSage.Value = S1 + 1
             Application.DoEvents()
-            ' Column 0 is the tick column; only rows with a value of 1 are imported.
-            If dgvCTA.Rows(S1).Cells(0).Value = 1 Then
+            ' Column 0 is the tick column; only ticked rows are imported (a ticked cell holds True).
+            If dgvCTA.Rows(S1).Cells(0).Value <> 0 Then
                 Try
                     SQL = "INSERT INTO COMPANIES (ACC_REF, COMPANY_NAME, MAIN_ADD1, MAIN_ADD2, MAIN_TOWN, MAIN_COUNTY, MAIN_CODE, " &
                           " MAIN_PHONE, MAIN_FAX, MAIN_EMAIL, WEBSITE, " &
@@ -35,7 +35,7 @@ Partial Public Class frmCompany
                     ' Access date literals need the # delimiters and month-first order whatever
                     ' the machine's locale, so keep the MM/dd/yyyy pattern.
                     SQL += " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?," &
-                       " #" & Format(Now(), "MM/dd/yyyy hh:mm") & "#," &
+                       " #" & Format(Now(), "MM/dd/yyyy HH:mm") & "#," &
                        "'CUSTOMER'," &
                        "" & CoyRecID & ")"
 

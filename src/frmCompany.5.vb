@@ -431,7 +431,7 @@ Partial Public Class frmCompany
         txtAccPostCode.Text = txtPostCode.Text
     End Sub
 
-    Private Sub btnCloseAccount_Click(sender As Object, e As EventArgs)
+    Private Sub btnCloseAccount_Click(sender As Object, e As EventArgs) Handles btnCloseAccount.Click
         If btnCloseAccount.Text = "Open account" Then
             If MsgBox("Are you sure you want to re-open this account?", vbQuestion + vbYesNo, "Open Account") = vbYes Then
                 txtCoyType.Text = Replace(txtCoyType.Text, " ACCOUNT CLOSED", "")
@@ -451,14 +451,14 @@ Partial Public Class frmCompany
         End If
     End Sub
 
-    Private Sub txtSearch_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtSearch_GotFocus(sender As Object, e As EventArgs) Handles txtSearch.GotFocus
         txtSearch.Text = ""
     End Sub
 
-    Private Sub txtSearch_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtSearch_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtSearch.KeyPress
     End Sub
 
-    Private Sub txtSearch_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtSearch_LostFocus(sender As Object, e As EventArgs) Handles txtSearch.LostFocus
         If txtSearch.Text = "" Then
             txtSearch.Text = "Search"
         End If

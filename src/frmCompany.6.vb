@@ -10,7 +10,7 @@ Imports System.Drawing.Printing
 Partial Public Class frmCompany
     Inherits Form
 
-    Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs) Handles txtSearch.TextChanged
         lstCoy.Items.Clear()
         Dim CLen As Int16 = Len(txtSearch.Text)
         If txtSearch.Text <> "" And txtSearch.Text <> "Search" Then
@@ -44,7 +44,7 @@ Partial Public Class frmCompany
         End If
     End Sub
 
-    Private Sub lstCoy_Click(sender As Object, e As EventArgs)
+    Private Sub lstCoy_Click(sender As Object, e As EventArgs) Handles lstCoy.Click
         ' Mid from Len-8 returns only the last 9 characters, and Val skips the leading spaces. For
         ' example, "ACME" + spaces + "42" yields "       42", which becomes 42. This holds only
         ' while the padding is wider than the ID.
@@ -55,14 +55,14 @@ Partial Public Class frmCompany
     End Sub
 
 
-    Private Sub btnAddressReset_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddressReset_Click(sender As Object, e As EventArgs) Handles btnAddressReset.Click
         ClearTextBox(tabAddresses)
         AddID = 0
         btnAddEditAddress.Text = "Add"
         btnAddEditAddress.Enabled = True
     End Sub
 
-    Private Sub dgvAddress_Click(sender As Object, e As EventArgs)
+    Private Sub dgvAddress_Click(sender As Object, e As EventArgs) Handles dgvAddress.Click
         SelectAddress()
     End Sub
 
@@ -99,7 +99,7 @@ Partial Public Class frmCompany
     End Sub
 
 
-    Private Sub btnAddEditAddress_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddEditAddress_Click(sender As Object, e As EventArgs) Handles btnAddEditAddress.Click
         ' A CoyID of 0 means no company is open.
         If CoyID = 0 Then Exit Sub
         ReplaceIllegalChar(Me)
@@ -134,7 +134,7 @@ Partial Public Class frmCompany
         RefreshAddresses()
     End Sub
 
-    Private Sub btnDeleteAddress_Click(sender As Object, e As EventArgs)
+    Private Sub btnDeleteAddress_Click(sender As Object, e As EventArgs) Handles btnDeleteAddress.Click
         If AddID = 0 Then Exit Sub
         Select Case MsgBox("Are you sure you want to delete this address?", vbQuestion + vbYesNo, "Delete Address")
             Case Is = vbNo
@@ -215,7 +215,7 @@ Partial Public Class frmCompany
         btnAddUpdateContact.Text = "Update"
         btnAddUpdateContact.Enabled = True
     End Sub
-    Private Sub btnAddUpdateContact_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddUpdateContact_Click(sender As Object, e As EventArgs) Handles btnAddUpdateContact.Click
         ' Both fields must be blank before the save is refused. Either one alone is enough.
         If txtFullName.Text = "" And txtContactType.Text = "" Then
             MsgBox("You need a name or type of contact.", vbExclamation, "Contact")
@@ -274,7 +274,7 @@ Partial Public Class frmCompany
         RefreshContacts()
     End Sub
 
-    Private Sub btnDeleteContact_Click(sender As Object, e As EventArgs)
+    Private Sub btnDeleteContact_Click(sender As Object, e As EventArgs) Handles btnDeleteContact.Click
         If ConID = 0 Then Exit Sub
         Select Case MsgBox("Are you sure you want to delete this contact?", vbQuestion + vbYesNo, "Delete Contact")
             Case Is = vbNo
@@ -294,7 +294,7 @@ Partial Public Class frmCompany
         RefreshContacts()
     End Sub
 
-    Private Sub dgvContacts_Click(sender As Object, e As EventArgs)
+    Private Sub dgvContacts_Click(sender As Object, e As EventArgs) Handles dgvContacts.Click
         SelectContact()
     End Sub
 
@@ -322,7 +322,7 @@ Partial Public Class frmCompany
         End If
     End Sub
 
-    Private Sub calApproval_DateSelected(sender As Object, e As DateRangeEventArgs)
+    Private Sub calApproval_DateSelected(sender As Object, e As DateRangeEventArgs) Handles calApproval.DateSelected
         ' Any value other than 1 writes to the next approval date.
         If WhatTextDate = 1 Then
             txtApprovedDate.Text = calApproval.SelectionStart
@@ -346,7 +346,7 @@ Partial Public Class frmCompany
         lblCloseCal.Visible = False
     End Sub
 
-    Private Sub btnExit_Click(sender As Object, e As EventArgs)
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
         Me.Close()
         MyBase.Dispose()
     End Sub
@@ -373,11 +373,11 @@ Partial Public Class frmCompany
         End If
     End Sub
 
-    Private Sub chkOtherRef_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkOtherRef_CheckedChanged(sender As Object, e As EventArgs) Handles chkOtherRef.CheckedChanged
         txtOtherRef.Enabled = chkOtherRef.Checked
     End Sub
 
-    Private Sub btnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         Select Case MsgBox("Are you sure you want to delete " & txtCompanyName.Text & " from the database?", vbQuestion + vbYesNo, "Delete " & CoyType)
             Case Is = vbYes
                 DeleteCompany()
@@ -385,7 +385,7 @@ Partial Public Class frmCompany
     End Sub
 
 
-    Private Sub txtAccountsPassword_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtAccountsPassword_TextChanged(sender As Object, e As EventArgs) Handles txtAccountsPassword.TextChanged
         ' The comparison ignores case. The panel unlocks as soon as the text matches and locks
         ' again on any edit away from it.
         If UCase(txtAccountsPassword.Text) = UCase(AccountsPassword) Then
@@ -398,14 +398,14 @@ Partial Public Class frmCompany
     End Sub
 
 
-    Private Sub tmrSaved_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrSaved_Tick(sender As Object, e As EventArgs) Handles tmrSaved.Tick
         ' The timer is disabled first, so the tick fires only once.
         tmrSaved.Enabled = False
         pnlSaved.Visible = False
         ResetCompany()
     End Sub
 
-    Private Sub tmrSage_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrSage_Tick(sender As Object, e As EventArgs) Handles tmrSage.Tick
         ' This is a one-shot tick, like tmrSaved.
         tmrSage.Enabled = False
         GetCoyBal()
@@ -415,15 +415,15 @@ Partial Public Class frmCompany
 
     End Sub
 
-    Private Sub txtCredit_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtCredit_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCredit.KeyPress
         ' Every keypress stamps the current time, even if the value ends up unchanged.
         txtBalUpdated.Text = Now
     End Sub
-    Private Sub txtCredit_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtCredit_TextChanged(sender As Object, e As EventArgs) Handles txtCredit.TextChanged
 
     End Sub
 
-    Private Sub btnAddSageCustomers_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddSageCustomers_Click(sender As Object, e As EventArgs) Handles btnAddSageCustomers.Click
         ' The button is disabled before the row check, so it stays off even when the grid is
         ' empty.
         btnAddSageCustomers.Enabled = False
@@ -432,7 +432,7 @@ Partial Public Class frmCompany
         End If
     End Sub
 
-    Private Sub btnSetDefaultCharge_Click(sender As Object, e As EventArgs)
+    Private Sub btnSetDefaultCharge_Click(sender As Object, e As EventArgs) Handles btnSetDefaultCharge.Click
         ' The charge is shown with two decimals, so 25 is displayed as "25.00".
         txtMinCharge.Text = Format(DefaultMinCharge, "0.00")
     End Sub
@@ -448,7 +448,7 @@ Partial Public Class frmCompany
     ''' <summary>
     ''' SETTINGS.COYREPID is written before the report file is opened.
     ''' </summary>
-    Private Sub btnReport_Click(sender As Object, e As EventArgs)
+    Private Sub btnReport_Click(sender As Object, e As EventArgs) Handles btnReport.Click
         ConfigureODBC()
         SetReportCoy()
         OpenReport()
@@ -523,7 +523,7 @@ Partial Public Class frmCompany
         RepCon.Dispose()
     End Sub
 
-    Private Sub btnPrint_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         ' Print preview skips GetDocPrinter.
         If chkPrintPreview.Checked = False Then GetDocPrinter()
         GetPrinterSettings()

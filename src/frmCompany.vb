@@ -168,11 +168,11 @@ Partial Public Class frmCompany
     Friend WithEvents btnAICompany As Button
 
     ' >> Variables
-    Private Pages As Short
-    Private Page As Short
+    Private Pages As Short = 1
+    Private Page As Short = 1
     Private TextItem As String
     Private PageOrientation As String
-    Private DocumentType As String
+    Private DocumentType As String = "CompanyDetail.dXof"
     Private PrinterTray As String
     ''' <summary>
     ''' ListStart, ListFinish and RecordMax share the same Short limit of 32,767. A list of, say,

@@ -9,7 +9,7 @@ Partial Public Class frmDispatch
 
     Dim SQL As String
     Dim CoyRecID As Integer
-    Dim DefaultAddress() As String
+    Dim DefaultAddress(8) As String
     Dim DispatchAddID As Integer
     Dim DispatchRecID As Long
     Dim DispatchNo As Long
@@ -268,7 +268,7 @@ Partial Public Class frmDispatch
         If CanPDFAttach = 1 Then btnEmailPDF.Enabled = True
 
     End Sub
-    Private Sub btnAddUpdateDispatch_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddUpdateDispatch_Click(sender As Object, e As EventArgs) Handles btnAddUpdateDispatch.Click
         ReplaceIllegalChar(tabDeliver)
 
         'Check delivery reference has been added
@@ -296,7 +296,8 @@ Partial Public Class frmDispatch
             ' instead of the previous customer's.
             CoyRecID = 0
             DispatchAddID = 0
-            If dgvCustomers.Rows(I).Cells(1).Value = 1 Then
+            ' A tick clicked under Mono leaves True, so the cell is read as a Boolean.
+            If CBool(dgvCustomers.Rows(I).Cells(1).Value) Then
 
                 CoyRecID = dgvCustomers.Rows(I).Cells(0).Value
                 ' Every note in the run shares the method, notes, reference and date on screen,
@@ -336,7 +337,7 @@ Partial Public Class frmDispatch
         cnB.Close()
         cnB.Dispose()
     End Sub
-    Private Sub btnNext_Click(sender As Object, e As EventArgs)
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
 
         'Check if print notification is enabled and whether the delivery note has been printed 
         If Printed = False And PrintNotification = 1 And btnAddUpdateDispatch.Enabled = False And txtCustomer.Text <> "" Then
@@ -488,7 +489,7 @@ Partial Public Class frmDispatch
         End If
     End Sub
 
-    Private Sub btnReset_Click(sender As Object, e As EventArgs)
+    Private Sub btnReset_Click(sender As Object, e As EventArgs) Handles btnReset.Click
 
         'Check if print notification is enabled and whether the delivery note has been printed 
         If Printed = False And PrintNotification = 1 And btnAddUpdateDispatch.Enabled = False And txtCustomer.Text <> "" Then

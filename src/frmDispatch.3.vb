@@ -56,8 +56,8 @@ Partial Public Class frmDispatch
 
         If chkIncludeAllBatches.Checked Then
             ' Lists batches on no delivery yet (DISPATCH_ID=0) plus those already on this
-            ' delivery. Only batches with quantity above zero, on sales orders, for this customer
-            ' are included.
+            ' delivery. Only delivery batches (JOB_BATCH=0) with quantity above zero, on sales
+            ' orders, for this customer are included, as in GetBatches.
             SQL = "SELECT B.REC_ID, B.BATCH_NO, B.BATCH_DATE, B.BATCH_QTY, J.UNITS, " _
               & " P.PART_NO, P.PART_NAME, J.MJC, O.ORDER_NO, O.ORDER_DATE, J.BATCH_NO, " _
               & " F.FINISH, F.FINISH_DESC, " _
@@ -67,7 +67,7 @@ Partial Public Class frmDispatch
               & " FROM SPECIFICATIONS S, PARTS P, JOBS J, BATCH B, FINISH F, ORDERS O " _
               & " WHERE B.JOB_ID=J.REC_ID AND J.PART_ID=P.REC_ID AND J.FINISH_ID=F.REC_ID " _
               & " AND J.SPECIFICATION_ID=S.REC_ID  " _
-              & " AND B.BATCH_QTY>0 AND (B.DISPATCH_ID=0 OR B.DISPATCH_ID=" & DispatchRecID & ") AND J.COY_ID=" & CoyRecID _
+              & " AND B.BATCH_QTY>0 AND B.JOB_BATCH=0 AND (B.DISPATCH_ID=0 OR B.DISPATCH_ID=" & DispatchRecID & ") AND J.COY_ID=" & CoyRecID _
               & " AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' "
         Else
             ' Same columns as the other query, but limited to batches already on this delivery.
@@ -81,7 +81,7 @@ Partial Public Class frmDispatch
               & " FROM SPECIFICATIONS S, PARTS P, JOBS J, BATCH B, FINISH F, ORDERS O " _
               & " WHERE B.JOB_ID=J.REC_ID AND J.PART_ID=P.REC_ID AND J.FINISH_ID=F.REC_ID " _
               & " AND J.SPECIFICATION_ID=S.REC_ID  " _
-              & " AND B.BATCH_QTY>0 AND B.DISPATCH_ID=" & DispatchRecID & " AND J.COY_ID=" & CoyRecID _
+              & " AND B.BATCH_QTY>0 AND B.JOB_BATCH=0 AND B.DISPATCH_ID=" & DispatchRecID & " AND J.COY_ID=" & CoyRecID _
               & " AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' "
         End If
 
@@ -140,23 +140,23 @@ Partial Public Class frmDispatch
 
     End Sub
 
-    Private Sub btnEdit_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnEdit_Click(sender As System.Object, e As System.EventArgs) Handles btnEdit.Click
         DispatchSelected()
         ' Read after DispatchSelected, so it holds whatever that call leaves in the date box.
         OriginalDate = txtDeliveryDate.Text
         If CanPDFAttach = 1 Then btnEmailPDF.Enabled = True
     End Sub
 
-    Private Sub chkIncludeAllBatches_Click(sender As Object, e As EventArgs)
+    Private Sub chkIncludeAllBatches_Click(sender As Object, e As EventArgs) Handles chkIncludeAllBatches.Click
         ' Reloads the list with the other batch filter.
         GetDispatchBatches()
     End Sub
 
-    Private Sub dtpDispatchedSinceDate_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub dtpDispatchedSinceDate_ValueChanged(sender As Object, e As EventArgs) Handles dtpDispatchedSinceDate.ValueChanged
         RefreshDispatched()
     End Sub
 
-    Private Sub dgvDispatched_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvDispatched_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvDispatched.CellContentClick
         ' Edit is enabled only while the dispatched list has rows.
         If dgvDispatched.Rows.Count > 0 Then
             btnEdit.Enabled = True
@@ -165,7 +165,7 @@ Partial Public Class frmDispatch
         End If
     End Sub
 
-    Private Sub dgvDispatched_Click(sender As Object, e As EventArgs)
+    Private Sub dgvDispatched_Click(sender As Object, e As EventArgs) Handles dgvDispatched.Click
         If dgvDispatched.Rows.Count > 0 Then
             btnEdit.Enabled = True
         Else

@@ -28,6 +28,9 @@ Partial Public Class frmDispatch
     Private Sub GetSelectedCount()
         SelectedRecords = 0
         For x As Integer = 0 To dgvBatches.Rows.Count - 1
+            ' Mono's check box cell shows only True/False or a CheckState, and a click leaves True/False:
+            ' each tick is kept as a CheckState, which shows as ticked or not and counts as 1 or 0.
+            dgvBatches.Rows(x).Cells(0).Value = If(CBool(dgvBatches.Rows(x).Cells(0).Value), CheckState.Checked, CheckState.Unchecked)
             If dgvBatches.Rows(x).Cells(0).Value = 1 Then
                 SelectedRecords += 1
             End If
@@ -68,9 +71,8 @@ Partial Public Class frmDispatch
         End Try
     End Sub
 
-    Private Sub btnPrint_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         Dim PrintN As Short
-        If chkPrintPreview.Checked = False Then GetDocPrinter()
         ' The customer's own layout is used only when its template file exists; otherwise the
         ' standard note is used.
         If InStr(UCase(txtCustomer.Text), "JALLETOR") <> 0 And File.Exists(DPXOutputPath & "JalletorDelNote.dXof") Then
@@ -78,6 +80,8 @@ Partial Public Class frmDispatch
         Else
             DocumentType = "DeliveryNote.dXof"
         End If
+        ' Printer.inf is looked up by the template name, so only once it is chosen.
+        If chkPrintPreview.Checked = False Then GetDocPrinter()
         ' This must run after DocumentType is chosen and before GetSelectedCount, which needs
         ' RecordMax.
         GetPrinterSettings()
@@ -225,7 +229,7 @@ Partial Public Class frmDispatch
         Reader.Dispose()
     End Sub
 
-    Private Sub dgvBatches_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvBatches_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvBatches.CellClick
         tmrSelect.Enabled = True
     End Sub
 
@@ -233,7 +237,7 @@ Partial Public Class frmDispatch
     ''' A cell click only starts this timer. Moving focus to the button ends the grid edit, so the
     ''' check value read below is the committed one.
     ''' </summary>
-    Private Sub tmrSelect_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrSelect_Tick(sender As Object, e As EventArgs) Handles tmrSelect.Tick
         tmrSelect.Enabled = False
         Me.btnAddAllBatches.Focus()
         ' Cell 28 set to 1 marks the batch as on hold, and such a batch is unticked again before
@@ -255,7 +259,7 @@ Partial Public Class frmDispatch
         End If
     End Sub
 
-    Private Sub chkPrintPreview_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkPrintPreview_CheckedChanged(sender As Object, e As EventArgs) Handles chkPrintPreview.CheckedChanged
         If Me.chkPrintPreview.Checked = True Then
             btnPrint.Enabled = True
         Else
@@ -265,7 +269,7 @@ Partial Public Class frmDispatch
         End If
     End Sub
 
-    Private Sub tmrPanelMove_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrPanelMove_Tick(sender As Object, e As EventArgs) Handles tmrPanelMove.Tick
         Dim ParentLoc As Point = Me.Location
         Dim CurLoc As Point = Windows.Forms.Cursor.Position
         Dim AdjLoc As Point = New Point(85, 100)
@@ -292,14 +296,14 @@ Partial Public Class frmDispatch
         DE_CNP = pnlCustomerNotes.Location
     End Sub
 
-    Private Sub lblMove_Click(sender As Object, e As EventArgs)
+    Private Sub lblMove_Click(sender As Object, e As EventArgs) Handles lblMove.Click
     End Sub
 
-    Private Sub lblMove_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub lblMove_MouseDown(sender As Object, e As MouseEventArgs) Handles lblMove.MouseDown
         tmrPanelMove.Enabled = True
     End Sub
 
-    Private Sub lblMove_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub lblMove_MouseUp(sender As Object, e As MouseEventArgs) Handles lblMove.MouseUp
         tmrPanelMove.Enabled = False
         DE_CNP = pnlCustomerNotes.Location
     End Sub
@@ -325,7 +329,7 @@ Partial Public Class frmDispatch
         Conn.Dispose()
     End Sub
 
-    Private Sub btnEmailPDF_Click(sender As Object, e As EventArgs)
+    Private Sub btnEmailPDF_Click(sender As Object, e As EventArgs) Handles btnEmailPDF.Click
         If mdiValdavia.tsmDBStatus.Visible = True Then
             MsgBox("Not available in training mode", MsgBoxStyle.Information, "Training Database")
             Exit Sub
@@ -365,8 +369,10 @@ Partial Public Class frmDispatch
                 doc.PrinterSettings.PrinterName = PDFPrinterName
                 doc.PrinterSettings.PrintToFile = True
                 ' MakePDFEmail builds the same path to attach the file, so both must change
-                ' together. For example, delivery no 1234 gives DeliveryNote1234.pdf.
-                doc.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\DeliveryNote" & Me.txtDeliveryNo.Text & ".pdf"
+                ' together. For example, delivery no 1234 gives DeliveryNote1234.pdf. Mono's printing
+                ' writes the file under the name as given, so the folder separators are made the
+                ' system's own.
+                doc.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\DeliveryNote" & Me.txtDeliveryNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 doc.Print()
                 doc.PrinterSettings.PrinterName = CurrentPrinter
                 doc.PrinterSettings.PrintToFile = False
@@ -396,17 +402,17 @@ Partial Public Class frmDispatch
         RefreshDispatched()
     End Sub
 
-    Private Sub tmrAttachPDFtoEmail_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrAttachPDFtoEmail_Tick(sender As Object, e As EventArgs) Handles tmrAttachPDFtoEmail.Tick
         tmrAttachPDFtoEmail.Enabled = False
         MakePDFEmail()
         pnlAttachPDF.Visible = False
     End Sub
 
-    Private Sub lblClose_Click(sender As Object, e As EventArgs)
+    Private Sub lblClose_Click(sender As Object, e As EventArgs) Handles lblClose.Click
         pnlCustomerNotes.Visible = False
     End Sub
 
-    Private Sub lblAttachPDF_Click(sender As Object, e As EventArgs)
+    Private Sub lblAttachPDF_Click(sender As Object, e As EventArgs) Handles lblAttachPDF.Click
     End Sub
 
     Private Sub tmrLoad_Tick(sender As Object, e As EventArgs) Handles tmrLoad.Tick
@@ -415,10 +421,12 @@ Partial Public Class frmDispatch
         RefreshDispatched()
         GetDispatchNo()
         GetDispatchMethods()
+        ' The standard note's template gives the lines per page until a print chooses its own.
+        DocumentType = "DeliveryNote.dXof"
         GetPrinterSettings()
     End Sub
 
-    Private Sub ppdPrintPreview_Load(sender As Object, e As EventArgs)
+    Private Sub ppdPrintPreview_Load(sender As Object, e As EventArgs) Handles ppdPrintPreview.Load
     End Sub
 
     Private Sub chkShowAll_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowAll.CheckedChanged
@@ -455,11 +463,13 @@ Partial Public Class frmDispatch
         ' On an empty grid the loop never runs and the dispatch button keeps its state. Otherwise
         ' the button is enabled only when all customers are ticked.
         For x As Integer = 0 To dgvCustomers.Rows.Count - 1
+            ' Mono's check box cell shows only True/False or a CheckState, so the tick is kept as a
+            ' CheckState, which shows as ticked or not and counts as 1 or 0.
             If chkSelectAll.Checked Then
-                dgvCustomers.Rows(x).Cells(1).Value = "1"
+                dgvCustomers.Rows(x).Cells(1).Value = CheckState.Checked
                 btnAddUpdateDispatch.Enabled = True
             Else
-                dgvCustomers.Rows(x).Cells(1).Value = "0"
+                dgvCustomers.Rows(x).Cells(1).Value = CheckState.Unchecked
                 btnAddUpdateDispatch.Enabled = False
             End If
         Next
@@ -477,7 +487,7 @@ Partial Public Class frmDispatch
         GetContactDetails()
     End Sub
 
-    Private Sub txtDeliveryDate_LostFocus(ByVal sender2 As System.Object, ByVal e2 As System.EventArgs)
+    Private Sub txtDeliveryDate_LostFocus(ByVal sender2 As System.Object, ByVal e2 As System.EventArgs) Handles txtDeliveryDate.LostFocus
         Try
             ' The implicit String to Date conversion throws on unparseable text, which restores
             ' the date held before editing.

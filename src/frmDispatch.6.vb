@@ -301,11 +301,11 @@ Partial Public Class frmDispatch
         GetRecordAttachments()
     End Sub
 
-    Private Sub dgvBatches_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvBatches_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvBatches.CellContentClick
 
     End Sub
 
-    Private Sub tabDeliver_Click(sender As Object, e As EventArgs)
+    Private Sub tabDeliver_Click(sender As Object, e As EventArgs) Handles tabDeliver.Click
 
     End Sub
 End Class

@@ -15,7 +15,7 @@ Partial Public Class frmDispatch
 
     End Sub
 
-    Private Sub frmDispatch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDispatch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblDateFormat.Text = UCase(SDF)
         Me.Top = 0
         Me.Left = 0
@@ -33,6 +33,10 @@ Partial Public Class frmDispatch
         End If
 
         Call GetCustomers()
+
+        ' Under Mono a grid bound before its handle exists rebuilds its columns when it is first
+        ' shown, losing the hidden columns set in code, so the address grid gets its handle first.
+        Dim GridHandle As IntPtr = dgvAddresses.Handle
 
         txtDC.Text = modValdavia.DocumentChar
 
@@ -561,7 +565,7 @@ Partial Public Class frmDispatch
 
     End Sub
 
-    Private Sub dgvCustomers_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvCustomers_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCustomers.CellContentClick
         ' In multi-note mode, clicking a customer only enables the buttons and never loads that
         ' customer.
         If chkMultiDeliveryNotes.Checked = True Then
@@ -584,25 +588,25 @@ Partial Public Class frmDispatch
 
     End Sub
 
-    Private Sub dgvCustomers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dgvCustomers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvCustomers.Click
 
     End Sub
 
-    Private Sub btnDefaultAddress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDefaultAddress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefaultAddress.Click
         Call ChangeToDefaultAddress()
     End Sub
 
-    Private Sub dgvAddresses_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvAddresses_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvAddresses.CellContentClick
         AddressSelected()
 
     End Sub
 
-    Private Sub dgvAddresses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dgvAddresses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvAddresses.Click
         Call AddressSelected()
 
     End Sub
 
-    Private Sub btnAddAllBatches_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAddAllBatches_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAllBatches.Click
         Dim iLoop As Integer
 
         For iLoop = 0 To dgvBatches.Rows.Count - 1
@@ -632,7 +636,7 @@ Partial Public Class frmDispatch
 
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' The warning needs all four conditions: not printed, notification setting 1, the
         ' add/update button disabled, and a customer chosen.
         If Printed = False And modValdavia.PrintNotification = 1 And btnAddUpdateDispatch.Enabled = False And txtCustomer.Text <> "" Then

@@ -78,7 +78,7 @@ Partial Public Class frmInvoice
                 Application.DoEvents()
                 ' Cells(1) is the selection check box. Only rows holding 1 are written, flagged
                 ' and counted.
-                If dgvCSVTransfer.Rows(i).Cells(1).Value = 1 Then
+                If dgvCSVTransfer.Rows(i).Cells(1).Value <> 0 Then
 
                     Select Case AccsPackage
                         Case "Sage"
@@ -131,7 +131,7 @@ Partial Public Class frmInvoice
     End Sub
 
 
-    Private Sub btnDeleteCSVFile_Click(sender As Object, e As EventArgs)
+    Private Sub btnDeleteCSVFile_Click(sender As Object, e As EventArgs) Handles btnDeleteCSVFile.Click
         Dim strMessage As String = ""
         If MsgBox("Are you sure you have imported the invoices contained in this CSV file to the accounts system?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Delete " & CSVPath) = MsgBoxResult.No Then Exit Sub
         Dim MySaveNow As Date
@@ -169,7 +169,7 @@ Partial Public Class frmInvoice
         AppHTSOleDbConnection.Dispose()
 
     End Sub
-    Private Sub btnSavePrices_Click(sender As Object, e As EventArgs)
+    Private Sub btnSavePrices_Click(sender As Object, e As EventArgs) Handles btnSavePrices.Click
         ' The check applies only when Login is True. A "0" at character 19 of LoginAuth blocks
         ' saving.
         If Login = True And Mid(LoginAuth, 19, 1) = "0" Then
@@ -186,7 +186,7 @@ Partial Public Class frmInvoice
                 ' Zero, blank or negative prices are not saved and the job stays unpriced.
                 If Val(dgvUnpricedJobs.Rows(i).Cells(13).Value) > 0 Then
                     ' The minimum charge goes into a Short, so values above 32767 fail to convert.
-                    SavePrice(Val(dgvUnpricedJobs.Rows(i).Cells(0).Value), Val(PriceSymbol), Val(dgvUnpricedJobs.Rows(i).Cells(12).Value))
+                    SavePrice(Val(dgvUnpricedJobs.Rows(i).Cells(0).Value), Val(PriceSymbol), Math.Abs(Val(dgvUnpricedJobs.Rows(i).Cells(12).Value)))
                     ' The order ID is passed through this field because the following call takes
                     ' no argument.
                     PriceChangedJobOrderID = dgvUnpricedJobs.Rows(i).Cells(15).Value
@@ -199,7 +199,7 @@ Partial Public Class frmInvoice
 
 
     End Sub
-    Private Sub chkCompleteJobs_Click(sender As Object, e As EventArgs)
+    Private Sub chkCompleteJobs_Click(sender As Object, e As EventArgs) Handles chkCompleteJobs.Click
         ' DBookView 0 shows unpriced jobs, 1 and 2 the day books. Any other value refreshes
         ' nothing.
         If DBookView = 1 Then
@@ -214,7 +214,7 @@ Partial Public Class frmInvoice
     End Sub
 
 
-    Private Sub chkSelectAllCustomers_Click(sender As Object, e As EventArgs)
+    Private Sub chkSelectAllCustomers_Click(sender As Object, e As EventArgs) Handles chkSelectAllCustomers.Click
         For i As Integer = 0 To dgvCustomer.Rows.Count - 1
             If chkSelectAllCustomers.Checked = True Then
                 dgvCustomer.Rows(i).Cells(1).Value = 1
@@ -226,7 +226,7 @@ Partial Public Class frmInvoice
         btnChangePrices.Enabled = True
     End Sub
 
-    Private Sub chkSelectAllFinishes_Click(sender As Object, e As EventArgs)
+    Private Sub chkSelectAllFinishes_Click(sender As Object, e As EventArgs) Handles chkSelectAllFinishes.Click
         For i As Integer = 0 To dgvFinish.Rows.Count - 1
             If chkSelectAllFinishes.Checked = True Then
                 dgvFinish.Rows(i).Cells(1).Value = 1
@@ -246,7 +246,7 @@ Partial Public Class frmInvoice
         Dim strSQLStatement As String = ""
         ' A day count of 30 gives a cut-off 30 days before now. Val returns 0 for blank or
         ' non-numeric text, which selects the branch with no age filter. In the filtered branch,
-        ' parts whose PRICE_CHANGED is NULL never pass the <= test and are not updated.
+        ' parts never changed (PRICE_CHANGED NULL) are updated too.
         Dim ageDate As Date = DateTime.Now.AddDays(-Val(txtDayAgo.Text))
         If Val(txtDayAgo.Text) > 0 Then
             ' OLD_PRICE is assigned before PRICE, so it holds the price from before this run. A
@@ -258,7 +258,7 @@ Partial Public Class frmInvoice
           "    P.PRICE_CHANGED = #" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, " &
           "    P.PRICE = ROUND(P.PRICE * " & pv & ", " & Rn & ") " &
           "WHERE P.PRICE IS NOT NULL " &
-          "  AND P.PRICE_CHANGED <= #" & Format(ageDate, "MM/dd/yyyy HH:mm:ss") & "# " &
+          "  AND (P.PRICE_CHANGED IS NULL OR P.PRICE_CHANGED <= #" & Format(ageDate, "MM/dd/yyyy HH:mm:ss") & "#) " &
           "  AND EXISTS ( " &
           "      SELECT 1 " &
           "      FROM JOBS J " &

@@ -36,7 +36,7 @@ Partial Public Class frmInvoice
         cn.Close()
         cn.Dispose()
     End Sub
-    Private Sub btnChangePrices_Click(sender As Object, e As EventArgs)
+    Private Sub btnChangePrices_Click(sender As Object, e As EventArgs) Handles btnChangePrices.Click
         Dim strMessage As String
 
 
@@ -133,10 +133,10 @@ Partial Public Class frmInvoice
             Application.DoEvents()
             ' Column 1 holds the tick (1 or 0) and column 0 the ID. Include mode takes ticked rows
             ' and exclude mode takes unticked ones; the same rule applies to finishes.
-            If (radIncludeCustomers.Checked = True And dgvCustomer.Rows(Count).Cells(1).Value = 1) Or (radExcludeCustomers.Checked = True And dgvCustomer.Rows(Count).Cells(1).Value = 0) Then
+            If (radIncludeCustomers.Checked = True And dgvCustomer.Rows(Count).Cells(1).Value <> 0) Or (radExcludeCustomers.Checked = True And dgvCustomer.Rows(Count).Cells(1).Value = 0) Then
                 For finCount = 0 To dgvFinish.Rows.Count - 1
                     Application.DoEvents()
-                    If (radIncludeFinishes.Checked = True And dgvFinish.Rows(finCount).Cells(1).Value = 1) Or (radExcludeFinishes.Checked = True And dgvFinish.Rows(finCount).Cells(1).Value = 0) Then
+                    If (radIncludeFinishes.Checked = True And dgvFinish.Rows(finCount).Cells(1).Value <> 0) Or (radExcludeFinishes.Checked = True And dgvFinish.Rows(finCount).Cells(1).Value = 0) Then
                         CustomerID = dgvCustomer.Rows(Count).Cells(0).Value
                         FinishID = dgvFinish.Rows(finCount).Cells(0).Value
                         ' Cancel is only checked before each matching customer/finish pair, so
@@ -160,7 +160,7 @@ Partial Public Class frmInvoice
     End Sub
 
 
-    Private Sub cboRevertPrices_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cboRevertPrices_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboRevertPrices.SelectedValueChanged
         If cboRevertPrices.Text = "" Then
             btnRevertPrices.Enabled = False
         Else
@@ -217,7 +217,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub btnRevertPrices_Click(sender As Object, e As EventArgs)
+    Private Sub btnRevertPrices_Click(sender As Object, e As EventArgs) Handles btnRevertPrices.Click
         Dim strSQL As String
         Dim cn As OleDbConnection
         Dim dap As OleDbDataAdapter
@@ -237,7 +237,7 @@ Partial Public Class frmInvoice
         PartDS = PriceChangeDateStamp
         ' Reverting copies OLD_PRICE back and nulls PRICE_CHANGED for every part carrying this
         ' stamp, so the batch no longer appears in GetPriceRevert.
-        strSQL = "UPDATE PARTS Set PRICE=OLD_PRICE, PRICE_CHANGED = null WHERE PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH: mm:ss") & "# "
+        strSQL = "UPDATE PARTS Set PRICE=OLD_PRICE, PRICE_CHANGED = null WHERE PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "# "
         CancelPriceChange = False
         btnCancelPriceChange.Enabled = True
         btnCancelPriceChange.Text = "Cancel"
@@ -263,7 +263,7 @@ Partial Public Class frmInvoice
     ''' <summary>
     ''' Only a flag is set here. The running loop stops at its next check.
     ''' </summary>
-    Private Sub btnCancelPriceChange_Click(sender As Object, e As EventArgs)
+    Private Sub btnCancelPriceChange_Click(sender As Object, e As EventArgs) Handles btnCancelPriceChange.Click
         CancelPriceChange = True
         btnCancelPriceChange.Enabled = False
         btnCancelPriceChange.Text = "Cancelling!"
@@ -294,14 +294,14 @@ Partial Public Class frmInvoice
         btnChangePrices.Enabled = True
 
     End Sub
-    Private Sub txtPercentChange_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtPercentChange_TextChanged(sender As Object, e As EventArgs) Handles txtPercentChange.TextChanged
         Call ChangePriceLabel()
     End Sub
 
-    Private Sub radDecreasePrices_Click(sender As Object, e As EventArgs)
+    Private Sub radDecreasePrices_Click(sender As Object, e As EventArgs) Handles radDecreasePrices.Click
         Call ChangePriceLabel()
     End Sub
-    Private Sub radIncreasePrices_Click(sender As Object, e As EventArgs)
+    Private Sub radIncreasePrices_Click(sender As Object, e As EventArgs) Handles radIncreasePrices.Click
         Call ChangePriceLabel()
     End Sub
 
@@ -309,10 +309,10 @@ Partial Public Class frmInvoice
     ''' Clicking a grid enables the button even with no valid percent, because the click handler
     ''' checks the percent again.
     ''' </summary>
-    Private Sub dgvCustomer_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvCustomer_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCustomer.CellClick
         btnChangePrices.Enabled = True
     End Sub
-    Private Sub dgvFinish_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvFinish_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvFinish.CellClick
         btnChangePrices.Enabled = True
     End Sub
 
@@ -389,8 +389,9 @@ Partial Public Class frmInvoice
         ' A second copy is only printed for real output, never in preview.
         If chkPrint2Copies.Checked = True And chkPrintPreview.Checked = False Then cp = cp + 1
         For counta As Integer = 1 To cp
-            ' Each copy restarts at the first record, with RecordMax lines per page taken from the
-            ' template.
+            ' Each copy restarts at page 1 and the first record, with RecordMax lines per page taken
+            ' from the template.
+            Page = 1
             ListStart = 1
             ListFinish = RecordMax
             Try
@@ -545,7 +546,7 @@ Partial Public Class frmInvoice
                 dgvInvoiceItems.Enabled = True
                 cboTransactionCode.Enabled = True
                 cboTransactionCode.Text = DefaultTrans
-                DocumentType = OutPutFile(9)
+                DocumentType = OutPutFile(8)
                 ' A new invoice number is only fetched when not editing an existing invoice.
                 If EditMode = False Then
                     Call GetNextInvoiceNo()

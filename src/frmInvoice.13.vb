@@ -210,14 +210,14 @@ Partial Public Class frmInvoice
     Private Sub GetSelectedCount()
         SelectedRecords = 0
         ' Credit notes and miscellaneous invoices count grid rows with text in column 1. Normal
-        ' invoices count item rows whose column 0 (the selection flag) equals 1.
+        ' invoices count item rows whose column 0 (the selection flag) is ticked (not 0).
         If chkCreditNote.Checked Or chkMiscellaneousInvoice.Checked Then
             For n = 0 To dgvMiscCredit.Rows.Count - 1
                 If dgvMiscCredit.Rows(n).Cells(1).Value <> "" Then SelectedRecords += 1
             Next
         Else
             For n = 0 To dgvInvoiceItems.Rows.Count - 1
-                If dgvInvoiceItems.Rows(n).Cells(0).Value = 1 Then SelectedRecords += 1
+                If dgvInvoiceItems.Rows(n).Cells(0).Value <> 0 Then SelectedRecords += 1
             Next
         End If
 
@@ -230,7 +230,7 @@ Partial Public Class frmInvoice
     End Sub
 
 
-    Private Sub btnAnalyse_Click(sender As Object, e As EventArgs)
+    Private Sub btnAnalyse_Click(sender As Object, e As EventArgs) Handles btnAnalyse.Click
         'Analyse invoicing history and populate record.
         If Login Then
 
@@ -253,7 +253,7 @@ Partial Public Class frmInvoice
         pnlAnalysisProgess.Visible = False
     End Sub
 
-    Private Sub lblClose_Click(sender As Object, e As EventArgs)
+    Private Sub lblClose_Click(sender As Object, e As EventArgs) Handles lblClose.Click
         pnlCustomerNotes.Visible = False
     End Sub
 
@@ -262,7 +262,7 @@ Partial Public Class frmInvoice
     ''' cursor position is in screen coordinates, so the form location and a fixed offset of (85,
     ''' 125) are subtracted.
     ''' </summary>
-    Private Sub tmrPanelMove_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrPanelMove_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPanelMove.Tick
         Dim FormPos As Point = Me.Location
         Dim MousePos As Point = Cursor.Position
         Dim AddPos As New Point(85, 125)
@@ -280,19 +280,19 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub lblMove_Click(sender As Object, e As EventArgs)
+    Private Sub lblMove_Click(sender As Object, e As EventArgs) Handles lblMove.Click
 
     End Sub
-    Private Sub lblMove_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub lblMove_MouseDown(sender As Object, e As MouseEventArgs) Handles lblMove.MouseDown
         tmrPanelMove.Enabled = True
     End Sub
-    Private Sub lblMove_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub lblMove_MouseUp(sender As Object, e As MouseEventArgs) Handles lblMove.MouseUp
         tmrPanelMove.Enabled = False
         ' Keeps the final position when the mouse is released.
         IN_CNP = pnlCustomerNotes.Location
     End Sub
 
-    Private Sub btnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         Dim Result As MsgBoxResult = MsgBox("Are you sure you want to delete this invoice?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Invoice")
         ' Only an explicit No cancels. Closing the box any other way still deletes the invoice.
         If Result = vbNo Then Exit Sub

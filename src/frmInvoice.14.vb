@@ -13,7 +13,7 @@ Partial Public Class frmInvoice
 
 
 #Region "Email"
-    Private Sub btnEmailPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEmailPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmailPDF.Click
         If mdiValdavia.tsmDBStatus.Visible = True Then
             MsgBox("Not available in training mode", vbInformation, "Training Database")
             Exit Sub
@@ -27,6 +27,7 @@ Partial Public Class frmInvoice
         l = 1
         ' l is fixed at 1, so the body runs once per click.
         For ADodgyCounter = 1 To l
+            Page = 1
             ListStart = 1
             ' The whole record range, 1 to RecordMax, goes into the PDF.
             ListFinish = RecordMax
@@ -57,7 +58,7 @@ Partial Public Class frmInvoice
                 ' after Print.
                 CurrentPrinter = p.PrinterSettings.PrinterName
                 p.PrinterSettings.PrinterName = PDFPrinterName
-                p.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\Invoice" & txtInvoiceNo.Text & ".pdf"
+                p.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\Invoice" & txtInvoiceNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 p.PrinterSettings.PrintToFile = True
                 p.Print()
                 p.PrinterSettings.PrinterName = CurrentPrinter
@@ -92,11 +93,11 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub tabAddUpdateInvoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tabAddUpdateInvoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabAddUpdateInvoice.Click
 
     End Sub
 
-    Private Sub tmrAttachPDFtoEmail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrAttachPDFtoEmail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAttachPDFtoEmail.Tick
         ' The timer is turned off before the modal email dialog opens. ShowDialog pumps messages,
         ' so a running timer would tick again and open a second email while the first is still up.
         tmrAttachPDFtoEmail.Enabled = False
@@ -108,7 +109,7 @@ Partial Public Class frmInvoice
     End Sub
 #End Region
 
-    Private Sub dgvMachineJobs_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvMachineJobs_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMJ.CellValueChanged
         ' EditItems is true only while the grid has focus. Values set from code while it is
         ' unfocused do not trigger a recalculation.
         If EditItems = True Then CalculateValues()
@@ -116,12 +117,12 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub dgvMachineJobs_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgvMachineJobs_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvMJ.GotFocus
         EditItems = True
 
     End Sub
 
-    Private Sub dgvMachineJobs_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgvMachineJobs_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvMJ.LostFocus
         EditItems = False
 
     End Sub
@@ -301,11 +302,11 @@ Partial Public Class frmInvoice
         GetPrinterSettings()
     End Sub
 
-    Private Sub chkCreditNote_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkCreditNote_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCreditNote.CheckedChanged
 
     End Sub
 
-    Private Sub txtCreditTerms_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCreditTerms_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCreditTerms.TextChanged
 
     End Sub
 
@@ -320,7 +321,7 @@ Partial Public Class frmInvoice
         RefreshInvoices()
     End Sub
 
-    Private Sub chkPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPrintPreview.Click
         ' The print button follows the preview tick only while the invoice can be saved.
         If btnSaveInvoice.Enabled = True Then
             btnPrintInvoice.Enabled = chkPrintPreview.Checked
@@ -343,11 +344,11 @@ Partial Public Class frmInvoice
         Next
     End Sub
 
-    Private Sub cboTransactionCode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTransactionCode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTransactionCode.SelectedIndexChanged
 
     End Sub
 
-    Private Sub cboTaxCode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTaxCode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTaxCode.SelectedIndexChanged
 
     End Sub
 
@@ -380,10 +381,12 @@ Partial Public Class frmInvoice
             Else
                 EmailInv = 0
             End If
-            ' Only ticked rows are invoiced. The form's credit terms box is overwritten for each
-            ' one, and ResetInvoice clears the form after the loop.
-            If dgvMultiInvoiceCustomers.Rows(mcn).Cells(1).Value = 1 Then
+            ' Only ticked rows are invoiced. The form's credit terms box and invoice date are
+            ' overwritten for each one (the payment date counts from the multi-invoice date), and
+            ' ResetInvoice clears the form after the loop.
+            If dgvMultiInvoiceCustomers.Rows(mcn).Cells(1).Value <> 0 Then
                 txtCreditTerms.Text = dgvMultiInvoiceCustomers.Rows(mcn).Cells(7).Value + ""
+                dtpInvoiceDate.Value = dtpMIDate.Value
                 GetAccountTermDays()
                 CreateMultiInvoice()
             End If
@@ -396,7 +399,7 @@ Partial Public Class frmInvoice
         RefreshInvoices()
     End Sub
 
-    Private Sub cboOrderNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboOrderNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboOrderNo.SelectedIndexChanged
 
     End Sub
 
@@ -405,11 +408,11 @@ Partial Public Class frmInvoice
         frmSales.Show()
     End Sub
 
-    Private Sub chkMinimumOrderInvoice_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMinimumOrderInvoice_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMinimumOrderInvoice.CheckedChanged
 
     End Sub
 
-    Private Sub chkProformaInvoice_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkProformaInvoice_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkProformaInvoice.CheckedChanged
 
     End Sub
 
@@ -427,6 +430,7 @@ Partial Public Class frmInvoice
 
     Private Sub dgvInvoiceItems_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvInvoiceItems.CellContentClick
         lblInvoiceChanges.Visible = True
+        dgvInvoiceItems.EndEdit() ' Mono keeps a clicked tick uncommitted until the edit ends
     End Sub
 
 
@@ -488,7 +492,7 @@ Partial Public Class frmInvoice
                 'Package OutVal as VAL(OutVal) updating the DGV Cell
                 dgvUnpricedJobs.Rows(rr).Cells(13).Value = Val(OutVal)
                 ' Cell 1 is the tick column. Only ticked rows move to the day book.
-                If Val(dgvUnpricedJobs.Rows(rr).Cells(1).Value) > 0 Then
+                If Val(dgvUnpricedJobs.Rows(rr).Cells(1).Value) <> 0 Then
                     Dim UJRecID As Long = Val(dgvUnpricedJobs.Rows(rr).Cells(0).Value)
                     ' 2 matches the J.DBS=2 filter in RefreshDayBook2, so jobs sent here show up
                     ' in the day book review list.
@@ -642,7 +646,7 @@ Partial Public Class frmInvoice
                     Dim UJRecID As Long = Val(dgvUnpricedJobs.Rows(rr).Cells(0).Value)
                     Dim UPrice As Single = Val(OutVal)
                     ' MIN_CHARGE from cell 12 goes back with the price.
-                    Dim UMin As Short = Val(dgvUnpricedJobs.Rows(rr).Cells(12).Value)
+                    Dim UMin As Short = Math.Abs(Val(dgvUnpricedJobs.Rows(rr).Cells(12).Value))
                     SavePrice(UJRecID, UPrice, UMin)
                     ' ORDER_ID must be set before CalculatePriceChangeOrderValue. An order with
                     ' several priced jobs is recalculated once for each of them.

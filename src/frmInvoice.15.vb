@@ -33,7 +33,7 @@ Partial Public Class frmInvoice
 
             ' Cells(1) is the tick column. Only ticked rows are sent, keyed by the record ID in
             ' column 0.
-            If Val(dgvUnpricedJobs.Rows(i).Cells(1).Value) > 0 Then 'save value
+            If Val(dgvUnpricedJobs.Rows(i).Cells(1).Value) <> 0 Then 'save value
                 ReqID = CLng(Val(dgvUnpricedJobs.Rows(i).Cells(0).Value))
                 ' Flag 0 sends the job on for invoicing. btnSendBack_Click passes 1 for the review
                 ' queue.
@@ -87,7 +87,7 @@ Partial Public Class frmInvoice
             sCurr = Replace(sCurr, "£", "")
             dgvUnpricedJobs.Rows(i).Cells(13).Value = Val(sCurr)
 
-            If Val(dgvUnpricedJobs.Rows(i).Cells(1).Value) > 0 Then 'save value
+            If Val(dgvUnpricedJobs.Rows(i).Cells(1).Value) <> 0 Then 'save value
                 ReqID = CLng(Val(dgvUnpricedJobs.Rows(i).Cells(0).Value))
                 ' Flag 1 returns the job to the review queue.
                 DBFlag = 1
@@ -117,7 +117,7 @@ Partial Public Class frmInvoice
 
             ' Only a value of exactly 1 counts as ticked. That is the value set by the Select
             ' Every box.
-            If dgvUnpricedJobs.Rows(i).Cells(1).Value = 1 Then
+            If dgvUnpricedJobs.Rows(i).Cells(1).Value <> 0 Then
                 Ticked = True
                 SelQty += 1
             End If
@@ -162,12 +162,14 @@ Partial Public Class frmInvoice
     Private Sub tmrDayBook_Tick(sender As Object, e As EventArgs) Handles tmrDayBook.Tick
     End Sub
 
-    Private Sub dgvUnpricedJobs_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvUnpricedJobs_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvUnpricedJobs.CellClick
     End Sub
 
-    Private Sub dgvUnpricedJobs_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs)
+    Private Sub dgvUnpricedJobs_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgvUnpricedJobs.CurrentCellDirtyStateChanged, dgvUnpricedJobs.CellContentClick
         ' First commits the edit on the current cell if IsCurrentCellDirty is true.
         If dgvUnpricedJobs.IsCurrentCellDirty Then dgvUnpricedJobs.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        ' Mono raises no dirty state for a check-box click and commits it only when the edit ends.
+        If TypeOf dgvUnpricedJobs.CurrentCell Is DataGridViewCheckBoxCell Then dgvUnpricedJobs.EndEdit()
         TickCount()
     End Sub
 
@@ -236,11 +238,11 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub chkInvoiceByOrderNo_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkInvoiceByOrderNo_CheckedChanged(sender As Object, e As EventArgs) Handles chkInvoiceByOrderNo.CheckedChanged
 
     End Sub
 
-    Private Sub dgvUnpricedJobs_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvUnpricedJobs_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvUnpricedJobs.CellContentClick
 
     End Sub
 
@@ -326,7 +328,7 @@ Partial Public Class frmInvoice
             If chkProformaInvoice.Checked = True Then
                 sQuery = "SELECT J.REC_ID, J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.ORDER_QTY, " &
                          " J.UNITS, FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, ' ', D.DEPT, J.REC_ID, J.BATCH_INV_QTY, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID, J.PART_ISS, " &
-                 " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6 " &
+                 " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6, D.NOTES, J.PRIORITY_TEXT " &
                  " FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, DEPARTMENTS D " &
                  " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                  " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=0 " &
@@ -336,7 +338,7 @@ Partial Public Class frmInvoice
             Else
                 sQuery = "SELECT J.REC_ID, J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY, " &
                      " J.UNITS, FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, '', D.DEPT, J.REC_ID, J.BATCH_INV_QTY, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID, J.PART_ISS, " &
-                     " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6 " &
+                     " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6, D.NOTES, J.PRIORITY_TEXT " &
                      " FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, DEPARTMENTS D " &
                      " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                      " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=0 " &
@@ -357,7 +359,7 @@ Partial Public Class frmInvoice
             ' larger than what has already been invoiced by batch and by job.
             sQuery = "SELECT B.REC_ID, B.BATCH_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, B.BATCH_QTY, " &
                      " J.UNITS,  FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, FORMAT(B.DISPATCH_ID,'00000'), D.DEPT, B.JOB_ID, B.INVOICE_ID, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID, J.PART_ISS,  " &
-                     " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6 " &
+                     " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6, D.NOTES, J.PRIORITY_TEXT " &
                      " FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, BATCH B, DEPARTMENTS D " &
                      " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                      " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.PROCESSED_QTY>(J.BATCH_INV_QTY+J.JOB_INV_QTY) " &
@@ -376,7 +378,7 @@ Partial Public Class frmInvoice
             SearchCoy += " AND J.MIN_CHARGE=2 AND O.MIN_ORDER=1 "
             sQuery = "SELECT J.REC_ID, J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY, " &
                      " J.UNITS, FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, '', D.DEPT, J.REC_ID, J.BATCH_INV_QTY, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID, J.PART_ISS, " &
-                     " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6 " &
+                     " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6, D.NOTES, J.PRIORITY_TEXT " &
                      " FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, DEPARTMENTS D " &
                      " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                      " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=0 " &
@@ -421,7 +423,7 @@ Partial Public Class frmInvoice
             ' 13 the PPR code, 17 a "0.00" placeholder, 20 the price again and 21 the raw
             ' quantity. Source column 21 (FOC) and 22 (ID) go before 20 (order REC_ID), so the
             ' grid order differs from the query order from there on.
-            dgvInvoiceItems.Rows.Add(ForMinOrder, dt.Rows(i)(0), InvoiceType, dt.Rows(i)(1), dt.Rows(i)(2), dt.Rows(i)(3), dt.Rows(i)(4), dt.Rows(i)(5), dt.Rows(i)(6), UnitPrice, dt.Rows(i)(8), dt.Rows(i)(9), dt.Rows(i)(10), PPR, dt.Rows(i)(12), dt.Rows(i)(13), dt.Rows(i)(14), "0.00", dt.Rows(i)(15), dt.Rows(i)(16), dt.Rows(i)(9), dt.Rows(i)(7), dt.Rows(i)(17), dt.Rows(i)(18), dt.Rows(i)(19), dt.Rows(i)(21), dt.Rows(i)(22), dt.Rows(i)(20), dt.Rows(i)(23), dt.Rows(i)(24), dt.Rows(i)(25), dt.Rows(i)(26), dt.Rows(i)(27), dt.Rows(i)(28), dt.Rows(i)(29))
+            dgvInvoiceItems.Rows.Add(ForMinOrder, dt.Rows(i)(0), InvoiceType, dt.Rows(i)(1), dt.Rows(i)(2), dt.Rows(i)(3), dt.Rows(i)(4), dt.Rows(i)(5), dt.Rows(i)(6), UnitPrice, dt.Rows(i)(8), dt.Rows(i)(9), dt.Rows(i)(10), PPR, dt.Rows(i)(12), dt.Rows(i)(13), dt.Rows(i)(14), "0.00", dt.Rows(i)(15), dt.Rows(i)(16), dt.Rows(i)(9), dt.Rows(i)(7), dt.Rows(i)(17), dt.Rows(i)(18), dt.Rows(i)(19), dt.Rows(i)(21), dt.Rows(i)(22), dt.Rows(i)(20), dt.Rows(i)(23), dt.Rows(i)(24), dt.Rows(i)(25), dt.Rows(i)(26), dt.Rows(i)(27), dt.Rows(i)(28), dt.Rows(i)(29), dt.Rows(i)(30), dt.Rows(i)(31))
 
             ' OrderRecID is left holding the order of the last row added.
             OrderRecID = dt.Rows(i)(20)

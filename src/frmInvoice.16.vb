@@ -103,7 +103,7 @@ Partial Public Class frmInvoice
     End Sub
 
 
-    Private Sub chkMiscellaneousInvoice_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkMiscellaneousInvoice_CheckedChanged(sender As Object, e As EventArgs) Handles chkMiscellaneousInvoice.CheckedChanged
 
     End Sub
 
@@ -188,7 +188,7 @@ Partial Public Class frmInvoice
 
             ' In include mode only ticked rows (cell 1 = 1) are changed. In exclude mode only
             ' unticked rows (cell 1 = 0) are changed.
-            If ((radIncludeCustomers.Checked = True) And (dgvCustomer.Rows(x).Cells(1).Value = 1)) Or ((radExcludeCustomers.Checked = True) And (dgvCustomer.Rows(x).Cells(1).Value = 0)) Then
+            If ((radIncludeCustomers.Checked = True) And (dgvCustomer.Rows(x).Cells(1).Value <> 0)) Or ((radExcludeCustomers.Checked = True) And (dgvCustomer.Rows(x).Cells(1).Value = 0)) Then
                 Dim custNum As Long = dgvCustomer.Rows(x).Cells(0).Value
                 If Val(txtDayAgo.Text) > 0 Then
                     ' OLD_PRICE takes PRICE before the multiplier is applied. Each run overwrites
@@ -421,7 +421,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub tabInvoicing_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub tabInvoicing_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabInvoicing.SelectedIndexChanged
         Dim tb As TabPage
 
         tb = Me.tabInvoicing.SelectedTab

@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class frmInvoice
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmInvoice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmInvoice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         lblDateFormat.Text = UCase(SDF)
 
@@ -66,6 +66,7 @@ Partial Public Class frmInvoice
             btnDeliveryNote.Visible = False
         End If
 
+        DocumentType = OutPutFile(8)
         tmrLoad.Enabled = True
 
         ' The multi-invoice tab is removed when batch printing is off.
@@ -492,9 +493,9 @@ Partial Public Class frmInvoice
 
         ' Unless Keep Date is ticked, both the single and the multi-invoice dates reset to now.
         If chkKeepDate.Checked = False Then
-            dtpInvoiceDate.Text = Now
             dtpInvoiceDate.Value = Now
-            dtpMIDate.Text = Now
+            dtpInvoiceDate.Value = Now
+            dtpMIDate.Value = Now
             dtpMIDate.Value = Now
         End If
 

@@ -557,7 +557,7 @@ Partial Public Class frmInvoice
             GetMultiInvoiceTotal()
             GetMultiInvoiceItems()
             MIJobs()
-            dtpMIDate.Text = Now
+            dtpMIDate.Value = Now
             dtpMIDate.Value = Now
 
             ' The invoice button is usable only when at least one customer qualifies.
@@ -634,9 +634,8 @@ Partial Public Class frmInvoice
         dbAdapMINV = New OleDbDataAdapter(sq, dbConnMINV)
         dbAdapMINV.Fill(dbTableMINV)
 
-        ' If the customer has no matching jobs, SUM returns Null, and assigning DBNull to a Single
-        ' throws InvalidCastException.
-        MINetVal = dbTableMINV.Rows(0).Item(0)
+        ' If the customer has no matching jobs, SUM returns Null, which counts as 0.
+        MINetVal = Val(dbTableMINV.Rows(0).Item(0) & "")
 
         MIVat = (MINetVal * (1 / 100)) * MIVatRate
 

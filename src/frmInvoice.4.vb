@@ -232,11 +232,11 @@ Partial Public Class frmInvoice
         End If
     End Sub
 
-    Private Sub txtCustomer_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomer_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomer.GotFocus
         GetCustomerOn = True
     End Sub
 
-    Private Sub txtCustomer_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomer_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomer.LostFocus
         ' While this is false, TextChanged skips the lookup, so text placed in the box from the
         ' suggestion list does not start another search.
         GetCustomerOn = False
@@ -244,7 +244,7 @@ Partial Public Class frmInvoice
         tmrPnlRecListInvisible.Enabled = True
     End Sub
 
-    Private Sub txtCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCustomer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomer.TextChanged
         If Len(txtCustomer.Text) < 1 Then
 
             txtCustomer.BackColor = Color.LightYellow
@@ -259,7 +259,7 @@ Partial Public Class frmInvoice
         End If
     End Sub
 
-    Private Sub lstRecList_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstRecList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstRecList.Click
         txtCustomer.Text = lstRecList.Text
         GetCustomerRecID()
     End Sub
@@ -317,7 +317,7 @@ Partial Public Class frmInvoice
             If Len(DRAdoDataTable.Rows(0).Item(12) & "") >= 3 Then
                 ' Reads the third character of SETTINGS_STRING. Strings shorter than three
                 ' characters leave EmailInv at 0.
-                If CBool(Mid(DRAdoDataTable.Rows(0).Item(12) & "", 3, 1) & "1") = True Then
+                If Mid(DRAdoDataTable.Rows(0).Item(12) & "", 3, 1) = "1" Then
                     EmailInv = 1
                 Else
                     EmailInv = 0

@@ -248,12 +248,12 @@ Partial Public Class frmInvoice
         Call PopulateDelivery()
     End Sub
 
-    Private Sub pnlRecList_Resize(sender As Object, e As EventArgs)
+    Private Sub pnlRecList_Resize(sender As Object, e As EventArgs) Handles pnlRecList.Resize
         lstRecList.Height = pnlRecList.Height
         lstRecList.Width = pnlRecList.Width
     End Sub
 
-    Private Sub tmrPnlRecListInvisible_Tick(sender As Object, e As EventArgs)
+    Private Sub tmrPnlRecListInvisible_Tick(sender As Object, e As EventArgs) Handles tmrPnlRecListInvisible.Tick
         ' Disables itself first, so each start hides the panel once.
         tmrPnlRecListInvisible.Enabled = False
         pnlRecList.Visible = False
@@ -359,7 +359,7 @@ Partial Public Class frmInvoice
         CustomerSelected()
     End Sub
 
-    Private Sub txtCreditTerms_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtCreditTerms_TextChanged(sender As Object, e As EventArgs) Handles txtCreditTerms.TextChanged
 
         If txtCreditTerms.Text <> "" Then
             Call GetAccountTermDays()
@@ -370,7 +370,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub dtpInvoiceSinceDate_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub dtpInvoiceSinceDate_ValueChanged(sender As Object, e As EventArgs) Handles dtpInvoiceSinceDate.ValueChanged
         Call RefreshInvoices()
     End Sub
 
@@ -551,7 +551,7 @@ Partial Public Class frmInvoice
                 ' Only rows with column 0 = 1 count toward the net value, and GetItemsToInvoice
                 ' sets 1 only in minimum-order mode. InvoiceTotal (all rows) feeds only the
                 ' item-count text.
-                If dgvInvoiceItems.Rows(i).Cells(0).Value = 1 Then
+                If dgvInvoiceItems.Rows(i).Cells(0).Value <> 0 Then
                     QuoteLineTotal = QuoteLineTotal + Val(dgvInvoiceItems.Rows(i).Cells(17).Value)
                     Dim TempStr As String
                     TempStr = dgvInvoiceItems.Rows(i).Cells(35).Value.ToString 'retrieve the no notes in database

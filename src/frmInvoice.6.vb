@@ -293,7 +293,7 @@ Partial Public Class frmInvoice
         End If
     End Sub
 
-    Private Sub cboTaxCode_TextChanged(sender As Object, e As EventArgs)
+    Private Sub cboTaxCode_TextChanged(sender As Object, e As EventArgs) Handles cboTaxCode.TextChanged
         ' The VAT rate has to be fetched before the totals are recalculated with it.
         Call GetVatRate()
         Call CalculateValues()
@@ -312,7 +312,7 @@ Partial Public Class frmInvoice
         AddAllItems()
     End Sub
 
-    Private Sub chkInvoiceByOrderNo_Click(sender As Object, e As EventArgs)
+    Private Sub chkInvoiceByOrderNo_Click(sender As Object, e As EventArgs) Handles chkInvoiceByOrderNo.Click
         ChangeInvoiceType()
 
         If chkInvoiceByOrderNo.Checked And CoyRecID > 0 Then
@@ -339,7 +339,7 @@ Partial Public Class frmInvoice
         InvoiceOutputType()
     End Sub
 
-    Private Sub cboOrderNo_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cboOrderNo_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboOrderNo.SelectedValueChanged
         dgvInvoiceItems.Rows.Clear()
         txtInvoiceItems.Text = "0 item(s) for invoicing with a value of 0.00"
         GetNextInvoiceNo()
@@ -360,9 +360,13 @@ Partial Public Class frmInvoice
 
     Private Sub dgvInvoiceItems_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvInvoiceItems.CellValueChanged
         ' EditItems is True only while the grid has focus. Values set in code therefore do not
-        ' trigger a recalculation, which is why AddAllItems calls CalculateValues itself.
+        ' trigger a recalculation, which is why AddAllItems calls CalculateValues itself. It is
+        ' cleared while CalculateValues writes the line totals (Mono raises this event for every
+        ' write, even of an unchanged value).
         If EditItems Then
+            EditItems = False
             CalculateValues()
+            EditItems = True
         End If
 
         GetSelectedCount()
@@ -469,7 +473,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub txtCurrencyConvertionValue_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtCurrencyConvertionValue_TextChanged(sender As Object, e As EventArgs) Handles txtCurrencyConvertionValue.TextChanged
         CalculateValues()
     End Sub
 
@@ -563,6 +567,9 @@ Partial Public Class frmInvoice
 
     Private Sub CreateMultiInvoice()
         Dim strSQL As String = ""
+        ' The net value comes first: a customer with nothing to invoice uses up no number.
+        Call GetMINetVal()
+        If MINetVal = 0 Then Exit Sub
 
         ' Multi invoices always use the invoice sequence and never the credit-note counter.
         strSQL = "SELECT NEXT_INV_NO FROM SETTINGS WHERE ID=1"
@@ -589,9 +596,7 @@ Partial Public Class frmInvoice
         oleDbConn.Dispose()
 
 
-        ' The net, VAT and total values must be set before the insert, which writes MINetVal,
-        ' MIVat and MITotal directly.
-        Call GetMINetVal()
+        ' The net, VAT and total values (set above) are written by the insert directly.
         Call InsertIntoMIInvoice()
         Call GetMIJobs()
 

@@ -26,7 +26,7 @@ Partial Public Class frmInvoice
             ItemOnInvoice = dgvInvoiceItems.Rows(L).Cells(0).Value
             Select Case InvItemType
                 Case "JOB"
-                    If ItemOnInvoice = 1 Then 'Add Job to Invoice 
+                    If ItemOnInvoice <> 0 Then 'Add Job to Invoice 
                         SQLQuery = "UPDATE JOBS SET PRICE=?, " & " MIN_CHARGE=?, " & " UNITS=?, " & " JOB_INV_QTY=?, " & " INVOICE_ID=" & InvoiceRecId & " WHERE REC_ID=" & InItemRecID
                         ' & "" sends a blank units cell as empty text.
                         ItemParams = New List(Of Object) From {dgvInvoiceItems.Rows(L).Cells(11).Value, dgvInvoiceItems.Rows(L).Cells(13).Value, dgvInvoiceItems.Rows(L).Cells(10).Value & "", dgvInvoiceItems.Rows(L).Cells(9).Value}
@@ -43,7 +43,7 @@ Partial Public Class frmInvoice
                     ' InBatchItemRecID with each batch of the job.
                     JobBatchOnDelivery()
                 Case "BATCH"
-                    If ItemOnInvoice = 1 Then 'Add Batch to Invoice 
+                    If ItemOnInvoice <> 0 Then 'Add Batch to Invoice 
                         SQLQuery = "UPDATE BATCH SET INVOICE_ID=" & InvoiceRecId & " WHERE REC_ID=" & InItemRecID
                         ItemParams = New List(Of Object)
                         IRow = L
@@ -148,7 +148,7 @@ Partial Public Class frmInvoice
         conn.ConnectionString = ValdaviaDBCS
         conn.Open()
         'Set delivery of batch
-        If ItemOnInvoice = 1 Then 'Assign batch to delivery
+        If ItemOnInvoice <> 0 Then 'Assign batch to delivery
             ' ItemOnInvoice, DispatchRecID and InBatchItemRecID come from form fields that the
             ' caller must set first.
             SQLQuery = "UPDATE BATCH SET DISPATCH_ID=" & DispatchRecID & " WHERE REC_ID=" & InBatchItemRecID
@@ -178,7 +178,7 @@ Partial Public Class frmInvoice
             Select Case InvItemType
                 Case "JOB"
                     'Assign job qty to invoice and set invoice id
-                    If dgvInvoiceItems.Rows(L).Cells(0).Value = 1 Then
+                    If dgvInvoiceItems.Rows(L).Cells(0).Value <> 0 Then
                         ' PROCESSED_QTY and JOB_INV_QTY both take cell 9. The parameter order is
                         ' cells 9, 11, 13, 10, 9, then REC_ID from cell 1.
                         SQLQuery = "UPDATE JOBS SET PROCESSED_QTY=?, " & " PRICE=?, " & " MIN_CHARGE=?, " & " UNITS=?, " & " JOB_INV_QTY=?, " & " INVOICE_ID=" & InvoiceRecId & " WHERE REC_ID=?"
@@ -188,7 +188,7 @@ Partial Public Class frmInvoice
                         ItemParams = New List(Of Object) From {dgvInvoiceItems.Rows(L).Cells(1).Value, dgvInvoiceItems.Rows(L).Cells(26).Value}
                     End If
                 Case "BATCH"
-                    If dgvInvoiceItems.Rows(L).Cells(0).Value = 1 Then
+                    If dgvInvoiceItems.Rows(L).Cells(0).Value <> 0 Then
                         SQLQuery = "UPDATE BATCH SET INVOICE_ID=" & InvoiceRecId & " WHERE REC_ID=?"
                         ItemParams = New List(Of Object) From {dgvInvoiceItems.Rows(L).Cells(1).Value}
                         IRow = L
@@ -391,7 +391,7 @@ Partial Public Class frmInvoice
             For L = 0 To dgvMiscCredit.Rows.Count - 1
                 Dim MiscVal As Double = 0
                 Dim MiscVal2 As Double = 0
-                If dgvMiscCredit.Rows(L).Cells(4).Value = 1 Then
+                If dgvMiscCredit.Rows(L).Cells(4).Value <> 0 Then
                     MiscVal = dgvMiscCredit.Rows(L).Cells(3).Value
                 Else
                     MiscVal2 = dgvMiscCredit.Rows(L).Cells(3).Value

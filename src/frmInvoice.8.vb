@@ -79,7 +79,7 @@ Partial Public Class frmInvoice
             If chkCreditNote.Checked = False And chkMiscellaneousInvoice.Checked = False Then
 
                 For a As Integer = 0 To (dgvInvoiceItems.Rows.Count - 1)
-                    If dgvInvoiceItems.Rows(a).Cells(0).Value = 1 Then
+                    If dgvInvoiceItems.Rows(a).Cells(0).Value <> 0 Then
                         InvCount = InvCount + 1
                     End If
                 Next
@@ -501,7 +501,7 @@ Partial Public Class frmInvoice
     ''' Loads the invoice in the selected dgvInvoices row for editing. Cells are read by position,
     ''' so the grid's column order must match these indexes. Cells 14 and 18 are not read.
     ''' </summary>
-    Private Sub btnEdit_Click(sender As Object, e As EventArgs)
+    Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
 
         radDiscount.Checked = False
         radSurcharge.Checked = False
@@ -520,7 +520,7 @@ Partial Public Class frmInvoice
         End If
 
         txtInvoiceNo.Text = dgvInvoices.CurrentRow.Cells(1).Value
-        dtpInvoiceDate.Text = dgvInvoices.CurrentRow.Cells(2).Value
+        dtpInvoiceDate.Value = CDate(dgvInvoices.CurrentRow.Cells(2).Value)
         txtCustomer.Text = dgvInvoices.CurrentRow.Cells(3).Value
         txtAdditionalValue.Text = Format(dgvInvoices.CurrentRow.Cells(4).Value, "0.00")
         ' Appending "" turns a null cell into an empty string. Cells read without it, such as the

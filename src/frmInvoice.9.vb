@@ -129,10 +129,11 @@ Partial Public Class frmInvoice
             UnitPrice = Int(UnitPrice + 0.5)
             UnitPrice = UnitPrice * 0.01
 
-            ' The arguments are positional and follow the grid's column order. Items 21 and 22
-            ' come before item 20, and items 9 and 7 are added a second time, so the grid columns
-            ' no longer line up with the query's column numbers.
-            dgvInvoiceItems.Rows.Add("1", InvoiceTable.Rows(i).Item(0), ItemType, InvoiceTable.Rows(i).Item(1),
+            ' The arguments are positional and follow the grid's column order; the tick is True, as
+            ' Mono's grid ticks only a Boolean. Items 21 and 22 come before item 20, and items 9 and
+            ' 7 are added a second time, so the grid columns no longer line up with the query's
+            ' column numbers.
+            dgvInvoiceItems.Rows.Add(True, InvoiceTable.Rows(i).Item(0), ItemType, InvoiceTable.Rows(i).Item(1),
                                      InvoiceTable.Rows(i).Item(2), InvoiceTable.Rows(i).Item(3),
                                      InvoiceTable.Rows(i).Item(4), InvoiceTable.Rows(i).Item(5),
                                      InvoiceTable.Rows(i).Item(6), UnitPrice, InvoiceTable.Rows(i).Item(8),
@@ -228,13 +229,13 @@ Partial Public Class frmInvoice
         End If
 
     End Sub
-    Private Sub dgvInvoices_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvInvoices_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvInvoices.CellContentClick
 
 
         InvoiceSelected()
 
     End Sub
-    Private Sub dgvInvoices_Click(sender As Object, e As EventArgs)
+    Private Sub dgvInvoices_Click(sender As Object, e As EventArgs) Handles dgvInvoices.Click
 
 
         InvoiceSelected()
@@ -429,7 +430,7 @@ Partial Public Class frmInvoice
         End If
     End Sub
 
-    Private Sub chkIncludeBatches_Click(sender As Object, e As EventArgs)
+    Private Sub chkIncludeBatches_Click(sender As Object, e As EventArgs) Handles chkIncludeBatches.Click
 
         ' ChangeInvoiceType runs before the options are enabled or disabled.
         ChangeInvoiceType()
@@ -454,7 +455,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub chkProformaInvoice_Click(sender As Object, e As EventArgs)
+    Private Sub chkProformaInvoice_Click(sender As Object, e As EventArgs) Handles chkProformaInvoice.Click
 
         ChangeInvoiceType()
         If chkProformaInvoice.Checked = True Then
@@ -486,7 +487,7 @@ Partial Public Class frmInvoice
         GetInvoiceCustomers()
 
     End Sub
-    Private Sub chkMinimumOrderInvoice_Click(sender As Object, e As EventArgs)
+    Private Sub chkMinimumOrderInvoice_Click(sender As Object, e As EventArgs) Handles chkMinimumOrderInvoice.Click
 
         ChangeInvoiceType()
         If chkMinimumOrderInvoice.Checked = True Then
@@ -522,7 +523,7 @@ Partial Public Class frmInvoice
         GetInvoiceCustomers()
     End Sub
 
-    Private Sub chkMiscellaneousInvoice_Click(sender As Object, e As EventArgs)
+    Private Sub chkMiscellaneousInvoice_Click(sender As Object, e As EventArgs) Handles chkMiscellaneousInvoice.Click
 
         ChangeInvoiceType()
         If chkMiscellaneousInvoice.Checked = True Then
@@ -550,7 +551,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub chkCreditNote_Click(sender As Object, e As EventArgs)
+    Private Sub chkCreditNote_Click(sender As Object, e As EventArgs) Handles chkCreditNote.Click
         ChangeInvoiceType()
         If chkCreditNote.Checked = True Then
             chkIncludeBatches.Enabled = False
@@ -608,7 +609,7 @@ Partial Public Class frmInvoice
         End If
     End Sub
 
-    Private Sub chkSelectAll_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSelectAll_CheckedChanged(sender As Object, e As EventArgs) Handles chkSelectAll.CheckedChanged
         For i = 0 To dgvCSVTransfer.Rows.Count - 1
             If chkSelectAll.Checked = True Then
                 ' Column 1 is the tick cell, and every row follows the select-all box.

@@ -196,10 +196,9 @@ Partial Public Class frmInvoice
     Dim IRow As Short
     Dim DefaultTrans As String
     ''' <summary>
-    ''' An array declared without a size is Nothing until it is assigned or ReDim'd. Indexing it or
-    ''' reading Length before then throws a NullReferenceException.
+    ''' Holds the six values (indices 0 to 5) of the invoice being credited.
     ''' </summary>
-    Dim CreditInvoiceValues() As String
+    Dim CreditInvoiceValues(5) As String
     Dim EditMode As Boolean
     Dim JobBatchInvQtyAddSub As Short
     Dim OrderRecID As Long

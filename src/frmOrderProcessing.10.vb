@@ -21,7 +21,7 @@ Partial Public Class frmOrderProcessing
         For i = 0 To dgvTreatments.Rows.Count - 1
             ' Column 0 is the tick column and column 11 holds P.SUBCON. Only ticked subcon steps
             ' are marked. Rows that are no longer subcon keep any earlier colour.
-            If dgvTreatments.Rows(i).Cells(0).Value = 1 And dgvTreatments.Rows(i).Cells(11).Value = 1 Then
+            If dgvTreatments.Rows(i).Cells(0).Value <> 0 And dgvTreatments.Rows(i).Cells(11).Value = 1 Then
                 dgvTreatments.Rows(i).DefaultCellStyle.BackColor = Color.Orange
                 SubConOpVal = 1
             End If
@@ -131,9 +131,9 @@ Partial Public Class frmOrderProcessing
 
         For i = 0 To MyDataTable.Rows.Count - 1
             If MyDataTable.Rows(i).Item(7) + "" = "JOB" Then
-                dgvTreatments.Rows.Add("1", MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1), MyDataTable.Rows(i).Item(2), MyDataTable.Rows(i).Item(3), MyDataTable.Rows(i).Item(4), MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7), 0, MyDataTable.Rows(i).Item(9), MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
+                dgvTreatments.Rows.Add(True, MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1), MyDataTable.Rows(i).Item(2), MyDataTable.Rows(i).Item(3), MyDataTable.Rows(i).Item(4), MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7), 0, MyDataTable.Rows(i).Item(9), MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
             Else
-                dgvTreatments.Rows.Add("1", MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1), MyDataTable.Rows(i).Item(2), MyDataTable.Rows(i).Item(3), MyDataTable.Rows(i).Item(4), MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7), MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9), MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
+                dgvTreatments.Rows.Add(True, MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1), MyDataTable.Rows(i).Item(2), MyDataTable.Rows(i).Item(3), MyDataTable.Rows(i).Item(4), MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7), MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9), MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
             End If
         Next
 
@@ -209,14 +209,14 @@ Partial Public Class frmOrderProcessing
             End If
 
             If MyDataTable.Rows(i).Item(7) + "" = "JOB" Then
-                dgvTreatments.Rows.Add("1", MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1) + "", MyDataTable.Rows(i).Item(2) + "", MyDataTable.Rows(i).Item(3) + "", MyDataTable.Rows(i).Item(4) + "", MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7) + "", MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9) + "", MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
+                dgvTreatments.Rows.Add(True, MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1) + "", MyDataTable.Rows(i).Item(2) + "", MyDataTable.Rows(i).Item(3) + "", MyDataTable.Rows(i).Item(4) + "", MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7) + "", MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9) + "", MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
             Else
                 If FrozenProcess Then
-                    dgvTreatments.Rows.Add("1", MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1) + "", MyDataTable.Rows(i).Item(2) + "", MyDataTable.Rows(i).Item(3) + "", MyDataTable.Rows(i).Item(4) + "", MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7) + "", MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9) + "", MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
+                    dgvTreatments.Rows.Add(True, MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1) + "", MyDataTable.Rows(i).Item(2) + "", MyDataTable.Rows(i).Item(3) + "", MyDataTable.Rows(i).Item(4) + "", MyDataTable.Rows(i).Item(5), MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7) + "", MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9) + "", MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
                 Else
                     ' When the process is not frozen, finish and spec rows get 0 in column 6
                     ' (REC1_ID). A frozen process keeps the real link owner.
-                    dgvTreatments.Rows.Add("1", MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1) + "", MyDataTable.Rows(i).Item(2) + "", MyDataTable.Rows(i).Item(3) + "", MyDataTable.Rows(i).Item(4) + "", 0, MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7) + "", MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9) + "", MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
+                    dgvTreatments.Rows.Add(True, MyDataTable.Rows(i).Item(0), MyDataTable.Rows(i).Item(1) + "", MyDataTable.Rows(i).Item(2) + "", MyDataTable.Rows(i).Item(3) + "", MyDataTable.Rows(i).Item(4) + "", 0, MyDataTable.Rows(i).Item(6), MyDataTable.Rows(i).Item(7) + "", MyDataTable.Rows(i).Item(8), MyDataTable.Rows(i).Item(9) + "", MyDataTable.Rows(i).Item(10), MyDataTable.Rows(i).Item(11), MyDataTable.Rows(i).Item(12), MyDataTable.Rows(i).Item(13), MyDataTable.Rows(i).Item(14))
                 End If
 
             End If

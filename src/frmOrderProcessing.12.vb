@@ -146,9 +146,10 @@ Partial Public Class frmOrderProcessing
                                         ' runs. The duplicate check is made only for a new order,
                                         ' and only unless DoNotPromptDuplicateOrders is set.
                                         OriginalOrdernumber = txtOrderNo.Text
+                                        SuretoContinue = True
                                         If OrderRecID = 0 And Not DoNotPromptDuplicateOrders Then CheckOrderNumber()
-                                        ' When SuretoContinue is False, the handler ends here
-                                        ' without a message.
+                                        ' When the duplicate warning is answered No, the handler
+                                        ' ends here without a message.
                                         If SuretoContinue Then
                                             ' Yes fills in "N/A", No books with a blank batch
                                             ' number, and Cancel returns to the field.

@@ -269,7 +269,7 @@ Partial Public Class frmOrderProcessing
             ' Grid columns: 0 selected flag, 1 position, 2 name, 3 process notes, 4 notes, 5 type,
             ' 6 REC1 id, 7 process REC_ID, 8 link type, 9 link ID, 10 freeform, 11 subcon, 12
             ' SC_ID. A link ID of "0" marks a row not yet saved.
-            dgvTreatments.Rows.Add("1", txtPos.Text, ProcessesTable.Rows(0).Item(0), ProcessesTable.Rows(0).Item(1), ProcessesTable.Rows(0).Item(2), ProcessesTable.Rows(0).Item(3), "0", ProcessesTable.Rows(0).Item(4), ProcessesTable.Rows(0).Item(3), "0", ProcessesTable.Rows(0).Item(5), ProcessesTable.Rows(0).Item(6), ProcessesTable.Rows(0).Item(7))
+            dgvTreatments.Rows.Add(True, txtPos.Text, ProcessesTable.Rows(0).Item(0), ProcessesTable.Rows(0).Item(1), ProcessesTable.Rows(0).Item(2), ProcessesTable.Rows(0).Item(3), "0", ProcessesTable.Rows(0).Item(4), ProcessesTable.Rows(0).Item(3), "0", ProcessesTable.Rows(0).Item(5), ProcessesTable.Rows(0).Item(6), ProcessesTable.Rows(0).Item(7))
         End If
         ProcessesConnection.Close()
         ProcessesConnection.Dispose()
@@ -296,7 +296,7 @@ Partial Public Class frmOrderProcessing
     Private Sub AddTreatments()
         For i As Integer = 0 To dgvTreatments.Rows.Count - 1
             ' Only selected rows that have no link ID yet are inserted.
-            If dgvTreatments.Rows(i).Cells(0).Value = 1 And dgvTreatments.Rows(i).Cells(9).Value = 0 Then
+            If dgvTreatments.Rows(i).Cells(0).Value <> 0 And dgvTreatments.Rows(i).Cells(9).Value = 0 Then
                 SQL = "INSERT INTO LINK_TABLE (POS, LINK_TYPE, REC1_ID, REC2_ID) VALUES(?, ?, " & JobRecID & ", ?)"        '    LINK_TABLE    TABLE
 
                 Dim LTConnection As New OleDbConnection
@@ -348,7 +348,7 @@ Partial Public Class frmOrderProcessing
                 ' Insert covers selected rows with no link ID and column 6 equal to 0. Delete
                 ' covers unselected rows saved as JOB links. Update covers selected JOB rows whose
                 ' column 6 is above 0.
-                If dgvTreatments.Rows(i).Cells(0).Value = 1 And dgvTreatments.Rows(i).Cells(9).Value = 0 And dgvTreatments.Rows(i).Cells(6).Value = 0 Then
+                If dgvTreatments.Rows(i).Cells(0).Value <> 0 And dgvTreatments.Rows(i).Cells(9).Value = 0 And dgvTreatments.Rows(i).Cells(6).Value = 0 Then
                     SQL = "INSERT INTO LINK_TABLE (POS, LINK_TYPE, REC1_ID, REC2_ID, NOTES, REC3_ID, REC4_ID) VALUES(?, 'JOB'" & ", " & JobRecID & ", ?, ?, " & PartRecID & ", " & FinishRecID & ")"        '    LINK_TABLE    TABLE
                     ' Parameter order is POS, REC2_ID, NOTES, matching the ? order. "& """ turns
                     ' empty notes into an empty string.
@@ -358,7 +358,7 @@ Partial Public Class frmOrderProcessing
                     SQL = "DELETE FROM LINK_TABLE WHERE LINK_TYPE='JOB' AND ID=?"                                                                         '    LINK_TABLE    TABLE
                     SQLParams = New List(Of Object) From {dgvTreatments.Rows(i).Cells(9).Value}
                 End If
-                If dgvTreatments.Rows(i).Cells(0).Value = 1 And dgvTreatments.Rows(i).Cells(6).Value > 0 And dgvTreatments.Rows(i).Cells(8).Value = "JOB" Then
+                If dgvTreatments.Rows(i).Cells(0).Value <> 0 And dgvTreatments.Rows(i).Cells(6).Value > 0 And dgvTreatments.Rows(i).Cells(8).Value = "JOB" Then
                     SQL = "UPDATE LINK_TABLE SET POS=?," & "LINK_TYPE='JOB'," & "REC1_ID=?, " & "REC2_ID=?, " & "REC3_ID=" & PartRecID & ", " & "REC4_ID=" & FinishRecID & ", " & "NOTES=?" & " WHERE ID=?"                                                                         '    LINK_TABLE    TABLE
                     ' Parameter order is POS, REC1_ID, REC2_ID, NOTES, ID, matching the ? order.
                     SQLParams = New List(Of Object) From {dgvTreatments.Rows(i).Cells(1).Value, dgvTreatments.Rows(i).Cells(6).Value, dgvTreatments.Rows(i).Cells(7).Value, dgvTreatments.Rows(i).Cells(3).Value & "", dgvTreatments.Rows(i).Cells(9).Value}

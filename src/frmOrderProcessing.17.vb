@@ -102,7 +102,7 @@ Partial Public Class frmOrderProcessing
             ' Every job is added already ticked ("1" in cell 1). Cells 7 to 9 are left blank.
             ' Cells 11 to 14 carry COFC, COY_ID, BATCH_INV_QTY and PART_ID, which the book-out
             ' reads back by position.
-            dgvMJCOrderJobs.Rows.Add(ds.Rows(lp).Item(0), "1", ds.Rows(lp).Item(1), ds.Rows(lp).Item(2), ds.Rows(lp).Item(3), ds.Rows(lp).Item(4), ds.Rows(lp).Item(5), "", "", "", ds.Rows(lp).Item(6), ds.Rows(lp).Item(7), ds.Rows(lp).Item(8), ds.Rows(lp).Item(9), ds.Rows(lp).Item(10))
+            dgvMJCOrderJobs.Rows.Add(ds.Rows(lp).Item(0), True, ds.Rows(lp).Item(1), ds.Rows(lp).Item(2), ds.Rows(lp).Item(3), ds.Rows(lp).Item(4), ds.Rows(lp).Item(5), "", "", "", ds.Rows(lp).Item(6), ds.Rows(lp).Item(7), ds.Rows(lp).Item(8), ds.Rows(lp).Item(9), ds.Rows(lp).Item(10))
         Next
         cn.Close()
         cn.Dispose()
@@ -139,7 +139,7 @@ Partial Public Class frmOrderProcessing
         For lp = 0 To dgvMJCOrderJobs.Rows.Count - 1 Step 1
             ' Only ticked rows whose ordered quantity (cell 5) exceeds the processed quantity
             ' (cell 6) are booked out. Fully processed rows are skipped even when ticked.
-            If dgvMJCOrderJobs.Rows(lp).Cells(1).Value = 1 And (Val(dgvMJCOrderJobs.Rows(lp).Cells(5).Value) > Val(dgvMJCOrderJobs.Rows(lp).Cells(6).Value)) Then
+            If dgvMJCOrderJobs.Rows(lp).Cells(1).Value <> 0 And (Val(dgvMJCOrderJobs.Rows(lp).Cells(5).Value) > Val(dgvMJCOrderJobs.Rows(lp).Cells(6).Value)) Then
                 SQL = "SELECT MAX(REC_ID) FROM BATCH"
                 Dim cn As New OleDbConnection
                 Dim da As New OleDbDataAdapter

@@ -228,7 +228,7 @@ SkipFormat:
                         For i = 0 To dgvTreatments.Rows.Count - 1
                             ' Column 0 equal to 1 marks a selected treatment. Column 7 is its
                             ' PROCESSES record id and column 10 its free-form text.
-                            If dgvTreatments.Rows(i).Cells(0).Value = 1 Then
+                            If dgvTreatments.Rows(i).Cells(0).Value <> 0 Then
                                 ProcNo += 1
                                 ProcFFRecID = dgvTreatments.Rows(i).Cells(7).Value
                                 FreeFormDGV = dgvTreatments.Rows(i).Cells(10).Value + ""
@@ -258,7 +258,7 @@ SkipFormat:
                     End If
                     If OperLine = "OPFREEFORM" OrElse OperLine = "FREEFORM" Then
                         For i = 0 To dgvTreatments.Rows.Count - 1
-                            If dgvTreatments.Rows(i).Cells(0).Value = 1 Then
+                            If dgvTreatments.Rows(i).Cells(0).Value <> 0 Then
                                 ProcNo += 1
                                 ProcFFRecID = dgvTreatments.Rows(i).Cells(7).Value
                                 FreeFormDGV = dgvTreatments.Rows(i).Cells(10).Value + ""

@@ -260,7 +260,7 @@ Partial Public Class frmOrderProcessing
             tabJobDetails.SelectTab(0)
         End If
     End Sub
-    Private Sub frmBookInOut_Load(sender As Object, e As EventArgs)
+    Private Sub frmBookInOut_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         KeyPreview = True
         ttpToolTip.SetToolTip(lblCR, "Contract Review")
         FixNullPremStanDel()

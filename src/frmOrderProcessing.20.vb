@@ -1284,7 +1284,7 @@ Partial Public Class frmOrderProcessing
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
                                     ' Column lists print only ticked treatment rows.
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         ListIDInc = ListIDInc + 1
 
@@ -1312,7 +1312,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         ListIDInc = ListIDInc + 1
 
@@ -1335,7 +1335,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         ListIDInc = ListIDInc + 1
 
@@ -1358,7 +1358,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         ListIDInc = ListIDInc + 1
 
@@ -1432,7 +1432,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1462,7 +1462,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1484,7 +1484,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 And OverRide = False Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 And OverRide = False Then
 
                                         LineCount = LineCount + 1
 
@@ -1508,7 +1508,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1530,7 +1530,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1566,7 +1566,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1589,7 +1589,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1612,7 +1612,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1635,7 +1635,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1658,7 +1658,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1685,7 +1685,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         Dim JobTreatNum As Single = dgvTreatments.Rows(ScanLoop).Cells(7).Value
 
@@ -1712,7 +1712,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         Dim JobTreatNum As Single = dgvTreatments.Rows(ScanLoop).Cells(7).Value
 
@@ -1738,7 +1738,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         LineCount = LineCount + 1
 
@@ -1762,7 +1762,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvTreatments.Rows.Count - 1
 
-                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value = 1 Then
+                                    If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
                                         Dim JobTreatNum As Single = dgvTreatments.Rows(ScanLoop).Cells(7).Value
 

@@ -414,12 +414,14 @@ Partial Public Class frmOrderProcessing
         panBarcode.Visible = False
         ' Only 7 or 8 characters count as a barcode. Anything else is cleared for a fresh scan.
         If Len(txtBarcode.Text) >= 7 And Len(txtBarcode.Text) < 9 Then
-            ' A scan is taken only while Barcode is empty. Nothing in this routine empties it
-            ' again.
+            ' A scan is taken only while Barcode is empty. It is emptied once the job is loaded,
+            ' and the code selected so the next scan replaces it.
             If Barcode = "" Then
                 Barcode = txtBarcode.Text
                 RefreshJobsInProcess()
                 FillJob()
+                Barcode = ""
+                txtBarcode.SelectAll()
             End If
         Else
             txtBarcode.Text = ""

@@ -84,7 +84,7 @@ Partial Public Class frmOrderProcessing
         ' OLE DB binds "?" placeholders by position, not by name. The AddWithValue calls below
         ' must stay in column order: BATCH_NO, BATCH_QTY, PACKED, BATCH_TEXT1, BATCH_TEXT2,
         ' USERNAME. The #MM/dd/yyyy# literal is month-first whatever the machine's locale.
-        SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED,  BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, BCOC) VALUES(?, #" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, ?, " & txtRemainingQty.Text & ", ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & "," & CoyRecID & "," & lCertGen & ")"
+        SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED,  BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, COC) VALUES(?, #" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, ?, " & txtRemainingQty.Text & ", ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & "," & CoyRecID & "," & lCertGen & ")"
         Dim DBCommand2 As New OleDbDataAdapter(SQL, DBConn)
         DBCommand2.SelectCommand.Parameters.AddWithValue("@BatchNo", lNewBatchNo)
         DBCommand2.SelectCommand.Parameters.AddWithValue("@BatchQty", Val(txtBookOutQty.Text))

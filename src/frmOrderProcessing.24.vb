@@ -406,11 +406,11 @@ Partial Public Class frmOrderProcessing
                 ",  BATCH_TEXT2=?" &
                 ",  BATCH_QTY=" & Val(Me.txtSCQty.Text) &
                 ",  PACKED=?" &
-                ",  EXP_DATE=FORMAT(#" & Me.dtpExpDate.Value &
+                ",  EXP_DATE=FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
-                ",  RTN_DATE=FORMAT(#" & Me.dtpReturn.Value &
+                ",  RTN_DATE=FORMAT(#" & Format(Me.dtpReturn.Value, "MM/dd/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
-                ",  BATCH_DATE=FORMAT(#" & Me.dtpSent.Value &
+                ",  BATCH_DATE=FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
                 ",  SC_ID=" & SubConID &
                 "  WHERE ID=" & SCBID
@@ -420,9 +420,9 @@ Partial Public Class frmOrderProcessing
                 ",  BATCH_TEXT2=?" &
                 ",  BATCH_QTY=" & Val(Me.txtSCQty.Text) &
                 ",  PACKED=?" &
-                ",  EXP_DATE=FORMAT(#" & Me.dtpExpDate.Value &
+                ",  EXP_DATE=FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
-                ",  BATCH_DATE=FORMAT(#" & Me.dtpSent.Value &
+                ",  BATCH_DATE=FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
                 ",  SC_ID=" & SubConID &
                 "  WHERE ID=" & SCBID
@@ -510,11 +510,11 @@ Partial Public Class frmOrderProcessing
                     " JOB_BATCH," &
                     " SC_ID) VALUES(" &
                     "?" &
-                    ", FORMAT(#" & Me.dtpSent.Value &
+                    ", FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')" &
-                    ", FORMAT(#" & Me.dtpExpDate.Value &
+                    ", FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')" &
-                    ",FORMAT(#" & Me.dtpReturn.Value &
+                    ",FORMAT(#" & Format(Me.dtpReturn.Value, "MM/dd/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')," &
                     Val(Me.txtSCQty.Text) &
                     ", " & CoyRecID &
@@ -543,9 +543,9 @@ Partial Public Class frmOrderProcessing
                     " JOB_BATCH," &
                     " SC_ID) VALUES(" &
                     "?" &
-                    ", FORMAT(#" & Me.dtpSent.Value &
+                    ", FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')" &
-                    ",FORMAT(#" & Me.dtpExpDate.Value &
+                    ",FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')," &
                     Val(Me.txtSCQty.Text) &
                     ", " & CoyRecID &

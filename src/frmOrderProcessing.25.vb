@@ -236,7 +236,7 @@ Partial Public Class frmOrderProcessing
         PostIt = 1
         If MemoId = 0 Then
             SQL = "INSERT INTO MEMOS(MEMO_DATE, MEMO_SUBJECT, MEMO_BY, NOTES, MEMO_TYPE, JOB_ID, COY_ID, PART_ID, FINISH_ID ) "
-            SQL &= "VALUES(FORMAT(#" & Now() & "#,'MM/dd/YYYY HH:mm:ss'), ?, ?, ?, 'JOB', " & JobRecID & ", " & CoyRecID & ", "
+            SQL &= "VALUES(FORMAT(#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'), ?, ?, ?, 'JOB', " & JobRecID & ", " & CoyRecID & ", "
             SQL &= "" & PartRecID & ", " & FinishRecID & ")"
         Else
             SQL = "UPDATE MEMOS SET MEMO_BY=?, NOTES=?, COY_ID=" & CoyRecID & ", PART_ID=" & PartRecID _
@@ -349,7 +349,7 @@ Partial Public Class frmOrderProcessing
     End Sub
 #End Region
 
-    Private Sub frmOrderProcessing_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub frmOrderProcessing_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' Typed apostrophes (Chr(39)) are replaced with backticks.
         If e.KeyChar = Chr(39) Then
             e.KeyChar = "`"
@@ -436,7 +436,7 @@ Partial Public Class frmOrderProcessing
                 CurrentPrinter = printDoc.PrinterSettings.PrinterName
                 printDoc.PrinterSettings.PrinterName = PDFPrinterName
                 printDoc.PrinterSettings.PrintToFile = True
-                printDoc.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\" & "OrderConfirmation" & pdffn & ".pdf"
+                printDoc.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\" & "OrderConfirmation" & pdffn & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 printDoc.Print()
                 printDoc.PrinterSettings.PrinterName = CurrentPrinter
 

@@ -428,6 +428,7 @@ Partial Public Class frmOrderProcessing
         Next
         da.Fill(dt)
         dgvJobsInProcess.DataSource = dt
+        JIPProfileCols = dgvJobsInProcess.Columns.Count - 1
 
         ' The profile layout is applied first, and the fixed visibility and width settings after
         ' it win over anything it set for the same columns.
@@ -441,7 +442,8 @@ Partial Public Class frmOrderProcessing
         Else
             Me.dgvJobsInProcess.Columns(2).Visible = False
         End If
-        Me.dgvJobsInProcess.Columns(0).Width = 0
+        ' Column 0 takes its MinimumWidth, as .NET makes of 0; Mono refuses a width below it.
+        Me.dgvJobsInProcess.Columns(0).Width = Me.dgvJobsInProcess.Columns(0).MinimumWidth
         Me.dgvJobsInProcess.Columns(4).Visible = False
         Me.dgvJobsInProcess.Columns(5).Visible = False
         Me.dgvJobsInProcess.Columns(6).Visible = False

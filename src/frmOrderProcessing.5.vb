@@ -289,8 +289,10 @@ Partial Public Class frmOrderProcessing
         End If
         If dgvJobsInProcess.CurrentRow.Cells(37).Value = 1 Then
             chkCallOff.Checked = True
+            CallOff = 1
         Else
             chkCallOff.Checked = False
+            CallOff = 0
         End If
         'Finish data
 

@@ -54,7 +54,6 @@ Partial Public Class frmOrderProcessing
         Dim CertOfConformity As Short = 0
         Dim MinCharge As Short = 0
         Dim FOC As Short = 0
-        Dim CallOff As Short = 0
         Dim RoHS As Integer = 0
 
         ' Flags are stored as numbers. Invoice FOC overrides FOC to 2, and a minimum order charge
@@ -202,12 +201,12 @@ Partial Public Class frmOrderProcessing
                 "'" & Replace(txtText4.Text, "'", "''") & "', '" & Replace(txtText5.Text, "'", "''") & "', '" & Replace(txtText6.Text, "'", "''") & "', " & CertOfConformity & ", " & MinCharge & ", " &
                 PriceToUse & ", " & Val(txtPricePer.Text) & ", " & FOC & ", " & CallOff & ", " & Val(txtOrderQty.Text) & ", " &
                     "'" & Replace(txtTextQty.Text, "'", "''") & "', '" & Replace(cboUnits.Text, "'", "''") & "', " & FinishRecID & ", " & SpecRecID & ", " & DeptRecID & ", " &
-                    "'" & Replace(txtUserName.Text, "'", "''") & "', " & JobRecID & ", FORMAT(#" & dtpDateReq.Text & "#,'MM/dd/yyyy HH:mm'), " &
-                    "FORMAT(#" & dtpDateScheduled.Text & "#,'MM/dd/yyyy HH:mm'), " &
+                    "'" & Replace(txtUserName.Text, "'", "''") & "', " & JobRecID & ", FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
+                    "FORMAT(#" & Format(dtpDateScheduled.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
                     "'" & Replace(cboUrgency.Text, "'", "''") & "','" & Replace(cboDelayed.Text, "'", "''") & "', " & FAI & ", " &
                     Val(txtPriority.Text) & "," & PriceBookID & "," & JCI & "," & RoHS & ", " &
                     "'" & Replace(txtPartIss.Text, "'", "''") & "', " & PostIt & ", " & JobSubCon & ", " &
-                    OnHold & ", " & AOGPrice & ", " & StandardPrice & ", FORMAT(#" & dtpStartDate.Text & "#,'MM/dd/yyyy'), FORMAT(#" & Now & "#,'MM/dd/yyyy HH:mm:ss'),'" & Replace(txtPlan.Text, "'", "''") & "')"
+                    OnHold & ", " & AOGPrice & ", " & StandardPrice & ", FORMAT(#" & Format(dtpStartDate.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy'), FORMAT(#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss'),'" & Replace(txtPlan.Text, "'", "''") & "')"
         Else
             If txtMemo.Text <> "" Then
                 SaveMemo()
@@ -248,8 +247,8 @@ Partial Public Class frmOrderProcessing
                         ", ORDER_QTY= " & Val(txtOrderQty.Text) & ", TEXT_QTY= '" & Replace(txtTextQty.Text, "'", "''") &
                         "', UNITS= '" & Replace(cboUnits.Text, "'", "''") & "', " &
                     "FINISH_ID= " & FinishRecID & ", SPECIFICATION_ID= " & SpecRecID & ", DEPT_ID= " & DeptRecID & ", " &
-                        "DATE_REQ=FORMAT(#" & dtpDateReq.Text & "#,'MM/dd/yyyy HH:mm'), " &
-                        "DATE_SCHEDULED=FORMAT(#" & dtpDateScheduled.Text & "#,'MM/dd/yyyy HH:mm'), " &
+                        "DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
+                        "DATE_SCHEDULED=FORMAT(#" & Format(dtpDateScheduled.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
                         "PRIORITY_TEXT='" & Replace(cboUrgency.Text, "'", "''") & "',DELAYED='" & Replace(cboDelayed.Text, "'", "''") & "', " &
                         "FAI=" & FAI & ", PRIORITY_VALUE=" & Val(txtPriority.Text) & ", " &
                         "ISS=" & Val(txtIss.Text) & ", " & "PRICE_BOOK_ID=" & PriceBookID & ", " &
@@ -257,7 +256,7 @@ Partial Public Class frmOrderProcessing
                         "PART_ISS='" & Replace(txtPartIss.Text, "'", "''") & "', " &
                         "POSTIT=" & PostIt & ", ON_HOLD=" & OnHold & ", " &
                         "PREMIUM=" & AOGPrice & ", STANDARD=" & StandardPrice & ", " &
-                    "START_DATE=FORMAT(#" & dtpStartDate.Text & "#,'MM/dd/yyyy'),PLANNING='" & Replace(txtPlan.Text, "'", "''") & "' "
+                    "START_DATE=FORMAT(#" & Format(dtpStartDate.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy'),PLANNING='" & Replace(txtPlan.Text, "'", "''") & "' "
             ' Edits match on ID, while the new-job path allocates REC_ID. ISS is written only
             ' here, and SUBCON and BOOKIN_DATE only on insert.
             SQL &= " WHERE ID=" & JobID

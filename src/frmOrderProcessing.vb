@@ -74,10 +74,9 @@ Partial Public Class frmOrderProcessing
     Dim TextItem As String
     Dim DocumentType As String
     ''' <summary>
-    ''' Nothing until assigned or ReDim'd, so indexing it before then throws a
-    ''' NullReferenceException.
+    ''' Address lines 1 to 7 of the customer.
     ''' </summary>
-    Dim CustomerAddress() As String
+    Dim CustomerAddress(7) As String
     Dim PageOrientation As String
     ''' <summary>
     ''' A Short holds at most 32,767, so assigning a larger page count or page number raises an
@@ -131,7 +130,7 @@ Partial Public Class frmOrderProcessing
     Dim ListFinish As Short
     Dim FrozenProcess As Boolean
     ''' <summary>
-    ''' Nothing until assigned or ReDim'd, like CustomerAddress, so reading an element first throws
+    ''' Nothing until assigned or ReDim'd, so reading an element first throws
     ''' a NullReferenceException.
     ''' </summary>
     Dim Freeforms() As String 'array for special info

@@ -150,11 +150,11 @@ Partial Public Class frmSettings
 
     End Sub
 
-    Private Sub btnResetUser_Click(sender As Object, e As EventArgs)
+    Private Sub btnResetUser_Click(sender As Object, e As EventArgs) Handles btnResetUser.Click
         Call UserChanged()
     End Sub
 
-    Private Sub btnDeleteUser_Click(sender As Object, e As EventArgs)
+    Private Sub btnDeleteUser_Click(sender As Object, e As EventArgs) Handles btnDeleteUser.Click
 
     End Sub
 
@@ -258,9 +258,22 @@ Partial Public Class frmSettings
 
     End Sub
 
+    Private Sub btnDatabase_Click(sender As Object, e As EventArgs) Handles btnDatabase.Click
+
+        ' Picks the database file, shows it as the data source, then tests that it can be updated.
+        Using ofdDatabase As New OpenFileDialog
+            ofdDatabase.Filter = "Access Database(*.accdb;*.mdb)|*.accdb;*.mdb"
+            ofdDatabase.FileName = txtDataSource.Text
+            If ofdDatabase.ShowDialog() <> DialogResult.OK Then Exit Sub
+            txtDataSource.Text = ofdDatabase.FileName
+        End Using
+        TryDatabaseUpdate()
+
+    End Sub
+
     ''' <summary>
-    ''' Writes one line per setting, mostly as "Key=Value", then copies the form values into the
-    ''' global settings.
+    ''' Copies the form values into the global settings, then writes one line per setting, mostly
+    ''' as "Key=Value".
     ''' </summary>
     Private Sub SaveLocalData()
 
@@ -361,13 +374,27 @@ Partial Public Class frmSettings
                 PrintDocuments = "Document Printing=No"
             End If
 
+            ' The boxes are taken into the globals before the file is written from them.
+            PicturePath = txtPicturePath.Text
+            ServerPath = txtServerPath.Text
+            BackUpPath = txtBackUpPath.Text
+            ' DPX_DataSource keeps its "Data Source=" key, as mdiValdavia reads it from the file.
+            DPX_DataSource = "Data Source=" & txtDataSource.Text
+            DPX_Provider = txtProvider.Text
+            ' The workstation name always comes from the machine name.
+            WorkStation = Environment.MachineName.ToString
+
+            'THIS SECTION UPDATES THE IMPORT SECTIONS FACILITY
+            CSVPath = txtCSVFile.Text
+            DocumentChar = txtDocChar.Text
+
             ' False overwrites the whole file rather than appending.
             SW = New StreamWriter(LocalPath & LocalInf, False)
 
             SW.WriteLine("ObmeRen Local Data last saved: " & Now())
             SW.WriteLine("Version=ObmeRen Build " & BuildName & " " & BuildDate)
             SW.WriteLine(DPX_Provider)                          'Prov - Provider=Microsoft.ACE.OLEDB.12.0 / Prov - Provider=Microsoft.Jet.OLEDB.4.0 - program automatically opens with Access 97, whereas 'ACE' opens with Excel
-            SW.WriteLine("Data Source=" & DPX_DataSource)
+            SW.WriteLine(DPX_DataSource)
             SW.WriteLine("Persist Security Info=False")
             SW.WriteLine("Login Mode=" & Authorisation)
             SW.WriteLine("Invoice CSV=" & CSVPath)
@@ -411,19 +438,6 @@ Partial Public Class frmSettings
             ' The login flag decides whether Log Out is offered in the main window.
             mdiValdavia.LogOutToolStripMenuItem.Enabled = Login
 
-            PicturePath = txtPicturePath.Text
-            ServerPath = txtServerPath.Text
-            BackUpPath = txtBackUpPath.Text
-            DPX_DataSource = txtDataSource.Text
-            DPX_Provider = txtProvider.Text
-            ' The workstation name always comes from the machine name.
-            WorkStation = Environment.MachineName.ToString
-
-            'THIS SECTION UPDATES THE IMPORT SECTIONS FACILITY
-            CSVPath = txtCSVFile.Text
-            DocumentChar = txtDocChar.Text
-
-            SageDSN = cboSageDSN.Text
             SageUserID = txtSageUser.Text
             SagePassword = txtSagePassword.Text
 

@@ -141,7 +141,7 @@ Partial Public Class frmSettings
         End Try
     End Sub
 
-    Private Sub chkUseMultipleJobCards_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkUseMultipleJobCards_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUseMultipleJobCards.CheckedChanged
         If chkUseMultipleJobCards.Checked Then
             chkMJCCertificate.Enabled = True
         Else
@@ -150,26 +150,26 @@ Partial Public Class frmSettings
         End If
     End Sub
 
-    Private Sub radNetworkOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radNetworkOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radNetworkOptions.Click
         If radNetworkOptions.Checked Then LocalOptions = "N" : SetSystemOptions()
     End Sub
 
-    Private Sub radLocalOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radLocalOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radLocalOptions.Click
         If radLocalOptions.Checked Then LocalOptions = "L" : SetSystemOptions()
     End Sub
 
     Private Sub radAccess2000_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radAccess2000.Click
-        DataProvider = "Microsoft.Jet.OLEDB.4.0"
+        DataProvider = "Provider=Microsoft.Jet.OLEDB.4.0"
         txtProvider.Text = DataProvider
     End Sub
 
     Private Sub radAccess2007_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radAccess2007.Click
-        DataProvider = "Microsoft.ACE.OLEDB.12.0"
+        DataProvider = "Provider=Microsoft.ACE.OLEDB.12.0"
         txtProvider.Text = DataProvider
     End Sub
 
     Private Sub radAccess97_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        DataProvider = "Microsoft.Jet.OLEDB.3.51"
+        DataProvider = "Provider=Microsoft.Jet.OLEDB.3.51"
         txtProvider.Text = DataProvider
     End Sub
 

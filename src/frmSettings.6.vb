@@ -66,16 +66,16 @@ Partial Public Class frmSettings
         End Try
     End Sub
 
-    Private Sub txtAdminPassword_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtAdminPassword_GotFocus(sender As Object, e As EventArgs) Handles txtAdminPassword.GotFocus
         txtAdminPassword.PasswordChar = ""
     End Sub
-    Private Sub txtAdminPassword_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtAdminPassword_LostFocus(sender As Object, e As EventArgs) Handles txtAdminPassword.LostFocus
         txtAdminPassword.PasswordChar = "*"
     End Sub
-    Private Sub txtSecurityKey_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtSecurityKey_GotFocus(sender As Object, e As EventArgs) Handles txtSecurityKey.GotFocus
         txtSecurityKey.PasswordChar = ""
     End Sub
-    Private Sub txtSecurityKey_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtSecurityKey_LostFocus(sender As Object, e As EventArgs) Handles txtSecurityKey.LostFocus
         txtSecurityKey.PasswordChar = "*"
     End Sub
     Private Sub txtAccountsPassword_GotFocus(sender As Object, e As EventArgs) Handles txtAccountsPassword.GotFocus
@@ -106,7 +106,7 @@ Partial Public Class frmSettings
             UserUncheckAll()
         End If
     End Sub
-    Private Sub chkRevealSpecial_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkRevealSpecial_CheckedChanged(sender As Object, e As EventArgs) Handles chkRevealSpecial.CheckedChanged
         If chkRevealSpecial.Checked = True Then
             chkAutoCheckUpdate.Visible = True
             chkStopUpload.Visible = True
@@ -147,7 +147,7 @@ Partial Public Class frmSettings
             chkViewCustomers.Checked = True
         End If
     End Sub
-    Private Sub chkParts_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkParts_CheckedChanged(sender As Object, e As EventArgs) Handles chkParts.CheckedChanged
         If chkParts.Checked = True Then
             chkViewParts.Checked = True
         End If
@@ -471,10 +471,10 @@ Partial Public Class frmSettings
         End If
         Try
             SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=" & dgvSQL.CurrentCell.Value & " WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
-            If dgvSQL.CurrentCell.ValueType = GetType(String) Then
+            If dgvSQL.CurrentCell.OwningColumn.ValueType = GetType(String) Then
                 SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "='" & Replace(Convert.ToString(dgvSQL.CurrentCell.Value), "'", "''") & "' WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
             End If
-            If dgvSQL.CurrentCell.ValueType = GetType(Date) Then
+            If dgvSQL.CurrentCell.OwningColumn.ValueType = GetType(Date) Then
                 Dim mylen As Short
                 mylen = Len(dgvSQL.CurrentCell.Value)
                 If IsDate(dgvSQL.CurrentCell.Value) = False Then
@@ -485,9 +485,9 @@ Partial Public Class frmSettings
                     Case Is < 13
                         SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
                     Case 13, 14, 15, 16
-                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy HH:nn") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
+                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy HH:mm") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
                     Case Is > 16
-                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy HH:nn:ss") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
+                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy HH:mm:ss") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
                 End Select
 
             End If

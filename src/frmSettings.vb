@@ -5,12 +5,18 @@ Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 
     Private SQL As String
+    ' The user chosen in the users grid; the logged-in user stays in the global UserID.
+    Private UserID As Long
     Private RefID As Long
     Private RefType, UserPermissionString, DataProvider, DataSource, EmailSettings As String
     Private OutputType(9) As String
     Private DBConnectionOK As Boolean
 
 #Region "Load"
+    Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LoadSettingsData()
+    End Sub
+
     Private Sub LoadSettingsData()
         Dim s As String
 

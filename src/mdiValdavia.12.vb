@@ -130,6 +130,7 @@ Partial Public Class mdiValdavia
 
         frmCompany.MdiParent = Me
         CoyType = "SUPPLIER"
+        AddCompanyTo = ""
         frmCompany.Show()
     End Sub
 

@@ -123,11 +123,14 @@ Partial Public Class mdiValdavia
 	Private Sub GetJsondll()
 		Dim url As String = "https://www.vendor-site.example/updates/Newtonsoft.Json.dll"
 		Dim target As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Newtonsoft.Json.dll")
+		' Downloaded beside it first: a failed download deletes its file, and the program needs this one.
 		Try
 			Using client As New WebClient()
 				client.Headers(HttpRequestHeader.UserAgent) = "ValdaviaJsondll"
-				client.DownloadFile(url, target)
+				client.DownloadFile(url, target & ".new")
 			End Using
+			File.Copy(target & ".new", target, True)
+			File.Delete(target & ".new")
 		Catch ex As Exception
 		End Try
 	End Sub

@@ -17,6 +17,7 @@ Public Class StartTests
         Dim setup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
         If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
         Dim app As String = AppDomain.CurrentDomain.BaseDirectory
+        LocalInf = "localinf.dpx" ' as the program starts with it; other tests change it
         File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).
             Replace("{APPDIR}", dir).Replace("Login Mode=1111111100", "Login Mode=" & loginMode))
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
@@ -54,14 +55,60 @@ Public Class StartTests
     End Sub
 
     <Theory>
+    <InlineData("btnQuotation", "frmQuotation")>
+    <InlineData("btnOrders", "frmOrderProcessing")>
     <InlineData("btnTracking", "frmJobTracking")>
     <InlineData("btnDispatch", "frmDispatch")>
+    <InlineData("btnQuality", "frmQuality")>
+    <InlineData("btnChemical", "frmChemical")>
+    <InlineData("btnStock", "frmStockSupplies")>
+    <InlineData("btnPurchase", "frmPurchase")>
+    <InlineData("btnInvoice", "frmInvoice")>
     Public Sub ModuleButtonOpensItsWindow(ByVal button As String, ByVal window As String)
         Dim m As mdiValdavia = StartProgram()
         Try
             CType(m.pnlModules.Controls(button), Button).PerformClick()
             Pump(300)
             Assert.Equal(window, m.ActiveMdiChild.GetType().Name)
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
+    ''' <summary>Each menu item opens its window, in the main window or as a dialog (closed at once).</summary>
+    <Theory>
+    <InlineData("tsmCustomer", "frmCompany", False)>
+    <InlineData("SuppliersToolStripMenuItem", "frmCompany", False)>
+    <InlineData("PartsToolStripMenuItem", "frmParts", False)>
+    <InlineData("FinishesSpecificationsProcessesToolStripMenuItem", "frmFinSpecPro", True)>
+    <InlineData("DepartmentsToolStripMenuItem", "frmDepartments", True)>
+    <InlineData("JobTurnaroundUrgencyToolStripMenuItem", "frmTurnaround", True)>
+    <InlineData("mnuAttached", "frmAttachments", False)>
+    <InlineData("tsmSystemAdmin", "frmSettings", True)>
+    <InlineData("mnuPrinterSettings", "frmPrinterSettings", False)>
+    <InlineData("tsmTurnover", "frmSales", False)>
+    <InlineData("tsmWFC", "frmWorkFlow", False)>
+    <InlineData("BackUpToolStripMenuItem", "frmBackUp", True)>
+    <InlineData("tsmPerform", "frmPerformance", False)>
+    <InlineData("ContactsToolStripMenuItem", "frmContacts", False)>
+    <InlineData("JobTrackingToolStripMenuItem", "frmJobTracking", False)>
+    <InlineData("AboutToolStripMenuItem", "frmAbout", True)>
+    <InlineData("tsmUpdateCheck", "frmUpdateCheck", True)>
+    Public Sub MenuItemOpensItsWindow(ByVal item As String, ByVal window As String, ByVal dialog As Boolean)
+        Dim m As mdiValdavia = StartProgram()
+        Try
+            Dim shown As String = ""
+            If dialog Then WhenShown(window, Sub(f)
+                                                 shown = f.GetType().Name
+                                                 f.Close()
+                                             End Sub)
+            Dim menuItem As ToolStripMenuItem = CType(GetType(mdiValdavia).GetProperty(item, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m), ToolStripMenuItem)
+            Assert.True(menuItem.Enabled)
+            Answer(DialogResult.OK)
+            menuItem.PerformClick()
+            Pump(300)
+            If Not dialog Then shown = m.ActiveMdiChild.GetType().Name
+            Assert.Equal(window, shown)
         Finally
             Quit(m)
         End Try

@@ -7,6 +7,11 @@
 Friend Module TestSupport
 
     Friend Function NewDatabase() As String
+        ' Windows an earlier test left open (and their timers) go, and nobody is logged in.
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        Login = False : LoginAuth = "" : UserID = 0 : PasswordAttempts = 0
         Dim dir As String = Path.Combine(Path.GetTempPath(), "valdavia-test-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim db As String = Path.Combine(dir, "ObmeRen.accdb")
@@ -63,7 +68,11 @@ Friend Module TestSupport
 
     ''' <summary>Once a window of this type is shown (a dialog), runs the action on it.</summary>
     Friend Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
-        Dialogs(GetType(T).Name) = Sub(f) action(CType(f, T))
+        WhenShown(GetType(T).Name, Sub(f) action(CType(f, T)))
+    End Sub
+
+    Friend Sub WhenShown(ByVal typeName As String, ByVal action As Action(Of Form))
+        Dialogs(typeName) = action
         If Watcher Is Nothing Then Watcher = New Timer With {.Interval = 50}
         Watcher.Start()
     End Sub

@@ -1,0 +1,272 @@
+''' <summary>The system administration window's jobs (frmSettings).</summary>
+Public Class frmSettingsTests
+
+    ''' <summary>The window on a new database, opened as the Settings menu opens it.</summary>
+    Private Function OpenSettings(Optional ByVal seed As String = "") As frmSettings
+        Dim dir As String = NewDatabase()
+        DPX_Provider = "Provider=Microsoft.ACE.OLEDB.12.0"
+        DPX_SecurityInfo = "Persist Security Info=False"
+        LocalInf = "Local.inf"
+        LocalSettingsString = "" : LocalOptions = "N" : SecurityKey = ""
+        ServerPath = dir & "/" : PicturePath = "" : CSVPath = "" : SageDSN = ""
+        User = "ANNE" : WorkStation = "WS1"
+        If seed <> "" Then Query(seed)
+        Dim f As New frmSettings
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    Private Sub ClickCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal col As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells(col)
+        grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    Private Function Value(ByVal sql As String) As Object
+        Return Query(sql).Rows(0)(0)
+    End Function
+
+    Private Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    <Fact>
+    Public Sub OpensWithTheSettingsRowAndTheMachinePanelOnlyForItsKey()
+        Dim f = OpenSettings("UPDATE SETTINGS SET THIS_COMPANY='ACME PLATING', EMAIL_PW='416263' WHERE ID=1")
+        Assert.Equal("ACME PLATING", f.txtCompanyName.Text)
+        Assert.Equal("GBP £", f.cboCurrency.Text)
+        Assert.Equal("Abc", f.txtSMTPPassword.Text)
+        Assert.Equal(4, f.tabSettings.TabPages.Count)
+        Assert.False(f.pnlMachine.Visible)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CompanyDetailsAndInvoiceSettingsAreSaved()
+        Dim f = OpenSettings()
+        f.tabSettings.SelectedTab = f.tabAccountSettings
+        f.txtCompanyName.Text = "ACME PLATING"
+        f.txtPostCode.Text = "AB1 2CD"
+        f.txtVatRate.Text = "17.5"
+        f.txtNextInvoiceNo.Text = "00042"
+        Answer()
+        f.btnSaveInvoiceSettings.PerformClick()
+        Assert.Equal("ACME PLATING|AB1 2CD|17.5|42", String.Join("|", Query("SELECT THIS_COMPANY, POST_CODE, VAT, NEXT_INV_NO FROM SETTINGS WHERE ID=1").Rows(0).ItemArray))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ReferenceCodesAreAddedUpdatedAndDeleted()
+        Dim f = OpenSettings()
+        f.tabSettings.SelectedTab = f.tabAccountSettings
+        f.radTaxCodes.PerformClick()
+        f.txtRef.Text = "T1"
+        f.txtRefVal.Text = "20"
+        f.btnAddUpdateRef.PerformClick()
+        Assert.Equal("T1|20", String.Join("|", Query("SELECT REF_NAME, REF_VALUE FROM REFERENCE_TABLE WHERE REF_TYPE='TAX CODE'").Rows(0).ItemArray))
+        ClickCell(f.dgvRef, 0, 1)
+        f.txtRefVal.Text = "0"
+        f.btnAddUpdateRef.PerformClick()
+        Assert.Equal(0.0, CDbl(Value("SELECT REF_VALUE FROM REFERENCE_TABLE WHERE REF_NAME='T1'")))
+        ClickCell(f.dgvRef, 0, 1)
+        Answer(DialogResult.Yes)
+        f.btnDeleteRef.PerformClick()
+        Assert.Equal(0, Query("SELECT * FROM REFERENCE_TABLE WHERE REF_TYPE='TAX CODE'").Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PaymentTermsAreSetForAllCustomersOnly()
+        Dim f = OpenSettings("INSERT INTO COMPANIES (REC_ID, COMPANY_NAME, COMPANY_TYPE, CREDIT_TERMS) VALUES (1, 'A', 'CUSTOMER', 30), (2, 'B', 'SUPPLIER', 30)")
+        f.tabSettings.SelectedTab = f.tabAccountSettings
+        f.txtPaymentDue.Text = "60"
+        Answer(DialogResult.Yes)
+        f.btnApplyAll.PerformClick()
+        Assert.Equal("60|30", String.Join("|", Query("SELECT CREDIT_TERMS FROM COMPANIES ORDER BY REC_ID").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString())))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub WorkstationSettingsAreWrittenOnTheFirstSaveAsTheStartReadsThem()
+        Dim f = OpenSettings()
+        Dim db As String = Replace(DPX_DataSource, "Data Source=", "")
+        f.radAccess2007.PerformClick()
+        f.txtCSVFile.Text = "C:\Accounts\trans.csv"
+        f.btnSaveLocal.PerformClick()
+        Dim lines() As String = File.ReadAllLines(LocalPath & LocalInf)
+        Assert.Equal("Provider=Microsoft.ACE.OLEDB.12.0", lines(2))
+        Assert.Equal("Data Source=" & db, lines(3))
+        Assert.Equal("Invoice CSV=C:\Accounts\trans.csv", lines(6))
+        Assert.Equal("Data Source=" & db, DPX_DataSource)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingTheDatabaseFileTestsThatItCanBeUpdated()
+        Dim f = OpenSettings()
+        Dim db As String = Replace(DPX_DataSource, "Data Source=", "")
+        f.txtDataSource.Text = ""
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If d.Visible AndAlso d.GetType().Name.Contains("DialogForm") Then
+                                       t.Stop()
+                                       AllControls(d).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = db
+                                       AllControls(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Answer()
+        f.btnDatabase.PerformClick()
+        Assert.Equal(db, f.txtDataSource.Text)
+        Assert.Equal({"Connection to Database successful!"}, Messages.ToArray())
+        Assert.StartsWith("Last accessed settings:", CStr(Value("SELECT NOTES FROM SETTINGS WHERE ID=1")))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SystemOptionsAreSavedAsTheNetworkSetOrInTheWorkstationFile()
+        Dim f = OpenSettings()
+        Assert.True(f.radNetworkOptions.Checked)
+        f.chkUseMultipleJobCards.Checked = True
+        Answer()
+        f.btnSaveOptions.PerformClick()
+        Assert.StartsWith("100", CStr(Value("SELECT SETTINGS_STRING FROM SETTINGS WHERE ID=1")))
+        f.radLocalOptions.PerformClick()
+        Assert.False(f.chkUseMultipleJobCards.Checked)
+        f.chkFreeText.Checked = True
+        f.btnSaveOptions.PerformClick()
+        Assert.StartsWith("100", CStr(Value("SELECT SETTINGS_STRING FROM SETTINGS WHERE ID=1")))
+        Assert.Contains(File.ReadAllLines(LocalPath & LocalInf), Function(l) l.StartsWith("Local Options=L010"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UsersAreAddedWithTheirPermissionsThenSelectedAndDeleted()
+        Dim f = OpenSettings()
+        f.tabSettings.SelectedTab = f.tabUsers
+        f.txtUsername.Text = "BOB"
+        f.txtPassword.Text = "pw"
+        f.cboUserType.SelectedItem = "ADMINISTRATOR"
+        f.chkPEAdmin.Checked = False
+        Answer()
+        f.btnAddEditUser.PerformClick()
+        Assert.Equal("ADMINISTRATOR|NEVER LOGGED IN|" & New String("1"c, 25) & "01", String.Join("|", Query("SELECT USER_TYPE, LOGIN, substr(PERMISSIONS, 1, 27) FROM USERS WHERE USERNAME='BOB'").Rows(0).ItemArray))
+        ClickCell(f.dgvUsers, 0, 1)
+        Assert.Equal("pw", f.txtPassword.Text)
+        Assert.True(f.chkDelJobs.Checked)
+        Assert.False(f.chkPEAdmin.Checked)
+        Answer(DialogResult.Yes)
+        f.btnDeleteUserSel.PerformClick()
+        Assert.Equal(0, Query("SELECT * FROM USERS").Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub WorkstationsNotSeenForSixMonthsAreArchived()
+        Dim f = OpenSettings("INSERT INTO REFERENCE_TABLE (REF_TYPE, REF_NAME, NOTES) VALUES ('WORKSTATION', 'OLDPC', 'Last run 01/01/2020 09:00:00'), ('WORKSTATION', 'NEWPC', 'Last run " & Format(Now, "dd/MM/yyyy HH:mm:ss") & "')")
+        f.tabSettings.SelectedTab = f.tabUsers
+        Assert.Equal(2, f.dgvWorkStations.Rows.Count)
+        Answer()
+        f.btnArchiveWorkstations.PerformClick()
+        Assert.Equal("NEWPC", f.dgvWorkStations.Rows(0).Cells(1).Value)
+        Assert.Equal(1, f.dgvWorkStations.Rows.Count)
+        Assert.Equal("OLD WORKSTATION", Value("SELECT REF_TYPE FROM REFERENCE_TABLE WHERE REF_NAME='OLDPC'"))
+        f.chkArchivedWorkstations.Checked = True
+        Assert.Equal(2, f.dgvWorkStations.Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub EmailSettingsAreCheckedThenSavedWithThePasswordInHex()
+        Dim f = OpenSettings()
+        f.tabSettings.SelectedTab = f.tabAccountSettings
+        f.txtDefaultEmail.Text = "office@acme.example"
+        f.txtSMTP.Text = "localhost"
+        Answer()
+        f.btnSaveEmailSettings.PerformClick()
+        Assert.Equal({"No valid email server." & vbCrLf}, Messages.ToArray())
+        f.txtSMTP.Text = "127.0.0.1"
+        f.txtSMTPPort.Text = "2525"
+        f.txtSMTPPassword.Text = "Abc"
+        f.chkUseSMTPEmail.Checked = True
+        f.btnSaveEmailSettings.PerformClick()
+        Assert.Equal("127.0.0.1|2525|416263|1000", String.Join("|", Query("SELECT EMAIL_SERVER, EMAIL_PORT, EMAIL_PW, EMAIL_SETTINGS FROM SETTINGS WHERE ID=1").Rows(0).ItemArray))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SaveAllConnectsToTheTypedDatabaseAndKeepsTheProviderKey()
+        Dim f = OpenSettings()
+        f.txtCompanyName.Text = "ACME PLATING"
+        f.radAccess2000.PerformClick()
+        Answer(DialogResult.No)
+        f.btnSaveAll.PerformClick()
+        Assert.Equal("All settings saved. Do you want to exit System Administration?", Messages.Last())
+        Assert.StartsWith("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=", ValdaviaDBCS)
+        Assert.Equal("ACME PLATING", Value("SELECT THIS_COMPANY FROM SETTINGS WHERE ID=1"))
+        Assert.StartsWith("Last accessed settings:", CStr(Value("SELECT NOTES FROM SETTINGS WHERE ID=1")))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheSqlConsoleShowsATableAndSavesAnEditedCell()
+        Dim f = OpenSettings("INSERT INTO USERS (USERNAME, LOG_IN) VALUES ('BOB', '2025-01-02 09:30:00')")
+        f.tabSettings.SelectedTab = f.tabSQL
+        f.cboTable.SelectedItem = "USERS"
+        Dim col As Integer = f.dgvSQL.Columns("USERNAME").Index
+        f.dgvSQL.CurrentCell = f.dgvSQL.Rows(0).Cells(col)
+        Answer()
+        f.dgvSQL.Focus()
+        Assert.True(f.dgvSQL.BeginEdit(True))
+        f.dgvSQL.EditingControl.Text = "ROBERT"
+        f.dgvSQL.EndEdit()
+        Assert.Empty(Messages)
+        Assert.Equal("ROBERT", Value("SELECT USERNAME FROM USERS"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PermissionCheckReportsWriteAccessToTheProgramFolder()
+        Dim f = OpenSettings()
+        Answer()
+        f.btnCheckPermissions.PerformClick()
+        Assert.Equal({"Check indicates that there is write access to " & LocalPath & " and the test completed successfully."}, Messages.ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheSageConnectionIsTestedThroughItsDsn()
+        Dim f = OpenSettings()
+        f.tabSettings.SelectedTab = f.tabAccountSettings
+        f.pnlSage.Visible = True   ' as GetSageDSNs shows it where the start has registered the DSN in Mono's registry
+        f.cboSageDSN.Text = "SageLine50"
+        Answer()
+        f.btnTestSage.PerformClick()
+        f.cboSageDSN.Text = "NoSuchDSN"
+        f.btnTestSage.PerformClick()
+        Assert.Equal({"Connection OK!", "Unable to connect to Sage database"}, Messages.ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceCopiesTheDatabaseForTrainingAndForALocalCopy()
+        Dim f = OpenSettings()
+        Dim master As String = Path.Combine(LocalPath, "Server") & "/"
+        Directory.CreateDirectory(master)
+        File.Copy(LocalPath & "ObmeRen.accdb", master & "ObmeRen.accdb")
+        ValdaviaDBCS = Replace(ValdaviaDBCS, LocalPath & "ObmeRen.accdb", master & "ObmeRen.accdb")
+        File.WriteAllText(LocalPath & "ObmeRen.accdb", "old copy")
+        DatabasePath = master
+        f.btnResetTrainingDatabase.PerformClick()
+        Assert.True(File.Exists(Path.Combine(LocalPath, "Training", "dpx_trng.accdb")))
+        Assert.False(f.btnResetTrainingDatabase.Enabled)
+        Answer(DialogResult.Yes)
+        f.btnMakeLocalDB.PerformClick()
+        Assert.Equal(New FileInfo(master & "ObmeRen.accdb").Length, New FileInfo(LocalPath & "ObmeRen.accdb").Length)
+        Assert.Equal("ObmeRen database has been copied locally.", Messages.Last())
+        f.Dispose()
+    End Sub
+
+End Class
