@@ -266,7 +266,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = CheckCounter
                                     End If
@@ -286,7 +286,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' + "" turns an empty (Nothing) cell into an empty string
                                         ' before it is stored.
@@ -305,7 +305,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(4).Value + ""
                                     End If
@@ -324,7 +324,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(3).Value + ""
                                     End If
@@ -341,7 +341,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(8).Value + ""
                                     End If
@@ -358,7 +358,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(6).Value + ""
                                     End If
@@ -375,7 +375,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(6).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(7).Value + ""
                                     End If
@@ -392,7 +392,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(6).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(7).Value + "" & " " & dgvInvoiceItems.Rows.Item(I).Cells(28).Value + ""
                                     End If
@@ -411,7 +411,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(6).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(28).Value + "" & " " & dgvInvoiceItems.Rows.Item(I).Cells(7).Value + ""
                                     End If
@@ -429,7 +429,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(28).Value + ""
                                     End If
@@ -446,7 +446,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(29).Value + ""
                                     End If
@@ -463,7 +463,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(30).Value + ""
                                     End If
@@ -480,7 +480,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(31).Value + ""
                                     End If
@@ -497,7 +497,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(32).Value + ""
                                     End If
@@ -514,7 +514,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(33).Value + ""
                                     End If
@@ -531,7 +531,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(34).Value + ""
                                     End If
@@ -548,7 +548,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(36).Value + ""
                                     End If
@@ -565,7 +565,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(37).Value + ""
                                     End If
@@ -582,7 +582,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(6).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(7).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(8).Value + ""
                                     End If
@@ -599,7 +599,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(7).Value + ""
                                     End If
@@ -616,7 +616,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(9).Value
                                     End If
@@ -633,7 +633,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""
                                     End If
@@ -650,7 +650,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' "Per " is added only when the unit contains KG in any
                                         ' case. "kg" prints "Per kg", while "EA" prints just "EA".
@@ -673,7 +673,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' The same test as PERKG, with "/ " as the prefix.
                                         If InStr(UCase(dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""), "KG") <> 0 Then
@@ -695,7 +695,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' Unlike PERKG, "Per " is added whatever the unit is.
                                         ThisVarStr(CheckCounter) = "Per " & dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""
@@ -713,7 +713,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = "/ " & dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""
                                     End If
@@ -724,9 +724,9 @@ Partial Public Class frmInvoice
                             If chkCreditNote.Checked Or chkMiscellaneousInvoice.Checked Then
                                 For I As Integer = 0 To dgvMiscCredit.Rows.Count - 1
                                     CheckCounter += 1
-                                    ' Column 4 equal to 1 gives the suffix " min", anything else "
+                                    ' Column 4 ticked (not 0) gives the suffix " min", anything else "
                                     ' ea". 25.00 prints "25.00 min" or "25.00 ea".
-                                    If dgvMiscCredit.Rows.Item(I).Cells(4).Value = 1 Then
+                                    If dgvMiscCredit.Rows.Item(I).Cells(4).Value <> 0 Then
                                         ThisVarStr(CheckCounter) = dgvMiscCredit.Rows.Item(I).Cells(3).Value & " min"
                                     Else
                                         ThisVarStr(CheckCounter) = dgvMiscCredit.Rows.Item(I).Cells(3).Value & " ea"
@@ -734,7 +734,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(11).Value & " / " & dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""
                                     End If
@@ -751,7 +751,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(11).Value & " Per " & dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""
                                     End If
@@ -768,7 +768,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' Leading spaces roughly right-align numbers, two spaces
                                         ' per missing integer digit. The tests run from large to
@@ -803,7 +803,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         PadStr = ""
                                         If dgvInvoiceItems.Rows.Item(I).Cells(11).Value < 100000 Then PadStr = ""
@@ -833,7 +833,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(9).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(10).Value + ""
                                     End If
@@ -853,7 +853,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         PadStr = ""
                                         If dgvInvoiceItems.Rows.Item(I).Cells(11).Value < 100000 Then PadStr = ""
@@ -876,7 +876,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' Rows with 2 in column 25 print FOC instead of a price.
                                         ' The minimum-order dash below applies only to the other
@@ -907,7 +907,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' Unlike PRICE, rows with 2 in column 25 still show the
                                         ' price from column 11 here.
@@ -931,7 +931,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         PadStr = ""
                                         If dgvInvoiceItems.Rows.Item(I).Cells(11).Value < 100000 Then PadStr = ""
@@ -962,7 +962,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(12).Value
                                     End If
@@ -979,7 +979,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(14).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(15).Value + ""
                                     End If
@@ -996,7 +996,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(14).Value + ""
                                     End If
@@ -1013,7 +1013,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(15).Value + ""
                                     End If
@@ -1030,7 +1030,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(16).Value + ""
                                     End If
@@ -1047,7 +1047,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(14).Value & " " & dgvInvoiceItems.Rows.Item(I).Cells(15).Value & " " & " " & dgvInvoiceItems.Rows.Item(I).Cells(16).Value + ""
                                     End If
@@ -1066,7 +1066,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' The same padding as the price columns, applied to the
                                         ' line total in column 17.
@@ -1094,7 +1094,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ' As TOTAL, but rows with 2 in column 25 print FOC, and
                                         ' minimum order invoices keep their totals.
@@ -1123,7 +1123,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(18).Value + ""
                                     End If
@@ -1140,7 +1140,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(18).Value + ""
                                         ' Only values longer than one character get the label.
@@ -1163,7 +1163,7 @@ Partial Public Class frmInvoice
                                 Next
                             Else
                                 For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                                    If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                         CheckCounter += 1
                                         ThisVarStr(CheckCounter) = dgvInvoiceItems.Rows.Item(I).Cells(19).Value + ""
                                     End If
@@ -1239,7 +1239,7 @@ Partial Public Class frmInvoice
                         ' miscellaneous invoices.
                         CheckCounter = 0
                         For I As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
-                            If dgvInvoiceItems.Rows.Item(I).Cells(0).Value = 1 Then
+                            If dgvInvoiceItems.Rows.Item(I).Cells(0).Value <> 0 Then
                                 CheckCounter += 1
                             End If
                         Next

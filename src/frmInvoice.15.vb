@@ -423,7 +423,7 @@ Partial Public Class frmInvoice
             ' 13 the PPR code, 17 a "0.00" placeholder, 20 the price again and 21 the raw
             ' quantity. Source column 21 (FOC) and 22 (ID) go before 20 (order REC_ID), so the
             ' grid order differs from the query order from there on.
-            dgvInvoiceItems.Rows.Add(ForMinOrder, dt.Rows(i)(0), InvoiceType, dt.Rows(i)(1), dt.Rows(i)(2), dt.Rows(i)(3), dt.Rows(i)(4), dt.Rows(i)(5), dt.Rows(i)(6), UnitPrice, dt.Rows(i)(8), dt.Rows(i)(9), dt.Rows(i)(10), PPR, dt.Rows(i)(12), dt.Rows(i)(13), dt.Rows(i)(14), "0.00", dt.Rows(i)(15), dt.Rows(i)(16), dt.Rows(i)(9), dt.Rows(i)(7), dt.Rows(i)(17), dt.Rows(i)(18), dt.Rows(i)(19), dt.Rows(i)(21), dt.Rows(i)(22), dt.Rows(i)(20), dt.Rows(i)(23), dt.Rows(i)(24), dt.Rows(i)(25), dt.Rows(i)(26), dt.Rows(i)(27), dt.Rows(i)(28), dt.Rows(i)(29), dt.Rows(i)(30), dt.Rows(i)(31))
+            dgvInvoiceItems.Rows.Add(ForMinOrder, dt.Rows(i)(0), InvoiceType, dt.Rows(i)(1), dt.Rows(i)(2), dt.Rows(i)(3), dt.Rows(i)(4), dt.Rows(i)(5), dt.Rows(i)(6), UnitPrice, dt.Rows(i)(8), dt.Rows(i)(9), dt.Rows(i)(10), CType(PPR, CheckState), dt.Rows(i)(12), dt.Rows(i)(13), dt.Rows(i)(14), "0.00", dt.Rows(i)(15), dt.Rows(i)(16), dt.Rows(i)(9), dt.Rows(i)(7), dt.Rows(i)(17), dt.Rows(i)(18), dt.Rows(i)(19), dt.Rows(i)(21), dt.Rows(i)(22), dt.Rows(i)(20), dt.Rows(i)(23), dt.Rows(i)(24), dt.Rows(i)(25), dt.Rows(i)(26), dt.Rows(i)(27), dt.Rows(i)(28), dt.Rows(i)(29), dt.Rows(i)(30), dt.Rows(i)(31))
 
             ' OrderRecID is left holding the order of the last row added.
             OrderRecID = dt.Rows(i)(20)

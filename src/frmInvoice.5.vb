@@ -151,7 +151,8 @@ Partial Public Class frmInvoice
             ' Grid columns by position: 0 min-order flag, 1 record id, 2 JOB/BATCH, 9 rounded qty,
             ' 11 price, 12 price per, 13 min-charge status, 17 line total, 20 price copy, 21 raw
             ' qty, 22 job id, 25 FOC, 27 order id, 35 department notes. CalculateValues reads
-            ' these indexes, so the argument order must not change.
+            ' these indexes, so the argument order must not change. Column 13 takes the status as
+            ' a CheckState (0, 1, 2), the value Mono's three-state cell shows and cycles on a click.
             dgvInvoiceItems.Rows.Add(incInMinOrder,
                                      dtInvoiceItems.Rows(i).Item(0), JobType,
                                      dtInvoiceItems.Rows(i).Item(1),
@@ -164,7 +165,7 @@ Partial Public Class frmInvoice
                                      dtInvoiceItems.Rows(i).Item(8),
                                      dtInvoiceItems.Rows(i).Item(9),
                                      dtInvoiceItems.Rows(i).Item(10),
-                                     FocStatus, dtInvoiceItems.Rows(i).Item(12),
+                                     CType(FocStatus, CheckState), dtInvoiceItems.Rows(i).Item(12),
                                      dtInvoiceItems.Rows(i).Item(13),
                                      dtInvoiceItems.Rows(i).Item(14), "0.00",
                                      dtInvoiceItems.Rows(i).Item(15),

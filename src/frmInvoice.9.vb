@@ -138,7 +138,7 @@ Partial Public Class frmInvoice
                                      InvoiceTable.Rows(i).Item(4), InvoiceTable.Rows(i).Item(5),
                                      InvoiceTable.Rows(i).Item(6), UnitPrice, InvoiceTable.Rows(i).Item(8),
                                      InvoiceTable.Rows(i).Item(9), InvoiceTable.Rows(i).Item(10),
-                                     CSVTrasfer, InvoiceTable.Rows(i).Item(12), InvoiceTable.Rows(i).Item(13), InvoiceTable.Rows(i).Item(14),
+                                     CType(CSVTrasfer, CheckState), InvoiceTable.Rows(i).Item(12), InvoiceTable.Rows(i).Item(13), InvoiceTable.Rows(i).Item(14),
                                      "0.00", InvoiceTable.Rows(i).Item(15), InvoiceTable.Rows(i).Item(16), InvoiceTable.Rows(i).Item(9), InvoiceTable.Rows(i).Item(7),
                 InvoiceTable.Rows(i).Item(17), InvoiceTable.Rows(i).Item(18), InvoiceTable.Rows(i).Item(19),
                 InvoiceTable.Rows(i).Item(21), InvoiceTable.Rows(i).Item(22),

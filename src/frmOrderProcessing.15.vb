@@ -34,11 +34,11 @@ Partial Public Class frmOrderProcessing
 			FilePathLen = Len(FileToOpen)
 			Dim LenCount As Integer = 0
 			Dim Started As Int16 = 0
-			' Scans back from the end for the last backslash; Started is the position just after
+			' Scans back from the end for the last path separator ("\" on Windows); Started is the position just after
 			' it. Example: "S:\Docs\a.pdf" has length 13 and its last "\" at 8, so Started is 9
 			' and filename is Mid(..., 9, 5), which is "a.pdf".
 			For LenCount = FilePathLen To 1 Step -1
-				If Mid(FileToOpen, LenCount, 1) = "\" And Started = 0 Then
+				If Mid(FileToOpen, LenCount, 1) = IO.Path.DirectorySeparatorChar And Started = 0 Then
 					Started = LenCount + 1
 					Exit For
 				End If
@@ -126,7 +126,7 @@ Partial Public Class frmOrderProcessing
 			Dim LenCount As Integer = 0
 			Dim Started As Int16 = 0
 			For LenCount = FilePathLen To 1 Step -1
-				If Mid(FileToOpen, LenCount, 1) = "\" And Started = 0 Then
+				If Mid(FileToOpen, LenCount, 1) = IO.Path.DirectorySeparatorChar And Started = 0 Then
 					Started = LenCount + 1
 					Exit For
 				End If

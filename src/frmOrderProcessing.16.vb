@@ -226,6 +226,8 @@ Partial Public Class frmOrderProcessing
         Me.txtProcessedQty.Text = ProcessedQty
 
         txtProcessQty.Text = ProcessedQty
+        ' The job's processed qty now includes this batch, so a batch edited next starts from it.
+        OriginalProcessedQty = ProcessedQty
 
         Dim RemainingQty As Single = Val(txtOrderedQty.Text) - ProcessedQty
 

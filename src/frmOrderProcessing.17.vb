@@ -99,10 +99,10 @@ Partial Public Class frmOrderProcessing
         da = New OleDbDataAdapter(SQL, cn)
         da.Fill(ds)
         For lp = 0 To ds.Rows.Count - 1 Step 1
-            ' Every job is added already ticked ("1" in cell 1). Cells 7 to 9 are left blank.
-            ' Cells 11 to 14 carry COFC, COY_ID, BATCH_INV_QTY and PART_ID, which the book-out
-            ' reads back by position.
-            dgvMJCOrderJobs.Rows.Add(ds.Rows(lp).Item(0), True, ds.Rows(lp).Item(1), ds.Rows(lp).Item(2), ds.Rows(lp).Item(3), ds.Rows(lp).Item(4), ds.Rows(lp).Item(5), "", "", "", ds.Rows(lp).Item(6), ds.Rows(lp).Item(7), ds.Rows(lp).Item(8), ds.Rows(lp).Item(9), ds.Rows(lp).Item(10))
+            ' Every job is added already ticked (cell 1), with the finish in cell 7 (FINISH). Cells 8
+            ' to 10 are left blank. Cells 11 to 14 carry COFC, COY_ID, BATCH_INV_QTY and PART_ID,
+            ' which the book-out reads back by position.
+            dgvMJCOrderJobs.Rows.Add(ds.Rows(lp).Item(0), True, ds.Rows(lp).Item(1), ds.Rows(lp).Item(2), ds.Rows(lp).Item(3), ds.Rows(lp).Item(4), ds.Rows(lp).Item(5), ds.Rows(lp).Item(6), "", "", "", ds.Rows(lp).Item(7), ds.Rows(lp).Item(8), ds.Rows(lp).Item(9), ds.Rows(lp).Item(10))
         Next
         cn.Close()
         cn.Dispose()
@@ -148,7 +148,8 @@ Partial Public Class frmOrderProcessing
                 cn.Open()
                 da = New OleDbDataAdapter(SQL, cn)
                 da.Fill(ds)
-                If ds.Rows.Count > 0 Then
+                ' MAX gives one null row while BATCH is empty; numbering then starts at 1.
+                If ds.Rows.Count > 0 AndAlso Not IsDBNull(ds.Rows(0).Item(0)) Then
                     ' The new batch takes the highest BATCH REC_ID plus one. That number becomes
                     ' both REC_ID and the suffix of BATCH_NO, e.g. 41 gives 42 and job J100 gets
                     ' batch "J100-00042".

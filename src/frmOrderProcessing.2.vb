@@ -30,30 +30,30 @@ Partial Public Class frmOrderProcessing
         Dim numDays As Short = 0
         Dim varDate As Date = Now
         Dim varBankHolidays(24) As Date
-        varBankHolidays(0) = Date.Parse("07/04/2023")
-        varBankHolidays(1) = Date.Parse("10/04/2023")
-        varBankHolidays(2) = Date.Parse("01/05/2023")
-        varBankHolidays(3) = Date.Parse("08/05/2023")
-        varBankHolidays(4) = Date.Parse("29/05/2023")
-        varBankHolidays(5) = Date.Parse("28/08/2023")
-        varBankHolidays(6) = Date.Parse("25/12/2023")
-        varBankHolidays(7) = Date.Parse("26/12/2023")
-        varBankHolidays(8) = Date.Parse("01/01/2024")
-        varBankHolidays(9) = Date.Parse("29/03/2024")
-        varBankHolidays(10) = Date.Parse("01/04/2024")
-        varBankHolidays(11) = Date.Parse("06/05/2024")
-        varBankHolidays(12) = Date.Parse("26/08/2024")
-        varBankHolidays(13) = Date.Parse("25/12/2024")
-        varBankHolidays(14) = Date.Parse("26/12/2024")
-        varBankHolidays(15) = Date.Parse("01/01/2025")
-        varBankHolidays(16) = Date.Parse("18/04/2025")
-        varBankHolidays(17) = Date.Parse("21/04/2025")
-        varBankHolidays(18) = Date.Parse("05/05/2025")
-        varBankHolidays(19) = Date.Parse("26/05/2025")
-        varBankHolidays(20) = Date.Parse("25/08/2025")
-        varBankHolidays(21) = Date.Parse("25/12/2025")
-        varBankHolidays(22) = Date.Parse("26/12/2025")
-        varBankHolidays(23) = Date.Parse("01/01/2026")
+        varBankHolidays(0) = Date.ParseExact("07/04/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(1) = Date.ParseExact("10/04/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(2) = Date.ParseExact("01/05/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(3) = Date.ParseExact("08/05/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(4) = Date.ParseExact("29/05/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(5) = Date.ParseExact("28/08/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(6) = Date.ParseExact("25/12/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(7) = Date.ParseExact("26/12/2023", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(8) = Date.ParseExact("01/01/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(9) = Date.ParseExact("29/03/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(10) = Date.ParseExact("01/04/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(11) = Date.ParseExact("06/05/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(12) = Date.ParseExact("26/08/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(13) = Date.ParseExact("25/12/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(14) = Date.ParseExact("26/12/2024", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(15) = Date.ParseExact("01/01/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(16) = Date.ParseExact("18/04/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(17) = Date.ParseExact("21/04/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(18) = Date.ParseExact("05/05/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(19) = Date.ParseExact("26/05/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(20) = Date.ParseExact("25/08/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(21) = Date.ParseExact("25/12/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(22) = Date.ParseExact("26/12/2025", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+        varBankHolidays(23) = Date.ParseExact("01/01/2026", "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
         If txtOrderDate.Text <> "" Then
             varDate = txtOrderDate.Text
         End If
@@ -77,7 +77,7 @@ Partial Public Class frmOrderProcessing
                 Do While ddays < numDays
                     i += 1
                     For n As Integer = 0 To 23
-                        If CDate(Format(varDate.AddDays(i), "dd/MM/yyyy")) = varBankHolidays(n) Then
+                        If varDate.AddDays(i).Date = varBankHolidays(n) Then
                             ddays -= 1
                         End If
                     Next
@@ -113,7 +113,7 @@ Partial Public Class frmOrderProcessing
 
         'Check whether required date is bank holiday
         For n As Integer = 0 To 23
-            If CDate(Format(dtpDateReq.Value, "dd/MM/yyyy")) = varBankHolidays(n) Then
+            If dtpDateReq.Value.Date = varBankHolidays(n) Then
                 MsgBox("The delivery date " & varBankHolidays(n) & " is a bank holiday. You will need to manually adjust this date.", MsgBoxStyle.Information, "Bank Holiday")
                 Exit For
             End If
@@ -276,6 +276,8 @@ Partial Public Class frmOrderProcessing
         chkSubCon.Checked = UseSubConOps
 
         pnlCustomerNotes.Location = OP_CNP
+        ' The book-out panel overlaps the Update and Next Job buttons; on top, its buttons can be clicked.
+        pnlBookOut.BringToFront()
 
         If SwitchMode = 1 Then
             chkMJCMode.Visible = True

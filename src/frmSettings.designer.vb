@@ -1188,8 +1188,8 @@ Partial Class frmSettings
         '
         'txtShortcut
         '
-        Me.txtShortcut.Location = New System.Drawing.Point(858, 587)
-        Me.txtShortcut.Size = New System.Drawing.Size(150, 20)
+        Me.txtShortcut.Location = New System.Drawing.Point(716, 616)
+        Me.txtShortcut.Size = New System.Drawing.Size(136, 20)
         Me.txtShortcut.Name = "txtShortcut"
         Me.txtShortcut.TabIndex = 76
         '

@@ -14,6 +14,10 @@ Partial Public Class frmSettings
 
 #Region "Load"
     Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Under Mono a grid bound on a hidden tab before its handle exists rebuilds its columns when
+        ' first shown, losing the widths and hidden columns set in code, so both grids get handles first.
+        Dim GridHandle As IntPtr = dgvUsers.Handle
+        GridHandle = dgvWorkStations.Handle
         LoadSettingsData()
     End Sub
 

@@ -115,6 +115,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub BackgroundImageIsShownAndKeptInTheLocalInfoFile()
+        Dim m As mdiValdavia = StartProgram()
+        Try
+            Dim picture As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jpg")
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "Logo.jpg"), picture)
+            WhenShown("DialogForm", Sub(d)
+                                        d.Controls.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".jpg") OrElse c.Text = "").Text = picture
+                                        d.BeginInvoke(New Action(Sub() d.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()))
+                                    End Sub)
+            m.BackgroundToolStripMenuItem.PerformClick()
+            Assert.Equal(picture, Background)
+            Assert.NotNull(m.BackgroundImage)
+            Assert.Contains("Background=" & picture, File.ReadAllLines(LocalPath & LocalInf))
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoginModeAsksForAUserAndShowsOnlyItsButtons()
         WhenShown(Of frmLogin)(Sub(f)
                                    f.txtUsername.Text = "ANNE"

@@ -497,4 +497,215 @@ Public Class frmInvoiceTests
         Assert.Equal(100, Query("SELECT NEXT_INV_NO FROM SETTINGS").Rows(0)(0))
         f.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' The dark pixels a preview control drew on its first page between the lines table's
+    ''' heading box and the next rule across the page: the invoice's lines.
+    ''' </summary>
+    Private Function LinesInk(ByVal ppc As PrintPreviewControl) As Integer
+        Dim infos = CType(ppc.GetType().GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ppc), Printing.PreviewPageInfo())
+        Dim page = CType(infos(0).Image, Bitmap)
+        Dim ink(page.Height - 1) As Integer
+        For y = 0 To page.Height - 1
+            For x = 0 To page.Width - 1
+                If page.GetPixel(x, y).GetBrightness() < 0.5 Then ink(y) += 1
+            Next
+        Next
+        Dim rules = Enumerable.Range(1, page.Height - 1).Where(Function(y) ink(y) > page.Width * 0.4 And ink(y - 1) <= page.Width * 0.4).ToList()
+        Return Enumerable.Range(rules(1) + 2, rules(2) - rules(1) - 4).Sum(Function(y) ink(y))
+    End Function
+
+    <Fact>
+    Public Sub PreviewsTheInvoiceWithItsLinesWithoutMarkingItPrinted()
+        Dim f = SavedInvoice()
+        Dim drawn As Integer = -1
+        WhenShown("PrintPreviewDialog", Sub(d)
+                                            Pump(1000)
+                                            drawn = LinesInk(CType(d, PrintPreviewDialog).PrintPreviewControl)
+                                            d.Close()
+                                        End Sub)
+        ClickCheck(f.chkPrintPreview)
+        Answer()
+        f.btnPrintInvoice.PerformClick()
+        Pump()
+        Assert.Empty(Messages)
+        Assert.True(drawn > 100, "the invoice's lines were not drawn: " & drawn)
+        Assert.Equal(0, Query("SELECT PRINTED FROM INVOICES").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RaisesAMinimumOrderInvoiceAtTheOrdersValue()
+        Dim f = NewInvoice()
+        Query("UPDATE ORDERS SET MIN_ORDER=1, ORDER_VALUE=40")
+        Query("UPDATE JOBS SET MIN_CHARGE=2 WHERE REC_ID=1")
+        ClickCheck(f.chkMinimumOrderInvoice)
+        Assert.True(f.chkInvoiceByOrderNo.Checked)
+        Answer()
+        PickAcme(f)
+        Pump()
+        Assert.StartsWith("To show minimum order job items", Assert.Single(Messages))
+        f.cboOrderNo.SelectedIndex = 0
+        Assert.Equal(1, f.dgvInvoiceItems.Rows.Count)
+        Assert.Equal("40.00", f.txtNetValue.Text)
+        f.btnSaveInvoice.PerformClick()
+        Assert.Equal("MINIMUM ORDER INVOICE|40|48", String.Join("|", Query("SELECT INV_TYPE, GOODS_VALUE, INV_TOTAL FROM INVOICES").Rows(0).ItemArray))
+        Assert.Equal("1|0|0", String.Join("|", Query("SELECT INVOICE_ID FROM JOBS ORDER BY REC_ID").Rows.Cast(Of DataRow).Select(Function(x) x(0))))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RaisesAnInvoiceForOneOrderNumber()
+        Dim f = NewInvoice()
+        Query("INSERT INTO ORDERS (ID, REC_ID, ORDER_NO, ORDER_DATE, ORDER_TYPE, COY_ID, ORDER_VALUE, MIN_ORDER) VALUES (2, 2, 'PO-2', '2026-01-06 00:00:00', 'SALES', 1, 0, 0)")
+        Query("UPDATE JOBS SET ORDER_ID=2 WHERE REC_ID=2")
+        ClickCheck(f.chkInvoiceByOrderNo)
+        PickAcme(f)
+        Assert.Equal(2, f.cboOrderNo.Items.Count)
+        f.cboOrderNo.SelectedItem = "PO-2"
+        Assert.Equal("J000002", Assert.Single(f.dgvInvoiceItems.Rows.Cast(Of DataGridViewRow)).Cells(3).Value)
+        f.tabInvoices.SelectedTab = f.tabInvoiceItems
+        Tick(f.dgvInvoiceItems, 0, 0)
+        f.btnSaveInvoice.PerformClick()
+        Assert.Equal("INVOICE|25", String.Join("|", Query("SELECT INV_TYPE, GOODS_VALUE FROM INVOICES").Rows(0).ItemArray))
+        Assert.Equal("0|1|0", String.Join("|", Query("SELECT INVOICE_ID FROM JOBS ORDER BY REC_ID").Rows.Cast(Of DataRow).Select(Function(x) x(0))))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RaisesABatchInvoiceFromAnOpenJobsBatch()
+        Dim f = NewInvoice()
+        Query("UPDATE JOBS SET PRICE=0.5, DATE_COMPLETE=NULL WHERE REC_ID=3")
+        Query("INSERT INTO BATCH (REC_ID, BATCH_NO, JOB_ID, BATCH_QTY, JOB_BATCH, INVOICE_ID, DISPATCH_ID) VALUES (1, 'B1', 3, 40, 0, 0, 0)")
+        ClickCheck(f.chkIncludeBatches)
+        PickAcme(f)
+        Assert.Equal("BATCH", Assert.Single(f.dgvInvoiceItems.Rows.Cast(Of DataGridViewRow)).Cells(2).Value)
+        f.tabInvoices.SelectedTab = f.tabInvoiceItems
+        Tick(f.dgvInvoiceItems, 0, 0)
+        f.btnSaveInvoice.PerformClick()
+        Assert.Equal("BATCH INVOICE|20", String.Join("|", Query("SELECT INV_TYPE, GOODS_VALUE FROM INVOICES").Rows(0).ItemArray))
+        Assert.Equal(1, Query("SELECT INVOICE_ID FROM BATCH").Rows(0)(0))
+        Assert.Equal("40|0", String.Join("|", Query("SELECT BATCH_INV_QTY, INVOICE_ID FROM JOBS WHERE REC_ID=3").Rows(0).ItemArray))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheMinChargeTickMakesAPerUnitJobALotPrice()
+        Dim f = NewInvoice()
+        PickAcme(f)
+        f.tabInvoices.SelectedTab = f.tabInvoiceItems
+        Tick(f.dgvInvoiceItems, 0, 0)
+        Tick(f.dgvInvoiceItems, 13, 0)
+        Assert.Equal("0.50", f.txtNetValue.Text)
+        f.btnSaveInvoice.PerformClick()
+        Assert.Equal("1|LOT", String.Join("|", Query("SELECT MIN_CHARGE, UNITS FROM JOBS WHERE REC_ID=1").Rows(0).ItemArray))
+        Assert.Equal(0.5, CDbl(Query("SELECT GOODS_VALUE FROM INVOICES").Rows(0)(0)))
+        f.Dispose()
+    End Sub
+
+    <Theory>
+    <InlineData("Xero", "*ContactName,EmailAddress,POAddressLine1,", "Acme Engineering,accounts@acme.test,1 Mill Lane,,,,Sheffield,,,,I0100,30 DAYS,{0},{1},90.00,,INVOICE,1,75.00,,ACME01,T1,15.00,,,,,GBP,")>
+    <InlineData("XeroX", "*ContactName,*InvoiceNumber,*InvoiceDate,", "Acme Engineering,I0100,{0},{1},90.00,INVOICE,1,75.00,4000,T1,15.00")>
+    <InlineData("XeroMP", "*ContactName,*InvoiceNumber,*InvoiceDate,", "Acme Engineering,I0100,{0},,90.00,INVOICE,1,75.00,4000,T1,15.00")>
+    Public Sub ExportsTheInvoiceInTheXeroLayouts(ByVal package As String, ByVal header As String, ByVal row As String)
+        Dim f = SavedInvoice()
+        f.Dispose()
+        AccsPackage = package
+        f = New frmInvoice
+        f.Show()
+        Pump(400)
+        f.tabInvoicing.SelectedTab = f.tabCSVTransfer
+        Pump()
+        Tick(f.dgvCSVTransfer, 1, 0)
+        Answer(DialogResult.Yes)
+        f.btnCSVTransfer.PerformClick()
+        AccsPackage = "Sage"
+        Assert.Equal(package <> "XeroMP", File.Exists(CSVPath))
+        Dim lines = File.ReadAllLines(f.txtCSVPath.Text)
+        Assert.StartsWith(header, lines(0))
+        Assert.Equal(String.Format(row, Today.ToString("dd/MM/yyyy"), Today.AddDays(30).ToString("dd/MM/yyyy")), lines(1))
+        Assert.Equal(0, Query("SELECT CSV_TRANS FROM INVOICES").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RecallsExportedInvoicesAndWritesThemAgain()
+        Dim f = SavedInvoice()
+        f.tabInvoicing.SelectedTab = f.tabCSVTransfer
+        Pump()
+        Tick(f.dgvCSVTransfer, 1, 0)
+        Answer(DialogResult.Yes)
+        f.btnCSVTransfer.PerformClick()
+        f.dtpRedoCSV.Value = Now.AddDays(-7)
+        Answer(DialogResult.Yes)
+        f.btnReCSV.PerformClick()
+        Assert.Equal(1, f.dgvCSVTransfer.Rows.Count)
+        Tick(f.dgvCSVTransfer, 1, 0)
+        Answer(DialogResult.Yes, DialogResult.Yes)
+        f.btnCSVTransfer.PerformClick()
+        Pump()
+        Assert.Equal(2, Messages.Count)
+        Dim lines = File.ReadAllLines(CSVPath)
+        Assert.Equal(2, lines.Length)
+        Assert.Equal(lines(0), lines(1))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SendsReviewedJobsBackToTheDayBookQueue()
+        Dim f = NewInvoice()
+        f.Dispose()
+        DayBook = True
+        Query("UPDATE JOBS SET DBS=2 WHERE REC_ID=1")
+        f = New frmInvoice
+        f.Show()
+        Pump(400)
+        f.tabInvoicing.SelectedTab = f.tabUnpriced
+        f.btnDB2.PerformClick()
+        Tick(f.dgvUnpricedJobs, 1, 0)
+        Assert.True(f.btnSendBack.Enabled)
+        Answer(DialogResult.Yes)
+        f.btnSendBack.PerformClick()
+        DayBook = False
+        Assert.Equal(1, Query("SELECT DBS FROM JOBS WHERE REC_ID=1").Rows(0)(0))
+        Assert.Equal(0, f.dgvUnpricedJobs.Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheSageAndMultiInvoiceTabsShowWhenTheStartSetsThemUp()
+        Dim dir As String = NewDatabase()
+        Query("UPDATE SETTINGS SET SETTINGS_STRING=?", New String("0"c, 36) & "1" & New String("0"c, 27))
+        Dim setup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
+        If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
+        Dim app As String = AppDomain.CurrentDomain.BaseDirectory
+        LocalInf = "localinf.dpx"
+        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).Replace("{APPDIR}", dir).Replace("Accounts DSN=", "Accounts DSN=SageLine50"))
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
+        Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\CLSID\" & clsid & "\InprocServer32").SetValue("", GetType(Mono.Data.Sqlite.SqliteConnection).Assembly.Location)
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources").SetValue("SageLine50", "SQLite3")
+        Answer(DialogResult.OK, DialogResult.No, DialogResult.OK)
+        Dim m = ObmeRen.My.MyProject.Forms.mdiValdavia
+        m.Show()
+        Pump(1500)
+        Try
+            m.btnInvoice.PerformClick()
+            Pump(600)
+            Dim f = CType(m.ActiveMdiChild, frmInvoice)
+            Assert.Contains(f.tabSage, f.tabInvoicing.TabPages.Cast(Of TabPage))
+            Assert.Contains(f.tabMultiInvoice, f.tabInvoicing.TabPages.Cast(Of TabPage))
+            f.tabInvoicing.SelectedTab = f.tabSage
+            Pump()
+            Assert.Equal("DSN=SageLine50", SageDSN)
+            Assert.Equal(4, f.dgvSage.Columns.Count)
+        Finally
+            Answer(DialogResult.Yes, DialogResult.Yes)
+            m.Close()
+            m.Dispose()
+            ObmeRen.My.MyProject.Forms.mdiValdavia = Nothing
+            SageDSN = "" : SageDSNInstalled = False : MultiDocBatchPrint = False
+        End Try
+    End Sub
 End Class

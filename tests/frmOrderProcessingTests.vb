@@ -14,14 +14,14 @@ Public Class frmOrderProcessingTests
               "(1,1,'BRKT','BR-100','BRACKET',2.5,1,'EA','000000000000000','')")
     End Sub
 
-    Private Shared Function OpenOrders() As frmOrderProcessing
-        Login = False : User = "ANNE" : MJCMode = 0 : SwitchMode = 0 : PollDatabase = 0
+    Private Shared Function OpenOrders(Optional ByVal f As frmOrderProcessing = Nothing, Optional ByVal modeSwitch As Integer = 0) As frmOrderProcessing
+        Login = False : User = "ANNE" : MJCMode = 0 : SwitchMode = modeSwitch : PollDatabase = 0
         SDF = "dd/MM/yyyy" : LDF = "d MMM yyyy" : FDTF = "dd/MM/yyyy HH:mm:ss"
         PicturePath = LocalPath : ServerPath = LocalPath
         DPXOutputPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output") & "/"
         OutPutFile(2) = "JobSheet.dXof" : OutPutFile(3) = "BatchIDCard.dXof" : OutPutFile(6) = "MultiJobCard.dXof"
         OutPutFile(11) = "JobBatch.dXof" : OutPutFile(13) = "JobSheetPt2.dXof"
-        Dim f As New frmOrderProcessing
+        If f Is Nothing Then f = New frmOrderProcessing
         f.Show()
         Pump(800)
         Return f
@@ -392,6 +392,555 @@ Public Class frmOrderProcessingTests
         Assert.True(File.Exists(LocalPath & "Shared/ObmeRen/Output/OrderConfirmationPO-1.pdf"))
         mail.Close()
         OrderConfirmation = 0
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Books a job in, opens it and puts the window in book-out mode.</summary>
+    Private Shared Function ToBookOut(ByVal f As frmOrderProcessing) As String
+        Dim jobNo = BookIn(f)
+        OpenJob(f, jobNo)
+        f.btnBookOutMode.PerformClick()
+        Return jobNo
+    End Function
+
+    <Fact>
+    Public Sub TheBookOutButtonIsOnTopInBookOutMode()
+        Seed()
+        Dim f = OpenOrders()
+        ToBookOut(f)
+        Dim centre = f.tabBookIn.PointToClient(f.btnBookOut.PointToScreen(New Point(f.btnBookOut.Width \ 2, f.btnBookOut.Height \ 2)))
+        Assert.Same(f.pnlBookOut, f.tabBookIn.GetChildAtPoint(centre))
+        Assert.Equal(0, f.tabBookIn.Controls.GetChildIndex(f.pnlBookOut))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub EditingABookedOutBatchChangesItsQuantityAndTheJobs()
+        Seed()
+        Dim f = OpenOrders()
+        ToBookOut(f)
+        f.txtBookOutQty.Text = "10"
+        Answer(DialogResult.No)
+        f.btnBookOut.PerformClick()
+        Pump(300)
+        Fire(f.dgvBatches, "Click")
+        f.btnEditBatch.PerformClick()
+        Assert.Equal("10", f.txtBookOutQty.Text)
+        f.txtBookOutQty.Text = "15"
+        f.txtBatchText1.Text = "RACK 2"
+        Answer(DialogResult.Yes)
+        f.btnUpdateBatch.PerformClick()
+        Pump(300)
+        Dim b = Query("SELECT BATCH_QTY, BATCH_TEXT1 FROM BATCH")
+        Assert.Equal({"15", "RACK 2"}, {b.Rows(0)(0).ToString(), b.Rows(0)(1).ToString()})
+        Assert.Equal(15.0, CDbl(Query("SELECT PROCESSED_QTY FROM JOBS").Rows(0)(0)))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheJobsOfOneOrderAreBookedOutTogether()
+        Seed()
+        Dim f = OpenOrders()
+        BookIn(f)
+        Answer()
+        f.btnNextJob.PerformClick()
+        BookIn(f, qty:="8")
+        f.tabBookInOut.SelectTab(2)
+        f.txtMJCOrderCustomer.Text = "ACME"
+        f.lstMJCOrder.SelectedIndex = 0
+        Fire(f.lstMJCOrder, "Click")
+        Pump(300)
+        Fire(f.dgvMJCOrder, "Click")
+        Assert.Equal(2, f.dgvMJCOrderJobs.Rows.Count)
+        Assert.Equal("ANODISE SULPHURIC ANODISE", f.dgvMJCOrderJobs.Rows(0).Cells(7).Value)
+        Answer(DialogResult.Yes)
+        f.btnBookOutCheckedJobs.PerformClick()
+        Pump(300)
+        Assert.Equal({"20", "8"}, Query("SELECT BATCH_QTY FROM BATCH ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray())
+        Assert.Equal(0, Query("SELECT COUNT(*) FROM JOBS WHERE DATE_COMPLETE IS NULL OR PROCESSED_QTY<>ORDER_QTY").Rows(0)(0))
+        Assert.Equal(0, f.dgvMJCOrderJobs.Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ASubContractBatchIsSentOutAndReturned()
+        Seed()
+        Query("INSERT INTO COMPANIES (REC_ID, COMPANY_NAME, COMPANY_TYPE) VALUES (2,'PLATERS LTD','SUPPLIER')")
+        UseSubConOps = True
+        Dim f = OpenOrders()
+        Dim jobNo = BookIn(f)
+        OpenJob(f, jobNo)
+        f.tabQtys.SelectTab(f.tabSubCon)
+        f.cboSubCon.Text = "PLATERS LTD"
+        f.txtSCQty.Text = "20"
+        f.txtSCText1.Text = "BEAD BLAST"
+        Answer()
+        f.btnSCSave.PerformClick()
+        Pump(300)
+        Dim b = Query("SELECT JOB_BATCH, SC_ID, PACKED, RTN_DATE FROM BATCH")
+        Assert.Equal({"2", "2", "PLATERS LTD"}, {b.Rows(0)(0).ToString(), b.Rows(0)(1).ToString(), b.Rows(0)(2).ToString()})
+        Assert.True(IsDBNull(b.Rows(0)(3)))
+        Assert.Equal(2L, Query("SELECT SUBCON FROM JOBS").Rows(0)(0))
+        Assert.Equal(1, f.dgvSubCon.Rows.Count)
+        Fire(f.dgvSubCon, "CellClick", New DataGridViewCellEventArgs(2, 0))
+        Assert.Equal("PLATERS LTD", f.cboSubCon.Text)
+        f.chkSCRtn.Checked = True
+        Answer(DialogResult.Yes)
+        f.btnSCSave.PerformClick()
+        Pump(300)
+        b = Query("SELECT RTN_DATE FROM BATCH")
+        Assert.Equal(1, b.Rows.Count)
+        Assert.False(IsDBNull(b.Rows(0)(0)))
+        Assert.Equal(4L, Query("SELECT SUBCON FROM JOBS").Rows(0)(0))
+        UseSubConOps = False
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SplittingAJobPutsItOnANewOrder()
+        Seed()
+        Dim f = OpenOrders()
+        Dim first = BookIn(f)
+        Answer()
+        f.btnNextJob.PerformClick()
+        BookIn(f)
+        OpenJob(f, first)
+        Assert.True(f.btnSplitOrder.Enabled)
+        Answer(DialogResult.Yes)
+        f.btnSplitOrder.PerformClick()
+        Pump(300)
+        Dim o = Query("SELECT O.REC_ID, O.ORDER_NO FROM ORDERS O, JOBS J WHERE J.ORDER_ID=O.REC_ID AND J.JOB_NO=?", first)
+        Assert.Equal(2L, o.Rows(0)(0))
+        Assert.Equal("PO-1", o.Rows(0)(1))
+        Assert.Equal(1, Query("SELECT COUNT(*) FROM JOBS WHERE ORDER_ID=1").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheJobMemoIsSavedWithTheJobAndShownAgain()
+        Seed()
+        Dim f = OpenOrders()
+        Dim jobNo = BookIn(f)
+        OpenJob(f, jobNo)
+        f.tabBookInOut.SelectTab(1)
+        f.btnEditJob.PerformClick()
+        Fire(f.lblM, "Click")
+        Assert.True(f.pnlMemo.Visible)
+        f.txtMemo.Text = "Mask the threads"
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Dim m = Query("SELECT NOTES, MEMO_TYPE, MEMO_SUBJECT FROM MEMOS")
+        Assert.Equal({"Mask the threads", "JOB", jobNo}, {m.Rows(0)(0).ToString(), m.Rows(0)(1).ToString(), m.Rows(0)(2).ToString()})
+        Assert.Equal(1L, Query("SELECT POSTIT FROM JOBS").Rows(0)(0))
+        f.btnReset.PerformClick()
+        OpenJob(f, jobNo)
+        Assert.Equal("Mask the threads", f.txtMemo.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheOrderDateIsSetToTheReceivedDate()
+        Seed()
+        Dim f = OpenOrders()
+        Dim jobNo = BookIn(f)
+        OpenJob(f, jobNo)
+        f.dtpOR.Value = New Date(2026, 2, 3, 9, 30, 0)
+        Answer(DialogResult.Yes)
+        Fire(f.lblORD2OD, "DoubleClick")
+        Dim o = Query("SELECT ORDER_DATE, DATE_REQ FROM ORDERS")
+        Assert.Equal(New Date(2026, 2, 3, 9, 30, 0), CDate(o.Rows(0)(0)))
+        Assert.Equal(New Date(2026, 2, 3, 9, 30, 0), CDate(o.Rows(0)(1)))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The highest job number the CUPS queue has had.</summary>
+    Private Shared Function LastJob(ByVal queue As String) As Integer
+        Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim listing = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Dim ids = System.Text.RegularExpressions.Regex.Matches(listing, queue & "-(\d+)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) CInt(m.Groups(1).Value))
+        Return If(ids.Any(), ids.Max(), 0)
+    End Function
+
+    <Fact>
+    Public Sub ACustomerAndAPartAddedThroughTheirWindowsAreBookedIn()
+        Seed()
+        SageDSN = "" : SageDSNInstalled = False : ReqMat = False
+        Dim f = OpenOrders(ObmeRen.My.MyProject.Forms.frmOrderProcessing)
+        WhenShown(Of frmCompany)(Sub(c)
+                                     c.txtCompanyName.Text = "CHROME CO"
+                                     c.txtAccNo.Text = "CHRO01"
+                                     c.btnAddUpdate.PerformClick()
+                                 End Sub)
+        Answer()
+        f.btnAddCustomer.PerformClick()
+        Assert.Equal("CHROME CO", f.txtCustomer.Text)
+        WhenShown(Of frmParts)(Sub(p)
+                                   p.txtPartRef.Text = "PN" : p.txtPartNo.Text = "PN-7" : p.txtPartName.Text = "PIN"
+                                   p.txtPrice.Text = "0.5" : p.cboUnits.Text = "EA"
+                                   p.btnAddUpdatePart.PerformClick()
+                               End Sub)
+        f.btnAddPart.PerformClick()
+        Assert.Equal("PN PN-7 PIN", f.txtPart.Text)
+        TypeAndPick(f.txtFinish, "ANOD", f.lstRecList)
+        f.cboDept.Text = "ANODISING" : f.txtOrderNo.Text = "PO-9" : f.txtOrderQty.Text = "4"
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Dim j = Query("SELECT C.COMPANY_NAME, P.PART_NO, J.PRICE FROM JOBS J, COMPANIES C, PARTS P WHERE C.REC_ID=J.COY_ID AND P.REC_ID=J.PART_ID")
+        Assert.Equal({"CHROME CO", "PN-7", "0.5"}, {j.Rows(0)(0).ToString(), j.Rows(0)(1).ToString(), j.Rows(0)(2).ToString()})
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AFinishSpecificationAndProcessAddedThroughTheirWindowComeBackToTheJob()
+        Seed()
+        Dim f = OpenOrders(ObmeRen.My.MyProject.Forms.frmOrderProcessing)
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        WhenShown(Of frmFinSpecPro)(Sub(w)
+                                        w.txtFinish.Text = "ZP" : w.txtFinishDesc.Text = "ZINC PLATE"
+                                        w.btnAddUpdateFinish.PerformClick()
+                                    End Sub)
+        Answer()
+        f.btnAddFinish.PerformClick()
+        Assert.Equal("ZP ZINC PLATE", f.txtFinish.Text)
+        WhenShown(Of frmFinSpecPro)(Sub(w)
+                                        w.txtSpecification.Text = "BS EN 12329"
+                                        w.btnAddUpdateSpecification.PerformClick()
+                                    End Sub)
+        f.btnAddSpecification.PerformClick()
+        Assert.Equal("BS EN 12329", f.txtSpecification.Text)
+        WhenShown(Of frmFinSpecPro)(Sub(w)
+                                        w.btnResetProcesses.PerformClick()
+                                        w.txtProcessName.Text = "PASSIVATE" : w.cboProcessType.Text = "POST"
+                                        w.btnAddUpdateProcess.PerformClick()
+                                    End Sub)
+        f.btnAddTreatmentProcess.PerformClick()
+        GetNewTreatmentProcess = 0
+        Assert.Equal("PASSIVATE (POST)", f.cboTreatmentProcess.Text)
+        f.txtPos.Text = "300"
+        f.btnAddUpdateTreatment.PerformClick()
+        f.cboDept.Text = "ANODISING" : f.txtOrderNo.Text = "PO-2" : f.txtOrderQty.Text = "5"
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Dim j = Query("SELECT F.FINISH, S.SPECIFICATION FROM JOBS J, FINISH F, SPECIFICATIONS S WHERE F.REC_ID=J.FINISH_ID AND S.REC_ID=J.SPECIFICATION_ID")
+        Assert.Equal({"ZP", "BS EN 12329"}, {j.Rows(0)(0).ToString(), j.Rows(0)(1).ToString()})
+        Assert.Equal(1, Query("SELECT COUNT(*) FROM LINK_TABLE L, PROCESSES P WHERE L.LINK_TYPE='JOB' AND L.REC2_ID=P.REC_ID AND P.PROCESS_NAME='PASSIVATE'").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ThePartsDataAndPhotoAreSavedFromTheJob()
+        Seed()
+        Dim f = OpenOrders()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        f.tabJobDetails.SelectTab(f.tabPartInformation)
+        f.txtPartProcessNotes.Text = "Mask the holes"
+        f.txtPartInfoPrice.Text = "3.00"
+        Answer()
+        f.btnSavePartDetails.PerformClick()
+        Assert.Empty(Messages)
+        Dim p = Query("SELECT PROCESS_NOTES, PRICE, OLD_PRICE, PRICE_CHANGED FROM PARTS")
+        Assert.Equal({"Mask the holes", "3", "2.5"}, {p.Rows(0)(0).ToString(), p.Rows(0)(1).ToString(), p.Rows(0)(2).ToString()})
+        Assert.False(IsDBNull(p.Rows(0)(3)))
+        f.tabJobDetails.SelectTab(f.tabPicture)
+        f.txtPhotoFile.Text = PicturePath & "bracket.jpg"
+        f.btnSavePhoto.PerformClick()
+        Assert.Equal("bracket.jpg", Query("SELECT PHOTO_FILE FROM PARTS").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AQuotationInThePriceBookBecomesTheJob()
+        Seed()
+        Query("INSERT INTO QUOTATIONS (ID, REC_ID, QUOTE_NO, QUOTE_DATE, QUOTE_BY, TO_ORDER) VALUES (5, 1, 42, '2026-11-02 00:00:00', 'BOB', 0)")
+        Query("INSERT INTO PRICE_BOOK (QUOTE_ID, PART_ID, FINISH_ID, SPECIFICATION_ID, PRICE_TYPE, QTY, PRICE, PRICE_PER, UNITS, MIN_CHARGE) VALUES (1, 1, 1, 1, 'STD', 50, 1.75, 1, 'EA', 0)")
+        Dim f = OpenOrders()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        Answer(DialogResult.No)
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        Pump(300)
+        Assert.Contains(Messages, Function(t) t.Contains("There is a quotation recorded for this part"))
+        Assert.Equal(1, f.dgvPriceBook.Rows.Count)
+        f.tabJobDetails.SelectTab(f.tabHistory)
+        f.tabPartHistory.SelectTab(f.tabPriceBook)
+        Fire(f.dgvPriceBook, "CellClick", New DataGridViewCellEventArgs(1, 0))
+        Answer(DialogResult.Yes)
+        f.btnConvertToJob.PerformClick()
+        Assert.Equal({"50", "1.75", "ANODISE SULPHURIC ANODISE"}, {f.txtOrderQty.Text, f.txtPrice.Text, f.txtFinish.Text})
+        f.cboDept.Text = "ANODISING" : f.txtOrderNo.Text = "PO-Q"
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Assert.Equal(1L, Query("SELECT TO_ORDER FROM QUOTATIONS").Rows(0)(0))
+        Assert.Equal(Query("SELECT REC_ID FROM JOBS").Rows(0)(0), Query("SELECT JOB_ID FROM PRICE_BOOK").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PartHistoryListsTheLastJobsOfThePart()
+        Seed()
+        Dim f = OpenOrders()
+        Dim jobNo = BookIn(f)
+        f.btnReset.PerformClick()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        f.dgvJobHistory.DataSource = Nothing
+        f.tabJobDetails.SelectTab(f.tabHistory)
+        f.btnGetHistory.PerformClick()
+        Assert.Equal(1, f.dgvJobHistory.Rows.Count)
+        Assert.Equal(jobNo, f.dgvJobHistory.Rows(0).Cells(1).Value)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ADocumentIsAttachedToThePartAndCountedOnItsLabel()
+        Seed()
+        Dim f = OpenOrders()
+        FillBookIn(f, "PO-1", "20")
+        Assert.Equal("Part", f.lblPart.Text)
+        Directory.CreateDirectory(ServerPath & "Docs")
+        File.WriteAllText(ServerPath & "Docs/drawing.pdf", "%PDF")
+        f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
+        ' The user picks the file in the open-file dialog (Mono's DialogForm) and presses OK.
+        WhenShown("DialogForm", Sub(w)
+                                    GetType(FileDialog).GetField("fileNames", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f.filAttachedDocuments, {ServerPath & "Docs/drawing.pdf"})
+                                    w.DialogResult = DialogResult.OK
+                                End Sub)
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"drawing.pdf", "Docs/"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
+        Assert.True(f.pnlAttachedDocuments.Visible)
+        f.cboDocumentType.Text = "DRAWING"
+        f.radAttPart.Checked = True
+        Answer(DialogResult.Yes)
+        f.btnAddUpdateDocument.PerformClick()
+        Pump(300)
+        Dim d = Query("SELECT REF_FILE, ATTCODE, PART_ID FROM REFERENCE_TABLE WHERE REF_TYPE='DOCUMENT'")
+        Assert.Equal({"drawing.pdf", "PART", "1"}, {d.Rows(0)(0).ToString(), d.Rows(0)(1).ToString(), d.Rows(0)(2).ToString()})
+        Dim seen = ""
+        Answer(DialogResult.Yes)
+        WhenShown(Of frmAttachments)(Sub(a)
+                                         seen = AttCode & AttRecId
+                                         a.Close()
+                                     End Sub)
+        Fire(f.lblPart, "Click")
+        Assert.Equal("PART1", seen)
+        Assert.Equal("Part (1)", f.lblPart.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MultiJobCardModePutsTheJobsOnOneCardAndPrintsIt()
+        Seed()
+        Directory.CreateDirectory(LocalPath & "Output\")
+        File.WriteAllLines(LocalPath & "Output\Printer.inf", {"MultiJobCard=Valdavia", "END"})
+        Dim f = OpenOrders(modeSwitch:=1)
+        Assert.True(f.chkMJCMode.Visible)
+        Fire(f.chkMJCMode, "Click")
+        Assert.Equal(1, MJCMode)
+        BookIn(f)
+        Answer()
+        f.btnNextJob.PerformClick()
+        BookIn(f)
+        Dim m = Query("SELECT DISTINCT MJC FROM JOBS")
+        Assert.Equal(1, m.Rows.Count)
+        Assert.Equal(1, Query("SELECT COUNT(*) FROM MULTI_JOBCARD WHERE MJC=?", m.Rows(0)(0)).Rows(0)(0))
+        Dim before = LastJob("Valdavia")
+        Assert.True(f.btnPrintMJC.Visible And f.btnPrintMJC.Enabled)
+        Answer()
+        f.btnPrintMJC.PerformClick()
+        Pump(500)
+        Assert.Empty(Messages)
+        Assert.True(LastJob("Valdavia") > before)
+        MJCMode = 0 : SwitchMode = 0
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheBatchCardOfABookedOutBatchIsPrinted()
+        Seed()
+        Directory.CreateDirectory(LocalPath & "Output\")
+        File.WriteAllLines(LocalPath & "Output\Printer.inf", {"BatchIDCard=Valdavia", "END"})
+        Dim f = OpenOrders()
+        ToBookOut(f)
+        f.txtBookOutQty.Text = "10"
+        Answer(DialogResult.No)
+        f.btnBookOut.PerformClick()
+        Pump(300)
+        Assert.True(f.btnPrintBatchCard.Enabled)
+        Dim before = LastJob("Valdavia")
+        Answer()
+        f.btnPrintBatchCard.PerformClick()
+        Pump(500)
+        Assert.Empty(Messages)
+        Assert.True(LastJob("Valdavia") > before)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AMinimumJobChargeAndAFreeOfChargeJobArePricedSo()
+        Seed()
+        Query("UPDATE COMPANIES SET MIN_ORDER_CHARGE=35")
+        Dim f = OpenOrders()
+        FillBookIn(f, "PO-1", "20")
+        Fire(f.chkMinJobCharge, "Click")
+        Assert.Equal({"35.00", "35.00"}, {f.txtPrice.Text, f.txtJobValue.Text})
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        f.btnNextJob.PerformClick()
+        FillBookIn(f, "PO-1", "5")
+        f.chkFOC.Checked = True
+        Assert.Equal("0.00", f.txtJobValue.Text)
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Dim j = Query("SELECT PRICE, MIN_CHARGE, FOC FROM JOBS ORDER BY ID")
+        Assert.Equal({"35", "1", "0"}, {j.Rows(0)(0).ToString(), j.Rows(0)(1).ToString(), j.Rows(0)(2).ToString()})
+        Assert.Equal("1", j.Rows(1)(2).ToString())
+        Assert.Equal(35.0, CDbl(Query("SELECT ORDER_VALUE FROM ORDERS").Rows(0)(0)))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub OverTheCreditLimitOnlyTheAccountsPasswordLetsTheJobIn()
+        Seed()
+        Query("UPDATE COMPANIES SET CREDIT_LIMIT=40, BALANCE=30")
+        SageDSN = "SageLine50" : AccountsPassword = "ACC"
+        Dim f = OpenOrders()
+        FillBookIn(f, "PO-1", "20")
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Assert.Contains(Messages, Function(t) t.Contains("credit limit before booking"))
+        Assert.Equal(0, Query("SELECT COUNT(*) FROM JOBS").Rows(0)(0))
+        Assert.True(f.pnlAccountsPassword.Visible)
+        f.txtAccountsPassword.Text = "acc"
+        Answer()
+        f.btnAccPWOK.PerformClick()
+        Assert.Contains("Incorrect password!", Messages)
+        f.txtAccountsPassword.Text = "ACC"
+        f.btnAccPWOK.PerformClick()
+        Assert.False(f.pnlAccountsPassword.Visible)
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Assert.Equal(1, Query("SELECT COUNT(*) FROM JOBS").Rows(0)(0))
+        SageDSN = "" : AccountsPassword = ""
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ATurnaroundSetsTheRequiredDateAndAFullDayStopsTheBooking()
+        Seed()
+        Query("INSERT INTO REFERENCE_TABLE (REF_TYPE, REF_NAME, REF_VALUE, VAL1, VAL2, VAL3, SETTING_STRING) VALUES ('TURNAROUND','5 DAY',5,0,0,0,'0')")
+        Query("INSERT INTO REFERENCE_TABLE (REF_TYPE, REF_TEXT, NOTES, VAL1, VAL2, SETTING_STRING) VALUES ('DAILY JOB CAPACITY','FULL','No more jobs this day',1,99,'24')")
+        Dim f = OpenOrders()
+        FillBookIn(f, "PO-1", "20")
+        f.txtOrderDate.Text = New Date(2026, 12, 14).ToString()
+        f.cboUrgency.Text = "5 DAY"
+        Assert.Equal(New Date(2026, 12, 21), f.dtpDateReq.Value.Date)
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        f.btnNextJob.PerformClick()
+        FillBookIn(f, "PO-1", "5")
+        f.dtpDateReq.Value = New Date(2026, 12, 20)
+        f.dtpDateReq.Value = New Date(2026, 12, 21)
+        Assert.StartsWith("Jobs in process due: 1 - FULL", f.lblWFJ.Text)
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Assert.Contains(Messages, Function(t) t.StartsWith("STOP! You have reached a work flow capacity"))
+        Assert.Equal(1, Query("SELECT COUNT(*) FROM JOBS").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnOutstandingContractReviewStopsTheBookingAndOpensTheReview()
+        Seed()
+        ReqCR = True
+        Dim f = OpenOrders()
+        FillBookIn(f, "PO-1", "20")
+        Assert.Equal(Color.DarkRed, f.lblCR.ForeColor)
+        Dim reviewed = 0L
+        WhenShown(Of frmContractReview)(Sub(c)
+                                            reviewed = ContractReviewID
+                                            c.Close()
+                                        End Sub)
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Assert.Contains(Messages, Function(t) t.StartsWith("A contract review"))
+        Assert.Equal(1L, reviewed)
+        Assert.Equal(0, Query("SELECT COUNT(*) FROM JOBS").Rows(0)(0))
+        ReqCR = False
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnNcrOnThePartRaisesAQualityAlert()
+        Seed()
+        Query("INSERT INTO NCR (PART_ID, NCR_DATE, NCR_REF, QTY, SUBJECT, NON_CONFORMANCE, STATUS) VALUES (1, '2026-11-05 00:00:00', 'R-9', 3, 'PITTING', 'Pits on face', 'OPEN')")
+        AlertPrompt = True
+        Dim f = OpenOrders()
+        Answer()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        Pump(1500)
+        Assert.Contains("There are quality alerts for this job", Messages)
+        Assert.StartsWith("1 NCRs", f.txtPartQNotes.Text)
+        Assert.Contains("SUBJECT: PITTING", f.txtPartQNotes.Text)
+        AlertPrompt = False
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub JobTrackingAndTheAiQueryOpenInTheMainWindow()
+        Seed()
+        Dim main = ObmeRen.My.MyProject.Forms.mdiValdavia
+        Dim f = OpenOrders()
+        f.tabBookInOut.SelectTab(1)
+        f.btnJobTracking.PerformClick()
+        f.tabBookInOut.SelectTab(0)
+        Assert.Same(main, ObmeRen.My.MyProject.Forms.frmJobTracking.MdiParent)
+        TypeAndPick(f.txtFinish, "ANOD", f.lstRecList)
+        f.btnAIFinish.PerformClick()
+        Assert.Equal("Finish", AIQueryType)
+        Assert.Same(main, ObmeRen.My.MyProject.Forms.frmAIQuery.MdiParent)
+        f.Dispose()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UsingTheJobProfileFirstFillsTheJobFromIt()
+        Seed()
+        Query("INSERT INTO JOBS (REC_ID, JOB_NO, BATCH_NO, COY_ID, PART_ID, FINISH_ID, SPECIFICATION_ID, DEPT_ID, TEXT_LINE1, ROHS) VALUES (9, 'PROFILE', 'JOB PROFILE', 1, 1, 1, 1, 1, 'RACK ON HOOKS', 0)")
+        UseJobProfileFirst = True
+        Dim f = OpenOrders()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        Answer()
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        Assert.Contains(Messages, Function(t) t.StartsWith("The job data is from a 'Job Profile'"))
+        Assert.Equal({"ANODISE SULPHURIC ANODISE", "DEF STAN 03-25", "ANODISING", "RACK ON HOOKS"}, {f.txtFinish.Text, f.txtSpecification.Text, f.cboDept.Text, f.txtText1.Text})
+        UseJobProfileFirst = False
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AttachingADocumentToAnUnsavedJobSavesTheJobFirst()
+        Seed()
+        Dim f = OpenOrders()
+        FillBookIn(f, "PO-1", "20")
+        f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
+        f.pnlAttachedDocuments.Visible = True
+        f.txtDocument.Text = "order.pdf" : f.txtDocumentPath.Text = "Docs\"
+        f.radAttJob.Checked = True
+        Answer(DialogResult.Yes)
+        f.btnAddUpdateDocument.PerformClick()
+        Pump(300)
+        Dim j = Query("SELECT REC_ID FROM JOBS")
+        Assert.Equal(1, j.Rows.Count)
+        Assert.Equal(j.Rows(0)(0), Query("SELECT JOB_ID FROM REFERENCE_TABLE WHERE ATTCODE='JOB'").Rows(0)(0))
         f.Dispose()
     End Sub
 End Class

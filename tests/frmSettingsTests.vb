@@ -269,4 +269,154 @@ Public Class frmSettingsTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub TheUserAndWorkstationGridsKeepTheirFormattingOnTheirHiddenTab()
+        Dim f = OpenSettings("INSERT INTO USERS (USERNAME) VALUES ('BOB'); INSERT INTO REFERENCE_TABLE (REF_TYPE, REF_NAME) VALUES ('WORKSTATION', 'PC1')")
+        f.tabSettings.SelectedTab = f.tabUsers
+        Pump()
+        Assert.False(f.dgvUsers.Columns("PERMISSIONS").Visible)
+        Assert.Equal("User Name", f.dgvUsers.Columns("USERNAME").HeaderText)
+        Assert.False(f.dgvWorkStations.Columns(0).Visible)
+        Assert.Equal(150, f.dgvWorkStations.Columns(1).Width)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ATestEmailIsSentThroughTheTypedServer()
+        Dim f = OpenSettings()
+        Dim stamp As String = Guid.NewGuid().ToString("N")
+        f.tabSettings.SelectedTab = f.tabAccountSettings
+        f.txtDefaultEmail.Text = "office@acme.example"
+        f.txtSMTP.Text = "127.0.0.1"
+        f.txtSMTPPort.Text = "2525"
+        f.txtTestEmail.Text = stamp & "@acme.example"
+        Answer()
+        f.btnTestEmail.PerformClick()
+        Assert.Equal({"Mail Sent OK"}, Messages.ToArray())
+        Assert.Contains("Test Email", MailTo(stamp))
+        f.Dispose()
+    End Sub
+
+    Private Function MailTo(ByVal Text As String) As String
+        Dim MailDir As String = If(Environment.GetEnvironmentVariable("VALDAVIA_MAIL_DIR"), "/tmp/valdavia-mail")
+        For i As Integer = 1 To 50
+            For Each eml As String In Directory.GetFiles(MailDir, "*.eml")
+                If File.ReadAllText(eml).Contains(Text) Then Return File.ReadAllText(eml)
+            Next
+            Threading.Thread.Sleep(100)
+        Next
+        Return ""
+    End Function
+
+    <Fact>
+    Public Sub BackUpNowCopiesTheDatabaseUnderTodaysName()
+        Dim f = OpenSettings()
+        WhenShown(Of frmBackUp)(Sub(d) d.BeginInvoke(Sub() d.btnBackUp.PerformClick()))
+        Answer()
+        f.btnBackUpNow.PerformClick()
+        Assert.True(File.Exists(BackUpPath & "dpx_" & Format(Now, "yyMMdd") & ".accdb"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveCopiesTheChosenDatabaseAndCompactReplacesIt()
+        Dim f = OpenSettings()
+        WhenShown("DialogForm", Sub(d) d.BeginInvoke(Sub() AllControls(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()))
+        Answer(DialogResult.Yes, DialogResult.Yes)
+        f.btnArchiveDB.PerformClick()
+        Assert.Equal(New FileInfo(DatabasePath & "ObmeRen.accdb").Length, New FileInfo(DatabasePath & "dpx_archive.accdb").Length)
+        Assert.Equal("ObmeRen archive database has been created.", Messages.Last())
+        Answer(DialogResult.Yes)
+        f.btnCompact.PerformClick()
+        Assert.StartsWith("Database compacting completed successfully", Messages.Last())
+        Assert.False(File.Exists(DatabasePath & "ObmeRen_temp.accdb"))
+        Assert.Equal(1, Query("SELECT ID FROM SETTINGS WHERE ID=1").Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SendDataFileZipsTheDatabaseThenReportsTheUnreachableMaker()
+        Dim f = OpenSettings()
+        Directory.CreateDirectory(ServerPath & "Shared")
+        Answer(DialogResult.Yes)
+        f.btnZipData.PerformClick()
+        Assert.True(File.Exists(Path.Combine(ServerPath, "Shared", "dp_data.zip")))
+        Assert.Equal("Data file failed to upload. Check internet access.", Messages.Last())
+        Assert.True(f.btnZipData.Enabled)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PurgeStockZeroesEveryProductAndUnlockNotesClearsTheLock()
+        Dim f = OpenSettings("INSERT INTO SUPPLIED_PRODUCTS (QTY_IN_STOCK) VALUES (5), (7); UPDATE SETTINGS SET NOTELOCK='ANNE' WHERE ID=1")
+        Answer(DialogResult.Yes)
+        f.btnPurgeStock.PerformClick()
+        Assert.Equal(0, CInt(Value("SELECT SUM(QTY_IN_STOCK) FROM SUPPLIED_PRODUCTS")))
+        Assert.Equal("All product stock levels set to zero.", Messages.Last())
+        f.btnUnlockNotes.PerformClick()
+        Assert.Equal("", Value("SELECT NOTELOCK FROM SETTINGS WHERE ID=1"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ProcessEnginePurgeArchivesThenDeletesClosedOperations()
+        Dim f = OpenSettings("INSERT INTO JOBS (REC_ID, PART_ID, FINISH_ID) VALUES (9, 3, 4)")
+        Query("INSERT INTO LINK_TABLE (LINK_TYPE, REC1_ID, REC3_ID, REC4_ID) VALUES ('JOB', 9, 0, 0)")
+        Assert.False(f.grpProcessEngine.Enabled)
+        f.Dispose()
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & DatabasePath & "proeng.accdb")
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "CREATE TABLE PROCESSING (ID INTEGER PRIMARY KEY, CLOSED INTEGER, BON DATETIME); INSERT INTO PROCESSING (CLOSED) VALUES (1), (0)"
+                cmd.ExecuteNonQuery()
+                Directory.CreateDirectory(ServerPath & "Shared")
+                f = New frmSettings
+                f.Show()
+                Pump()
+                f.radAllClosed.Checked = True
+                Answer(DialogResult.Yes)
+                f.btnPEPurge.PerformClick()
+                Assert.Single(Directory.GetFiles(Path.Combine(ServerPath, "Shared"), "pe_*.zip"))
+                Assert.Equal("3|4", String.Join("|", Query("SELECT REC3_ID, REC4_ID FROM LINK_TABLE").Rows(0).ItemArray))
+                cmd.CommandText = "SELECT COUNT(*) FROM PROCESSING WHERE CLOSED=0"
+                Assert.Equal(1L, cmd.ExecuteScalar())
+                cmd.CommandText = "SELECT COUNT(*) FROM PROCESSING"
+                Assert.Equal(1L, cmd.ExecuteScalar())
+            End Using
+        End Using
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub NetworkInstallCopiesTheProgramToTheShareAndTheShortcutPointsThere()
+        Dim f = OpenSettings()
+        ServerPath = Path.Combine(LocalPath, "Server") & "/"
+        File.WriteAllText(LocalPath & "ObmeRen.exe", "program")
+        File.WriteAllText(LocalPath & LocalInf, "info")
+        Answer(DialogResult.Yes)
+        f.btnNetworkInstall.PerformClick()
+        Dim share As String = Path.Combine(ServerPath, "Shared", "ObmeRen")
+        Assert.Equal("program", File.ReadAllText(Path.Combine(share, "ObmeRen.exe")))
+        Assert.Equal("info", File.ReadAllText(Path.Combine(share, "Local.inf")))
+        Assert.True(File.Exists(Path.Combine(share, "ObmeRen.accdb")))
+        Assert.StartsWith("This configuration Is being copied", Messages.Last())
+        f.txtShortcut.Text = ""
+        f.btnShortcut.PerformClick()
+        Pump()
+        Dim s = Application.OpenForms.OfType(Of frmShortcut).Single()
+        Assert.Equal("Valdavia", s.txtName.Text)
+        Assert.Equal(ServerPath & "Shared\ObmeRen\ObmeRen.exe", s.txtTarget.Text)
+        s.Close()
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UploadCheckShowsTodayOnceTried()
+        Dim f = OpenSettings()
+        f.btnUploadCheck.PerformClick()
+        Assert.Equal(Format(Now.Date, LDF), f.txtLastUpload.Text)
+        Assert.False(f.btnUploadCheck.Enabled)
+        f.Dispose()
+    End Sub
+
 End Class
