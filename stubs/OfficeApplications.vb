@@ -1,6 +1,6 @@
 ' Stand-in for the Office programs the code drives by COM automation, which this machine lacks:
 ' Outlook.Application (a mail item, sent through the mail server of the program's e-mail settings),
-' Word.Application (PrintOut hands the opened file to the default printer with lp) and
+' Word.Application (PrintOut hands the opened file to the default printer with lp, as text) and
 ' Access.Application (CompactRepair copies the database file). The program's own
 ' CreateObject("Outlook.Application") etc. finds each class by its ProgId (Mono's Visual Basic
 ' runtime looks the ProgId up among the program's classes). Only the members the program calls.
@@ -121,7 +121,8 @@ Namespace Global.Microsoft.Office.Interop.Word
         ''' </summary>
         Public Sub PrintOut(Optional ByVal Background As Boolean = True)
             If Documents.ActiveDocument = "" Then Throw New InvalidOperationException("No document is open.")
-            Dim Info As New ProcessStartInfo("lp", "-- """ & Documents.ActiveDocument.Replace("""", "\""") & """") With {
+            ' No Word here to lay the document out: it goes to the printer as text.
+            Dim Info As New ProcessStartInfo("lp", "-o document-format=text/plain -- """ & Documents.ActiveDocument.Replace("""", "\""") & """") With {
                 .UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True}
             Dim LP As Process = Process.Start(Info)
             LP.StandardOutput.ReadToEnd()

@@ -134,6 +134,27 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub WordDocumentsOfOutputArePrinted()
+        Dim m As mdiValdavia = StartProgram()
+        Dim letter As String = "Letter" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".doc"
+        Try
+            File.WriteAllText(LocalPath & "Output/" & letter, "Dear customer")
+            Dim queued As Func(Of Integer) = Function()
+                                                 Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                                 Dim n As Integer = p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+                                                 p.WaitForExit()
+                                                 Return n
+                                             End Function
+            Dim before As Integer = queued()
+            m.tscPrintDocuments.Text = letter
+            Assert.Equal(before + 1, queued())
+        Finally
+            File.Delete(LocalPath & "Output/" & letter)
+            Quit(m)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoginModeAsksForAUserAndShowsOnlyItsButtons()
         WhenShown(Of frmLogin)(Sub(f)
                                    f.txtUsername.Text = "ANNE"
