@@ -680,7 +680,7 @@ Public Class frmInvoiceTests
         If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
         Dim app As String = AppDomain.CurrentDomain.BaseDirectory
         LocalInf = "localinf.dpx"
-        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).Replace("{APPDIR}", dir).Replace("Accounts DSN=", "Accounts DSN=SageLine50"))
+        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).Replace("{APPDIR}", dir))
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
         Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
         Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
