@@ -234,12 +234,13 @@ Partial Public Class frmDispatch
     End Sub
 
     ''' <summary>
-    ''' A cell click only starts this timer. Moving focus to the button ends the grid edit, so the
-    ''' check value read below is the committed one.
+    ''' A cell click only starts this timer. Moving focus to the button does not end the grid edit
+    ''' under Mono, so the edit is ended here and the check value read below is the committed one.
     ''' </summary>
     Private Sub tmrSelect_Tick(sender As Object, e As EventArgs) Handles tmrSelect.Tick
         tmrSelect.Enabled = False
         Me.btnAddAllBatches.Focus()
+        dgvBatches.EndEdit()
         ' Cell 28 set to 1 marks the batch as on hold, and such a batch is unticked again before
         ' the count is taken.
         If dgvBatches.CurrentRow.Cells(0).Value = "1" And dgvBatches.CurrentRow.Cells(28).Value = 1 Then

@@ -64,11 +64,10 @@ Public Class frmDispatchTests
         ClickCell(f.dgvCustomers, 2, row.Index)
     End Sub
 
-    ''' <summary>Ticks the batch row with this batch number, as a click on its tick box leaves it
-    ''' under Mono (True), and waits for the form's selection timer.</summary>
+    ''' <summary>Clicks the tick box of the batch row with this batch number (under Mono the click
+    ''' toggles the box only in the cell's edit), and waits for the form's selection timer.</summary>
     Private Sub Tick(ByVal f As frmDispatch, ByVal batchNo As String)
         Dim row = f.dgvBatches.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(2).Value) = batchNo)
-        row.Cells(0).Value = True
         ClickCell(f.dgvBatches, 0, row.Index)
         Pump(300)
     End Sub
@@ -191,6 +190,27 @@ Public Class frmDispatchTests
         Assert.Empty(Messages)
         Assert.Equal("Re-delivered", CStr(Query("SELECT NOTES FROM DISPATCHED").Rows(0)(0)))
         Assert.Equal({"1 1", "6 0"}, Query("SELECT REC_ID || ' ' || DISPATCH_ID FROM BATCH WHERE REC_ID IN (1, 6) ORDER BY REC_ID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ReDeliversANoteWithAnotherBatchInsteadOfItsOwn()
+        Dim f = NewDispatch()
+        SaveAcmeNote(f)
+        f.btnNext.PerformClick()
+        ClickCell(f.dgvDispatched, 1, 0)
+        f.btnEdit.PerformClick()
+        Query("INSERT INTO BATCH (REC_ID, BATCH_NO, BATCH_QTY, JOB_ID, JOB_BATCH, DISPATCH_ID, COY_ID) VALUES (6, '101/2', 2, 1, 0, 0, 1)")
+        Raise(f.chkIncludeAllBatches, "OnClick", EventArgs.Empty)
+        Tick(f, "101/2")
+        Assert.Equal("2 selected batches  -  1 pages", f.lblSelectedRecords.Text)
+        Tick(f, "101/1")
+        Assert.Equal("1 selected batches  -  1 pages", f.lblSelectedRecords.Text)
+        Answer()
+        f.btnAddUpdateDispatch.PerformClick()
+        Pump()
+        Assert.Empty(Messages)
+        Assert.Equal({"1 0", "6 1"}, Query("SELECT REC_ID || ' ' || DISPATCH_ID FROM BATCH WHERE REC_ID IN (1, 6) ORDER BY REC_ID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         f.Dispose()
     End Sub
 
