@@ -1,44 +1,6 @@
 ''' <summary>The start and the main window's jobs (mdiValdavia, frmLogin).</summary>
 Public Class StartTests
 
-    Private Function Main() As mdiValdavia
-        Return ObmeRen.My.MyProject.Forms.mdiValdavia
-    End Function
-
-    ''' <summary>
-    ''' Starts the main window as the README's start lays it out: the local info file beside the
-    ''' program pointing at a new database, the provider's keys in Mono's registry. The start's
-    ''' boxes (build expiry, .NET question, update check) are answered OK, No, OK.
-    ''' </summary>
-    Private Function StartProgram(Optional ByVal loginMode As String = "1111111100", Optional ByVal beforeStart As Action = Nothing) As mdiValdavia
-        Dim dir As String = NewDatabase()
-        ' The program reads its folder as AppDomain.BaseDirectory with a closing separator, as a
-        ' program's own domain has it; the test domain's lacks one.
-        Dim setup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
-        If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
-        Dim app As String = AppDomain.CurrentDomain.BaseDirectory
-        LocalInf = "localinf.dpx" ' as the program starts with it; other tests change it
-        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).
-            Replace("{APPDIR}", dir).Replace("Login Mode=1111111100", "Login Mode=" & loginMode))
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
-        Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\CLSID\" & clsid & "\InprocServer32").SetValue("", GetType(Mono.Data.Sqlite.SqliteConnection).Assembly.Location)
-        If beforeStart IsNot Nothing Then beforeStart()
-        Answer(DialogResult.OK, DialogResult.No, DialogResult.OK)
-        Dim m As mdiValdavia = Main()
-        m.Show()
-        Pump(1500)
-        Return m
-    End Function
-
-    Private Sub Quit(ByVal m As mdiValdavia)
-        Answer(DialogResult.Yes, DialogResult.Yes)
-        m.Close()
-        m.Dispose()
-        ObmeRen.My.MyProject.Forms.mdiValdavia = Nothing
-    End Sub
-
     <Fact>
     Public Sub StartShowsTheMainWindowAndRegistersTheWorkstation()
         Dim m As mdiValdavia = StartProgram()
@@ -139,15 +101,9 @@ Public Class StartTests
         Dim letter As String = "Letter" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".doc"
         Try
             File.WriteAllText(LocalPath & "Output/" & letter, "Dear customer")
-            Dim queued As Func(Of Integer) = Function()
-                                                 Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                                                 Dim n As Integer = p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
-                                                 p.WaitForExit()
-                                                 Return n
-                                             End Function
-            Dim before As Integer = queued()
+            Dim before As Integer = LastJob("Valdavia")
             m.tscPrintDocuments.Text = letter
-            Assert.Equal(before + 1, queued())
+            Assert.Equal(before + 1, LastJob("Valdavia"))
         Finally
             File.Delete(LocalPath & "Output/" & letter)
             Quit(m)

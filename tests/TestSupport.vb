@@ -99,4 +99,51 @@ Friend Module TestSupport
             Threading.Thread.Sleep(10)
         Loop
     End Sub
+
+    Private Function Main() As mdiValdavia
+        Return ObmeRen.My.MyProject.Forms.mdiValdavia
+    End Function
+
+    ''' <summary>
+    ''' Starts the main window as the README's start lays it out: the local info file beside the
+    ''' program pointing at a new database, the provider's keys in Mono's registry. The start's
+    ''' boxes (build expiry, .NET question, update check) are answered OK, No, OK.
+    ''' </summary>
+    Friend Function StartProgram(Optional ByVal loginMode As String = "1111111100", Optional ByVal beforeStart As Action = Nothing) As mdiValdavia
+        Dim dir As String = NewDatabase()
+        ' The program reads its folder as AppDomain.BaseDirectory with a closing separator, as a
+        ' program's own domain has it; the test domain's lacks one.
+        Dim setup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
+        If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
+        Dim app As String = AppDomain.CurrentDomain.BaseDirectory
+        LocalInf = "localinf.dpx" ' as the program starts with it; other tests change it
+        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).
+            Replace("{APPDIR}", dir).Replace("Login Mode=1111111100", "Login Mode=" & loginMode))
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
+        Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\CLSID\" & clsid & "\InprocServer32").SetValue("", GetType(Mono.Data.Sqlite.SqliteConnection).Assembly.Location)
+        If beforeStart IsNot Nothing Then beforeStart()
+        Answer(DialogResult.OK, DialogResult.No, DialogResult.OK)
+        Dim m As mdiValdavia = Main()
+        m.Show()
+        Pump(1500)
+        Return m
+    End Function
+
+    Friend Sub Quit(ByVal m As mdiValdavia)
+        Answer(DialogResult.Yes, DialogResult.Yes)
+        m.Close()
+        m.Dispose()
+        ObmeRen.My.MyProject.Forms.mdiValdavia = Nothing
+    End Sub
+
+    ''' <summary>The highest job number the CUPS queue has had.</summary>
+    Friend Function LastJob(ByVal queue As String) As Integer
+        Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim listing = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Dim ids = System.Text.RegularExpressions.Regex.Matches(listing, queue & "-(\d+)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) CInt(m.Groups(1).Value))
+        Return If(ids.Any(), ids.Max(), 0)
+    End Function
 End Module

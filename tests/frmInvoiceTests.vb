@@ -99,14 +99,6 @@ Public Class frmInvoiceTests
         Return f
     End Function
 
-    ''' <summary>The highest job number the CUPS queue has had.</summary>
-    Private Function LastJob(ByVal queue As String) As Integer
-        Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim listing = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Dim ids = System.Text.RegularExpressions.Regex.Matches(listing, queue & "-(\d+)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) CInt(m.Groups(1).Value))
-        Return If(ids.Any(), ids.Max(), 0)
-    End Function
 
     <Fact>
     Public Sub PrintsTwoCopiesOnTheQueuePrinterInfNamesAndMarksItPrinted()
@@ -674,22 +666,10 @@ Public Class frmInvoiceTests
 
     <Fact>
     Public Sub TheSageAndMultiInvoiceTabsShowWhenTheStartSetsThemUp()
-        Dim dir As String = NewDatabase()
-        Query("UPDATE SETTINGS SET SETTINGS_STRING=?", New String("0"c, 36) & "1" & New String("0"c, 27))
-        Dim setup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
-        If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
-        Dim app As String = AppDomain.CurrentDomain.BaseDirectory
-        LocalInf = "localinf.dpx"
-        File.WriteAllText(Path.Combine(app, "localinf.dpx"), File.ReadAllText(Path.Combine(app, "Database", "localinf.dpx")).Replace("{APPDIR}", dir))
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
-        Const clsid As String = "{3BE786A0-0366-4F5C-9434-25CF162E475E}"
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\Microsoft.ACE.OLEDB.12.0\CLSID").SetValue("", clsid)
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Classes\CLSID\" & clsid & "\InprocServer32").SetValue("", GetType(Mono.Data.Sqlite.SqliteConnection).Assembly.Location)
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources").SetValue("SageLine50", "SQLite3")
-        Answer(DialogResult.OK, DialogResult.No, DialogResult.OK)
-        Dim m = ObmeRen.My.MyProject.Forms.mdiValdavia
-        m.Show()
-        Pump(1500)
+        Dim m As mdiValdavia = StartProgram(beforeStart:=Sub()
+                                                             Query("UPDATE SETTINGS SET SETTINGS_STRING=?", New String("0"c, 36) & "1" & New String("0"c, 27))
+                                                             Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources").SetValue("SageLine50", "SQLite3")
+                                                         End Sub)
         Try
             m.btnInvoice.PerformClick()
             Pump(600)
@@ -701,10 +681,7 @@ Public Class frmInvoiceTests
             Assert.Equal("DSN=SageLine50", SageDSN)
             Assert.Equal(4, f.dgvSage.Columns.Count)
         Finally
-            Answer(DialogResult.Yes, DialogResult.Yes)
-            m.Close()
-            m.Dispose()
-            ObmeRen.My.MyProject.Forms.mdiValdavia = Nothing
+            Quit(m)
             SageDSN = "" : SageDSNInstalled = False : MultiDocBatchPrint = False
         End Try
     End Sub

@@ -554,14 +554,6 @@ Public Class frmOrderProcessingTests
         f.Dispose()
     End Sub
 
-    ''' <summary>The highest job number the CUPS queue has had.</summary>
-    Private Shared Function LastJob(ByVal queue As String) As Integer
-        Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim listing = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Dim ids = System.Text.RegularExpressions.Regex.Matches(listing, queue & "-(\d+)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) CInt(m.Groups(1).Value))
-        Return If(ids.Any(), ids.Max(), 0)
-    End Function
 
     <Fact>
     Public Sub ACustomerAndAPartAddedThroughTheirWindowsAreBookedIn()
