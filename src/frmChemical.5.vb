@@ -357,6 +357,7 @@ Partial Public Class frmChemical
                 ' through frmPrintPreview.
                 If btnSaveChemicalAnaysis.Enabled = False Then
                     ppdPrintPreview.Document = pdocPrint
+                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 Else
                     PrintPreviewDocument = New PrintDocument
@@ -392,6 +393,7 @@ Partial Public Class frmChemical
 
                 pdocPrint.PrinterSettings.PrinterName = CurrentPrinter
 
+                pdocPrint.PrintController = New MonoPrintController
                 pdocPrint.Print()
             End If
         Catch ex As Exception

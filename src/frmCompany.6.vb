@@ -552,6 +552,7 @@ Partial Public Class frmCompany
                 AddHandler pd.PrintPage, AddressOf PrintStuff
                 If chkPrintPreview.Checked = True Then
                     ppdPrintPreview.Document = pd
+                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 Else
                     If PrinterTray <> "" Then
@@ -573,6 +574,7 @@ Partial Public Class frmCompany
                     ' back into CurrentPrinter for later prints.
                     If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then CurrentPrinter = pd.PrinterSettings.PrinterName
                     pd.PrinterSettings.PrinterName = CurrentPrinter
+                    pd.PrintController = New MonoPrintController
                     pd.Print()
                 End If
 

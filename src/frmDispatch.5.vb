@@ -114,6 +114,7 @@ Partial Public Class frmDispatch
                 If chkPrintPreview.Checked = True Then
                     If Me.btnAddUpdateDispatch.Enabled = False Then
                         ppdPrintPreview.Document = doc
+                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         ppdPrintPreview.ShowDialog()
                     Else
                         ' In this branch doc is never shown; frmPrintPreview renders its own
@@ -144,6 +145,7 @@ Partial Public Class frmDispatch
                     End If
                     If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then CurrentPrinter = doc.PrinterSettings.PrinterName
                     doc.PrinterSettings.PrinterName = CurrentPrinter
+                    doc.PrintController = New MonoPrintController
                     doc.Print()
                     ' This runs once per copy, and repeating the same UPDATE leaves the same
                     ' result. A preview never marks the dispatch.
@@ -374,6 +376,7 @@ Partial Public Class frmDispatch
                 ' writes the file under the name as given, so the folder separators are made the
                 ' system's own.
                 doc.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\DeliveryNote" & Me.txtDeliveryNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
+                doc.PrintController = New MonoPrintController
                 doc.Print()
                 doc.PrinterSettings.PrinterName = CurrentPrinter
                 doc.PrinterSettings.PrintToFile = False

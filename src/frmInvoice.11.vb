@@ -408,6 +408,7 @@ Partial Public Class frmInvoice
                     ' on whether btnSaveInvoice is enabled.
                     If btnSaveInvoice.Enabled = False Then
                         ppdPrintPreview.Document = pdoc
+                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         Call ppdPrintPreview.ShowDialog()
                     Else
                         PrintPreviewDocument = New PrintDocument
@@ -439,6 +440,7 @@ Partial Public Class frmInvoice
                     pdoc.PrinterSettings.PrinterName = CurrentPrinter
                     ' Every printed copy marks the invoice printed. Preview never does, and an
                     ' error is reported and the next copy is still attempted.
+                    pdoc.PrintController = New MonoPrintController
                     pdoc.Print()
                     Printed = True
                     Call InvoicePrinted()

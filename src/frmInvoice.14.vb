@@ -60,6 +60,7 @@ Partial Public Class frmInvoice
                 p.PrinterSettings.PrinterName = PDFPrinterName
                 p.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\Invoice" & txtInvoiceNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 p.PrinterSettings.PrintToFile = True
+                p.PrintController = New MonoPrintController
                 p.Print()
                 p.PrinterSettings.PrinterName = CurrentPrinter
                 p.PrinterSettings.PrintToFile = False

@@ -160,6 +160,7 @@ Partial Public Class frmOrderProcessing
                     frmPrintPreview.Show()
                 Else
                     ppdPrintPreview.Document = p
+                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 End If
             Else
@@ -180,6 +181,7 @@ Partial Public Class frmOrderProcessing
                     CurrentPrinter = p.PrinterSettings.PrinterName
                 End If
                 p.PrinterSettings.PrinterName = CurrentPrinter
+                p.PrintController = New MonoPrintController
                 p.Print()
                 ' Only a real print marks the job printed. A preview, or an exception from Print,
                 ' skips the database update and the refresh.
@@ -234,6 +236,7 @@ Partial Public Class frmOrderProcessing
                     frmPrintPreview.Show()
                 Else
                     ppdPrintPreview.Document = jobCard
+                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 End If
             Else
@@ -249,6 +252,7 @@ Partial Public Class frmOrderProcessing
                     CurrentPrinter = jobCard.PrinterSettings.PrinterName
                 End If
                 jobCard.PrinterSettings.PrinterName = CurrentPrinter
+                jobCard.PrintController = New MonoPrintController
                 jobCard.Print()
             End If
         Catch ex As Exception
@@ -320,6 +324,7 @@ Partial Public Class frmOrderProcessing
                 frmPrintPreview.Show()
             Else
                 ppdPrintPreview.Document = MJC
+                ppdPrintPreview.Document.PrintController = New MonoPrintController
                 ppdPrintPreview.ShowDialog()
             End If
         Else
@@ -336,6 +341,7 @@ Partial Public Class frmOrderProcessing
                 CurrentPrinter = MJC.PrinterSettings.PrinterName
             End If
             MJC.PrinterSettings.PrinterName = CurrentPrinter
+            MJC.PrintController = New MonoPrintController
             MJC.Print()
 
         End If
@@ -370,12 +376,14 @@ Partial Public Class frmOrderProcessing
 
             If chkPrintPreview.Checked Then
                 ppdPrintPreview.Document = Batchcard
+                ppdPrintPreview.Document.PrintController = New MonoPrintController
                 ppdPrintPreview.ShowDialog()
             Else
                 If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then
                     CurrentPrinter = Batchcard.PrinterSettings.PrinterName
                 End If
                 Batchcard.PrinterSettings.PrinterName = CurrentPrinter
+                Batchcard.PrintController = New MonoPrintController
                 Batchcard.Print()
             End If
 

@@ -437,6 +437,7 @@ Partial Public Class frmOrderProcessing
                 printDoc.PrinterSettings.PrinterName = PDFPrinterName
                 printDoc.PrinterSettings.PrintToFile = True
                 printDoc.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\" & "OrderConfirmation" & pdffn & ".pdf", "\", IO.Path.DirectorySeparatorChar)
+                printDoc.PrintController = New MonoPrintController
                 printDoc.Print()
                 printDoc.PrinterSettings.PrinterName = CurrentPrinter
 

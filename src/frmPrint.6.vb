@@ -423,6 +423,7 @@ Partial Public Class frmPrint
 		PrintDoc.PrinterSettings.PrinterName = CurrentPrinter
 
 		'Printing processes here.
+		PrintDoc.PrintController = New MonoPrintController
 		PrintDoc.Print()
 		Printed = True
 

@@ -730,6 +730,7 @@ Partial Public Class frmPrint
             ' The PDF goes to the file WritePDFini names and MakePDFEmail attaches.
             pdLabel.PrinterSettings.PrintFileName = Strings.Replace(LocalPath & "Output\" & "Invoice " & EmailINVNo & ".pdf", "\", IO.Path.DirectorySeparatorChar)
             pdLabel.PrinterSettings.PrintToFile = True
+            pdLabel.PrintController = New MonoPrintController
             pdLabel.Print()
             pdLabel.PrinterSettings.PrinterName = CurrentPrinter
 

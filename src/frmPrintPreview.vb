@@ -15,6 +15,7 @@ Public Class frmPrintPreview
         pdgPrint.Document = ppcPreview.Document
         If pdgPrint.ShowDialog() = DialogResult.OK Then
             Try
+                ppcPreview.Document.PrintController = New MonoPrintController
                 ppcPreview.Document.Print()
             Catch ex As Exception
                 MsgBox("The document could not be printed." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Print")

@@ -221,6 +221,7 @@ Partial Public Class frmPurchase
                     If Not btnSave.Enabled Then
                         ' With Save disabled, the preview runs modally on this document.
                         ppdPrintPreview.Document = docToPrint			'Show the print preview, we cant' go back
+                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         ppdPrintPreview.ShowDialog()
                     Else
                         ' With Save enabled, the preview opens as a non-modal MDI child. It uses
@@ -267,6 +268,7 @@ Partial Public Class frmPurchase
                         CurrentPrinter = docToPrint.PrinterSettings.PrinterName
                     End If
                     docToPrint.PrinterSettings.PrinterName = CurrentPrinter					'Printing fix
+                    docToPrint.PrintController = New MonoPrintController
                     docToPrint.Print()
 
                     'QUESTION: IF YOU ONLY EVER HAVE CHECKED, WHY EVER CODE THE UNTICK CONDITION?

@@ -327,6 +327,7 @@ Partial Public Class frmPurchase
                 ' folder separators are made the system's own.
                 PDoc.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\PurchaseOrder" & txtOrderNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 PDoc.PrinterSettings.PrintToFile = True
+                PDoc.PrintController = New MonoPrintController
                 PDoc.Print()
                 PDoc.PrinterSettings.PrinterName = CurrentPrinter
             Catch ex As Exception

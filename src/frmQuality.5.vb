@@ -271,6 +271,7 @@ Partial Public Class frmQuality
                 If chkPrintPreview.Checked = True Then
                     If btnSaveCertificate.Enabled = False Then
                         ppdPrintPreview.Document = PageToPrint
+                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         ppdPrintPreview.ShowDialog()
                     Else
                         PrintPreviewDocument = New PrintDocument
@@ -310,6 +311,7 @@ Partial Public Class frmQuality
 
                     PageToPrint.PrinterSettings.PrinterName = CurrentPrinter '<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<< Printer target here
 
+                    PageToPrint.PrintController = New MonoPrintController
                     PageToPrint.Print()
 
                     ' Reached only after Print returns without an exception, so previews never

@@ -832,6 +832,7 @@ Partial Public Class frmQuality
                 pd.PrinterSettings.PrinterName = PDFPrinterName
                 pd.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\Certificate" & txtCertificateNo.Text & ".pdf"
                 pd.PrinterSettings.PrintToFile = True
+                pd.PrintController = New MonoPrintController
                 pd.Print()
 
                 pd.PrinterSettings.PrinterName = CurrentPrinter

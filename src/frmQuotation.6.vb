@@ -104,6 +104,7 @@ Partial Public Class frmQuotation
                     frmPrintPreview.Show()
                 Else
                     ppdPrintPreview.Document = PrintDoc
+                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 End If
             Else
@@ -122,6 +123,7 @@ Partial Public Class frmQuotation
                 ' PrintDocument already targets.
                 If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then CurrentPrinter = PrintDoc.PrinterSettings.PrinterName
                 PrintDoc.PrinterSettings.PrinterName = CurrentPrinter
+                PrintDoc.PrintController = New MonoPrintController
                 PrintDoc.Print()
 
             End If
@@ -308,6 +310,7 @@ Partial Public Class frmQuotation
                 PrintDoc2.PrinterSettings.PrintToFile = True
                 ' Print returns once the job is spooled. The PDF may not be written yet, so the
                 ' email waits for tmrAttachPDFtoEmail.
+                PrintDoc2.PrintController = New MonoPrintController
                 PrintDoc2.Print()
                 PrintDoc2.PrinterSettings.PrinterName = CurrentPrinter
                 PrintDoc2.PrinterSettings.PrintToFile = False

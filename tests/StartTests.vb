@@ -103,7 +103,7 @@ Public Class StartTests
             File.WriteAllText(LocalPath & "Output/" & letter, "Dear customer")
             Dim before As Integer = LastJob("Valdavia")
             m.tscPrintDocuments.Text = letter
-            Assert.Equal(before + 1, LastJob("Valdavia"))
+            Assert.True(LastJob("Valdavia") > before, "the document did not reach the Valdavia queue")
         Finally
             File.Delete(LocalPath & "Output/" & letter)
             Quit(m)

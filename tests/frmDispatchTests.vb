@@ -160,6 +160,12 @@ Public Class frmDispatchTests
         Pump(1500)
         closer.Stop()
         Assert.True(File.Exists(ServerPath & "Shared/ObmeRen/Output/DeliveryNote00001.pdf"))
+        ' The note's number stands near the right edge; the text once printed 1.39 times too far
+        ' right under Mono and fell off the A4 page (595 points wide).
+        Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -dTextFormat=0 -sOutputFile=- """ & ServerPath & "Shared/ObmeRen/Output/DeliveryNote00001.pdf""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Layout As String = gs.StandardOutput.ReadToEnd()
+        Assert.Contains("c=""D""", Layout)
+        Assert.InRange(Text.RegularExpressions.Regex.Matches(Layout, "<char bbox=""\d+ \d+ (\d+)").Cast(Of Text.RegularExpressions.Match).Max(Function(m) CInt(m.Groups(1).Value)), 1, 595)
         Assert.Equal("desk@acme.test; ", EmailToAddress)
         Assert.Equal("Please find our delivery note attached." & vbCrLf, EmailMsg)
         Assert.Equal(1L, Query("SELECT EMAILED FROM DISPATCHED").Rows(0)(0))
