@@ -357,7 +357,6 @@ Partial Public Class frmChemical
                 ' through frmPrintPreview.
                 If btnSaveChemicalAnaysis.Enabled = False Then
                     ppdPrintPreview.Document = pdocPrint
-                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 Else
                     PrintPreviewDocument = New PrintDocument

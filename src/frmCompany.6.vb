@@ -552,7 +552,6 @@ Partial Public Class frmCompany
                 AddHandler pd.PrintPage, AddressOf PrintStuff
                 If chkPrintPreview.Checked = True Then
                     ppdPrintPreview.Document = pd
-                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 Else
                     If PrinterTray <> "" Then

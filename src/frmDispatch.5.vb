@@ -114,7 +114,6 @@ Partial Public Class frmDispatch
                 If chkPrintPreview.Checked = True Then
                     If Me.btnAddUpdateDispatch.Enabled = False Then
                         ppdPrintPreview.Document = doc
-                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         ppdPrintPreview.ShowDialog()
                     Else
                         ' In this branch doc is never shown; frmPrintPreview renders its own

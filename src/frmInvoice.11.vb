@@ -408,7 +408,6 @@ Partial Public Class frmInvoice
                     ' on whether btnSaveInvoice is enabled.
                     If btnSaveInvoice.Enabled = False Then
                         ppdPrintPreview.Document = pdoc
-                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         Call ppdPrintPreview.ShowDialog()
                     Else
                         PrintPreviewDocument = New PrintDocument

@@ -160,7 +160,6 @@ Partial Public Class frmOrderProcessing
                     frmPrintPreview.Show()
                 Else
                     ppdPrintPreview.Document = p
-                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 End If
             Else
@@ -236,7 +235,6 @@ Partial Public Class frmOrderProcessing
                     frmPrintPreview.Show()
                 Else
                     ppdPrintPreview.Document = jobCard
-                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 End If
             Else
@@ -324,7 +322,6 @@ Partial Public Class frmOrderProcessing
                 frmPrintPreview.Show()
             Else
                 ppdPrintPreview.Document = MJC
-                ppdPrintPreview.Document.PrintController = New MonoPrintController
                 ppdPrintPreview.ShowDialog()
             End If
         Else
@@ -376,7 +373,6 @@ Partial Public Class frmOrderProcessing
 
             If chkPrintPreview.Checked Then
                 ppdPrintPreview.Document = Batchcard
-                ppdPrintPreview.Document.PrintController = New MonoPrintController
                 ppdPrintPreview.ShowDialog()
             Else
                 If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then

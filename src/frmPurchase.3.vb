@@ -221,7 +221,6 @@ Partial Public Class frmPurchase
                     If Not btnSave.Enabled Then
                         ' With Save disabled, the preview runs modally on this document.
                         ppdPrintPreview.Document = docToPrint			'Show the print preview, we cant' go back
-                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         ppdPrintPreview.ShowDialog()
                     Else
                         ' With Save enabled, the preview opens as a non-modal MDI child. It uses

@@ -271,7 +271,6 @@ Partial Public Class frmQuality
                 If chkPrintPreview.Checked = True Then
                     If btnSaveCertificate.Enabled = False Then
                         ppdPrintPreview.Document = PageToPrint
-                        ppdPrintPreview.Document.PrintController = New MonoPrintController
                         ppdPrintPreview.ShowDialog()
                     Else
                         PrintPreviewDocument = New PrintDocument

@@ -104,7 +104,6 @@ Partial Public Class frmQuotation
                     frmPrintPreview.Show()
                 Else
                     ppdPrintPreview.Document = PrintDoc
-                    ppdPrintPreview.Document.PrintController = New MonoPrintController
                     ppdPrintPreview.ShowDialog()
                 End If
             Else
