@@ -368,12 +368,13 @@ Partial Public Class frmSettings
             dbcon.Open()
 
             da = New OleDbDataAdapter(SQL, dbcon)
-            da.Fill(dt)
 
             If InStr(UCase(SQL), "SELECT") <> 0 Then
+                da.Fill(dt)
                 dgvSQL.DataSource = dt
             Else
                 If MsgBox("SQL commands other than 'Select' statements may damage data integrity if used incorrectly. It is advised a back up of the database is made prior to any data changes. Do you want to continue to execute this SQL command?", vbYesNo + vbQuestion, Title:="SQL") = MsgBoxResult.Yes Then
+                    da.Fill(dt)
                     da.Update(dt)
                     MsgBox("SQL statement ran OK. Please check results.", vbInformation, Title:="SQL")
                     txtSQL.Text = ""
@@ -476,7 +477,7 @@ Partial Public Class frmSettings
             End If
             If dgvSQL.CurrentCell.OwningColumn.ValueType = GetType(Date) Then
                 Dim mylen As Short
-                mylen = Len(dgvSQL.CurrentCell.Value)
+                mylen = Len(Convert.ToString(dgvSQL.CurrentCell.Value))
                 If IsDate(dgvSQL.CurrentCell.Value) = False Then
                     RefreshTable()
                     Exit Sub

@@ -327,8 +327,8 @@ Partial Public Class mdiValdavia
             ' OS name, "@ WxH display". Changing the wording or order breaks that parsing.
             data_adapter.SelectCommand.Parameters.AddWithValue("@REF_TEXT", "ObmeRen Build  " & BuildName & " - " & Format(BuildDate, LDF) & " (" & Bit64 & "-bit) " & DataProvderInstalled & " " & OfficeVer & " [" & outlookVAL & "] On " & My.Computer.Info.OSFullName & " @ " & IPV4 & "X" & IPV6 & " display")
             ' NOTES layout is "WindowsUser (User) : timestamp". GetWorkstationsData splits on the
-            ' first colon.
-            data_adapter.SelectCommand.Parameters.AddWithValue("@NOTES", System.Environment.UserName.ToString & " (" & User & ") : " & Now)
+            ' first colon. The stamp is day-first on every culture, as frmSettings' archive reads it.
+            data_adapter.SelectCommand.Parameters.AddWithValue("@NOTES", System.Environment.UserName.ToString & " (" & User & ") : " & Now.ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture))
             data_adapter.SelectCommand.Parameters.AddWithValue("@REF_PATH", DatabasePath & "")
             data_adapter.Fill(dt)
             data_adapter.Update(dt)
@@ -362,7 +362,7 @@ Partial Public Class mdiValdavia
             vChk = "UPDATE REFERENCE_TABLE SET REF_TEXT=?, NOTES=?,  REF_PATH=?,  REF_TYPE='WORKSTATION'  WHERE ID=" & WorkstationID
             data_adapter = New OleDbDataAdapter(vChk, vcnn)
             data_adapter.SelectCommand.Parameters.AddWithValue("@REF_TEXT", "ObmeRen Build " & BuildName & " - " & Format(BuildDate, LDF) & " (" & Bit64 & "-bit) " & DataProvderInstalled & " " & OfficeVer & " [" & outlookVAL & "] On " & My.Computer.Info.OSFullName & " @ " & IPV4 & "X" & IPV6 & " display")
-            data_adapter.SelectCommand.Parameters.AddWithValue("@NOTES", System.Environment.UserName.ToString & " (" & User & ") : " & Now)
+            data_adapter.SelectCommand.Parameters.AddWithValue("@NOTES", System.Environment.UserName.ToString & " (" & User & ") : " & Now.ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture))
             data_adapter.SelectCommand.Parameters.AddWithValue("@REF_PATH", DatabasePath & "")
             data_adapter.Fill(dt)
             data_adapter.Update(dt)

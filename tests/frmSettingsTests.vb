@@ -419,4 +419,62 @@ Public Class frmSettingsTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub TheStartsWorkstationStampIsArchivedByItsAgeOnAMonthFirstMachine()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture, formats = {LDF, FDTF, DTF, SDF}
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Dim m As mdiValdavia = StartProgram()
+        Try
+            Dim f As New frmSettings
+            f.Show()
+            f.tabSettings.SelectedTab = f.tabUsers
+            Answer()
+            f.btnArchiveWorkstations.PerformClick()
+            Assert.Equal("WORKSTATION", Value("SELECT REF_TYPE FROM REFERENCE_TABLE WHERE REF_TYPE LIKE '%WORKSTATION'"))
+            Query("UPDATE REFERENCE_TABLE SET NOTES=REPLACE(NOTES, ?, ?)", "/" & Year(Now) & " ", "/" & (Year(Now) - 1) & " ")
+            f.btnArchiveWorkstations.PerformClick()
+            Assert.Equal("OLD WORKSTATION", Value("SELECT REF_TYPE FROM REFERENCE_TABLE WHERE REF_TYPE LIKE '%WORKSTATION'"))
+            f.Dispose()
+        Finally
+            Quit(m)
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            LDF = formats(0) : FDTF = formats(1) : DTF = formats(2) : SDF = formats(3)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheSqlConsoleRunsAChangeOnlyWhenTheUserAgrees()
+        Dim f = OpenSettings("INSERT INTO USERS (USERNAME) VALUES ('BOB')")
+        f.tabSettings.SelectedTab = f.tabSQL
+        f.txtSQL.Text = "DELETE FROM USERS WHERE USERNAME='BOB'"
+        Answer(DialogResult.No)
+        f.btnSQL.PerformClick()
+        Assert.Equal(1, Query("SELECT * FROM USERS WHERE USERNAME='BOB'").Rows.Count)
+        Answer(DialogResult.Yes)
+        f.btnSQL.PerformClick()
+        Assert.Equal(0, Query("SELECT * FROM USERS WHERE USERNAME='BOB'").Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheSqlConsoleKeepsTheTimeOfAnEditedDateTimeCell()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Dim f = OpenSettings("INSERT INTO USERS (USERNAME, LOG_IN) VALUES ('BOB', '2025-01-02 09:30:00')")
+            f.tabSettings.SelectedTab = f.tabSQL
+            f.cboTable.SelectedItem = "USERS"
+            f.dgvSQL.CurrentCell = f.dgvSQL.Rows(0).Cells("LOG_IN")
+            Answer()
+            f.dgvSQL.Focus()
+            Assert.True(f.dgvSQL.BeginEdit(True))
+            f.dgvSQL.EditingControl.Text = "12/14/2026 09:15:30"
+            f.dgvSQL.EndEdit()
+            Assert.Equal(#12/14/2026 9:15:30 AM#, CDate(Value("SELECT LOG_IN FROM USERS")))
+            f.Dispose()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
 End Class
