@@ -437,6 +437,8 @@ Partial Public Class frmInvoice
         dgvInvoices.Columns(28).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         dgvInvoices.Columns(29).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
+        CheckToEmail()
+
     End Sub
 
     Private Sub RefreshPricing()

@@ -639,18 +639,20 @@ Partial Public Class frmInvoice
 
         ' Dates are written as #MM/dd/yyyy# literals, in month-first order whatever the machine's
         ' regional settings are.
+        ' An invoice to e-mail is written with PRINTED=10, which puts it in frmPrint's e-mail list.
         strSQL = "INSERT INTO INVOICES (INV_NO, INV_DATE, INV_TYPE, COY_ID,   " &
-                 "GOODS_VALUE, INV_VALUE,  INV_VAT, INV_TOTAL, CSV_TRANS, TAX_CODE,  " &
-                 "DEPT_CODE, TRANS_TYPE, NOM_REF, PAYMENT_DUE, REC_ID, EMAIL) " &
+                 "GOODS_VALUE, INV_VALUE,  INV_VAT, INV_TOTAL, CSV_TRANS, CURR, CONV, TAX_CODE,  " &
+                 "DEPT_CODE, TRANS_TYPE, NOM_REF, PAYMENT_DUE, REC_ID, EMAIL, PRINTED) " &
                   "VALUES(" & InvoiceNo & ", #" & Format(dtpMIDate.Value, "MM/dd/yyyy") & "#, " &
                  "'INVOICE', " & MICoyRecID & ", " & MINetVal & ", " & MINetVal & ", " & MIVat & ", " &
-                 "" & MITotal & ", 1, ?, ?, ?, ?, " &
-                 "#" & Format(dtpInvoicePaymentBy.Value, "MM/dd/yyyy") & "#, " & MIInvoiceRecID & "," & intEmailInv & ")"
+                 "" & MITotal & ", 1, ?, " & Val(txtCurrencyConvertionValue.Text) & ", ?, ?, ?, ?, " &
+                 "#" & Format(dtpInvoicePaymentBy.Value, "MM/dd/yyyy") & "#, " & MIInvoiceRecID & "," & intEmailInv & "," & intEmailInv * 10 & ")"
 
 
         dadInvoices = New OleDbDataAdapter(strSQL, oleDbConn)
-        ' OleDb ignores parameter names and binds by position, so these four must stay in the same
-        ' order as the ? markers: tax, department, transaction, nominal.
+        ' OleDb ignores parameter names and binds by position, so these five must stay in the same
+        ' order as the ? markers: currency, tax, department, transaction, nominal.
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboCurrency.Text)
         dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboMITax.Text)
         dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboMIDept.Text)
         dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboMITrans.Text)
@@ -695,12 +697,13 @@ Partial Public Class frmInvoice
         Dim strNotes As String = "RAISED " & Format(Now, FDTF) & " " & User
 
         'DISSUR_VALUE holds discount/surcharge value
+        ' An invoice to e-mail is written with PRINTED=10, which puts it in frmPrint's e-mail list.
 
         strSQL = "INSERT INTO INVOICES (INV_NO, INV_DATE, INV_TYPE, COY_ID, " &
                  "ADD_VALUE, ADD_TEXT,  GOODS_VALUE, PER_DESC, PER_VALUE, " &
                  "DISSUR, DISSUR_VALUE, INV_VALUE,  INV_VAT, INV_TOTAL, CSV_TRANS, INVOICE_TEXT, CURR, " &
                  "CONV, TAX_CODE,  DEPT_CODE, TRANS_TYPE, NOM_REF, " &
-                 "PAYMENT_DUE, NOTES, REC_ID, DITS, EMAIL) " &
+                 "PAYMENT_DUE, NOTES, REC_ID, DITS, EMAIL, PRINTED) " &
                   "VALUES(" & InvoiceNo & ", #" & Format(dtpInvoiceDate.Value, "MM/dd/yyyy") & "#, " &
                  "?, " & CoyRecID & ", " & Val(txtAdditionalValue.Text) & ", " &
                  "?, ?, ?, " &
@@ -710,7 +713,7 @@ Partial Public Class frmInvoice
                   "?, " &
                  "?, ?, ?, " &
                  "#" & Format(dtpInvoicePaymentBy.Value, "MM/dd/yyyy") & "#, " &
-                 "?, " & InvoiceRecId & ", ?," & intEmailInv & ")"
+                 "?, " & InvoiceRecId & ", ?," & intEmailInv & "," & intEmailInv * 10 & ")"
 
         dadInvoices = New OleDbDataAdapter(strSQL, oleDbConn)
         ' Sixteen positional parameters fill the sixteen ? markers in column order. INV_TYPE comes

@@ -658,7 +658,7 @@ Partial Public Class frmPrint
             mail.To = CustomerEmail
 
             mail.Subject = "Invoice : " & EmailINVNo & " from " & ThisCompany(0)
-            mail.Body = "Please find attached invoice TEST in pdf format."
+            mail.Body = "Please find attached invoice " & EmailINVNo & " in pdf format."
 
             mail.Attachments.Add(LocalPath & "Output\" & "Invoice " & EmailINVNo & ".pdf")
             mail.Send()

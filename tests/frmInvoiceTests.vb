@@ -37,12 +37,12 @@ Public Class frmInvoiceTests
     End Function
 
     ''' <summary>Raises a protected On... event method of a control, as the user's action does.</summary>
-    Private Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
+    Friend Shared Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
         c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
     ''' <summary>Clicks cell (col, row) of a grid, making it the current cell.</summary>
-    Private Sub ClickCell(ByVal g As DataGridView, ByVal col As Integer, ByVal row As Integer)
+    Friend Shared Sub ClickCell(ByVal g As DataGridView, ByVal col As Integer, ByVal row As Integer)
         g.CurrentCell = g.Rows(row).Cells(col)
         Raise(g, "OnCellClick", New DataGridViewCellEventArgs(col, row))
         Raise(g, "OnCellContentClick", New DataGridViewCellEventArgs(col, row))
@@ -50,7 +50,7 @@ Public Class frmInvoiceTests
     End Sub
 
     ''' <summary>Ticks or unticks a check-box cell as a click on it does; the edit ends as the grid is left.</summary>
-    Private Sub Tick(ByVal g As DataGridView, ByVal col As Integer, ByVal row As Integer)
+    Friend Shared Sub Tick(ByVal g As DataGridView, ByVal col As Integer, ByVal row As Integer)
         Raise(g, "OnGotFocus", EventArgs.Empty)
         g.CurrentCell = g.Rows(row).Cells(col)
         Raise(g, "OnCellContentClick", New DataGridViewCellEventArgs(col, row))
@@ -684,5 +684,30 @@ Public Class frmInvoiceTests
             Quit(m)
             SageDSN = "" : SageDSNInstalled = False : MultiDocBatchPrint = False
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AMultiInvoiceForAnEmailCustomerWaitsToBeEmailedAndKeepsItsTotalsWhenEdited()
+        EmailInvoices = True
+        Dim f = NewInvoice()
+        Query("UPDATE COMPANIES SET SETTINGS_STRING='0010000' WHERE REC_ID=1")
+        f.tabInvoicing.SelectedTab = f.tabMultiInvoice
+        Pump()
+        Tick(f.dgvMultiInvoiceCustomers, 1, 0)
+        f.cboMINominal.Text = "4000" : f.cboMIDept.Text = "1" : f.cboMITrans.Text = "SI"
+        Answer(DialogResult.Yes)
+        f.btnInvoiceSelected.PerformClick()
+        EmailInvoices = False
+        f.tabInvoicing.SelectedTab = f.tabInvoiceList
+        Pump()
+        Assert.Equal("TO EMAIL", f.dgvInvoices.Rows(0).Cells(28).Value)
+        Answer(DialogResult.No)
+        f.btnAsEmailed.PerformClick()
+        Assert.StartsWith("Are you sure you want to set all 1 invoices as emailed?", Messages(0))
+        ClickCell(f.dgvInvoices, 1, 0)
+        f.btnEdit.PerformClick()
+        f.btnSaveInvoice.PerformClick()
+        Assert.Equal("75|15|90", String.Join("|", Query("SELECT INV_VALUE, INV_VAT, INV_TOTAL FROM INVOICES").Rows(0).ItemArray))
+        f.Dispose()
     End Sub
 End Class

@@ -73,16 +73,27 @@ Public Class frmPrintTests
     End Sub
 
     <Fact>
-    Public Sub EmailsTheQueuedInvoicesAsPDFs()
+    Public Sub EmailsTheInvoiceRaisedForAnEmailCustomerAsAPDF()
         Dim f = NewPrint()
         Dim No As Integer = New Random().Next(10000, 99999)
-        Query("INSERT INTO INVOICES (REC_ID, INV_NO, INV_DATE, COY_ID, INV_TYPE, INV_TOTAL, PRINTED) VALUES (5, ?, '2025-11-05 00:00:00', 2, 'INVOICE', 90, 10)", No)
-        ' Queued to e-mail, but its customer takes no e-mailed invoices.
-        Query("INSERT INTO INVOICES (REC_ID, INV_NO, COY_ID, INV_TYPE, PRINTED) VALUES (6, 6, 1, 'INVOICE', 10)")
-        Query("UPDATE JOBS SET INVOICE_ID=5")
+        Query("UPDATE SETTINGS SET NEXT_INV_NO=?", No)
+        Query("INSERT INTO ORDERS (REC_ID, ORDER_NO, ORDER_TYPE, COY_ID) VALUES (2, 'PO2', 'SALES', 2)")
+        Query("INSERT INTO JOBS (REC_ID, JOB_NO, COY_ID, ORDER_ID, PART_ID, FINISH_ID, SPECIFICATION_ID, DEPT_ID, ORDER_QTY, PROCESSED_QTY, PRICE, PRICE_PER, UNITS, INVOICE_ID, DATE_COMPLETE) VALUES (2, 'J2', 2, 2, 1, 1, 1, 1, 60, 60, 1.5, 1, 'EA', 0, '2025-11-04 00:00:00')")
+        EmailInvoices = True
+        Dim inv As New frmInvoice
+        inv.Show()
+        Pump(400)
+        frmInvoiceTests.ClickCell(inv.dgvCustomers, 1, 0)
+        inv.tabInvoices.SelectedTab = inv.tabInvoiceItems
+        frmInvoiceTests.Tick(inv.dgvInvoiceItems, 0, 0)
+        inv.btnSaveInvoice.PerformClick()
+        EmailInvoices = False
+        inv.tabInvoicing.SelectedTab = inv.tabInvoiceList
+        Pump()
+        Assert.Equal("TO EMAIL", inv.dgvInvoices.Rows(0).Cells(28).Value)
         f.tmrRefresh.Interval = 100
         Pump(300)
-        Assert.Equal("Email 1 invoices", f.chkEmailInvoices.Text)
+        Assert.Equal({"Print 1 invoices", "Email 1 invoices"}, {f.chkPrintInvoices.Text, f.chkEmailInvoices.Text})
         f.chkEmailInvoices.Checked = True
         f.chkPrintJobcards.Checked = False : f.chkPrintCertificates.Checked = False
         f.chkPrintDeliveryNotes.Checked = False : f.chkPrintInvoices.Checked = False
@@ -99,11 +110,15 @@ Public Class frmPrintTests
         Assert.True(File.Exists(LocalPath & "Output/" & Name))
         Dim Mail As String = MailWith("Invoice : " & Format(No, "00000") & " from Valdavia Finishing")
         Assert.Contains("accounts@bolt.test", Mail)
+        Assert.Contains("Please find attached invoice " & Format(No, "00000") & " in pdf format.", Mail)
         Assert.Contains(Name, Mail)
-        Assert.Equal("0,10,11", Printed("INVOICES"))
+        Assert.Equal("0,11", Printed("INVOICES"))
         Assert.Equal("No invoices to email", f.chkEmailInvoices.Text)
         Assert.Empty(Messages)
+        inv.btnRefresh.PerformClick()
+        Assert.Equal("EMAILED", inv.dgvInvoices.Rows(0).Cells(28).Value)
         f.Dispose()
+        inv.Dispose()
     End Sub
 
     Private Function MailWith(ByVal Text As String) As String
