@@ -362,6 +362,15 @@ Partial Public Class frmCompany
         tabCompany.SelectTab(0)
     End Sub
 
+    Private Sub dgvCompany_MouseClick(sender As Object, e As MouseEventArgs) Handles dgvCompany.MouseClick
+        ' Mono's grid never raises RowHeaderMouseClick, nor makes the row of a clicked row header
+        ' current, so under Mono a click on a row header does both from here.
+        Dim Hit = dgvCompany.HitTest(e.X, e.Y)
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse Hit.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        dgvCompany.CurrentCell = dgvCompany.Rows(Hit.RowIndex).Cells(dgvCompany.FirstDisplayedScrollingColumnIndex)
+        dgvCompany_RowHeaderMouseClick(sender, New DataGridViewCellMouseEventArgs(-1, Hit.RowIndex, e.X, e.Y, e))
+    End Sub
+
     Private Sub ckbStop_CheckedChanged(sender As Object, e As EventArgs) Handles ckbStop.CheckedChanged
 
     End Sub

@@ -511,4 +511,14 @@ Partial Public Class frmQuotation
         btnCopyQ.Enabled = False
         btnCopyJ.Enabled = True
     End Sub
+
+    Private Sub dgvHistory_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvPriceBook.MouseClick, dgvJobHistory.MouseClick
+        ' Mono's grid never raises RowHeaderMouseClick, nor makes the row of a clicked row header
+        ' current, so under Mono a click on a row header does both from here.
+        Dim Hit = sender.HitTest(e.X, e.Y)
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse Hit.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        sender.CurrentCell = sender.Rows(Hit.RowIndex).Cells(sender.FirstDisplayedScrollingColumnIndex)
+        Dim Args As New DataGridViewCellMouseEventArgs(-1, Hit.RowIndex, e.X, e.Y, e)
+        If sender Is dgvPriceBook Then dgvPriceBook_RowHeaderMouseClick(sender, Args) Else dgvJobHistory_RowHeaderMouseClick(sender, Args)
+    End Sub
 End Class

@@ -146,4 +146,13 @@ Friend Module TestSupport
         Dim ids = System.Text.RegularExpressions.Regex.Matches(listing, queue & "-(\d+)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) CInt(m.Groups(1).Value))
         Return If(ids.Any(), ids.Max(), 0)
     End Function
+
+    ''' <summary>Clicks the row header of row n of a grid: the left button's down and up messages at its middle, handled as the grid handles a user's click.</summary>
+    Friend Sub ClickRowHeader(ByVal g As DataGridView, ByVal n As Integer)
+        Dim r As Rectangle = g.GetRowDisplayRectangle(n, True)
+        Dim xy As New IntPtr((r.Y + r.Height \ 2) << 16 Or (r.X + g.RowHeadersWidth \ 2))
+        For Each msg As Integer In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {Message.Create(g.Handle, msg, New IntPtr(1), xy)})
+        Next
+    End Sub
 End Module

@@ -433,4 +433,14 @@ Public Class frmCompanyTests
         Assert.False(f.calApproval.Visible Or f.lblCloseCal.Visible)
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub AClickOnARowHeaderOfTheListShowsThatCompany()
+        Dim f = NewCompany()
+        f.tabCompany.SelectedIndex = 1
+        Pump()
+        ClickRowHeader(f.dgvCompany, 1)
+        Assert.Equal("Brass Works|BRAS01|0", String.Join("|", f.txtCompanyName.Text, f.txtAccNo.Text, f.tabCompany.SelectedIndex))
+        f.Dispose()
+    End Sub
 End Class
