@@ -85,6 +85,13 @@ Partial Public Class frmChemical
         btnDeleteAnalysisRecord.Enabled = False
         btnSaveChemicalAnaysis.Enabled = False
         cboTank.Text = ""
+        ' Mono keeps the list's selected item when the text is blanked, and a pick of that same tank
+        ' then runs with no name, so under Mono the selection is cleared too, without running a pick.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            RemoveHandler cboTank.SelectedValueChanged, AddressOf cboTank_SelectedValueChanged
+            cboTank.SelectedIndex = -1
+            AddHandler cboTank.SelectedValueChanged, AddressOf cboTank_SelectedValueChanged
+        End If
         ANNo = 0
         txtTankType.Text = ""
         txtTankProcess.Text = ""

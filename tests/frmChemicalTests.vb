@@ -278,4 +278,14 @@ Public Class frmChemicalTests
         f.btnExitProducts.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub AfterResetTheSameTankShowsItsFiguresAgain()
+        Dim f = NewChemical()
+        Analyse(f)
+        f.btnResetChemicalAnalysis.PerformClick()
+        Assert.Equal("", f.txtTankVolume.Text)
+        Analyse(f)
+        Assert.Equal("T1|1500|Watts Nickel", String.Join("|", f.cboTank.Text, f.txtTankVolume.Text, f.txtTankSolution.Text))
+    End Sub
 End Class
