@@ -367,6 +367,7 @@ Partial Public Class frmOrderProcessing
                 End If
                 GetFinishRecID()
                 GetSpecRecID()
+                GetDeptRecID()
                 GetPriceBook()
 
             Case Is = "FINISH"

@@ -192,6 +192,7 @@ Partial Public Class frmOrderProcessing
         EditMode = False
         EditDate = False
         txtUserName.Text = User
+        If txtUserName.Text = "" Then txtUserName.Text = System.Environment.UserName.ToString
 
         ClearTextBox(tabDetails)
 
@@ -283,6 +284,10 @@ Partial Public Class frmOrderProcessing
         btnCloseMJC.Enabled = False
 
         If MJCMode = 0 Then dgvTreatments.Rows.Clear()
+        ' The rows kept in MJC mode are the new job's steps to insert, not the last job's links.
+        For Each r As DataGridViewRow In dgvTreatments.Rows
+            If r.Cells(8).Value = "JOB" Then r.Cells(6).Value = 0 : r.Cells(9).Value = 0
+        Next
 
         dgvAttachedDocuments.DataSource = Nothing
 

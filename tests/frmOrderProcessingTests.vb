@@ -935,4 +935,49 @@ Public Class frmOrderProcessingTests
         Assert.Equal(j.Rows(0)(0), Query("SELECT JOB_ID FROM REFERENCE_TABLE WHERE ATTCODE='JOB'").Rows(0)(0))
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub APartBookedAgainAfterResetOrNextJobTakesItsLastDepartmentAndTheWindowsUser()
+        Seed()
+        Dim f = OpenOrders()
+        User = ""
+        BookIn(f)
+        For Each nextOne In {f.btnReset, f.btnNextJob}
+            Answer()
+            nextOne.PerformClick()
+            If nextOne Is f.btnReset Then TypeAndPick(f.txtCustomer, "ACME", f.lstRecList) : f.txtOrderNo.Text = "PO-2"
+            TypeAndPick(f.txtPart, "BR", f.lstRecList)
+            Assert.Equal("ANODISING", f.cboDept.Text)
+            f.txtOrderQty.Text = "5"
+            f.btnBookIn.PerformClick()
+            Pump(300)
+            Assert.Empty(Messages)
+        Next
+        Assert.Equal({Environment.UserName, Environment.UserName, Environment.UserName}, Query("SELECT USERNAME FROM JOBS ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheSecondJobOnAMultiJobCardGetsItsOwnProcessLines()
+        Seed()
+        Dim f = OpenOrders(modeSwitch:=1)
+        Fire(f.chkMJCMode, "Click")
+        FillBookIn(f, "PO-1", "20")
+        f.cboTreatmentProcess.Text = "SEAL (POST)"
+        f.btnAddUpdateTreatment.PerformClick()
+        Answer()
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        f.btnNextJob.PerformClick()
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        f.txtOrderQty.Text = "5"
+        f.btnBookIn.PerformClick()
+        Pump(300)
+        Assert.Empty(Messages)
+        Dim l = Query("SELECT J.JOB_NO FROM JOBS J, LINK_TABLE L WHERE L.LINK_TYPE='JOB' AND L.REC1_ID=J.REC_ID ORDER BY J.ID")
+        Assert.Equal(2, l.Rows.Count)
+        Assert.Equal(f.txtJobNo.Text, l.Rows(1)(0))
+        MJCMode = 0 : SwitchMode = 0
+        f.Dispose()
+    End Sub
 End Class
