@@ -164,11 +164,17 @@ Partial Public Class frmParts
         End If
 
         Try
-            ' The customer name always comes from the parts grid, even when the part was picked
-            ' from the photo list. If there is no current row, the previous text stays.
+            ' The parts grid names a universal part; if there is no current row, the previous
+            ' text stays.
             txtCustomer.Text = dgvParts.CurrentRow.Cells(1).Value & ""
         Catch ex As Exception
         End Try
+        ' The part's own customer, whichever list (parts grid or photo list) it was opened from.
+        Dim DTCustomer As New DataTable
+        DAParts = New OleDbDataAdapter("SELECT COMPANY_NAME FROM COMPANIES WHERE REC_ID=?", objconn)
+        DAParts.SelectCommand.Parameters.AddWithValue("?", CustomerRecID)
+        DAParts.Fill(DTCustomer)
+        If DTCustomer.Rows.Count > 0 Then txtCustomer.Text = DTCustomer.Rows(0)(0) & ""
 
         ' A part counts as universal only when COY_ID is 0 and the customer text is exactly
         ' "UNIVERSAL PART".
@@ -337,6 +343,9 @@ Partial Public Class frmParts
         lblLastPriced.Text = ""
         OriginalPrice = 0
         PartSettings = ""
+        ' The contract review belongs to the part, so a new part starts unreviewed.
+        CRStr = "" : GetCR()
+        txtCRUser.Text = ""
 
         chkReviewPrice.Checked = False
         chkShowInternalNotes.Checked = False
@@ -614,9 +623,10 @@ Partial Public Class frmParts
         dgvJobHistory.Columns(23).Visible = False
 
         ' Delete is only enabled when the part has no sales jobs. In that case quotations are
-        ' refreshed instead and GetTotalPartQty is skipped.
+        ' refreshed instead, GetTotalPartQty is skipped and the totals show zeros.
         If DTJobs.Rows.Count = 0 Then
             dgvJobHistory.Visible = False
+            txtJobs.Text = "0" : txtTotalOrdered.Text = "0" : txtTotalProcessed.Text = "0"
             btnDelete.Enabled = True
             RefreshPartQuotations()
             Exit Sub

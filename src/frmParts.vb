@@ -199,11 +199,9 @@ Partial Public Class frmParts
     Private AddPartProfile As Boolean           'Used by the process to let the code know that the part is being added and not yet saved
 
     ''' <summary>
-    ''' A Single keeps only about seven significant digits, so a price of 12.34 is held as
-    ''' 12.3400001525879. Compare it only with another value converted to Single, or a Double or
-    ''' Decimal holding the same price will read as a change.
+    ''' A Double, as Val gives the price it is compared with at save time.
     ''' </summary>
-    Private OriginalPrice As Single             'This stores the original price for the part ie the record retrieved from the part database for checking for changes at save time
+    Private OriginalPrice As Double             'This stores the original price for the part ie the record retrieved from the part database for checking for changes at save time
     ''' <summary>
     ''' Declare inside a class is implicitly Shared, so this can be called without a form instance.
     ''' Auto lets the runtime pick the Unicode or ANSI entry point and marshal both strings to

@@ -375,4 +375,66 @@ Public Class frmPartsTests
         f.btnExit.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub ANewPartAfterResetStartsWithoutTheLastPartsContractReview()
+        Seed()
+        Query("UPDATE PARTS SET REV_BY='BOB' WHERE REC_ID=1")
+        Dim f = OpenParts()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        OpenRow(f, "BRACKET")
+        Assert.True(f.chkSubCon.Checked)
+        f.btnReset.PerformClick()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        f.txtPartNo.Text = "NEW-1" : f.txtPartName.Text = "NEW PART" : f.cboUnits.Text = "EA"
+        f.btnAddUpdatePart.PerformClick()
+        Dim p = Query("SELECT REV_STR, REV_BY FROM PARTS WHERE PART_NAME='NEW PART'")
+        Assert.Equal({New String("0"c, 52), ""}, {p.Rows(0)(0).ToString(), p.Rows(0)(1).ToString()})
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SavingAnUnchangedPriceKeepsTheOldPrice()
+        Seed()
+        Query("UPDATE PARTS SET PRICE=3.55, OLD_PRICE=3.2 WHERE REC_ID=2")
+        Dim f = OpenParts()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        Answer()
+        OpenRow(f, "COVER PLATE")
+        f.btnAddUpdatePart.PerformClick()
+        Dim p = Query("SELECT OLD_PRICE, PRICE_CHANGED FROM PARTS WHERE REC_ID=2")
+        Assert.Equal(3.2, CDbl(p.Rows(0)(0)))
+        Assert.True(IsDBNull(p.Rows(0)(1)))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub APartOpenedFromThePhotoListShowsItsOwnCustomer()
+        Seed()
+        Query("INSERT INTO PARTS (REC_ID, COY_ID, PART_REF, PART_NO, PART_NAME, PRICE, PRICE_PER, UNITS) VALUES (4,2,'AXL','AX-1','AXLE',1,1,'EA')")
+        Dim f = OpenParts()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        f.tabParts.SelectTab(1)
+        Fire(f.chkShowAll, "Click")
+        f.btnRefreshList.PerformClick()
+        Assert.Equal("BETA AERO", f.dgvParts.CurrentRow.Cells(1).Value)
+        Fire(f.chkPhotoList, "Click")
+        Answer()
+        Fire(f.dgvPartPhotos, "DoubleClick")
+        Assert.Equal("ACME ENGINEERING", f.txtCustomer.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub APartWithoutJobsShowsNoJobTotals()
+        Seed()
+        Dim f = OpenParts()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        OpenRow(f, "BRACKET")
+        Assert.Equal("2", f.txtJobs.Text)
+        Answer()
+        OpenRow(f, "COVER PLATE")
+        Assert.Equal({"0", "0", "0"}, {f.txtJobs.Text, f.txtTotalOrdered.Text, f.txtTotalProcessed.Text})
+        f.Dispose()
+    End Sub
 End Class
