@@ -110,11 +110,14 @@ Partial Public Class mdiValdavia
 	Private Sub GetAIncr()
 		Dim url As String = "https://www.vendor-site.example/updates/aincr.exe"
 		Dim target As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "aincr.exe")
+		' Downloaded beside it first: a failed download deletes its file, and the AI NCR analysis needs this one.
 		Try
 			Using client As New WebClient()
 				client.Headers(HttpRequestHeader.UserAgent) = "ValdaviaAIncr"
-				client.DownloadFile(url, target)
+				client.DownloadFile(url, target & ".new")
 			End Using
+			File.Copy(target & ".new", target, True)
+			File.Delete(target & ".new")
 		Catch ex As Exception
 		End Try
 		GetJsondll()
