@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Lays beside the program (folder $1) what an office install has: the database made from the shipped
-# schema where it is missing, the local info file pointing at it, its folders, and the registry keys
+# schema where it is missing, the local info file pointing at it, its folders, the maker's aincr.exe
+# (its stand-in, built from stubs/aincr), and the registry keys
 # by which the program finds the Access provider (here the System.Data.OleDb stand-in over SQLite),
 # in Mono's registry under $1/registry (MONO_REGISTRY_PATH).
 set -euo pipefail
@@ -8,6 +9,7 @@ app=$(cd "$1" && pwd)
 [ -f "$app/ObmeRen.accdb" ] || sqlite3 "$app/ObmeRen.accdb" < "$app/Database/ObmeRen.sql"
 [ -f "$app/localinf.dpx" ] || sed "s|{APPDIR}|$app|g" "$app/Database/localinf.dpx" > "$app/localinf.dpx"
 mkdir -p "$app/CSV" "$app/Pictures" "$app/Backups" "$app/Server" "$app/Reports"
+dotnet build "$(dirname "$0")/aincr/aincr.vbproj" -c Release -nologo -v q -o "$app"
 
 clsid='{3BE786A0-0366-4F5C-9434-25CF162E475E}'
 key() {  # key PATH VALUE: the default value of HKLM\PATH

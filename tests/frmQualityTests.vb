@@ -426,15 +426,37 @@ Public Class frmQualityTests
     End Sub
 
     <Fact>
-    Public Sub AiAnalysisCountsNcrsButNeedsItsProgram()
-        NewQuality().Close()
-        Query("INSERT INTO NCR (SUBJECT) VALUES ('A')")
-        Query("INSERT INTO NCR (SUBJECT) VALUES ('B')")
-        Dim f As New frmQuality
-        f.Show()
-        Assert.Equal("AI Analysis (2 records)", f.btnAIAnalysis.Text)
-        Assert.False(f.btnAIAnalysis.Enabled)
-        f.Close()
+    Public Sub AiAnalysisOfTheNcrsWritesAnHtmlReportWithTheAnswer()
+        Dim report As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "NCR AI Analysis Report.html")
+        File.Delete(report)
+        Dim m = StartProgram(beforeStart:=Sub()
+                                              Query("UPDATE SETTINGS SET AI_API_KEY='sk-test' WHERE ID=1")
+                                              Query("INSERT INTO NCR (SUBJECT) VALUES ('Pitting on bracket')")
+                                              Query("INSERT INTO NCR (SUBJECT) VALUES ('Stain')")
+                                          End Sub)
+        Try
+            ' The start's update check failed offline and left the program's aincr.exe in place.
+            Assert.True(File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "aincr.exe")))
+            Assert.True(m.tsmNCRAIReport.Enabled)
+            m.btnQuality.PerformClick()
+            Dim f = CType(m.ActiveMdiChild, frmQuality)
+            Assert.Equal("AI Analysis (2 records)", f.btnAIAnalysis.Text)
+            Assert.True(f.btnAIAnalysis.Enabled)
+            Go(f.tabNCR, f.tabNCRList)
+            Answer(DialogResult.Yes)
+            f.btnAIAnalysis.PerformClick()
+            Dim html As String = ""
+            Dim until As Date = Now.AddSeconds(30)
+            Do Until html.EndsWith("</html>") OrElse Now > until
+                Pump(200)
+                If File.Exists(report) Then html = File.ReadAllText(report)
+            Loop
+            Assert.Contains("<td>Pitting on bracket</td>", html)
+            Assert.Contains("<td>Stain</td>", html)
+            Assert.Contains("SUBJECT: Stain", html) ' the service's answer, which repeats the question
+        Finally
+            Quit(m)
+        End Try
     End Sub
 
 End Class
