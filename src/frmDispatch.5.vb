@@ -98,10 +98,11 @@ Partial Public Class frmDispatch
         ' A second copy is printed only when really printing; a preview always shows one.
         If chkPrint2Copies.Checked = True And chkPrintPreview.Checked = False Then PrintN = PrintN + 1
 
-        ' Each pass builds a fresh document and resets the record window, so every copy starts
-        ' from the first batch. Page is reset after the pass for the next copy.
+        ' Each pass builds a fresh document and resets the record window and the page counter, so
+        ' every copy starts from the first batch on page 1.
         For y As Integer = 1 To PrintN
             ListStart = 1 'first record
+            Page = 1
             ListFinish = RecordMax 'last record reset to max it can be
             Try
                 Dim doc As New PrintDocument 'my document object
@@ -346,6 +347,7 @@ Partial Public Class frmDispatch
 
         For y As Integer = 1 To PrintN
             ListStart = 1 'first record
+            Page = 1
             ListFinish = RecordMax 'last record reset to max it can be
             Try
                 Dim doc As New PrintDocument 'my document object

@@ -352,8 +352,9 @@ Partial Public Class frmOrderProcessing
         Else
             DocumentType = OutPutFile(3)
         End If
-        ' Only Pages is reset here. Page and ListStart keep their values from the last print.
+        ' Pages and Page are reset here. ListStart keeps its value from the last print.
         Pages = 1
+        Page = 1
         If chkPrintPreview.Checked = False Then
             GetDocPrinter()
         End If

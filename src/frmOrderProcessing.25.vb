@@ -410,6 +410,7 @@ Partial Public Class frmOrderProcessing
         ' This loop body runs exactly once.
         For Loop1 = 1 To 1
             ListStart = 1
+            Page = 1
             ListFinish = RecordMax
 
 

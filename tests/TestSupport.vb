@@ -146,4 +146,15 @@ Friend Module TestSupport
         Dim ids = System.Text.RegularExpressions.Regex.Matches(listing, queue & "-(\d+)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) CInt(m.Groups(1).Value))
         Return If(ids.Any(), ids.Max(), 0)
     End Function
+
+    ''' <summary>The text of the queue's last job, read once the job is done from the PDF cups-pdf wrote of it in ~/PDF.</summary>
+    Friend Function PrintedText(ByVal queue As String) As String
+        Dim job As Integer = LastJob(queue), until As Date = Now.AddSeconds(20), done As String = ""
+        Do While Not done.Contains(queue & "-" & job & " ") And Now < until
+            Pump(200)
+            done = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Loop
+        Dim pdf As String = Directory.GetFiles(Environment.GetEnvironmentVariable("HOME") & "/PDF", "*-job_" & job & ".pdf").Single()
+        Return Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+    End Function
 End Module

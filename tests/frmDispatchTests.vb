@@ -367,4 +367,16 @@ Public Class frmDispatchTests
         f.btnExit.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub TheFirstNoteAfterTheWindowOpensPrintsPageOneOfOneOnOnePage()
+        Dim f = NewDispatch()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "DeliveryNote.dXof"), DPXOutputPath & "DeliveryNote.dXof", True)
+        SaveAcmeNote(f)
+        Answer()
+        f.btnPrint.PerformClick()
+        ' The page counter once started at 0: "Page 0 of 1" with the batches, then an empty "Page 1 of 1".
+        Assert.Equal({"Page 1 of 1"}, Text.RegularExpressions.Regex.Matches(PrintedText("PDF"), "Page \d+ of \d+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value).ToArray())
+        f.Dispose()
+    End Sub
 End Class

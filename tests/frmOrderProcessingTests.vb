@@ -390,6 +390,9 @@ Public Class frmOrderProcessingTests
         Assert.StartsWith("Order Confirmation : PO-1 from", mail.Text)
         Assert.Contains(mail.Controls.Cast(Of Control), Function(c) c.Text = "buyer@acme.test; ")
         Assert.True(File.Exists(LocalPath & "Shared/ObmeRen/Output/OrderConfirmationPO-1.pdf"))
+        ' The first confirmation after the window opens once printed "Page 0 of 1", then a page without job lines.
+        Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & LocalPath & "Shared/ObmeRen/Output/OrderConfirmationPO-1.pdf""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Assert.Equal({"Page 1 of 1"}, Text.RegularExpressions.Regex.Matches(gs.StandardOutput.ReadToEnd(), "Page \d+ of \d+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value).ToArray())
         mail.Close()
         OrderConfirmation = 0
         f.Dispose()
@@ -768,6 +771,8 @@ Public Class frmOrderProcessingTests
         Pump(500)
         Assert.Empty(Messages)
         Assert.True(LastJob("Valdavia") > before)
+        ' The first card after the window opens once came out twice, its page counter starting at 0.
+        Assert.Equal(1, Text.RegularExpressions.Regex.Matches(PrintedText("Valdavia"), "BATCH CARD").Count)
         f.Dispose()
     End Sub
 
