@@ -298,4 +298,24 @@ Public Class frmQuotationTests
         f.btnExit.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub TheCustomersCopyShowsEachLinesQuantityAndNoInternalNotes()
+        Dim f = QuotationWithALine()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "Quotation.dXof"), DPXOutputPath & "Quotation.dXof", True)
+        Pick(f, f.txtPart, "SH")
+        Pick(f, f.txtFinish, "zin")
+        f.txtQty.Text = "25" : f.txtPrice.Text = "1.80" : f.cboUnits.Text = "KG"
+        f.btnAddItem.PerformClick()
+        f.txtQuotationNotes.Text = "Cost 1.20 + 50pc"
+        f.btnSaveQuotation.PerformClick()
+        f.btnEmailPDF.PerformClick()
+        Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & ServerPath & "Shared/ObmeRen/Output/Quotation00001.pdf""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim printed As String = gs.StandardOutput.ReadToEnd()
+        ' The shipped template once printed the internal notes box and no quantity column.
+        Assert.Contains("100 EA", printed)
+        Assert.Contains("25 KG", printed)
+        Assert.DoesNotContain("Cost 1.20", printed)
+        f.Dispose()
+    End Sub
 End Class
