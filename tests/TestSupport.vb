@@ -155,4 +155,15 @@ Friend Module TestSupport
             GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {Message.Create(g.Handle, msg, New IntPtr(1), xy)})
         Next
     End Sub
+
+    ''' <summary>The text of the queue's last job, read once the job is done from the PDF cups-pdf wrote of it in ~/PDF.</summary>
+    Friend Function PrintedText(ByVal queue As String) As String
+        Dim job As Integer = LastJob(queue), until As Date = Now.AddSeconds(20), done As String = ""
+        Do While Not done.Contains(queue & "-" & job & " ") And Now < until
+            Pump(200)
+            done = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Loop
+        Dim pdf As String = Directory.GetFiles(Environment.GetEnvironmentVariable("HOME") & "/PDF", "*-job_" & job & ".pdf").Single()
+        Return Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+    End Function
 End Module
