@@ -516,7 +516,7 @@ Partial Public Class frmPurchase
         Dim AttAdp As New OleDbDataAdapter
         Dim AttDT As New DataTable
         AttCon.ConnectionString = ValdaviaDBCS
-        ' Only purchase orders are looked up, so requisitions never get an attachment ID here.
+        ' Only purchase orders are looked up, so a requisition finds no row and keeps AttRecId 0.
         AttSQL = "SELECT ID FROM ORDERS" _
             & " WHERE ORDER_TYPE='PURCHASE'" _
             & " AND REC_ID=" & OrderRecID
@@ -524,7 +524,7 @@ Partial Public Class frmPurchase
         AttAdp.Fill(AttDT)
         AttAdp.Update(AttDT)
         ' Adding 0 converts the first row's ID to a number.
-        AttRecId = AttDT.Rows(0)(0) + 0
+        If AttDT.Rows.Count > 0 Then AttRecId = AttDT.Rows(0)(0) + 0
         AttCon.Close()
         AttCon.Dispose()
     End Sub

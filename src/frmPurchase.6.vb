@@ -41,6 +41,14 @@ Partial Public Class frmPurchase
             End If
         Else
         End If
+        ' frmCompany selects the company whose ID (not REC_ID) DlbClkCustomer holds.
+        Dim IdCon As New OleDbConnection(ValdaviaDBCS)
+        Dim IdDT As New DataTable
+        Dim IdAdp As New OleDbDataAdapter("SELECT ID FROM COMPANIES WHERE COMPANY_TYPE='SUPPLIER' AND REC_ID=?", IdCon)
+        IdAdp.SelectCommand.Parameters.AddWithValue("?", CoyRecID)
+        IdAdp.Fill(IdDT)
+        DlbClkCustomer = IdDT.Rows(0)(0)
+        IdCon.Dispose()
         frmCompany.MdiParent = mdiValdavia
         CoyType = "SUPPLIER"
         AddCompanyTo = "PURCHASE"

@@ -279,4 +279,34 @@ Public Class frmPurchaseTests
         Assert.Equal("Attachments (1)", f.btnAttachments.Text)
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ARequisitionIsSavedAndReopened()
+        Dim f = NewPurchase()
+        f.cboOrderType.Text = "REQUISITION"
+        AddLine(f, "2")
+        f.btnSave.PerformClick()
+        Reopen(f)
+        Assert.Equal("REQUISITION", f.cboOrderType.Text)
+        Assert.Equal(1, f.dgvItemLines.Rows.Count)
+        Assert.Equal(0, AttRecId)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickingTheSupplierOpensItForEditing()
+        ' The supplier's ID (2) is not its REC_ID (1), which is the customer's ID.
+        Dim m As mdiValdavia = StartProgram(beforeStart:=Sub() Query("INSERT INTO COMPANIES (REC_ID, COMPANY_NAME, COMPANY_TYPE, ACC_REF, ON_STOP) VALUES (1, 'Acme Plating', 'CUSTOMER', 'ACPL01', 0), (1, 'Bright Dip Ltd', 'SUPPLIER', 'BRIG01', 0)"))
+        Try
+            m.btnPurchase.PerformClick()
+            Dim f = CType(m.ActiveMdiChild, frmPurchase)
+            Pick(f, f.txtSupplier, "bright", 0)
+            Raise(f.txtSupplier, "OnDoubleClick")
+            Pump()
+            Dim c = CType(m.ActiveMdiChild, frmCompany)
+            Assert.Equal("Bright Dip Ltd|BRIG01", c.txtCompanyName.Text & "|" & c.txtAccNo.Text)
+        Finally
+            Quit(m)
+        End Try
+    End Sub
 End Class
