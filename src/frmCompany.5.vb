@@ -396,18 +396,20 @@ Partial Public Class frmCompany
                 row.DefaultCellStyle.BackColor = Color.PaleGreen
             End If
             If dateValue IsNot Nothing AndAlso Not String.IsNullOrEmpty(dateValue.ToString()) Then
+                ' The expiry is dd/MM/yyyy text (RefreshCompany), so it is read back in that format
+                ' whatever the machine's date order.
                 Dim x As DateTime
-                If DateTime.TryParse(dateValue.ToString(), x) Then
+                If DateTime.TryParseExact(dateValue.ToString(), "dd/MM/yyyy", Nothing, Globalization.DateTimeStyles.None, x) Then
                     If DateTime.Compare(x, DateTime.Now) > 0 Then
                         row.DefaultCellStyle.BackColor = Color.Green
                     End If
                 End If
-                If DateTime.TryParse(dateValue.ToString(), x) Then
+                If DateTime.TryParseExact(dateValue.ToString(), "dd/MM/yyyy", Nothing, Globalization.DateTimeStyles.None, x) Then
                     If DateTime.Compare(x, DateTime.Now.AddDays(30)) <= 0 Then
                         row.DefaultCellStyle.BackColor = Color.LightYellow
                     End If
                 End If
-                If DateTime.TryParse(dateValue.ToString(), x) Then
+                If DateTime.TryParseExact(dateValue.ToString(), "dd/MM/yyyy", Nothing, Globalization.DateTimeStyles.None, x) Then
                     If DateTime.Compare(x, DateTime.Now) <= 0 Then
                         row.DefaultCellStyle.BackColor = Color.Pink
                     End If

@@ -298,6 +298,14 @@ Partial Public Class frmCompany
         SelectContact()
     End Sub
 
+    Private Sub btnResetContacts_Click(sender As Object, e As EventArgs) Handles btnResetContacts.Click
+        ClearTextBox(tabContacts)
+        ClearCheckBox(tabContacts)
+        ConID = 0
+        btnAddUpdateContact.Text = "Add"
+        btnAddUpdateContact.Enabled = True
+    End Sub
+
     Private Sub txtApprovedDate_GotFocus(sender As Object, e As EventArgs) Handles txtApprovedDate.GotFocus
         calApproval.Visible = True
         lblCloseCal.Visible = True
@@ -584,6 +592,64 @@ Partial Public Class frmCompany
         Next
 
         DoSelect = False
+    End Sub
+
+    Private Sub btnEmailPDF_Click(sender As Object, e As EventArgs) Handles btnEmailPDF.Click
+        If mdiValdavia.tsmDBStatus.Visible = True Then
+            MsgBox("Not available in training mode", MsgBoxStyle.Information, "Training Database")
+            Exit Sub
+        End If
+        ' The tick waits PDF_TIME milliseconds so the PDF printer can finish writing the file before
+        ' it is attached; a missing row, a null or a value below 1 falls back to 3500.
+        Dim TimeDT As New DataTable
+        Dim TimeCon As New OleDbConnection(ValdaviaDBCS)
+        Dim TimeDA As New OleDbDataAdapter("SELECT PDF_TIME FROM SETTINGS WHERE ID=1", TimeCon)
+        TimeDA.Fill(TimeDT)
+        TimeCon.Dispose()
+        Try
+            tmrAttachPDFtoEmail.Interval = Val(TimeDT.Rows(0)("PDF_TIME"))
+        Catch ex As Exception
+            tmrAttachPDFtoEmail.Interval = 3500
+        End Try
+        PDFEmail = 1
+        GetPrinterSettings()
+        ListStart = 1
+        ListFinish = RecordMax
+        Try
+            Dim pd As New PrintDocument
+            If UCase(PageOrientation) = "LANDSCAPE" Then
+                pd.DefaultPageSettings.Landscape = True
+            Else
+                pd.DefaultPageSettings.Landscape = False
+            End If
+            AddHandler pd.PrintPage, AddressOf PrintStuff
+            pd.PrinterSettings.PrinterName = PDFPrinterName
+            pd.PrinterSettings.PrintToFile = True
+            ' MakePDFEmail attaches the same file. Mono's printing writes the file under the name as
+            ' given, so the folder separators are made the system's own.
+            pd.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\CompanyDetail" & txtCoyID.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
+            pd.PrintController = New MonoPrintController
+            pd.Print()
+        Catch ex As Exception
+            MessageBox.Show("There is a problem attaching PDF to email", ex.ToString())
+        End Try
+        Page = 1
+        tmrAttachPDFtoEmail.Enabled = True
+    End Sub
+
+    Private Sub MakePDFEmail()
+        EmailAttFile = ServerPath & "Shared\ObmeRen\Output\CompanyDetail" & txtCoyID.Text & ".pdf"
+        EmailToAddress = txtEmail.Text
+        EmailType = "Company"
+        EmailSub = "Company Details : " & txtCompanyName.Text & " from " & ThisCompany(0)
+        EmailMsg = ""
+        frmEmail.ShowDialog()
+    End Sub
+
+    Private Sub tmrAttachPDFtoEmail_Tick(sender As Object, e As EventArgs) Handles tmrAttachPDFtoEmail.Tick
+        ' Disabled first so the modal email form opens once.
+        tmrAttachPDFtoEmail.Enabled = False
+        MakePDFEmail()
     End Sub
 
 End Class

@@ -433,4 +433,69 @@ Public Class frmCompanyTests
         Assert.False(f.calApproval.Visible Or f.lblCloseCal.Visible)
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub TheCompanySheetIsMailedAsAPdf()
+        Dim dir As String = NewDatabase()
+        Directory.CreateDirectory(dir & "/Output")
+        Directory.CreateDirectory(dir & "/Shared/ObmeRen/Output")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "CompanyDetail.dXof"), dir & "/Output/CompanyDetail.dXof")
+        DPXOutputPath = dir & "/Output/" : ServerPath = dir & "/" : CanPDFAttach = 1
+        Dim Address As String = Guid.NewGuid().ToString("N") & "@acme.example"
+        Query("INSERT INTO COMPANIES (REC_ID, COMPANY_NAME, COMPANY_TYPE, ACC_REF, MAIN_EMAIL, CREDIT_LIMIT, MIN_ORDER_CHARGE, APPROVED, NADCAP, CERT_REQ, ON_STOP) VALUES (1, 'Acme Plating Ltd', 'CUSTOMER', 'ACME01', ?, 0, 0, 0, 0, 0, 0)", Address)
+        CoyType = "CUSTOMER" : AddCompanyTo = "" : DlbClkCustomer = 0 : Login = False : SageDSN = ""
+        Dim f As New frmCompany
+        f.Show()
+        Pick(f, "Acme Plating Ltd")
+        Assert.True(f.btnEmailPDF.Visible And f.btnEmailPDF.Enabled)
+        ' Sent after the watcher's tick, which then answers the "Mail sent" box.
+        WhenShown(Of frmEmail)(Sub(w) w.BeginInvoke(Sub() w.btnSend.PerformClick()))
+        Answer()
+        f.btnEmailPDF.PerformClick()
+        Dim MailDir As String = If(Environment.GetEnvironmentVariable("VALDAVIA_MAIL_DIR"), "/tmp/valdavia-mail")
+        Dim Mail As String = Nothing
+        For i As Integer = 1 To 100
+            Pump(100)
+            Mail = Directory.GetFiles(MailDir, "*.eml").Select(AddressOf File.ReadAllText).FirstOrDefault(Function(t) t.Contains(Address))
+            If Mail IsNot Nothing Then Exit For
+        Next
+        Assert.Contains("Subject: Company Details : Acme Plating Ltd", Mail)
+        Assert.Contains("filename=CompanyDetail1.pdf", Mail)
+        Assert.Contains("Mail sent to " & Address, Messages)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ResetEmptiesTheContactForANewOne()
+        Dim f = NewCompany()
+        Query("INSERT INTO CONTACTS (FULL_NAME, EMAIL, COY_ID, COY_TYPE, INVOICE) VALUES ('Jane Smith', 'jane@acme.example', 1, 'CUSTOMER', 1)")
+        Pick(f, "Acme Plating Ltd")
+        f.tabCoyDetails.SelectedTab = f.tabContacts
+        ClickRow(f.dgvContacts, 0)
+        f.btnResetContacts.PerformClick()
+        Assert.Equal("||False|Add", f.txtFullName.Text & "|" & f.txtContactEmail.Text & "|" & f.chkInvoice.Checked & "|" & f.btnAddUpdateContact.Text)
+        f.txtFullName.Text = "John Brown"
+        f.btnAddUpdateContact.PerformClick()
+        Assert.Equal({"Jane Smith", "John Brown"}, Query("SELECT FULL_NAME FROM CONTACTS ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheListIsColouredByExpiryOnAMonthFirstMachine()
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            NewDatabase()
+            Query("INSERT INTO COMPANIES (REC_ID, COMPANY_NAME, COMPANY_TYPE, ACC_REF, APPROVED, ON_STOP, REAPPROVE_DATE) VALUES (1, 'Due Soon', 'CUSTOMER', 'DUE01', 0, 0, ?), (2, 'Far Off', 'CUSTOMER', 'FAR01', 0, 0, ?)",
+                  Format(Today.AddDays(20), "yyyy-MM-dd 00:00:00"), Format(Today.AddDays(400), "yyyy-MM-dd 00:00:00"))
+            CoyType = "CUSTOMER" : AddCompanyTo = "" : DlbClkCustomer = 0 : Login = False : SageDSN = ""
+            Dim f As New frmCompany
+            f.Show()
+            Pump()
+            Assert.Equal({"LightYellow", "Green"}, f.dgvCompany.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.DefaultCellStyle.BackColor.Name).ToArray())
+            f.Dispose()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
 End Class
