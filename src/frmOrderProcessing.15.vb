@@ -8,12 +8,14 @@ Partial Public Class frmOrderProcessing
 		' one last selected.
 		ResetDocuments()
 
-		filAttachedDocuments.InitialDirectory = ServerPath
+		' ServerPath ends with "\"; the dialog gives the file name with this system's separator ("/" under Mono).
+		Dim Server As String = ServerPath.Replace("\"c, IO.Path.DirectorySeparatorChar)
+		filAttachedDocuments.InitialDirectory = Server
 		filAttachedDocuments.ShowDialog()
 		If filAttachedDocuments.FileName <> "" Then   '  Check file name
 			' Only files under ServerPath are accepted, because just the part of the path after
 			' ServerPath is stored.
-			If InStr(filAttachedDocuments.FileName, ServerPath) = 0 Then
+			If InStr(filAttachedDocuments.FileName, Server) = 0 Then
 				MsgBox("The attcehed document file path must include '" & ServerPath & "'", vbExclamation, "Attached Documents")
 				Exit Sub
 			End If
@@ -58,7 +60,7 @@ Partial Public Class frmOrderProcessing
 
 			' The stored path is the folder relative to ServerPath, without the file name.
 			' Example: ServerPath "S:\Docs\" and file "S:\Docs\Jobs\a.pdf" give "Jobs\".
-			txtDocumentPath.Text = Replace(FileToOpen, ServerPath, "")
+			txtDocumentPath.Text = Replace(FileToOpen, Server, "")
 			txtDocumentPath.Text = Replace(txtDocumentPath.Text, filename, "")
 
 
@@ -102,10 +104,12 @@ Partial Public Class frmOrderProcessing
 	''' DocumentID is kept, so saving after a change updates the existing record.
 	''' </summary>
 	Private Sub btnChangeDocument_Click(sender As Object, e As EventArgs) Handles btnChangeDocument.Click
-		filAttachedDocuments.InitialDirectory = ServerPath
+		' ServerPath ends with "\"; the dialog gives the file name with this system's separator ("/" under Mono).
+		Dim Server As String = ServerPath.Replace("\"c, IO.Path.DirectorySeparatorChar)
+		filAttachedDocuments.InitialDirectory = Server
 		filAttachedDocuments.ShowDialog()
 		If filAttachedDocuments.FileName <> "" Then   '  Check file name
-			If InStr(filAttachedDocuments.FileName, ServerPath) = 0 Then
+			If InStr(filAttachedDocuments.FileName, Server) = 0 Then
 				MsgBox("The attcehed document file path must include '" & ServerPath & "'", vbExclamation, "Attached Documents")
 				Exit Sub
 			End If
@@ -142,7 +146,7 @@ Partial Public Class frmOrderProcessing
 
 			txtDocument.Text = filename
 
-			txtDocumentPath.Text = Replace(FileToOpen, ServerPath, "")
+			txtDocumentPath.Text = Replace(FileToOpen, Server, "")
 			txtDocumentPath.Text = Replace(txtDocumentPath.Text, filename, "")
 
 			pnlAttachedDocuments.Visible = True

@@ -738,7 +738,7 @@ Partial Public Class frmQuality
     Private Sub MakePDFEmail()
         ' This path must match the PrintFileName set in btnEmailPDF_Click, or the email attaches a
         ' file that was never written.
-        EmailAttFile = ServerPath & "Shared\ObmeRen\Output\Certificate" & txtCertificateNo.Text & ".pdf"
+        EmailAttFile = Replace(ServerPath & "Shared\ObmeRen\Output\Certificate" & txtCertificateNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
 
         If txtSendEmail.Text = "" Then
             ' An address typed in the send box takes priority over the customer's main email.
@@ -830,7 +830,9 @@ Partial Public Class frmQuality
                 CurrentPrinter = pd.PrinterSettings.PrinterName
 
                 pd.PrinterSettings.PrinterName = PDFPrinterName
-                pd.PrinterSettings.PrintFileName = ServerPath & "Shared\ObmeRen\Output\Certificate" & txtCertificateNo.Text & ".pdf"
+                ' Mono's printing writes the file under the name as given, so the folder separators are
+                ' made the system's own.
+                pd.PrinterSettings.PrintFileName = Replace(ServerPath & "Shared\ObmeRen\Output\Certificate" & txtCertificateNo.Text & ".pdf", "\", IO.Path.DirectorySeparatorChar)
                 pd.PrinterSettings.PrintToFile = True
                 pd.PrintController = New MonoPrintController
                 pd.Print()

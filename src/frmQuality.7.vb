@@ -698,6 +698,8 @@ Partial Public Class frmQuality
         ResetDocuments()
         filAttachedDocuments.InitialDirectory = ServerPath
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the checks below read it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
         If filAttachedDocuments.FileName <> "" Then
             ' The chosen file must lie under ServerPath, because only the part of the path after
             ' it is kept.

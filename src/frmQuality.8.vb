@@ -113,6 +113,8 @@ Partial Public Class frmQuality
 
         filAttachedDocuments.InitialDirectory = ServerPath
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the checks below read it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
         Filename = filAttachedDocuments.FileName
 
         If Filename = "" Then Exit Sub

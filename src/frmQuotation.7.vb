@@ -110,6 +110,8 @@ Partial Public Class frmQuotation
 
         filAttachedDocuments.InitialDirectory = ServerPath
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the checks below read it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
 
         ' An empty FileName means no file was chosen, and nothing changes.
         If filAttachedDocuments.FileName <> "" Then
@@ -173,6 +175,8 @@ Partial Public Class frmQuotation
         Call ResetDocuments()
         filAttachedDocuments.InitialDirectory = ServerPath
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the checks below read it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
 
         If filAttachedDocuments.FileName <> "" Then
 

@@ -310,6 +310,8 @@ Partial Public Class frmSettings
     Private Sub BtnSign_Click(sender As Object, e As EventArgs) Handles btnSign.Click
         filAttachedDocuments.InitialDirectory() = ServerPath & "Shared\ObmeRen\Output"
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the check below reads it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
         If filAttachedDocuments.FileName = "" Then
             Exit Sub
         End If
@@ -320,7 +322,8 @@ Partial Public Class frmSettings
 
         Dim TempFileName As String
         TempFileName = filAttachedDocuments.FileName
-        picSign.Image = Image.FromFile(TempFileName)
+        ' GDI+ opens the file only with this system's separator.
+        picSign.Image = Image.FromFile(Replace(TempFileName, "\", IO.Path.DirectorySeparatorChar))
         txtSign.Text = Replace(TempFileName, ServerPath & "Shared\ObmeRen\Output", "")
 
     End Sub
@@ -328,6 +331,8 @@ Partial Public Class frmSettings
     Private Sub BtnStamp_Click(sender As Object, e As EventArgs) Handles btnStamp.Click
         filAttachedDocuments.InitialDirectory() = ServerPath & "Shared\ObmeRen\Output"
         filAttachedDocuments.ShowDialog()
+        ' Mono gives the file with "/" folders; the check below reads it as ServerPath and "\" folders.
+        filAttachedDocuments.FileName = Replace(Replace(filAttachedDocuments.FileName, "/", "\"), Replace(ServerPath, "/", "\"), ServerPath)
         If filAttachedDocuments.FileName = "" Then
             Exit Sub
         End If
@@ -338,7 +343,8 @@ Partial Public Class frmSettings
 
         Dim TempFileName As String
         TempFileName = filAttachedDocuments.FileName
-        picStamp.Image = Image.FromFile(TempFileName)
+        ' GDI+ opens the file only with this system's separator.
+        picStamp.Image = Image.FromFile(Replace(TempFileName, "\", IO.Path.DirectorySeparatorChar))
         txtStamp.Text = Replace(TempFileName, ServerPath & "Shared\ObmeRen\Output", "")
 
     End Sub

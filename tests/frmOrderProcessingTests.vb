@@ -935,4 +935,40 @@ Public Class frmOrderProcessingTests
         Assert.Equal(j.Rows(0)(0), Query("SELECT JOB_ID FROM REFERENCE_TABLE WHERE ATTCODE='JOB'").Rows(0)(0))
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub DocumentsAreTakenAsMonosDialogGivesThemFromUnderTheServerFolderOnly()
+        Seed()
+        Dim f = OpenOrders()
+        Dim dir As String = ServerPath.TrimEnd("/"c)
+        ServerPath = dir & "\" ' as the start has it
+        Directory.CreateDirectory(dir & "/Docs/Old")
+        For Each name As String In {dir & "/Docs/drawing.pdf", dir & "/Docs/Old/drawing1.pdf"}
+            File.WriteAllText(name, "%PDF")
+        Next
+        ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
+        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(w)
+                                                                     GetType(FileDialog).GetField("fileNames", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f.filAttachedDocuments, {name})
+                                                                     w.DialogResult = DialogResult.OK
+                                                                 End Sub)
+        FillBookIn(f, "PO-1", "20")
+        f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
+        Answer()
+        Choose(Path.GetTempPath() & "outside.pdf")
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"The attcehed document file path must include '" & ServerPath & "'"}, Messages.ToArray())
+        Choose(dir & "/Docs/drawing.pdf")
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"drawing.pdf", "Docs/"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
+        f.cboDocumentType.Text = "DRAWING"
+        f.radAttPart.Checked = True
+        Answer(DialogResult.Yes)
+        f.btnAddUpdateDocument.PerformClick()
+        Fire(f.dgvAttachedDocuments, "Click")
+        f.btnEditDocument.PerformClick()
+        Choose(dir & "/Docs/Old/drawing1.pdf")
+        f.btnChangeDocument.PerformClick()
+        Assert.Equal({"drawing1.pdf", "Docs/Old/"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
+        f.Dispose()
+    End Sub
 End Class

@@ -183,14 +183,17 @@ Public Class frmQualityTests
     <Fact>
     Public Sub EmailingACertificateOpensTheMailWithItsPdf()
         Dim f = SavedCertificate()
+        Dim pdf As String = Path.Combine(ServerPath, "Shared", "ObmeRen", "Output", "Certificate00001.pdf")
+        Directory.CreateDirectory(Path.GetDirectoryName(pdf))
+        ServerPath = ServerPath.TrimEnd("/"c) & "\" ' as the start has it
         Dim mails = CloseWhenShown("frmEmail")
         Answer()
         f.btnEmailPDF.PerformClick()
         Pump(5000)
         Assert.Empty(Messages)
         Assert.Single(mails)
-        Assert.EndsWith("Certificate00001.pdf", EmailAttFile)
-        Assert.Contains(Directory.GetFiles(ServerPath, "*", SearchOption.AllDirectories), Function(x) x.EndsWith("Certificate00001.pdf"))
+        Assert.Equal(pdf, EmailAttFile)
+        Assert.True(File.Exists(pdf))
         Assert.Equal("qa@acme.test", EmailToAddress)
         Assert.Contains("Please find our certificate attached.", EmailMsg)
         f.Close()
@@ -434,6 +437,39 @@ Public Class frmQualityTests
         f.Show()
         Assert.Equal("AI Analysis (2 records)", f.btnAIAnalysis.Text)
         Assert.False(f.btnAIAnalysis.Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NcrDocumentsAreTakenAsMonosDialogGivesThemFromUnderTheServerFolderOnly()
+        Dim f = NewQuality()
+        Dim dir As String = ServerPath.TrimEnd("/"c)
+        ServerPath = dir & "\" ' as the start has it
+        Answer()
+        PickCompany(f, "ACME")
+        f.txtNCRSubject.Text = "Burn"
+        f.btnSaveNCR.PerformClick()
+        Directory.CreateDirectory(dir & "/QA/Old")
+        For Each name As String In {dir & "/QA/burn.doc", dir & "/QA/Old/burn1.doc", Path.GetTempPath() & "burn.doc"}
+            File.WriteAllText(name, "")
+        Next
+        ' Mono's file dialog gives the file with "/" folders.
+        f.filAttachedDocuments.FileName = dir & "/QA/burn.doc"
+        CloseWhenShown("DialogForm", accept:=True)
+        f.btnAttachNewDocument.PerformClick()
+        f.cboDocumentType.Text = "PHOTO"
+        f.btnAddUpdateDocument.PerformClick()
+        Assert.Equal({"burn.doc", "QA\"}, Query("SELECT REF_FILE, REF_PATH FROM REFERENCE_TABLE").Rows(0).ItemArray)
+        Raise(f.dgvAttachedDocuments, "OnClick", EventArgs.Empty)
+        f.btnEditDocument.PerformClick()
+        f.filAttachedDocuments.FileName = dir & "/QA/Old/burn1.doc"
+        CloseWhenShown("DialogForm", accept:=True)
+        f.btnChangeDocument.PerformClick()
+        Assert.Equal(("burn1.doc", "QA\Old\"), (f.txtDocument.Text, f.txtDocumentPath.Text))
+        f.filAttachedDocuments.FileName = Path.GetTempPath() & "burn.doc"
+        CloseWhenShown("DialogForm", accept:=True)
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"The attcehed document file path must include '" & ServerPath & "'"}, Messages.ToArray())
         f.Close()
     End Sub
 

@@ -298,4 +298,30 @@ Public Class frmQuotationTests
         f.btnExit.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub PartDocumentsAreTakenAsMonosDialogGivesThemFromUnderTheServerFolderOnly()
+        Dim f = NewQuotation()
+        Dim dir As String = ServerPath.TrimEnd("/"c)
+        ServerPath = dir & "\" ' as the start has it
+        Answer()
+        Pick(f, f.txtCustomer, "Acme")
+        Pick(f, f.txtPart, "BR")
+        f.tabDocument.SelectedTab = f.tabAttachedDocuments
+        ' Mono's file dialog gives the file with "/" folders.
+        WhenShown("Dialog", Sub(w) f.filAttachedDocuments.FileName = dir & "/Drawings/br100.doc")
+        f.btnAttachNewDocument.PerformClick()
+        f.cboDocumentType.Text = "DRAWING"
+        f.btnAddUpdateDocument.PerformClick()
+        Assert.Equal("br100.doc|Drawings\", String.Join("|", Query("SELECT REF_FILE, REF_PATH FROM REFERENCE_TABLE").Rows(0).ItemArray))
+        ClickRow(f.dgvAttachedDocuments, 0)
+        f.btnEditDocument.PerformClick()
+        WhenShown("Dialog", Sub(w) f.filAttachedDocuments.FileName = dir & "/Drawings/Old/br100a.doc")
+        f.btnChangeDocument.PerformClick()
+        Assert.Equal("br100a.doc|Drawings\Old\", f.txtDocument.Text & "|" & f.txtDocumentPath.Text)
+        WhenShown("Dialog", Sub(w) f.filAttachedDocuments.FileName = Path.GetTempPath() & "br100.doc")
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"The attcehed document file path must include '" & ServerPath & "'"}, Messages.ToArray())
+        f.Dispose()
+    End Sub
 End Class

@@ -419,4 +419,31 @@ Public Class frmSettingsTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub TheSignatureAndStampPicturesAreLoadedAsMonosDialogGivesThem()
+        Dim f = OpenSettings()
+        ServerPath = ServerPath.TrimEnd("/"c) & "\" ' as the start has it
+        Answer()
+        Dim output As String = Path.Combine(LocalPath, "Shared", "ObmeRen", "Output")
+        Directory.CreateDirectory(output)
+        For Each name As String In {"sign.png", "stamp.png"}
+            Using b As New Bitmap(20, 10)
+                b.Save(Path.Combine(output, name), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        f.tabSettings.SelectedTab = f.tabUsers
+        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(d) d.BeginInvoke(Sub()
+                                                                                         AllControls(d).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = name
+                                                                                         AllControls(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                                                                     End Sub))
+        ' Mono's dialog names a file picked in the "\" folder it opens on after that folder...
+        Choose("sign.png")
+        f.btnSign.PerformClick()
+        ' ...and one reached through the folders with "/" only.
+        Choose(output & "/stamp.png")
+        f.btnStamp.PerformClick()
+        Assert.Equal({20, 20}, {f.picSign.Image.Width, f.picStamp.Image.Width})
+        Assert.Equal({"\sign.png", "\stamp.png"}, {f.txtSign.Text, f.txtStamp.Text})
+        f.Dispose()
+    End Sub
 End Class

@@ -269,4 +269,30 @@ Public Class frmStockSuppliesTests
         f.btnExitStock.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub ProductDocumentsAreTakenAsMonosDialogGivesThemFromUnderTheServerFolderOnly()
+        Dim f = OpenWithProduct("INSERT INTO REFERENCE_TABLE (REF_TYPE, REF_FILE, REF_PATH, DOC_TYPE, PART_ID) VALUES ('PRODUCT DATA', 'sds.pdf', 'Specs\', 'SDS', 42)")
+        Dim dir As String = LocalPath.TrimEnd("/"c)
+        ServerPath = dir & "\" ' as the start has it
+        ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
+        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(w)
+                                                                     f.filAttachedDocuments.FileName = name
+                                                                     w.DialogResult = DialogResult.OK
+                                                                 End Sub)
+        Answer()
+        ClickCell(f.dgvStockLevel, 0, 2)
+        Choose(dir & "/Specs/sheet.pdf")
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"sheet.pdf", "Specs\"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
+        ClickCell(f.dgvAttachedDocuments, 0, 2)
+        f.btnEditDocument.PerformClick()
+        Choose(dir & "/Specs/Old/sds1.pdf")
+        f.btnChangeDocument.PerformClick()
+        Assert.Equal({"sds1.pdf", "Specs\Old\"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
+        Choose(Path.GetTempPath() & "sheet.pdf")
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"The attcehed document file path must include '" & ServerPath & "'"}, Messages.ToArray())
+        f.Dispose()
+    End Sub
 End Class
