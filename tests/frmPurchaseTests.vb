@@ -307,6 +307,7 @@ Public Class frmPurchaseTests
             Assert.Equal("Bright Dip Ltd|BRIG01", c.txtCompanyName.Text & "|" & c.txtAccNo.Text)
         Finally
             Quit(m)
+            DlbClkCustomer = 0 ' as frmCompany's save leaves it; later tests open frmCompany
         End Try
     End Sub
 End Class
