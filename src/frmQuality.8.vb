@@ -576,7 +576,7 @@ Partial Public Class frmQuality
         End Try
     End Sub
 
-    Private Sub btnAIAnalysis_Click(sender As Object, e As EventArgs) Handles btnAIAnalysis.Click
+    Friend Sub btnAIAnalysis_Click(sender As Object, e As EventArgs) Handles btnAIAnalysis.Click
 
         ' The 15th character of LoginAuth gates reports. It is checked only when Login is True,
         ' and "0" blocks the run.

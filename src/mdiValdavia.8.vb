@@ -34,6 +34,11 @@ Partial Public Class mdiValdavia
 
     End Sub
 
+    Private Sub tsmNCRAIReport_Click(sender As Object, e As EventArgs) Handles tsmNCRAIReport.Click
+        ' The menu item runs the same AI NCR analysis as Quality's AI Analysis button.
+        frmQuality.btnAIAnalysis_Click(sender, e)
+    End Sub
+
     Private Sub SyncOutputFolder(ByVal serverOutput As String, ByVal localOutput As String)
         Try
             'validate local path

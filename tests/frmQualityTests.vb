@@ -448,15 +448,24 @@ Public Class frmQualityTests
             Go(f.tabNCR, f.tabNCRList)
             Answer(DialogResult.Yes)
             f.btnAIAnalysis.PerformClick()
-            Dim html As String = ""
-            Dim until As Date = Now.AddSeconds(30)
-            Do Until html.EndsWith("</html>") OrElse Now > until
-                Pump(200)
-                If File.Exists(report) Then html = File.ReadAllText(report)
-            Loop
+            Dim Written = Function() As String
+                              Dim text As String = ""
+                              Dim until As Date = Now.AddSeconds(30)
+                              Do Until text.EndsWith("</html>") OrElse Now > until
+                                  Pump(200)
+                                  If File.Exists(report) Then text = File.ReadAllText(report)
+                              Loop
+                              Return text
+                          End Function
+            Dim html As String = Written()
             Assert.Contains("<td>Pitting on bracket</td>", html)
             Assert.Contains("<td>Stain</td>", html)
             Assert.Contains("SUBJECT: Stain", html) ' the service's answer, which repeats the question
+            ' The Reports menu's item runs it too.
+            File.Delete(report)
+            Answer(DialogResult.Yes)
+            m.tsmNCRAIReport.PerformClick()
+            Assert.Contains("<td>Pitting on bracket</td>", Written())
         Finally
             Quit(m)
         End Try
