@@ -490,12 +490,13 @@ Public Class frmSettingsTests
             End Using
         Next
         f.tabSettings.SelectedTab = f.tabUsers
-        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(d) d.BeginInvoke(Sub()
-                                                                                         AllControls(d).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = name
-                                                                                         AllControls(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-                                                                                     End Sub))
+        ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
+        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(d)
+                                                                     f.filAttachedDocuments.FileName = name
+                                                                     d.DialogResult = DialogResult.OK
+                                                                 End Sub)
         ' Mono's dialog names a file picked in the "\" folder it opens on after that folder...
-        Choose("sign.png")
+        Choose(ServerPath & "Shared\ObmeRen\Output/sign.png")
         f.btnSign.PerformClick()
         ' ...and one reached through the folders with "/" only.
         Choose(output & "/stamp.png")
