@@ -484,21 +484,22 @@ Public Class frmQualityTests
         For Each name As String In {dir & "/QA/burn.doc", dir & "/QA/Old/burn1.doc", Path.GetTempPath() & "burn.doc"}
             File.WriteAllText(name, "")
         Next
-        ' Mono's file dialog gives the file with "/" folders.
-        f.filAttachedDocuments.FileName = dir & "/QA/burn.doc"
-        CloseWhenShown("DialogForm", accept:=True)
+        ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
+        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(d)
+                                                                     f.filAttachedDocuments.FileName = name
+                                                                     d.DialogResult = DialogResult.OK
+                                                                 End Sub)
+        Choose(dir & "/QA/burn.doc")
         f.btnAttachNewDocument.PerformClick()
         f.cboDocumentType.Text = "PHOTO"
         f.btnAddUpdateDocument.PerformClick()
         Assert.Equal({"burn.doc", "QA\"}, Query("SELECT REF_FILE, REF_PATH FROM REFERENCE_TABLE").Rows(0).ItemArray)
         Raise(f.dgvAttachedDocuments, "OnClick", EventArgs.Empty)
         f.btnEditDocument.PerformClick()
-        f.filAttachedDocuments.FileName = dir & "/QA/Old/burn1.doc"
-        CloseWhenShown("DialogForm", accept:=True)
+        Choose(dir & "/QA/Old/burn1.doc")
         f.btnChangeDocument.PerformClick()
         Assert.Equal(("burn1.doc", "QA\Old\"), (f.txtDocument.Text, f.txtDocumentPath.Text))
-        f.filAttachedDocuments.FileName = Path.GetTempPath() & "burn.doc"
-        CloseWhenShown("DialogForm", accept:=True)
+        Choose(Path.GetTempPath() & "burn.doc")
         f.btnAttachNewDocument.PerformClick()
         Assert.Equal({"The attcehed document file path must include '" & ServerPath & "'"}, Messages.ToArray())
         f.Close()
