@@ -77,6 +77,17 @@ Friend Module TestSupport
         Watcher.Start()
     End Sub
 
+    ''' <summary>
+    ''' Once Mono's open-file dialog shows, the user picks this file in it and presses OK: the dialog
+    ''' gives the name as it is passed ("/" folders).
+    ''' </summary>
+    Friend Sub ChooseInDialog(ByVal dialog As FileDialog, ByVal name As String)
+        WhenShown("DialogForm", Sub(d)
+                                    dialog.FileName = name
+                                    d.DialogResult = DialogResult.OK
+                                End Sub)
+    End Sub
+
     Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Visible AndAlso Dialogs.ContainsKey(f.GetType().Name) Then

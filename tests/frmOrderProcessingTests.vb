@@ -700,10 +700,7 @@ Public Class frmOrderProcessingTests
         File.WriteAllText(ServerPath & "Docs/drawing.pdf", "%PDF")
         f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
         ' The user picks the file in the open-file dialog (Mono's DialogForm) and presses OK.
-        WhenShown("DialogForm", Sub(w)
-                                    GetType(FileDialog).GetField("fileNames", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f.filAttachedDocuments, {ServerPath & "Docs/drawing.pdf"})
-                                    w.DialogResult = DialogResult.OK
-                                End Sub)
+        ChooseInDialog(f.filAttachedDocuments, ServerPath & "Docs/drawing.pdf")
         f.btnAttachNewDocument.PerformClick()
         Assert.Equal({"drawing.pdf", "Docs/"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
         Assert.True(f.pnlAttachedDocuments.Visible)
@@ -997,10 +994,7 @@ Public Class frmOrderProcessingTests
             File.WriteAllText(name, "%PDF")
         Next
         ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
-        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(w)
-                                                                     GetType(FileDialog).GetField("fileNames", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f.filAttachedDocuments, {name})
-                                                                     w.DialogResult = DialogResult.OK
-                                                                 End Sub)
+        Dim Choose = Sub(name As String) ChooseInDialog(f.filAttachedDocuments, name)
         FillBookIn(f, "PO-1", "20")
         f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
         Answer()

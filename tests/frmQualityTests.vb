@@ -485,10 +485,7 @@ Public Class frmQualityTests
             File.WriteAllText(name, "")
         Next
         ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
-        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(d)
-                                                                     f.filAttachedDocuments.FileName = name
-                                                                     d.DialogResult = DialogResult.OK
-                                                                 End Sub)
+        Dim Choose = Sub(name As String) ChooseInDialog(f.filAttachedDocuments, name)
         Choose(dir & "/QA/burn.doc")
         f.btnAttachNewDocument.PerformClick()
         f.cboDocumentType.Text = "PHOTO"

@@ -491,10 +491,7 @@ Public Class frmSettingsTests
         Next
         f.tabSettings.SelectedTab = f.tabUsers
         ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
-        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(d)
-                                                                     f.filAttachedDocuments.FileName = name
-                                                                     d.DialogResult = DialogResult.OK
-                                                                 End Sub)
+        Dim Choose = Sub(name As String) ChooseInDialog(f.filAttachedDocuments, name)
         ' Mono's dialog names a file picked in the "\" folder it opens on after that folder...
         Choose(ServerPath & "Shared\ObmeRen\Output/sign.png")
         f.btnSign.PerformClick()

@@ -276,10 +276,7 @@ Public Class frmStockSuppliesTests
         Dim dir As String = LocalPath.TrimEnd("/"c)
         ServerPath = dir & "\" ' as the start has it
         ' The user picks the file in Mono's open-file dialog, which gives it with "/" folders.
-        Dim Choose = Sub(name As String) WhenShown("DialogForm", Sub(w)
-                                                                     f.filAttachedDocuments.FileName = name
-                                                                     w.DialogResult = DialogResult.OK
-                                                                 End Sub)
+        Dim Choose = Sub(name As String) ChooseInDialog(f.filAttachedDocuments, name)
         Answer()
         ClickCell(f.dgvStockLevel, 0, 2)
         Choose(dir & "/Specs/sheet.pdf")
