@@ -288,7 +288,11 @@ Public Class frmCompanyTests
         Assert.Empty(Query("SELECT * FROM COMPANIES WHERE ACC_REF='NEW02'").Rows)
         Assert.Equal({"NEW02"}, f.dgvCTA.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
         Pick(f, "Acme Plating Ltd")
-        Pump(800)
+        ' The balance is read on the form's one-shot tmrSage tick; a busy machine may be late for it.
+        Dim until As Date = Now.AddSeconds(10)
+        Do While f.tmrSage.Enabled And Now < until
+            Pump(50)
+        Loop
         Assert.Equal("250.00", f.txtCredit.Text)
         f.Dispose()
         SageDSN = "" : SageDSNInstalled = False
