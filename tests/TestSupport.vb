@@ -111,6 +111,14 @@ Friend Module TestSupport
         Loop
     End Sub
 
+    ''' <summary>Pumps until a form's one-shot timer has ticked (its handler disables it), for at most 10 seconds: a busy machine may be late for it.</summary>
+    Friend Sub WaitForTick(ByVal t As Timer)
+        Dim until As Date = Now.AddSeconds(10)
+        Do While t.Enabled And Now < until
+            Pump(50)
+        Loop
+    End Sub
+
     Private Function Main() As mdiValdavia
         Return ObmeRen.My.MyProject.Forms.mdiValdavia
     End Function

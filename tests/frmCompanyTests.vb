@@ -110,7 +110,7 @@ Public Class frmCompanyTests
         Dim r = Query("SELECT REC_ID, COMPANY_TYPE, MAIN_TOWN, CREDIT_LIMIT, SETTINGS_STRING FROM COMPANIES WHERE ACC_REF='CHRO01'").Rows(0)
         Assert.Equal("3|CUSTOMER|Hull|500|0010000000000000000", String.Join("|", r.ItemArray))
         Assert.True(f.pnlSaved.Visible)
-        Pump(2000)
+        WaitForTick(f.tmrSaved)
         Assert.False(f.pnlSaved.Visible)
         Assert.Equal("", f.txtCompanyName.Text)
 
@@ -288,11 +288,7 @@ Public Class frmCompanyTests
         Assert.Empty(Query("SELECT * FROM COMPANIES WHERE ACC_REF='NEW02'").Rows)
         Assert.Equal({"NEW02"}, f.dgvCTA.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
         Pick(f, "Acme Plating Ltd")
-        ' The balance is read on the form's one-shot tmrSage tick; a busy machine may be late for it.
-        Dim until As Date = Now.AddSeconds(10)
-        Do While f.tmrSage.Enabled And Now < until
-            Pump(50)
-        Loop
+        WaitForTick(f.tmrSage)
         Assert.Equal("250.00", f.txtCredit.Text)
         f.Dispose()
         SageDSN = "" : SageDSNInstalled = False
