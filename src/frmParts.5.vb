@@ -24,7 +24,7 @@ Partial Public Class frmParts
     ''' show "0" instead.
     ''' </summary>
     Private Sub GetTotalPartQty()
-        SQL = "SELECT SUM(ORDER_QTY), COUNT(ID), SUM(PROCESSED_QTY) FROM JOBS WHERE PART_ID=" & PartRecID
+        SQL = "SELECT SUM(ORDER_QTY), COUNT(ID), SUM(PROCESSED_QTY) FROM JOBS WHERE BATCH_NO<>'JOB PROFILE' AND PART_ID=" & PartRecID
         Dim cn As New OleDbConnection
         Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable

@@ -101,6 +101,8 @@ Public Class frmPartsTests
     Public Sub OpeningAPartFillsItsDetailsHistoryAndTotals()
         Seed()
         Query("INSERT INTO REFERENCE_TABLE (ATTCODE, PART_ID) VALUES ('PART',1)")
+        ' The part's job profile is a JOBS row too, but no job.
+        Query("INSERT INTO JOBS (REC_ID, JOB_NO, COY_ID, PART_ID, FINISH_ID, SPECIFICATION_ID, DEPT_ID, BATCH_NO) VALUES (3,'P000001',1,1,1,1,1,'JOB PROFILE')")
         Dim f = OpenParts()
         TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
         OpenRow(f, "BRACKET")

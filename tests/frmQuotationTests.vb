@@ -301,18 +301,21 @@ Public Class frmQuotationTests
     Public Sub TheCustomersCopyShowsEachLinesQuantityAndNoInternalNotes()
         Dim f = QuotationWithALine()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "Quotation.dXof"), DPXOutputPath & "Quotation.dXof", True)
+        Query("INSERT INTO SPECIFICATIONS (REC_ID, SPECIFICATION, FINISH_ID) VALUES (2, 'ASTM B841 Class 1', 1)")
         Pick(f, f.txtPart, "SH")
         Pick(f, f.txtFinish, "zin")
-        f.txtQty.Text = "25" : f.txtPrice.Text = "1.80" : f.cboUnits.Text = "KG"
+        Pick(f, f.txtSpecification, "ASTM")
+        f.txtQty.Text = "150" : f.txtPrice.Text = "1.80" : f.cboUnits.Text = "EA"
         f.btnAddItem.PerformClick()
         f.txtQuotationNotes.Text = "Cost 1.20 + 50pc"
         f.btnSaveQuotation.PerformClick()
         f.btnEmailPDF.PerformClick()
         Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & ServerPath & "Shared/ObmeRen/Output/Quotation00001.pdf""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim printed As String = gs.StandardOutput.ReadToEnd()
-        ' The shipped template once printed the internal notes box and no quantity column.
+        ' The shipped template once printed the internal notes box and no quantity column, then a
+        ' quantity that ran into a specification of this length ("ASTM B841 Class 1150 EA").
         Assert.Contains("100 EA", printed)
-        Assert.Contains("25 KG", printed)
+        Assert.Matches("ASTM B841 Class 1 +150 EA", printed)
         Assert.DoesNotContain("Cost 1.20", printed)
         f.Dispose()
     End Sub
