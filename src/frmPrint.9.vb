@@ -170,8 +170,8 @@ Partial Public Class frmPrint
                     Next
                     ' A certificate carries the signature and stamp of the user who made it.
                     If Certificates Then
-                        If InStr(UCase(s1), "USERSIGN") <> 0 And dgvCertificates.Rows(Row).Cells(18).Value & "" <> "" Then ImagePath = ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(18).Value
-                        If InStr(UCase(s1), "USERSTAMP") <> 0 And dgvCertificates.Rows(Row).Cells(19).Value & "" <> "" Then ImagePath = ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(19).Value
+                        If InStr(UCase(s1), "USERSIGN") <> 0 And dgvCertificates.Rows(Row).Cells(18).Value & "" <> "" Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(18).Value, "\", IO.Path.DirectorySeparatorChar)
+                        If InStr(UCase(s1), "USERSTAMP") <> 0 And dgvCertificates.Rows(Row).Cells(19).Value & "" <> "" Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(19).Value, "\", IO.Path.DirectorySeparatorChar)
                     End If
                     s1 = oRead.ReadLine
                     X = Val(Mid(s1, 2, 3))

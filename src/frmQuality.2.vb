@@ -122,14 +122,14 @@ Partial Public Class frmQuality
         Try
           ' No separator is added after "Output", so the stored file name must supply its own
           ' leading one.
-          picSign.Image = Image.FromFile(ServerPath & "Shared\ObmeRen\Output" & ds.Rows(0)(1) & "")
+          picSign.Image = Image.FromFile(Replace(ServerPath & "Shared\ObmeRen\Output" & ds.Rows(0)(1) & "", "\", IO.Path.DirectorySeparatorChar))
           ' The text is set only after the image loads, so a failed load leaves both empty.
           txtSign.Text = ds.Rows(0)(1) & ""
         Catch ex As Exception
 
         End Try
         Try
-          picStamp.Image = Image.FromFile(ServerPath & "Shared\ObmeRen\Output" & ds.Rows(0)(2) & "")
+          picStamp.Image = Image.FromFile(Replace(ServerPath & "Shared\ObmeRen\Output" & ds.Rows(0)(2) & "", "\", IO.Path.DirectorySeparatorChar))
           txtStamp.Text = ds.Rows(0)(2) & ""
         Catch ex As Exception
 

@@ -443,12 +443,12 @@ Partial Public Class frmQuality
             txtStamp.Text = dgvCertificates.CurrentRow.Cells(10).Value + ""
             Try
                 ' No separator is added after "Output", so the stored file name must supply it.
-                picSign.Image = Image.FromFile(ServerPath & "Shared\ObmeRen\Output" & txtSign.Text)
+                picSign.Image = Image.FromFile(Replace(ServerPath & "Shared\ObmeRen\Output" & txtSign.Text, "\", IO.Path.DirectorySeparatorChar))
             Catch ex As Exception
 
             End Try
             Try
-                picStamp.Image = Image.FromFile(ServerPath & "Shared\ObmeRen\Output" & txtStamp.Text)
+                picStamp.Image = Image.FromFile(Replace(ServerPath & "Shared\ObmeRen\Output" & txtStamp.Text, "\", IO.Path.DirectorySeparatorChar))
             Catch ex As Exception
 
             End Try

@@ -147,7 +147,7 @@ Partial Public Class frmQuality
                             If txtSign.Text <> "" Then
                                 ' The text box value is appended directly after "Output", with no
                                 ' separator added.
-                                If InStr(UCase(s1), "USERSIGN") <> 0 Then ImagePath = ServerPath & "Shared\ObmeRen\Output" & txtSign.Text
+                                If InStr(UCase(s1), "USERSIGN") <> 0 Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & txtSign.Text, "\", IO.Path.DirectorySeparatorChar)
                             Else
                                 ' An empty text box clears the path, and the check before drawing
                                 ' then skips the image.
@@ -155,7 +155,7 @@ Partial Public Class frmQuality
                             End If
 
                             If txtStamp.Text <> "" Then
-                                If InStr(UCase(s1), "USERSTAMP") <> 0 Then ImagePath = ServerPath & "Shared\ObmeRen\Output" & txtStamp.Text
+                                If InStr(UCase(s1), "USERSTAMP") <> 0 Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & txtStamp.Text, "\", IO.Path.DirectorySeparatorChar)
                             Else
                                 If InStr(UCase(s1), "USERSTAMP") <> 0 Then ImagePath = ""
                             End If

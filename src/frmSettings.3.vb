@@ -122,13 +122,13 @@ Partial Public Class frmSettings
 
         ' A missing or unreadable image file just leaves the picture box empty.
         Try
-            picSign.Image = System.Drawing.Bitmap.FromFile(ServerPath & "Shared\ObmeRen\Output" & txtSign.Text)
+            picSign.Image = System.Drawing.Bitmap.FromFile(Replace(ServerPath & "Shared\ObmeRen\Output" & txtSign.Text, "\", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
 
         End Try
 
         Try
-            picStamp.Image = System.Drawing.Bitmap.FromFile(ServerPath & "Shared\ObmeRen\Output" & txtStamp.Text)
+            picStamp.Image = System.Drawing.Bitmap.FromFile(Replace(ServerPath & "Shared\ObmeRen\Output" & txtStamp.Text, "\", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
 
         End Try

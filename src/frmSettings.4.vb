@@ -699,9 +699,9 @@ Partial Public Class frmSettings
         ' ServerPath and LocalPath must already end with a path separator, because the folder
         ' names are appended directly.
         If ShareddXof = True Then
-            DPXOutputPath = ServerPath & "Shared\ObmeRen\Output\"
+            DPXOutputPath = Replace(ServerPath & "Shared\ObmeRen\Output\", "\", IO.Path.DirectorySeparatorChar)
         Else
-            DPXOutputPath = LocalPath & "Output\"
+            DPXOutputPath = Replace(LocalPath & "Output\", "\", IO.Path.DirectorySeparatorChar)
         End If
 
 

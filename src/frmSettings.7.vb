@@ -84,12 +84,12 @@ Partial Public Class frmSettings
         If ShareddXof = True Then
             ' ServerPath, LocalPath and DatabasePath are joined by plain concatenation here and
             ' elsewhere, so each must end with a backslash.
-            DPXOutputPath = ServerPath + "Shared\ObmeRen\Output\"
+            DPXOutputPath = Replace(ServerPath + "Shared\ObmeRen\Output\", "\", IO.Path.DirectorySeparatorChar)
             ' Only the shared setting pushes local output files to the server. Switching back to
             ' local copies nothing.
             SyncOutputFolder(Path.Combine(ServerPath, "Shared\ObmeRen\Output"), Path.Combine(LocalPath, "Output"))
         Else
-            DPXOutputPath = LocalPath + "Output\"
+            DPXOutputPath = Replace(LocalPath + "Output\", "\", IO.Path.DirectorySeparatorChar)
         End If
 
     End Sub

@@ -583,10 +583,10 @@ Partial Public Class mdiValdavia
         ' With shared output, files go to the server folder and are synced into the local Output
         ' folder.
         If ShareddXof Then
-            DPXOutputPath = ServerPath & "Shared\ObmeRen\Output\"
+            DPXOutputPath = Replace(ServerPath & "Shared\ObmeRen\Output\", "\", IO.Path.DirectorySeparatorChar)
             SyncOutputFolder(Path.Combine(ServerPath, "Shared\ObmeRen\Output"), Path.Combine(LocalPath, "Output"))
         Else
-            DPXOutputPath = LocalPath & "Output\"
+            DPXOutputPath = Replace(LocalPath & "Output\", "\", IO.Path.DirectorySeparatorChar)
         End If
 
         If UseBMPLogoFirst = False Then

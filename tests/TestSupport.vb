@@ -175,14 +175,24 @@ Friend Module TestSupport
         Next
     End Sub
 
-    ''' <summary>The text of the queue's last job, read once the job is done from the PDF cups-pdf wrote of it in ~/PDF.</summary>
-    Friend Function PrintedText(ByVal queue As String) As String
+    ''' <summary>The PDF cups-pdf wrote in ~/PDF of the queue's last job, once the job is done.</summary>
+    Friend Function PrintedPdf(ByVal queue As String) As String
         Dim job As Integer = LastJob(queue), until As Date = Now.AddSeconds(20), done As String = ""
         Do While Not done.Contains(queue & "-" & job & " ") And Now < until
             Pump(200)
             done = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o " & queue) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Loop
-        Dim pdf As String = Directory.GetFiles(Environment.GetEnvironmentVariable("HOME") & "/PDF", "*-job_" & job & ".pdf").Single()
-        Return Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Return Directory.GetFiles(Environment.GetEnvironmentVariable("HOME") & "/PDF", "*-job_" & job & ".pdf").Single()
+    End Function
+
+    ''' <summary>The text of the queue's last job.</summary>
+    Friend Function PrintedText(ByVal queue As String) As String
+        Return Process.Start(New ProcessStartInfo("pdftotext", """" & PrintedPdf(queue) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+    End Function
+
+    ''' <summary>How many pictures the queue's last job holds, as pdfimages lists them under its two heading lines.</summary>
+    Friend Function PrintedImages(ByVal queue As String) As Integer
+        Dim listing As String = Process.Start(New ProcessStartInfo("pdfimages", "-list """ & PrintedPdf(queue) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Return listing.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length - 2
     End Function
 End Module

@@ -9,6 +9,26 @@ Public Class frmDispatchTests
     ''' </summary>
     Private Function NewDispatch() As frmDispatch
         Dim dir As String = NewDatabase()
+        AddAcmeAndBrook()
+        DPXOutputPath = dir & "/Output/"
+        ServerPath = dir & "/"
+        Directory.CreateDirectory(dir & "/Output")
+        Directory.CreateDirectory(dir & "/Shared/ObmeRen/Output")
+        File.WriteAllText(dir & "/Output/DeliveryNote.dXof", String.Join(vbLf, "PRINTER PORTRAIT", "RECORDS(20)", "TEXT.DOCUMENTNO", "X150Y010",
+            "TEXT.DISPATCHCOMPANY", "X010Y030", "LIST.DELIVERYADDRESS[4]", "X010Y035", "LIST.BATCH[5]", "X010Y100", "LIST.QTY[5]", "X060Y100",
+            "EMAIL", "Please find our delivery note attached.", "/\", "ENDF"))
+        File.WriteAllText(dir & "/Output/Printer.inf", "DeliveryNote=PDF" & vbLf & "END" & vbLf)
+        User = "" : Login = False : CanPDFAttach = 1 : LockDates = False : DelRef = False : MultiDocBatchPrint = True
+        UseSubConOps = True : WarnOnStop = False : ShowCustomerNotes = 0 : PrintNotification = 0 : MJCMode = 0
+        DefaultPrint2DeliveryNotes = 0 : DocumentChar = "D" : CurrentPrinter = ""
+        Dim f As New frmDispatch
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    ''' <summary>Customers Acme Engineering and Brook Motors, supplier Coat Co, and their jobs' batches, as NewDispatch's summary tells.</summary>
+    Private Sub AddAcmeAndBrook()
         Query("INSERT INTO COMPANIES (ID, REC_ID, ACC_REF, COMPANY_NAME, COMPANY_TYPE, MAIN_ADD1, MAIN_TOWN, MAIN_CODE, MAIN_EMAIL, NOTES, SETTINGS_STRING, STRAPLINE, ACC_TYPE, ON_STOP) VALUES (1, 1, 'ACME01', 'Acme Engineering', 'CUSTOMER', '1 Mill Lane', 'Sheffield', 'S1 2AB', 'orders@acme.test', 'Goods in at the back', '0000000', 'Quality first', 'A', 0)")
         Query("INSERT INTO COMPANIES (ID, REC_ID, ACC_REF, COMPANY_NAME, COMPANY_TYPE, MAIN_ADD1, MAIN_TOWN, SETTINGS_STRING, ON_STOP) VALUES (2, 2, 'BROO01', 'Brook Motors', 'CUSTOMER', '2 Brook St', 'Leeds', '0000000', 0)")
         Query("INSERT INTO COMPANIES (ID, REC_ID, ACC_REF, COMPANY_NAME, COMPANY_TYPE, MAIN_ADD1, MAIN_TOWN, SETTINGS_STRING) VALUES (3, 3, 'COAT01', 'Coat Co', 'SUPPLIER', '3 Dip Road', 'Hull', '0000000')")
@@ -28,22 +48,7 @@ Public Class frmDispatchTests
         Query("INSERT INTO BATCH (REC_ID, BATCH_NO, BATCH_DATE, BATCH_QTY, JOB_ID, JOB_BATCH, DISPATCH_ID, COY_ID) VALUES (4, '101/J', '2026-01-06 00:00:00', 3, 1, 1, 0, 1)")
         Query("INSERT INTO BATCH (REC_ID, BATCH_NO, BATCH_DATE, BATCH_QTY, JOB_ID, JOB_BATCH, DISPATCH_ID, COY_ID, SC_ID) VALUES (5, '101/S', '2026-01-06 00:00:00', 4, 1, 2, 0, 1, 3)")
         Query("UPDATE SETTINGS SET PDF_TIME=200")
-        DPXOutputPath = dir & "/Output/"
-        ServerPath = dir & "/"
-        Directory.CreateDirectory(dir & "/Output")
-        Directory.CreateDirectory(dir & "/Shared/ObmeRen/Output")
-        File.WriteAllText(dir & "/Output/DeliveryNote.dXof", String.Join(vbLf, "PRINTER PORTRAIT", "RECORDS(20)", "TEXT.DOCUMENTNO", "X150Y010",
-            "TEXT.DISPATCHCOMPANY", "X010Y030", "LIST.DELIVERYADDRESS[4]", "X010Y035", "LIST.BATCH[5]", "X010Y100", "LIST.QTY[5]", "X060Y100",
-            "EMAIL", "Please find our delivery note attached.", "/\", "ENDF"))
-        File.WriteAllText(dir & "/Output/Printer.inf", "DeliveryNote=PDF" & vbLf & "END" & vbLf)
-        User = "" : Login = False : CanPDFAttach = 1 : LockDates = False : DelRef = False : MultiDocBatchPrint = True
-        UseSubConOps = True : WarnOnStop = False : ShowCustomerNotes = 0 : PrintNotification = 0 : MJCMode = 0
-        DefaultPrint2DeliveryNotes = 0 : DocumentChar = "D" : CurrentPrinter = ""
-        Dim f As New frmDispatch
-        f.Show()
-        Pump()
-        Return f
-    End Function
+    End Sub
 
     ''' <summary>Raises a protected On... event method of a control, as the user's action does.</summary>
     Private Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
@@ -378,5 +383,23 @@ Public Class frmDispatchTests
         ' The page counter once started at 0: "Page 0 of 1" with the batches, then an empty "Page 1 of 1".
         Assert.Equal({"Page 1 of 1"}, Text.RegularExpressions.Regex.Matches(PrintedText("PDF"), "Page \d+ of \d+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value).ToArray())
         f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ANoteFromTheStartedProgramPrintsTheLogoOfItsOutputFolder()
+        ' The start names the Output folder beside the program, which holds the shipped Logo.jpg.
+        Dim m As mdiValdavia = StartProgram(beforeStart:=AddressOf AddAcmeAndBrook)
+        Try
+            m.btnDispatch.PerformClick()
+            Pump(300)
+            Dim f = CType(m.ActiveMdiChild, frmDispatch)
+            SaveAcmeNote(f)
+            Answer()
+            f.btnPrint.PerformClick()
+            ' GDI+ once refused the folder's name in "" and the note printed without its logo.
+            Assert.Equal(1, PrintedImages("Valdavia"))
+        Finally
+            Quit(m)
+        End Try
     End Sub
 End Class

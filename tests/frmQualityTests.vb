@@ -248,6 +248,51 @@ Public Class frmQualityTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub ACertificateIsSavedWithItsUsersSignatureAndStampAndPrintsThemFromQualityAndBatchPrint()
+        Dim f = NewQuality()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "Certificate.dXof"), DPXOutputPath & OutPutFile(5), True)
+        Dim dir As String = ServerPath.TrimEnd("/"c)
+        ServerPath = dir & "\" ' as the start has it
+        Directory.CreateDirectory(dir & "/Shared/ObmeRen/Output")
+        For Each name As String In {"sign.jpg", "stamp.jpg"}
+            Using b As New Bitmap(40, 20)
+                b.Save(dir & "/Shared/ObmeRen/Output/" & name, Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        Query("INSERT INTO USERS (USERNAME, SIGNATURE, STAMP) VALUES ('ANNE', '\sign.jpg', '\stamp.jpg')")
+        User = "ANNE"
+        f.btnReset.PerformClick()
+        Assert.NotNull(f.picSign.Image)
+        Assert.NotNull(f.picStamp.Image)
+        ClickRow(f.dgvCustomers, 0)
+        Tick(f, 0)
+        f.btnSaveCertificate.PerformClick()
+        Assert.Equal("\sign.jpg|\stamp.jpg", String.Join("|", Query("SELECT SIGNATURE, STAMP FROM CERTIFICATES").Rows(0).ItemArray))
+        ' The names were once opened with "\" folders, which GDI+ refuses, and the template had no
+        ' place for them.
+        Dim batch As New frmPrint
+        batch.Show()
+        Pump()
+        batch.chkPrintJobcards.Checked = False : batch.chkPrintDeliveryNotes.Checked = False : batch.chkPrintInvoices.Checked = False : batch.chkEmailInvoices.Checked = False
+        batch.btnPrint.PerformClick()
+        Assert.Equal(2, PrintedImages("Valdavia"))
+        batch.Close()
+        f.chkPrintPreview.Checked = False
+        f.btnPrintCertificate.PerformClick()
+        Assert.Equal(2, PrintedImages("Valdavia"))
+        ' Opened from the list by another user, it keeps showing its own user's pictures.
+        User = "BEN"
+        f.btnReset.PerformClick()
+        f.chkKeepOriginalUser.Checked = True
+        Go(f.tabCertificateList)
+        ClickRow(f.dgvCertificates, 0)
+        f.btnEditCertificate.PerformClick()
+        Assert.NotNull(f.picSign.Image)
+        Assert.NotNull(f.picStamp.Image)
+        f.Close()
+    End Sub
+
     ' ---- audit / test / inspection reports ----
 
     ''' <summary>Types the start of the job number into its box and picks it from the list shown.</summary>

@@ -500,6 +500,12 @@ Public Class frmSettingsTests
         f.btnStamp.PerformClick()
         Assert.Equal({20, 20}, {f.picSign.Image.Width, f.picStamp.Image.Width})
         Assert.Equal({"\sign.png", "\stamp.png"}, {f.txtSign.Text, f.txtStamp.Text})
+        ' Saved with the user, both show again when the user is selected once more.
+        f.txtUsername.Text = "ANNE"
+        f.btnAddEditUser.PerformClick()
+        ClickCell(f.dgvUsers, 0, 1)
+        Assert.Equal("ANNE", f.txtUsername.Text)
+        Assert.Equal({20, 20}, {f.picSign.Image.Width, f.picStamp.Image.Width})
         f.Dispose()
     End Sub
 End Class
