@@ -396,7 +396,7 @@ Public Class frmDispatchTests
             SaveAcmeNote(f)
             Answer()
             f.btnPrint.PerformClick()
-            ' GDI+ once refused the folder's name in "" and the note printed without its logo.
+            ' GDI+ once refused the folder's name with "\" and the note printed without its logo.
             Assert.Equal(1, PrintedImages("Valdavia"))
         Finally
             Quit(m)
