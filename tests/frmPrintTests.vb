@@ -179,6 +179,8 @@ Public Class frmPrintTests
         Assert.Equal("Print 2 invoices", f.chkPrintInvoices.Text)
         f.btnExit.PerformClick()
         Assert.True(f.IsDisposed)
+        ' The closed window's refresh once went on querying the database.
+        Assert.False(f.tmrRefresh.Enabled)
     End Sub
 
     <Fact>

@@ -268,6 +268,7 @@ Public Class frmStockSuppliesTests
         Dim f = OpenWithProduct()
         f.btnExitStock.PerformClick()
         Assert.True(f.IsDisposed)
+        Assert.False(f.tmrDateRefresh.Enabled)
     End Sub
 
     <Fact>
