@@ -301,21 +301,23 @@ Public Class frmQuotationTests
     Public Sub TheCustomersCopyShowsEachLinesQuantityAndNoInternalNotes()
         Dim f = QuotationWithALine()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "Quotation.dXof"), DPXOutputPath & "Quotation.dXof", True)
-        Query("INSERT INTO SPECIFICATIONS (REC_ID, SPECIFICATION, FINISH_ID) VALUES (2, 'ASTM B841 Class 1', 1)")
-        Pick(f, f.txtPart, "SH")
-        Pick(f, f.txtFinish, "zin")
-        Pick(f, f.txtSpecification, "ASTM")
-        f.txtQty.Text = "150" : f.txtPrice.Text = "1.80" : f.cboUnits.Text = "EA"
+        Query("INSERT INTO PARTS (REC_ID, COY_ID, PART_REF, PART_NO, PART_NAME, UNITS, ISS) VALUES (3, 1, 'R3', 'HM-3000', 'Hydraulic manifold blocks', 'ea', 'A')")
+        Query("INSERT INTO FINISH (REC_ID, FINISH, FINISH_DESC) VALUES (2, 'QUO-ZNNI-BLACK', 'Zinc nickel black')")
+        Query("INSERT INTO SPECIFICATIONS (REC_ID, SPECIFICATION, FINISH_ID) VALUES (2, 'MIL-A-8625F Type II Class 1', 2)")
+        Pick(f, f.txtPart, "HM")
+        Pick(f, f.txtFinish, "QUO")
+        Pick(f, f.txtSpecification, "MIL")
+        f.txtQty.Text = "1500" : f.txtPrice.Text = "1.80" : f.cboUnits.Text = "EA"
         f.btnAddItem.PerformClick()
         f.txtQuotationNotes.Text = "Cost 1.20 + 50pc"
         f.btnSaveQuotation.PerformClick()
         f.btnEmailPDF.PerformClick()
         Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & ServerPath & "Shared/ObmeRen/Output/Quotation00001.pdf""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim printed As String = gs.StandardOutput.ReadToEnd()
-        ' The shipped template once printed the internal notes box and no quantity column, then a
-        ' quantity that ran into a specification of this length ("ASTM B841 Class 1150 EA").
+        ' The shipped template once printed the internal notes box and no quantity column, then
+        ' columns too narrow for such values, each running into the next.
         Assert.Contains("100 EA", printed)
-        Assert.Matches("ASTM B841 Class 1 +150 EA", printed)
+        Assert.Matches("HM-3000 +Hydraulic manifold blocks +QUO-ZNNI-BLACK +MIL-A-8625F Type II Class 1 +1500 EA +1.80", printed)
         Assert.DoesNotContain("Cost 1.20", printed)
         f.Dispose()
     End Sub
