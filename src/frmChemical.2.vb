@@ -406,10 +406,10 @@ Partial Public Class frmChemical
         ' query changes what lands in each box.
         SRecID = dgvSolution.CurrentRow.Cells(0).Value
         txtSolutionName.Text = dgvSolution.CurrentRow.Cells(1).Value + ""
-        txtMinTemp.Text = dgvSolution.CurrentRow.Cells(2).Value
-        txtMaxTemp.Text = dgvSolution.CurrentRow.Cells(3).Value
-        txtMinpH.Text = dgvSolution.CurrentRow.Cells(4).Value
-        txtMaxpH.Text = dgvSolution.CurrentRow.Cells(5).Value
+        txtMinTemp.Text = Convert.ToString(dgvSolution.CurrentRow.Cells(2).Value)
+        txtMaxTemp.Text = Convert.ToString(dgvSolution.CurrentRow.Cells(3).Value)
+        txtMinpH.Text = Convert.ToString(dgvSolution.CurrentRow.Cells(4).Value)
+        txtMaxpH.Text = Convert.ToString(dgvSolution.CurrentRow.Cells(5).Value)
         txtSolutionNotes.Text = dgvSolution.CurrentRow.Cells(6).Value + ""
         Call RefreshSolutionChemistry()
         btnDeleteSolution.Enabled = True
