@@ -440,8 +440,8 @@ Partial Public Class frmChemical
         prCn.ConnectionString = ValdaviaDBCS
 
         SQL = "INSERT INTO PROCESS_CHEMISTRY(SOLUTION_ID, PRODUCT_ID, OUTER_MIN, SHOP_MIN, " &
-            " SHOP_MAX, OUTER_MAX, UNITS, NOTES) VALUES(" & SRecID & ", " & CID & ", " & Val(txtMnOR.Text) & ", " & Val(txtMnIR.Text) & "," &
-            " " & Val(txtMxIR.Text) & ", " & Val(txtMxOR.Text) & ",?, ?)"
+            " SHOP_MAX, OUTER_MAX, UNITS, NOTES) VALUES(" & SRecID & ", " & CID & ", " & Val(txtMnOR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " & Val(txtMnIR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & "," &
+            " " & Val(txtMxIR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " & Val(txtMxOR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ",?, ?)"
         prDa = New OleDb.OleDbDataAdapter(SQL, prCn)
         prDa.SelectCommand.Parameters.AddWithValue("@UNITS", cboRangeUnits.Text)
         prDa.SelectCommand.Parameters.AddWithValue("@NOTES", txtProcessChemistryNotes.Text)
