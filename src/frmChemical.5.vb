@@ -180,6 +180,8 @@ Partial Public Class frmChemical
                     ' The unit in cell 8 decides the total's unit; the names are matched exactly
                     ' after upper-casing.
                     AdditionUnit = UCase(dgvChemicalsToAnalyse.Rows(i).Cells(8).Value)
+                    TotalVol = 0
+                    SolUnit = ""
                     Select Case AdditionUnit
                         Case "G/L", "G / L", "GRM/L", "G/LTR", "GRM/LTR"
                             SolUnit = "Kg"
@@ -221,8 +223,8 @@ Partial Public Class frmChemical
 
         Dim objReader As New StreamReader(DPXOutputPath & DocumentType)
 
-        ' The file must contain an ENDF line; the loop has no other exit.
-        Do While UCase(strLine) <> "ENDF"      'search file for information required
+        ' The loop stops at an ENDF line or at the end of the file.
+        Do While UCase(strLine) <> "ENDF" AndAlso Not objReader.EndOfStream      'search file for information required
 
             strLine = objReader.ReadLine()
 
@@ -291,7 +293,7 @@ Partial Public Class frmChemical
 
             ' Each line is DOC=PRINTER; a match needs DocumentType to equal DOC plus ".DXOF",
             ' ignoring case, and a later match overrides an earlier one.
-            Do While UCase(strLine) <> "END"
+            Do While UCase(strLine) <> "END" AndAlso Not objReader.EndOfStream
 
                 strLine = objReader.ReadLine()
                 iEqual = InStr(strLine, "=")
