@@ -7,7 +7,7 @@ Partial Public Class frmChemical
 
     Private Sub PrintStuff(ByVal sender As Object, ByVal ev As PrintPageEventArgs)
 
-        Dim sr As StreamReader = New StreamReader(DPXOutputPath & DocumentType)
+        Using sr As StreamReader = New StreamReader(DPXOutputPath & DocumentType)
 
         Dim str As String = ""
         Dim Itype As Short = 0
@@ -27,7 +27,7 @@ Partial Public Class frmChemical
         Dim PenThickness As Single = 1
         Dim ThisImage As String = ""
 
-        Do Until UCase(str) = "ENDF"
+        Do Until UCase(str) = "ENDF" Or sr.EndOfStream
 
             NewText = ""
             RecTxt = ""
@@ -97,6 +97,7 @@ Partial Public Class frmChemical
                     ToY = Val(Mid(str, 6, 3))
 
                     ev.Graphics.DrawLine(PrintPen, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient, ToX * CentimetreCoefficient, ToY * CentimetreCoefficient)
+                    PrintPen.Dispose()
 
 
                 Case 4
@@ -104,6 +105,7 @@ Partial Public Class frmChemical
                     ' the page.
                     Try
 
+                        ThisImage = ""
                         If InStr(UCase(str), "LOGO(1)") Then ThisImage = DPXOutputPath & L1
                         If InStr(UCase(str), "LOGO(2)") Then ThisImage = DPXOutputPath & L2
                         If InStr(UCase(str), "LOGO(3)") Then ThisImage = DPXOutputPath & L3
@@ -136,6 +138,7 @@ Partial Public Class frmChemical
                             Dim img As Image = Image.FromFile(ThisImage)
                             Dim ImageWidth As Integer = img.Width
                             Dim ImageHeight As Integer = img.Height
+                            img.Dispose()
 
                             Dim ImageRatio As Double = ImageWidth / ImageHeight
 
@@ -147,7 +150,9 @@ Partial Public Class frmChemical
 
                         ' For pictures and boxes the second coordinate line is the width and
                         ' height, not an end point. Both are scaled by the same coefficient.
-                        ev.Graphics.DrawImage(Image.FromFile(ThisImage), FromX * CentimetreCoefficient, FromY * CentimetreCoefficient, ToX * CentimetreCoefficient, ToY * CentimetreCoefficient)
+                        Using PictureImage As Image = Image.FromFile(ThisImage)
+                            ev.Graphics.DrawImage(PictureImage, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient, ToX * CentimetreCoefficient, ToY * CentimetreCoefficient)
+                        End Using
 
                     Catch
                     End Try
@@ -263,6 +268,7 @@ Partial Public Class frmChemical
                     ' DrawRectangle takes width and height, so ToX and ToY are sizes here, unlike
                     ' LINE where they are the end point.
                     ev.Graphics.DrawRectangle(PrintPen, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient, ToX * CentimetreCoefficient, ToY * CentimetreCoefficient)
+                    PrintPen.Dispose()
 
                 Case 11
                     NewText = ""
@@ -271,7 +277,7 @@ Partial Public Class frmChemical
                     ' least once. The coordinate line is not part of the text.
                     Do Until Mid(UCase(str), 1, 1) = "X" And Mid(UCase(str), 5, 1) = "Y"
                         str = sr.ReadLine()
-                        If Mid(UCase(str), 1, 1) = "X" And Mid(UCase(str), 5, 1) = "Y" Then
+                        If str Is Nothing OrElse (Mid(UCase(str), 1, 1) = "X" And Mid(UCase(str), 5, 1) = "Y") Then
                             Exit Do
                         End If
 
@@ -288,6 +294,7 @@ Partial Public Class frmChemical
 NextReportLine:
         sr.Close()
         sr.Dispose()
+        End Using
 
         ' The whole report always fits one page.
         ev.HasMorePages = False 'Use this if you want to print the entire document without adding to it programmatically
