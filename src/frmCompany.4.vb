@@ -77,6 +77,8 @@ Partial Public Class frmCompany
         OleDbConnection1.Open()
         Dim DA As New System.Data.OleDb.OleDbDataAdapter(SQL, OleDbConnection1)
         DA.Fill(DT)
+        OleDbConnection1.Close()
+        OleDbConnection1.Dispose()
         ' A missing SETTINGS row is treated the same as an empty password, which leaves account
         ' details unlocked.
         If DT.Rows.Count > 0 Then
