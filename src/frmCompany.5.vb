@@ -63,6 +63,7 @@ Partial Public Class frmCompany
 
         Con.ConnectionString = ValdaviaDBCS
         Con.Open()
+        Try
         CoySettingString = ""
 
         If chkOtherRef.Checked Then CoySettingString = CoySettingString & "1" Else CoySettingString = CoySettingString & "0"
@@ -80,14 +81,14 @@ Partial Public Class frmCompany
         If CoyID = 0 Then     'New Company
             If IsDate(txtApprovedDate.Text) Then
                 Reapprove = ", APPROVED_DATE"
-                ApprovedDate = ", FORMAT(#" & txtApprovedDate.Text & "#,'MM/dd/yyyy')"
+                ApprovedDate = ", FORMAT(#" & CDate(txtApprovedDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
             Else
                 Reapprove = ""
                 ApprovedDate = ""
             End If
             If IsDate(txtNextApprovalDate.Text) Then
                 NextApprovalDate = ", REAPPROVE_DATE"
-                ReapproveDate = ", FORMAT(#" & txtNextApprovalDate.Text & "#,'MM/dd/yyyy')"
+                ReapproveDate = ", FORMAT(#" & CDate(txtNextApprovalDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
             Else
                 NextApprovalDate = ""
                 ReapproveDate = ""
@@ -133,8 +134,8 @@ Partial Public Class frmCompany
                 cboRisk.Text, cboCategory.Text, cboScope.Text,
                 cboAccType.Text, cboCriteria.Text}
         Else  'Modify company
-            If IsDate(txtApprovedDate.Text) Then Reapprove = " APPROVED_DATE=FORMAT(#" & txtApprovedDate.Text & "#,'MM/dd/yyyy')," Else Reapprove = ""
-            If IsDate(txtNextApprovalDate.Text) Then NextApprovalDate = " REAPPROVE_DATE=FORMAT(#" & txtNextApprovalDate.Text & "#,'MM/dd/yyyy')," Else NextApprovalDate = ""
+            If IsDate(txtApprovedDate.Text) Then Reapprove = " APPROVED_DATE=FORMAT(#" & CDate(txtApprovedDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')," Else Reapprove = ""
+            If IsDate(txtNextApprovalDate.Text) Then NextApprovalDate = " REAPPROVE_DATE=FORMAT(#" & CDate(txtNextApprovalDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')," Else NextApprovalDate = ""
             SQL = "UPDATE COMPANIES SET COMPANY_NAME=?, ACC_REF=?, MAIN_ADD1=?, MAIN_ADD2=?, " &
                 "MAIN_ADD3=?, MAIN_TOWN=?, MAIN_COUNTY=?, " &
                 "MAIN_CODE=?, MAIN_COUNTRY=?, MAIN_PHONE=?, " &
@@ -185,8 +186,10 @@ Partial Public Class frmCompany
         da.Fill(ds)
         da.Update(ds)
 
+        Finally
         Con.Close()
         Con.Dispose()
+        End Try
 
         RefreshCompany()
 
@@ -199,6 +202,7 @@ Partial Public Class frmCompany
             PassedCoyRecID = CoyRecID
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
         If AddCompanyTo = "QUOTATION" Then
             AddCompanyTo = ""
@@ -207,6 +211,7 @@ Partial Public Class frmCompany
             PassedCoyRecID = CoyRecID
             Me.Close()
             Me.Dispose()
+            Exit Sub
         End If
         pnlSaved.Visible = True
         tmrSaved.Enabled = True
