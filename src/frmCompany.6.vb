@@ -81,6 +81,11 @@ Partial Public Class frmCompany
         AddDA = New OleDbDataAdapter(SQL, AddCon)
         AddDA.Fill(AddDT)
 
+        If AddDT.Rows.Count = 0 Then
+            AddCon.Close()
+            AddCon.Dispose()
+            Exit Sub
+        End If
         ' Adding "" turns a null column into an empty string. Rows(0) requires that the ID still
         ' exists.
         txtAddressType.Text = AddDT.Rows(0)("ADDRESS_TYPE") + ""
@@ -93,6 +98,7 @@ Partial Public Class frmCompany
         txtAlCounty.Text = AddDT.Rows(0)("COUNTY") + ""
         txtAlPostCode.Text = AddDT.Rows(0)("POST_CODE") + ""
         txtAlCountry.Text = AddDT.Rows(0)("COUNTRY") + ""
+        txtAddressNotes.Text = AddDT.Rows(0)("NOTES") + ""
         AddCon.Close()
         AddCon.Dispose()
         btnAddEditAddress.Text = "Update"
