@@ -10,7 +10,7 @@ Partial Public Class frmCompany
             Dim pd As New System.Drawing.Printing.PrintDocument
             Dim SR As System.IO.StreamReader
             SR = New System.IO.StreamReader(DPXOutputPath & DocumentType)
-            While UCase(strLine) <> "ENDF"
+            While strLine IsNot Nothing AndAlso UCase(strLine) <> "ENDF"
                 strLine = SR.ReadLine
                 If Mid(UCase(strLine), 1, 4) = "PRIN" Then
                     If InStr(UCase(strLine), "TRAY") <> 0 Then
@@ -70,7 +70,7 @@ Partial Public Class frmCompany
         Dim nThick As Single = 1
         Dim sItem As String = ""
         Dim length As Int16 = 0
-        While UCase(strLine) <> "ENDF"
+        While strLine IsNot Nothing AndAlso UCase(strLine) <> "ENDF"
             FixedText = ""
             strItem = ""
             ' The colour goes back to black before every record, so only a record that changes it
@@ -158,16 +158,19 @@ Partial Public Class frmCompany
                         ' gives H = 30. The local AspectRatio below shadows the flag only inside
                         ' this block.
                         If AspectRatio = True Then
-                            Dim LoadedImage As Image = Image.FromFile(sItem)
+                            Using LoadedImage As Image = Image.FromFile(sItem)
 
                             Dim Width As Integer = LoadedImage.Width
                             Dim Height As Integer = LoadedImage.Height
                             Dim AspectRatio As Double = (Width) / (Height)
                             H = W / AspectRatio
+                            End Using
                         End If
                         ' If an image fails to load or draw, the catch below skips it and the rest
                         ' of the page still prints.
-                        ev.Graphics.DrawImage(Image.FromFile(sItem), X * FontPoints, Y * FontPoints, W * FontPoints, H * FontPoints)
+                        Using PageImage As Image = Image.FromFile(sItem)
+                            ev.Graphics.DrawImage(PageImage, X * FontPoints, Y * FontPoints, W * FontPoints, H * FontPoints)
+                        End Using
                     Catch ex As Exception
 
                     End Try
@@ -238,7 +241,7 @@ Partial Public Class frmCompany
                     ' positions the whole block.
                     While Not (Mid(UCase(strLine), 1, 1) = "X" And Mid(UCase(strLine), 5, 1) = "Y")
                         strLine = SR.ReadLine
-                        If Mid(UCase(strLine), 1, 1) = "X" And Mid(UCase(strLine), 5, 1) = "Y" Then Exit While
+                        If strLine Is Nothing OrElse (Mid(UCase(strLine), 1, 1) = "X" And Mid(UCase(strLine), 5, 1) = "Y") Then Exit While
                         FixedText = FixedText & strLine & vbCrLf
                     End While
 
@@ -279,7 +282,7 @@ Ender:
             Dim strPrinter As String = ""
 
             Dim strLdChar As Int16 = 0
-            While UCase(strPrntLine) <> "END"
+            While strPrntLine IsNot Nothing AndAlso UCase(strPrntLine) <> "END"
                 strPrntLine = SRP.ReadLine
                 ' Each line reads "DesignName=PrinterName". A line with no "=" matches nothing.
                 strLdChar = InStr(strPrntLine, "=")
