@@ -204,5 +204,5 @@ Partial Public Class frmCompany
     ''' pairs, each ending in a null character, with one more null ending the list. Passing 0 for
     ''' hwndParent stops the driver from showing its own setup dialog.
     ''' </summary>
-    Public Declare Auto Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, ByVal fRequest As Integer, ByVal lpszDriver As String, ByVal lpszAttributes As String) As Long
+    Public Declare Auto Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, ByVal fRequest As Integer, ByVal lpszDriver As String, ByVal lpszAttributes As String) As Integer
 End Class
