@@ -68,6 +68,10 @@ Partial Public Class frmDispatch
             txtDeliveryDate.Text = Now
         End If
 
+        ' The text is converted using the current culture and must parse as a date, otherwise the
+        ' conversion throws.
+        Dim DeliveryDate As Date = txtDeliveryDate.Text
+
         cn.ConnectionString = ValdaviaDBCS
         cn.Open()
 
@@ -90,10 +94,6 @@ Partial Public Class frmDispatch
         DispatchNo = DispatchRecID
 
         txtDeliveryNo.Text = Format(DispatchNo, "00000")
-
-        ' The text is converted using the current culture and must parse as a date, otherwise the
-        ' conversion throws.
-        Dim DeliveryDate As Date = txtDeliveryDate.Text
 
         If chkSubCon.Checked = True Then
             ' CoyRecID goes into SC_ID for a subcontract note and into COY_ID for a customer note.
@@ -218,7 +218,7 @@ Partial Public Class frmDispatch
         SQL = "UPDATE DISPATCHED SET METHOD=?," &
         " ADDRESS_ID=" & DispatchAddID & "," &
         " NOTES=?, " &
-        " DEL_DATE=#" & Format(DeliveryDate, "MM/dd/yyyy HH:mm:ss") & "#, " & 'Time of delivery
+        " DEL_DATE=#" & DeliveryDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#, " & 'Time of delivery
         " SC_ID=" & SC_ID & ", " &
         " DEL_REF=? " &
         " WHERE REC_ID=" & DispatchRecID
@@ -549,6 +549,9 @@ Partial Public Class frmDispatch
         da = New OleDbDataAdapter(SQL, cn)
         da.Fill(dt)
 
+        cn.Close()
+        cn.Dispose()
+
         ' Assumes the join found the note. dt.Rows(0) fails if the company row or its type does
         ' not match.
         txtDeliveryNo.Text = Format(dt.Rows(0)(1), "00000")
@@ -578,9 +581,6 @@ Partial Public Class frmDispatch
         txtStrapline.Text = dt.Rows(0)(21) + ""
         txtAccType.Text = dt.Rows(0)(22) + ""
         AttRecId = dt.Rows(0)(23) + 0
-
-        cn.Close()
-        cn.Dispose()
 
         ' ADDRESS_ID 0 means the company's main address. Any other value refers to a stored
         ' delivery address.
@@ -618,7 +618,7 @@ Partial Public Class frmDispatch
         Printed = False
         If chkSubCon.Checked = False Then
             CustomerNotes()
-            GetCustomerContacts()
+            If SCDN = 0 Then GetCustomerContacts()
         End If
         ' The strapline is offered, and ticked, only when the company has one.
         If txtStrapline.Text = "" Then
