@@ -24,6 +24,7 @@ Partial Public Class frmDispatch
 
 
         Dim myDatasetadapter As New OleDbDataAdapter(SQL, myConnection)
+        Try
         myDatasetadapter.Fill(myDataTable)
         If myDataTable.Rows.Count > 0 Then
             ' Appending "" turns a null column into an empty string instead of failing the
@@ -44,8 +45,10 @@ Partial Public Class frmDispatch
             txtCompany.Text = DefaultAddress(1)
         End If
 
+        Finally
         myConnection.Close()
         myConnection.Dispose()
+        End Try
 
     End Sub
 
@@ -94,6 +97,7 @@ Partial Public Class frmDispatch
 
 
         Dim myDatasetadapter As New OleDbDataAdapter(SQL, myConnection)
+        Try
         myDatasetadapter.Fill(myDataTable)
 
         For N As Integer = 0 To myDataTable.Rows.Count - 1 Step 1
@@ -118,8 +122,10 @@ Partial Public Class frmDispatch
             End If
         Next
 
+        Finally
         myConnection.Close()
         myConnection.Dispose()
+        End Try
         ' Grid column 1 is B.REC_ID, kept hidden but still in the row. Grid column 8 is J.MJC,
         ' which is shown only when MJCMode is 1.
         dgvBatches.Columns(1).Visible = False
