@@ -44,6 +44,7 @@ Partial Public Class frmDispatch
         ' DeliveryNote.dXof is opened without an existence check, so it must exist. DPXOutputPath
         ' is joined by plain concatenation and must end with a separator.
         Dim sr As New StreamReader(DPXOutputPath + DocumentType)
+        Try
         ' The image is drawn first, so every template item prints over it. Any drawing error is
         ' ignored.
         If mdiValdavia.tsmDBStatus.Visible Then
@@ -62,6 +63,7 @@ Partial Public Class frmDispatch
             ' its own colour. Font and text colour carry over until the next FONT line.
             PenColor = Color.Black
             line = sr.ReadLine()
+            If line Is Nothing Then Exit Do
             LineType = 0
             ' Only the first four characters choose the entry type (three for BOX). Lines matching
             ' none of them are skipped.
@@ -146,7 +148,7 @@ Partial Public Class frmDispatch
                         eX = Val(Mid(line, 2, 3))
                         eY = Val(Mid(line, 6, 3))
                         If AspectRatio = True Then
-                            Dim im = Image.FromFile(PDFName)
+                            Using im = Image.FromFile(PDFName)
                             Dim ow As Integer = im.Width
                             Dim ht As Integer = im.Height
                             Dim Aspect As Double = ow / ht
@@ -154,11 +156,14 @@ Partial Public Class frmDispatch
                             ' 400×200 image with width 60 gets height 30.
                             Dim nht As Integer = eX / Aspect
                             eY = nht
+                            End Using
                         End If
                         ' DrawImage takes a width and height here, so eX and eY are a size, not an
                         ' end corner. Any failure, such as a missing file or no matched tag, skips
                         ' the picture silently.
-                        ev.Graphics.DrawImage(Image.FromFile(PDFName), sX * WidthConvert, sY * WidthConvert, eX * WidthConvert, eY * WidthConvert)
+                        Using pic = Image.FromFile(PDFName)
+                            ev.Graphics.DrawImage(pic, sX * WidthConvert, sY * WidthConvert, eX * WidthConvert, eY * WidthConvert)
+                        End Using
                     Catch exc As Exception
                     End Try
                 Case LineType = 5
@@ -649,6 +654,7 @@ Partial Public Class frmDispatch
                     ' the position.
                     Do While Not (Mid(UCase(line), 1, 1) = "X" And Mid(UCase(line), 5, 1) = "Y")
                         line = sr.ReadLine
+                        If line Is Nothing Then Exit Do
                         If Mid(UCase(line), 1, 1) = "X" And Mid(UCase(line), 5, 1) = "Y" Then Exit Do
                         FIValue = FIValue & line & vbCrLf
                     Loop
@@ -662,6 +668,7 @@ Partial Public Class frmDispatch
                     ' It is rebuilt on every page.
                     Do While Not (Mid(UCase(line), 1, 2) = "/\")
                         line = sr.ReadLine
+                        If line Is Nothing Then Exit Do
                         If Mid(UCase(line), 1, 2) = "/\" Then Exit Do
                         EmailBody = EmailBody & line & vbCrLf
                     Loop
@@ -692,6 +699,9 @@ Partial Public Class frmDispatch
             End Select
             If UCase(line) = "ENDF" Then Exit Do
         Loop
+        Finally
+            sr.Dispose()
+        End Try
 ExitProc:
         sr.Close()
         sr.Dispose()
