@@ -93,6 +93,7 @@ Partial Public Class frmDispatch
         DBC.ConnectionString = ValdaviaDBCS
 
         DBC.Open()
+        Try
         DA = New OleDbDataAdapter(SQL, DBC)
         DA.Fill(DT)
         For iRow = 0 To DT.Rows.Count - 1
@@ -109,9 +110,11 @@ Partial Public Class frmDispatch
             DT.Rows(iRow).Item(21), DT.Rows(iRow).Item(22),
             DT.Rows(iRow).Item(23), DT.Rows(iRow).Item(24), DT.Rows(iRow).Item(25))
         Next iRow
+        Finally
         DBC.Close()
 
         DBC.Dispose()
+        End Try
 
         dgvBatches.Columns(1).Visible = False 'REC_ID
         dgvBatches.Columns(2).Width = 90 'BATCH NO
@@ -233,6 +236,7 @@ Partial Public Class frmDispatch
         DBC.ConnectionString = ValdaviaDBCS
 
         DBC.Open()
+        Try
         DA = New OleDbDataAdapter(SQL, DBC)
         ' OleDb fills ? markers by position, not by name. Two values are needed, one for each
         ' SELECT in the UNION, and they must stay in this order.
@@ -240,9 +244,11 @@ Partial Public Class frmDispatch
         DA.SelectCommand.Parameters.AddWithValue("@Search2", txtSearch.Text)
         DA.Fill(DT)
         dgvDispatched.DataSource = DT
+        Finally
         DBC.Close()
 
         DBC.Dispose()
+        End Try
 
         dgvDispatched.Columns(0).Visible = False ' REC_ID
         dgvDispatched.Columns(1).Width = 60 ' DEL NO
