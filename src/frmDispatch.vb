@@ -123,7 +123,7 @@ Partial Public Class frmDispatch
             DispatchedWhere = ""
         Else
             ' Left empty under Show All, so both union halves return every dispatch.
-            DispatchedWhere = " AND D.DEL_DATE>= FORMAT(#" & DispactedSinceDate & "#,'MM/dd/yyyy')"
+            DispatchedWhere = " AND D.DEL_DATE>= FORMAT(#" & CDate(DispactedSinceDate).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
         End If
 
         ' The first half lists customer notes, joined on COY_ID to C.REC_ID. The second half lists
@@ -382,7 +382,7 @@ Partial Public Class frmDispatch
         cboMethod.Items.Clear()
 
         ' Only methods used since the chosen date are offered; blank methods are skipped.
-        SQL = "SELECT DISTINCT(METHOD) FROM DISPATCHED WHERE LEN(METHOD)>0 AND DEL_DATE>= FORMAT(#" & DispactedSinceDate & "#,'MM/dd/yyyy')"
+        SQL = "SELECT DISTINCT(METHOD) FROM DISPATCHED WHERE LEN(METHOD)>0 AND DEL_DATE>= FORMAT(#" & CDate(DispactedSinceDate).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
 
         loConn = New OleDb.OleDbConnection
         loDatAdapt = New OleDb.OleDbDataAdapter
