@@ -519,6 +519,9 @@ Partial Public Class frmFinSpecPro
                 Next
                 adoPROc.Fill(datPROc)
                 adoPROc.Update(datPROc)
+                If SQL.StartsWith("INSERT") Then
+                    dgvProcess.Rows(r).Cells(1).Value = New OleDb.OleDbCommand("SELECT @@IDENTITY", cnPROc).ExecuteScalar()
+                End If
 
                 cnPROc.Close()
                 cnPROc.Dispose()
