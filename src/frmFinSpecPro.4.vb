@@ -167,6 +167,13 @@ Partial Public Class frmFinSpecPro
         Dim DTX As New DataTable
 
         DBX.ConnectionString = ValdaviaDBCS
+        DBX.Open()
+        ' Any table left by an earlier export is dropped first so the export can be repeated.
+        Try
+            Dim DropCmd As New OleDbCommand("DROP TABLE NEW_FINISH_PROCESSES", DBX)
+            DropCmd.ExecuteNonQuery()
+        Catch ex As OleDbException
+        End Try
         RSX = New OleDbDataAdapter(SQL, DBX)
         RSX.Fill(DTX)
         RSX.Update(DTX)
