@@ -306,14 +306,15 @@ Partial Public Class frmInvoice
 
         dCon.ConnectionString = ValdaviaDBCS
         dCon.Open()
-
-        dDa = New OleDbDataAdapter(sSql, dCon)
-        ' The DELETE runs when Fill executes the command. Update then has no changed rows to send.
-        dDa.Fill(dDs)
-        dDa.Update(dDs)
-
-        dCon.Close()
-        dCon.Dispose()
+        Try
+            dDa = New OleDbDataAdapter(sSql, dCon)
+            ' The DELETE runs when Fill executes the command. Update then has no changed rows to send.
+            dDa.Fill(dDs)
+            dDa.Update(dDs)
+        Finally
+            dCon.Close()
+            dCon.Dispose()
+        End Try
 
         ' The form is cleared afterwards, so the deleted invoice is no longer shown.
         ResetInvoice()
