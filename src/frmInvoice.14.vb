@@ -140,6 +140,8 @@ Partial Public Class frmInvoice
     End Sub
 
 #Region "Sage"
+    Private SageReadOK As Boolean = False
+
     Private Sub GetSageCustomers()
         Dim SageDatabase As String = SageDSN & ";pwd=" & SagePassword & ";uid=" & SageUserID
         Dim SageConnect As New Odbc.OdbcConnection
@@ -149,6 +151,7 @@ Partial Public Class frmInvoice
 
         sql = "SELECT SALES_LEDGER.ACCOUNT_REF, SALES_LEDGER.NAME,  SALES_LEDGER.BALANCE, SALES_LEDGER.CREDIT_LIMIT FROM SALES_LEDGER  ORDER BY SALES_LEDGER.ACCOUNT_REF "
 
+        SageReadOK = False
         Try
             SageConnect.ConnectionString = SageDatabase
 
@@ -168,10 +171,11 @@ Partial Public Class frmInvoice
             dgvSage.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             SageConnect.Close()
             SageConnect.Dispose()
+            SageReadOK = True
 
 
         Catch ex As System.Exception
-
+            MsgBox(ex.Message, vbCritical, "Sage Balance Transfer")
         End Try
         RefreshBalTransCoy()
 
@@ -249,10 +253,9 @@ Partial Public Class frmInvoice
 
     Private Sub btnSage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSage.Click
         btnSage.Enabled = False
-        ' Any error in reading Sage is swallowed. BalanceTransfer then works over whatever rows
-        ' dgvSage already holds.
+        ' An error in reading Sage is reported and BalanceTransfer is skipped.
         GetSageCustomers()
-        BalanceTransfer()
+        If SageReadOK Then BalanceTransfer()
         btnSage.Enabled = True
 
     End Sub
@@ -265,7 +268,7 @@ Partial Public Class frmInvoice
         btnSage.Enabled = False
         picArrow.Visible = False
         GetSageCustomers()
-        BalanceTransfer()
+        If SageReadOK Then BalanceTransfer()
         btnSage.Enabled = True
         picArrow.Visible = True
 
@@ -486,10 +489,11 @@ Partial Public Class frmInvoice
             End If
             Dim OutVal As String
             For rr As Integer = 0 To dgvUnpricedJobs.Rows.Count - 1
-                ' The pound sign is stripped and Val reads the leading number: "£12.50" becomes
-                ' 12.5. Val stops at the first character it cannot read, so "1,250.00" becomes 1.
+                ' The pound sign and thousands commas are stripped and Val reads the leading
+                ' number: "£12.50" becomes 12.5 and "1,250.00" becomes 1250.
                 OutVal = dgvUnpricedJobs.Rows(rr).Cells(13).Value
                 OutVal = Replace(OutVal, "£", "")
+                OutVal = Replace(OutVal, ",", "")
                 'Package OutVal as VAL(OutVal) updating the DGV Cell
                 dgvUnpricedJobs.Rows(rr).Cells(13).Value = Val(OutVal)
                 ' Cell 1 is the tick column. Only ticked rows move to the day book.
@@ -641,6 +645,7 @@ Partial Public Class frmInvoice
                 ' to more than zero.
                 OutVal = dgvUnpricedJobs.Rows(rr).Cells(13).Value
                 OutVal = Replace(OutVal, "£", "")
+                OutVal = Replace(OutVal, ",", "")
                 'Package OutVal as VAL(OutVal) updating the DGV Cell
                 dgvUnpricedJobs.Rows(rr).Cells(13).Value = Val(OutVal)
                 If Val(dgvUnpricedJobs.Rows(rr).Cells(13).Value) > 0 Then
