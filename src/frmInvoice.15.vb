@@ -209,9 +209,9 @@ Partial Public Class frmInvoice
                 End If
 
             Next
-            'UPDATE ORDERS WITH SUMMED VALUE
-            UpdatePriceChangeOrder()
         End If
+        'UPDATE ORDERS WITH SUMMED VALUE
+        UpdatePriceChangeOrder()
         dbConn.Close()
         dbConn.Dispose()
     End Sub
