@@ -44,7 +44,7 @@ Partial Public Class frmInvoice
         "C.ACC_TYPE " &
         " FROM INVOICES I, COMPANIES C " &
         "WHERE I.COY_ID=C.REC_ID And C.COMPANY_TYPE='CUSTOMER' " &
-        " AND I.INV_DATE>#" & dtpRedoCSV.Value & "#" &
+        " AND I.INV_DATE>#" & dtpRedoCSV.Value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" &
         " AND CSV_TRANS=0 " &
         "ORDER BY I.REC_ID DESC"
 
@@ -379,7 +379,7 @@ Partial Public Class frmInvoice
         ' The date filter is strict: invoices dated on the chosen day itself are excluded only if
         ' stored with no later time part.
         If chkShowAll.Checked = False Then
-            sq = sq & " AND I.INV_DATE>FORMAT(#" & dtpInvoiceSinceDate.Value & "#,'MM/DD/YYYY') "
+            sq = sq & " AND I.INV_DATE>#" & dtpInvoiceSinceDate.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# "
         End If
 
         sq = sq & " ORDER BY I.INV_DATE DESC, I.REC_ID DESC "
@@ -517,9 +517,8 @@ Partial Public Class frmInvoice
             dgvMultiInvoiceCustomers.Rows.Clear()
             chkSelectAllMulti.Checked = False
 
-            ' These filters are not identical to MIJobs/GetMINetVal/GetMIJobs, which require
-            ' FINISH_ID>0 and have no ORDER_ID test, or to MultiInvoice, which has neither
-            ' MIN_CHARGE nor FINISH_ID tests. Keep them aligned when changing any one.
+            ' These filters are not identical to MIJobs/GetMINetVal/GetMIJobs/MultiInvoice, which
+            ' require FINISH_ID>0 and have no ORDER_ID test. Keep them aligned when changing any one.
             Dim sq As String = "SELECT DISTINCT(C.REC_ID), C.ACC_REF, C.COMPANY_NAME, C.SETTINGS_STRING, " &
         "C.CREDIT_TERMS " &
         "FROM COMPANIES C, JOBS J WHERE  " &
@@ -740,7 +739,7 @@ Partial Public Class frmInvoice
 
                 sq = "SELECT COUNT(J.ID), SUM(IIF(J.MIN_CHARGE=1,J.PRICE,(J.PRICE/J.PRICE_PER)*(J.PROCESSED_QTY-J.BATCH_INV_QTY)))  " &
                     "FROM JOBS J  WHERE J.INVOICE_ID=0 " &
-                    " AND J.FOC=0 AND J.PROCESSED_QTY-J.BATCH_INV_QTY>0 AND J.PRICE>0 AND  J.DATE_COMPLETE IS NOT NULL " &
+                    " AND J.FOC=0 AND J.PROCESSED_QTY-J.BATCH_INV_QTY>0 AND J.PRICE>0 AND  J.DATE_COMPLETE IS NOT NULL AND J.MIN_CHARGE<>2 AND J.FINISH_ID>0 " &
                     "AND J.COY_ID=" & cy & " "
 
                 If DayBook = True Then
