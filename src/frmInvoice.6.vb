@@ -20,6 +20,7 @@ Partial Public Class frmInvoice
 
         oleDbConn.ConnectionString = ValdaviaDBCS
         oleDbConn.Open()
+        Try
 
         dadOrders = New OleDbDataAdapter(strSQL, oleDbConn)
         dadOrders.Fill(dtbInvoice)
@@ -63,8 +64,10 @@ Partial Public Class frmInvoice
             Call UpdateOrder()
         End If
 
+        Finally
         oleDbConn.Close()
         oleDbConn.Dispose()
+        End Try
     End Sub
 
     Private Sub UpdateOrder()
