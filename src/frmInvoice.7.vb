@@ -1,5 +1,6 @@
 Imports System.Collections.Generic
 Imports System.Data.OleDb
+Imports System.Globalization
 
 Partial Public Class frmInvoice
     Inherits Form
@@ -37,6 +38,7 @@ Partial Public Class frmInvoice
                         ItemParams = New List(Of Object) From {dgvInvoiceItems.Rows(L).Cells(1).Value, dgvInvoiceItems.Rows(L).Cells(26).Value}
                     End If
                     If DeliveryInvoice = 1 Then
+                        InBatchItemRecID = 0
                         BatchOnDelivery()
                     End If
                     ' Runs for every JOB row, whatever the invoice type, and overwrites
@@ -108,7 +110,7 @@ Partial Public Class frmInvoice
             End If
         End If
         'Insert delivery
-        SQLQuery = "INSERT INTO DISPATCHED(REC_ID, DEL_DATE, DEL_NO, COY_ID, METHOD, ADDRESS_ID, INVOICE_NO) VALUES(" & DispatchRecID & ", FORMAT(#" & dtpInvoiceDate.Value & "#,'MM/dd/yyyy HH:mm:ss'), " & DispatchRecID & ", " & CoyRecID & ", '" & "Invoice Delivery" & "', " & 0 & ", ?)"
+        SQLQuery = "INSERT INTO DISPATCHED(REC_ID, DEL_DATE, DEL_NO, COY_ID, METHOD, ADDRESS_ID, INVOICE_NO) VALUES(" & DispatchRecID & ", FORMAT(#" & dtpInvoiceDate.Value.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & DispatchRecID & ", " & CoyRecID & ", '" & "Invoice Delivery" & "', " & 0 & ", ?)"
         Dim da2 As New OleDbDataAdapter(SQLQuery, conn)
         da2.SelectCommand.Parameters.AddWithValue("?", txtInvoiceNo.Text)
         da2.Fill(dt)
@@ -240,7 +242,7 @@ Partial Public Class frmInvoice
         End If
         dt.Clear()
         ' Also copies this batch row's price and units onto the parent job.
-        SQLQuery = "UPDATE JOBS SET BATCH_INV_QTY=" & InvoicedQty & ",  PRICE=?, " & " UNITS=? " & "  WHERE REC_ID=?"
+        SQLQuery = "UPDATE JOBS SET BATCH_INV_QTY=" & InvoicedQty.ToString(CultureInfo.InvariantCulture) & ",  PRICE=?, " & " UNITS=? " & "  WHERE REC_ID=?"
         Dim da2 As New OleDbDataAdapter(SQLQuery, conn)
         da2.SelectCommand.Parameters.AddWithValue("?", dgvInvoiceItems.Rows(IRow).Cells(11).Value)
         da2.SelectCommand.Parameters.AddWithValue("?", dgvInvoiceItems.Rows(IRow).Cells(10).Value & "")
