@@ -639,8 +639,12 @@ Partial Public Class frmInvoice
         End If
 
         ' EnableInvoice runs after the type-specific setup above. Any control it enables overrides
-        ' a disable made earlier in this method.
+        ' a disable made earlier in this method, so the items grid is disabled again for credit
+        ' notes and misc invoices.
         EnableInvoice()
+        If InvoiceType = "CREDIT NOTE" Or InvoiceType = "MISC INVOICE" Then
+            dgvInvoiceItems.Enabled = False
+        End If
 
         ' The customer of an existing invoice is locked: the picker is hidden and the text box
         ' disabled.
