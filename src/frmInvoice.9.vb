@@ -79,18 +79,18 @@ Partial Public Class frmInvoice
                 & " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=" & InvoiceRecId & " ORDER BY J.REC_ID"
             Case "MINIMUM ORDER INVOICE"
                 ItemType = "JOB"
-                ' The inner join to BATCH leaves out jobs that have no batch record. It gives one
-                ' row per distinct dispatch of a job.
+                ' The dispatch column shows the lowest dispatch among the job's batches. It is empty
+                ' when the job has no batch record, and each job gives one row.
                 mySQL = "SELECT DISTINCT(J.REC_ID), J.JOB_NO, FORMAT(J.MJC,'00000'), " _
                 & "O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY,  J.UNITS, " _
                 & "FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, " _
-                & "S.SPECIFICATION, FORMAT(B.DISPATCH_ID,'00000'), D.DEPT, J.REC_ID, J.JOB_INV_QTY, O.ORDER_VALUE, O.REC_ID, " _
+                & "S.SPECIFICATION, FORMAT((SELECT MIN(B.DISPATCH_ID) FROM BATCH B WHERE B.JOB_ID=J.REC_ID),'00000'), D.DEPT, J.REC_ID, J.JOB_INV_QTY, O.ORDER_VALUE, O.REC_ID, " _
                 & "J.FOC, J.ID, J.PART_ISS, " _
                 & "  J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6, D.NOTES, " _
                 & "J.PRIORITY_TEXT, J.DELAYED   FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, " _
-                & "BATCH B, DEPARTMENTS D  WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' " _
+                & "DEPARTMENTS D  WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' " _
                 & "AND J.DEPT_ID=D.REC_ID  AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=" _
-                & InvoiceRecId & " AND B.JOB_ID=J.REC_ID ORDER BY J.REC_ID"
+                & InvoiceRecId & " ORDER BY J.REC_ID"
             ' Machine invoices load no items and skip the grid layout, delete and delivery steps
             ' below.
             Case "MACHINE INVOICE"
