@@ -712,8 +712,7 @@ Partial Public Class frmOrderProcessing
 
         filPartPhoto.Filter = "Photos|*.jpg;*.bmp;*.gif;*.png"
         filPartPhoto.InitialDirectory = PicturePath
-        filPartPhoto.ShowDialog()
-        If filPartPhoto.FileName <> "" Then
+        If filPartPhoto.ShowDialog() = DialogResult.OK AndAlso filPartPhoto.FileName <> "" Then
             ' The chosen path only has to contain PicturePath somewhere.
             If InStr(filPartPhoto.FileName, PicturePath) Then
             Else
@@ -729,7 +728,9 @@ Partial Public Class frmOrderProcessing
                 Exit Sub
             End If
             ' Image.FromFile keeps the file open for as long as this image is held.
+            Dim OldPhoto As Image = picPartPhoto.Image
             picPartPhoto.Image = Image.FromFile(txtPhotoFile.Text)
+            If OldPhoto IsNot Nothing Then OldPhoto.Dispose()
         End If
     End Sub
 
