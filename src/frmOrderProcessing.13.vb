@@ -2,10 +2,14 @@ Imports System.Data.OleDb
 Partial Public Class frmOrderProcessing
     Inherits Form
 
+    Private PartDataSaved As Boolean = True
+
 
     Private Sub UpdatePartData()
         'This updates the part record with changes made while being processed
 
+        PartDataSaved = True
+        Dim SQLCon As New OleDbConnection()
         Try
             ' Nothing is saved, and no message is shown, when no part is loaded or the part name
             ' is blank.
@@ -18,7 +22,6 @@ Partial Public Class frmOrderProcessing
             PartDimensions = "L:" & txtLength.Text & "xW:" & txtWidth.Text & "xH:" & txtHeight.Text & _
             " AREA:" & txtSurfaceArea.Text & " WEIGHT:" & txtWeight.Text
 
-            Dim SQLCon As New OleDbConnection()
             Dim SQLDat As New OleDb.OleDbDataAdapter
             Dim SQLDst As New DataTable
             SQLCon.ConnectionString = ValdaviaDBCS
@@ -41,6 +44,7 @@ Partial Public Class frmOrderProcessing
             ' abandoned before the UPDATE runs, and focus returns to the name box.
             If SQLDst.Rows.Count > 0 Then
                 MsgBox("A part for " & txtCustomer.Text & " already has this ref, no. and name!", vbExclamation, "Part Exists")
+                PartDataSaved = False
                 SQLCon.Close()
                 SQLCon.Dispose()
                 txtPartName.Focus()
@@ -122,11 +126,14 @@ Partial Public Class frmOrderProcessing
             ' Any failure in the check or the save ends up here. Only this general message is
             ' shown; the error detail is not.
             MsgBox("Part information did not save.", vbExclamation, "Part Information")
+            PartDataSaved = False
+            SQLCon.Dispose()
         End Try
 
     End Sub
     ''' <summary>
-    ''' The steps after UpdatePartData run even when it returned early or failed to save.
+    ''' Apart from the price baseline, the steps after UpdatePartData run even when it returned
+    ''' early or failed to save.
     ''' </summary>
     Private Sub btnSavePartDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSavePartDetails.Click
 
@@ -138,8 +145,10 @@ Partial Public Class frmOrderProcessing
         ' The current price becomes the new baseline. A later save then stamps PRICE_CHANGED only
         ' if the price changes again. Format "0.00##" keeps two to four decimals: 12.5 shows as
         ' "12.50" and 12.3456 stays "12.3456".
-        OriginalPartPrice = Val(txtPartInfoPrice.Text)
-        txtOriginalPrice.Text = Format(OriginalPartPrice, "0.00##")
+        If PartDataSaved Then
+            OriginalPartPrice = Val(txtPartInfoPrice.Text)
+            txtOriginalPrice.Text = Format(OriginalPartPrice, "0.00##")
+        End If
         txtPartIss.Text = txtPIss.Text
 
 
@@ -880,7 +889,7 @@ Partial Public Class frmOrderProcessing
         cboDept.Enabled = True
         ' The customer box can be edited only when no customer is kept. A kept customer stays
         ' locked.
-        If txtCustomer.Text = "" Then
+        If chkKeepCoy.Checked = False Or str1 = "" Then
             txtCustomer.Enabled = True
         Else
             txtCustomer.Enabled = False
