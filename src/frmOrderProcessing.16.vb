@@ -211,6 +211,7 @@ Partial Public Class frmOrderProcessing
         Dim dt As New DataTable
         cn.ConnectionString = ValdaviaDBCS
         cn.Open()
+        Try
 
         Dim sda As New OleDbDataAdapter(SQL, cn)
         sda.Fill(dt)
@@ -270,7 +271,7 @@ Partial Public Class frmOrderProcessing
         sdaBatch.SelectCommand.Parameters.AddWithValue("?", cboPacked.Text)
         sdaBatch.SelectCommand.Parameters.AddWithValue("?", txtBatchText1.Text)
         sdaBatch.SelectCommand.Parameters.AddWithValue("?", txtBatchText2.Text)
-        sdaBatch.SelectCommand.Parameters.AddWithValue("?", User)
+        sdaBatch.SelectCommand.Parameters.AddWithValue("?", If(User <> "", User, System.Environment.UserName.ToString()))
         ' Fill is what runs the INSERT; it returns no rows.
         sdaBatch.Fill(dt)
         sdaBatch.Update(dt)
@@ -295,8 +296,10 @@ Partial Public Class frmOrderProcessing
         Dim sdaJobs As New OleDbDataAdapter(SQL, cn)
         sdaJobs.Fill(dt)
         sdaJobs.Update(dt)
-        cn.Close()
-        cn.Dispose()
+        Finally
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         ' Stops the same batch from being inserted twice; the batch card can now be printed.
         btnConsiderComplete.Enabled = False
