@@ -171,7 +171,7 @@ Partial Public Class frmOrderProcessing
 
             End If
 SkipFormat:
-            OROL = 2
+            If Not OverRide Then OROL = 2
             If Mid(UCase(PassLine), 1, 4) = "OPER" Then
                 Oper = 1
             End If
