@@ -62,6 +62,7 @@ Partial Public Class frmOrderProcessing
         Dim DBDT As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
         DBConn.Open()
+        Try
         DBDA = New OleDbDataAdapter(SQL, DBConn)
         DBDA.SelectCommand.Parameters.AddWithValue("@RefName", cboUrgency.Text)
         DBDA.Fill(DBDT)
@@ -105,8 +106,10 @@ Partial Public Class frmOrderProcessing
             lblPremium.Visible = False
             lblPercent.Visible = False
         End If
-        DBConn.Close()
-        DBConn.Dispose()
+        Finally
+            DBConn.Close()
+            DBConn.Dispose()
+        End Try
         If JobCon > 0 Or PartCon > 0 Then
             CheckJobConstraints()
         End If
@@ -146,11 +149,11 @@ Partial Public Class frmOrderProcessing
             DBDA.Fill(DBDT)
             If DBDT.Rows.Count > 0 Then
                 Dim dblJobs As Single = 0.0
-                If DBDT.Rows(0).Item(0) <> vbNull Then
+                If Not IsDBNull(DBDT.Rows(0).Item(0)) Then
                     dblJobs = DBDT.Rows(0).Item(0)
                 End If
                 Dim dblParts As Single = 0.0
-                If DBDT.Rows(0).Item(1) <> vbNull Then
+                If Not IsDBNull(DBDT.Rows(0).Item(1)) Then
                     dblParts = DBDT.Rows(0).Item(1)
                 End If
                 If dblJobs = 0.0 And dblParts > 0.0 Then dblJobs = 1
@@ -197,11 +200,11 @@ Partial Public Class frmOrderProcessing
             DBDA.Fill(DBDT)
             If DBDT.Rows.Count > 0 Then
                 Dim dblJobs As Single = 0.0
-                If DBDT.Rows(0).Item(0) <> vbNull Then
+                If Not IsDBNull(DBDT.Rows(0).Item(0)) Then
                     dblJobs = DBDT.Rows(0).Item(0)
                 End If
                 Dim dblParts As Single = 0.0
-                If DBDT.Rows(0).Item(1) <> vbNull Then
+                If Not IsDBNull(DBDT.Rows(0).Item(1)) Then
                     dblParts = DBDT.Rows(0).Item(1)
                 End If
                 If dblJobs = 0.0 And dblParts > 0.0 Then dblJobs = 1
@@ -227,7 +230,7 @@ Partial Public Class frmOrderProcessing
                 ConstraintText = "There are no constraints for " & cboUrgency.Text & ". " & vbCrLf & vbCrLf &
                         "There are currently no " & Action & "."
             End If
-            MsgBox(ConstraintText, vbOK + MsgBoxStyle.Information, cboUrgency.Text)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, cboUrgency.Text)
             Exit Sub
         End Try
     End Sub
