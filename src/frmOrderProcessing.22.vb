@@ -10,6 +10,7 @@ Partial Public Class frmOrderProcessing
         Dim i As Integer
 
         Con.ConnectionString = ValdaviaDBCS
+        Try
         Con.Open()
         SQL = "SELECT ID, NCR_DATE, NCR_USER, NCR_TYPE, NCR_REF, QTY, SUBJECT, NC_CODE, NON_CONFORMANCE, CONTAINMENT, RC_CODE, ROOT_CAUSE, CA_CODE, CORRECTIVE_ACTION, STATUS FROM NCR WHERE PART_ID=" & PartID & " ORDER BY ID "
 
@@ -53,8 +54,10 @@ Partial Public Class frmOrderProcessing
             End If
         End If
 
-        Con.Close()
-        Con.Dispose()
+        Finally
+            Con.Close()
+            Con.Dispose()
+        End Try
     End Sub
 
     Private Sub txtPartQNotes_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPartQNotes.KeyPress
@@ -167,6 +170,8 @@ Partial Public Class frmOrderProcessing
         ' nothing to write.
         da.Fill(dt)
         da.Update(dt)
+        Con.Close()
+        Con.Dispose()
 
         btnCreateBatch.Enabled = False
         btnPrintBatchCard.Enabled = True
