@@ -54,6 +54,7 @@ Partial Public Class frmOrderProcessing
         Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
+        Try
         DBConn.Open()
         Dim DBCommand As New OleDbDataAdapter(SQL, DBConn)
         DBCommand.Fill(datTable)
@@ -109,8 +110,10 @@ Partial Public Class frmOrderProcessing
         Dim DBCommand3 As New OleDbDataAdapter(SQL, DBConn)
         DBCommand3.Fill(datTable)
         DBCommand3.Update(datTable)
+        Finally
         DBConn.Close()
         DBConn.Dispose()
+        End Try
         ' Once a batch is booked, only printing its batch card stays enabled. Booking again needs
         ' the job to be reopened.
         btnConsiderComplete.Enabled = False
