@@ -22,6 +22,7 @@ Partial Public Class frmOrderProcessing
 
         DocumentType = "OrderConfirmation.dXof"
         Dim sr As StreamReader = New StreamReader(DPXOutputPath & DocumentType)
+        Try
         Dim t As String = ""
         Dim bo, bt, cb As Short
 
@@ -136,6 +137,7 @@ Partial Public Class frmOrderProcessing
                     ' DrawLine takes two points, so the second position line is the end point of
                     ' the line, not a width and height.
                     ev.Graphics.DrawLine(p, x * LT, y * LT, w * LT, h * LT)
+                    p.Dispose()
                 Case 4 ' PICTURE
                     Try
                         ' ONLY ADD CODE TO PROCESS AS WE GET PICTURE INFO
@@ -173,15 +175,17 @@ Partial Public Class frmOrderProcessing
                         ' the image proportions. A 400 x 200 image with w = 60 gives ratio 2 and h
                         ' = 30.
                         If AspectRatio = True Then
-                            Dim pImage As System.Drawing.Image
-                            pImage = System.Drawing.Image.FromFile(imgFile)
+                            Using pImage As System.Drawing.Image = System.Drawing.Image.FromFile(imgFile)
                             Dim imgWidth As Integer = pImage.Width
                             Dim imgHeight As Integer = pImage.Height
 
                             Dim imgRatio As Double = CDbl(imgWidth / imgHeight)
                             h = CInt(w / imgRatio)
+                            End Using
                         End If
-                        ev.Graphics.DrawImage(System.Drawing.Image.FromFile(imgFile), x * LT, y * LT, w * LT, h * LT)
+                        Using img As System.Drawing.Image = System.Drawing.Image.FromFile(imgFile)
+                            ev.Graphics.DrawImage(img, x * LT, y * LT, w * LT, h * LT)
+                        End Using
 
                     Catch ex As Exception
 
@@ -204,11 +208,13 @@ Partial Public Class frmOrderProcessing
                     t = sr.ReadLine
                     ' If the font cannot be created, the previous font stays in use.
                     Try
+                        Dim oldFont As System.Drawing.Font = BoldFont
                         If InStr(UCase(t), "TRUE") <> 0 Then
                             BoldFont = New Drawing.Font(fname, fs, FontStyle.Bold, GraphicsUnit.Point)
                         Else
                             BoldFont = New Drawing.Font(fname, fs, FontStyle.Regular, GraphicsUnit.Point)
                         End If
+                        oldFont.Dispose()
                     Catch ex As Exception
 
                     End Try
@@ -542,7 +548,7 @@ Partial Public Class frmOrderProcessing
                         ' Lists that fill no ListItem entries, such as the address lists, end here
                         ' with LineCount set to the number of dgvBatches rows whose first cell is
                         ' 1. LineCount after the template loop comes from the last LIST record
-                        ' read, so this count can clip ListFinish when the next page is set up.
+                        ' read, while the next page is set up from the dgvConfOrd row count.
                         For i As Integer = 0 To dgvBatches.Rows.Count - 1
                             If dgvBatches.Rows(i).Cells(0).Value = 1 Then
                                 LineCount = LineCount + 1
@@ -567,6 +573,7 @@ Partial Public Class frmOrderProcessing
                     h = Val(Mid(t, 6, 3))  'h
                     ' Here the second position line is a width and height, unlike LINE records.
                     ev.Graphics.DrawRectangle(p, x * LT, y * LT, w * LT, h * LT)
+                    p.Dispose()
 
                 Case 11 'Paragraph Text Item
                     ItemValue = ""
@@ -611,6 +618,7 @@ Partial Public Class frmOrderProcessing
 
         sr.Close()
         sr.Dispose()
+        BoldFont.Dispose()
 
         ' On the last page the paging fields go back to their start values, so the next print run
         ' begins at page 1 with the first RecordMax rows.
@@ -629,10 +637,13 @@ Partial Public Class frmOrderProcessing
             ' pages show rows 1-10, 11-20 and 21-25.
             ListStart = ListFinish + 1
             ListFinish += RecordMax
-            If ListFinish > LineCount And LineCount > 0 Then
-                ListFinish = LineCount
+            If ListFinish > SelectedRecords And SelectedRecords > 0 Then
+                ListFinish = SelectedRecords
             End If
         End If
+        Finally
+            sr.Dispose()
+        End Try
 
     End Sub
 
