@@ -243,7 +243,9 @@ Partial Public Class frmOrderProcessing
             If dt.Rows.Count > 0 Then
                 Dim PhotoPath As String
                 PhotoPath = ServerPath & dt.Rows(0).Item(1) & dt.Rows(0).Item(2)
+                Dim oldPic As Image = picPartPic.Image
                 picPartPic.Image = Image.FromFile(PhotoPath)
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 picPartPic.Visible = True
             Else
 
@@ -253,7 +255,9 @@ Partial Public Class frmOrderProcessing
                 pPhoto = dgvJobsInProcess.CurrentRow.Cells(20).Value + ""
                 If pPhoto <> "" Then
                     Try
+                        Dim oldPic As Image = picPartPic.Image
                         picPartPic.Image = Image.FromFile(PicturePath & pPhoto)
+                        If oldPic IsNot Nothing Then oldPic.Dispose()
                         picPartPic.Visible = True
                         picPartPhoto.BringToFront()
                     Catch ex As Exception
