@@ -4,6 +4,12 @@ Partial Public Class frmOrderProcessing
 #Region "Refresh methods"
     Private Sub RefreshPhotoList()
         'Add items to the photo list
+        For Each r As DataGridViewRow In dgvPartPhotos.Rows
+            If Not r.IsNewRow Then
+                Dim img As Image = TryCast(r.Cells(1).Value, Image)
+                If img IsNot Nothing AndAlso img IsNot picNoImage.Image Then img.Dispose()
+            End If
+        Next
         dgvPartPhotos.Rows.Clear()
         '  Note: this seems to be necessary to get an image column in DataGridView
         Dim PictureCell As New DataGridViewImageCell
@@ -30,14 +36,16 @@ Partial Public Class frmOrderProcessing
                 dgvPartPhotos.Rows.Add(New Object() {i, PictureCell.Value, _
                     dgvJobsInProcess.Rows(i).Cells(1).Value + "" & vbCrLf & dgvJobsInProcess.Rows(i).Cells(3).Value + "" & vbCrLf & "P.O.: " & dgvJobsInProcess.Rows(i).Cells(7).Value + "" & " " & dgvJobsInProcess.Rows(i).Cells(8).Value + "" & vbCrLf & "Part: " & dgvJobsInProcess.Rows(i).Cells(13).Value + "" & " " & dgvJobsInProcess.Rows(i).Cells(14).Value + "" & vbCrLf & "QTY: " & dgvJobsInProcess.Rows(i).Cells(28).Value & " PROCESSED: " & dgvJobsInProcess.Rows(i).Cells(30).Value & vbCrLf & "Finish / Process: " & dgvJobsInProcess.Rows(i).Cells(39).Value + "" & " " & dgvJobsInProcess.Rows(i).Cells(40).Value + "" & vbCrLf & "Specification / Standard: " & dgvJobsInProcess.Rows(i).Cells(43).Value + "" & vbCrLf & "Dept.: " & dgvJobsInProcess.Rows(i).Cells(46).Value + "" & vbCrLf & "Date Required: " & dgvJobsInProcess.Rows(i).Cells(57).Value + "" & vbCrLf})
             Catch ex As Exception
+                Dim failedImg As Image = TryCast(PictureCell.Value, Image)
+                If failedImg IsNot Nothing AndAlso failedImg IsNot picNoImage.Image Then failedImg.Dispose()
             End Try
         Next
     End Sub
     Private Sub GetAltJobPhoto()
+        AltPartPhotoPath = ""
         Try
             Dim iPartID As Integer = dgvJobsInProcess.Rows(JIPRow).Cells(25).Value
             Dim iJobID As Integer = dgvJobsInProcess.Rows(JIPRow).Cells(74).Value
-            AltPartPhotoPath = ""
             ' Zero IDs skip the query. The PART_ID>0 and JOB_ID>0 guards also stop zero values in
             ' the table from matching.
             If iPartID = 0 Then Exit Sub
