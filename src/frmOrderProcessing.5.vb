@@ -139,6 +139,11 @@ Partial Public Class frmOrderProcessing
         Dim dtProcessed As Date
         ' Both dates start at Now, so a job with no recorded date comes out as 0 days ago.
         dtPrint = Now() : dtProcessed = Now()
+        If picPartPhoto.Image IsNot Nothing Then
+            Dim oldImage As Image = picPartPhoto.Image
+            picPartPhoto.Image = Nothing
+            oldImage.Dispose()
+        End If
         If txtPhotoFile.Text <> "" Then
             Try
                 ' A missing or unreadable file leaves no picture and shows the path followed by "
