@@ -100,6 +100,7 @@ Partial Public Class frmOrderProcessing
         End If
         ' Both IDs are zero only for a job that is not yet saved. A new job starts with nothing
         ' processed, so the remaining quantity equals the order quantity.
+        Try
         If JobID = 0 And JobRecID = 0 Then
             btnPrevious.Visible = False
             btnNext.Visible = False
@@ -227,7 +228,7 @@ Partial Public Class frmOrderProcessing
                 Else
                     AOGPrice = 0
                     StandardPrice = 0
-                    PriceToUse = Val(txtPrice.Text)
+                    If chkMinOrderCharge.Checked = False Then PriceToUse = Val(txtPrice.Text)
                 End If
             End If
             If MJCMode = 1 And MJCRecID > 0 Then
@@ -274,8 +275,10 @@ Partial Public Class frmOrderProcessing
         Adapter.Update(OleDbDataTable)
 
 
+        Finally
         OleDbConn.Close()
         OleDbConn.Dispose()
+        End Try
         txtOrderedQty.Text = txtOrderQty.Text
         ' Remaining equals ordered minus processed. For example, 100 ordered and 40 processed
         ' leaves 60.
