@@ -140,6 +140,10 @@ Partial Public Class frmOrderProcessing
             ' GetPartDims parses PartDimensions, so it must run after that field is set.
             GetPartDims()
 
+            Dim OldPhoto As Image = picPartPhoto.Image
+            picPartPhoto.Image = Nothing
+            If OldPhoto IsNot Nothing Then OldPhoto.Dispose()
+
             If txtPhotoFile.Text <> "" Then
                 ' The stored photo name is relative to PicturePath.
                 txtPhotoFile.Text = PicturePath & txtPhotoFile.Text
@@ -169,10 +173,9 @@ Partial Public Class frmOrderProcessing
                 End If
                 lblPriceReviewDaysAgo.Text = "(" & DaysSinceLastPriceChange & " days ago)"
             Catch ex As Exception
-                ' This also zeroes the days since last processed, even when that date parsed
-                ' correctly.
+                ' Only the price-change day count is zeroed. The days since last processed are
+                ' kept.
                 DaysSinceLastPriceChange = 0
-                DaysSinceLastProcessed = 0
                 txtLastPriceReview.Text = "Error"
                 lblPriceReviewDaysAgo.Text = "(? days ago)"
             End Try
@@ -303,10 +306,15 @@ Partial Public Class frmOrderProcessing
     ''' <summary>
     ''' Expects "L:&lt;len&gt;xW:&lt;wid&gt;xH:&lt;ht&gt; AREA:&lt;area&gt; WEIGHT:&lt;wt&gt;". For
     ''' example, "L:10xW:5xH:2 AREA:130 WEIGHT:1.2" gives 10, 5, 2, 130 and 1.2. A missing marker
-    ''' makes InStr return 0, so the length goes negative and Mid throws. The remaining boxes then
-    ''' keep their earlier text.
+    ''' makes InStr return 0, so the length goes negative and Mid throws. The remaining boxes are
+    ''' then left at 0.
     ''' </summary>
     Private Sub GetPartDims()
+        txtLength.Text = "0"
+        txtWidth.Text = "0"
+        txtHeight.Text = "0"
+        txtSurfaceArea.Text = "0"
+        txtWeight.Text = "0"
         Try
             Dim StartPt As Short = InStr(PartDimensions, "L:") + 2
             Dim TextLen As Short = InStr(PartDimensions, "xW:") - StartPt
