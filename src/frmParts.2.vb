@@ -232,7 +232,17 @@ Partial Public Class frmParts
     ''' </summary>
     Private Sub RefreshPhotoList()
         picPartPic.Visible = False
+        Dim OldPics As New List(Of Image)
+        For Each OldRow As DataGridViewRow In dgvPartPhotos.Rows
+            Dim OldPic As Image = TryCast(OldRow.Cells(1).Value, Image)
+            If OldPic IsNot Nothing AndAlso OldPic IsNot picNoImage.Image AndAlso OldPic IsNot picPartPic.Image Then
+                OldPics.Add(OldPic)
+            End If
+        Next
         dgvPartPhotos.Rows.Clear()
+        For Each OldPic As Image In OldPics
+            OldPic.Dispose()
+        Next
         SQL = "SELECT P.ID, C.COMPANY_NAME, P.PART_NO, P.PART_NAME,        P.PHOTO_FILE, P.PRICE, P.LAST_PROCESSED " &
               " FROM PARTS P, COMPANIES C WHERE C.COMPANY_TYPE='CUSTOMER' AND " &
               " C.REC_ID=P.COY_ID AND P.COY_ID>0  "
@@ -252,9 +262,11 @@ Partial Public Class frmParts
             ' Names of one character or less get the placeholder image.
             If Len(ThisTable.Rows(j)(4)) > 1 Then
                 Try
-                    ' A missing or unreadable file falls back to the placeholder. Image.FromFile
-                    ' keeps the file open while the image is in use.
-                    P_Pic.Value = Image.FromFile(PicturePath & ThisTable.Rows(j)(4))
+                    ' A missing or unreadable file falls back to the placeholder. The image is
+                    ' copied so the file is not kept open.
+                    Using FilePic As Image = Image.FromFile(PicturePath & ThisTable.Rows(j)(4))
+                        P_Pic.Value = New Bitmap(FilePic)
+                    End Using
                 Catch ex As Exception
                     P_Pic.Value = picNoImage.Image
                 End Try
@@ -493,10 +505,10 @@ Partial Public Class frmParts
                     btnAddUpdatePart.Text = "Update"
                 End If
             Else
-                ' Matched on part text alone, not limited to the current customer. Only the first
+                ' Matched on part text within the current customer. Only the first
                 ' matching row is used, and CustomerRecID is left as it is.
                 SQL = "SELECT P.PART_REF, P.PART_NO, P.PART_NAME, P.REC_ID, P.COY_ID, C.COMPANY_NAME, P.ID " &
-                " FROM PARTS P, COMPANIES C WHERE P.COY_ID=C.REC_ID AND " &
+                " FROM PARTS P, COMPANIES C WHERE P.COY_ID=C.REC_ID AND P.COY_ID=" & CustomerRecID & " AND " &
                 " P.PART_REF & ' ' & P.PART_NO & ' ' & P.PART_NAME=?"
                 ThisAdapt = New OleDbDataAdapter(SQL, ThisConn)
                 ThisAdapt.SelectCommand.Parameters.AddWithValue("@PartText", lstRecList.Text)
