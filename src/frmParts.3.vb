@@ -54,7 +54,9 @@ Partial Public Class frmParts
                 ' Stripping PicturePath leaves a relative name in PHOTO_FILE; the next line
                 ' rebuilds the full path to load the image.
                 txtPhotoFile.Text = Replace(txtPhotoFile.Text, PicturePath, "")
-                picPartPhoto.Image = Image.FromFile(PicturePath & txtPhotoFile.Text)
+                Using FileImage As Image = Image.FromFile(PicturePath & txtPhotoFile.Text)
+                    SetPartPhoto(New Bitmap(FileImage))
+                End Using
             End If
         End If
     End Sub
@@ -62,7 +64,7 @@ Partial Public Class frmParts
     Private Sub CheckIfPartExists()
         ' A duplicate means the same customer with an exact match on all three of ref, number and
         ' name; any one differing counts as a new part.
-        SQL = "SELECT ID FROM PARTS WHERE  COY_ID=" & CustomerRecID & " AND PART_REF=? AND PART_NO=? AND PART_NAME=?"
+        SQL = "SELECT ID FROM PARTS WHERE  COY_ID=" & If(chkUniversalPart.Checked, 0, CustomerRecID) & " AND PART_REF=? AND PART_NO=? AND PART_NAME=?"
         Dim ConnectDB As New OleDbConnection
         Dim DBDA As New OleDbDataAdapter
         Dim ds As New DataTable
