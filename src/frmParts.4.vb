@@ -30,7 +30,7 @@ Partial Public Class frmParts
 
         ' The blank photo is set first, so a part with no photo, or one that fails to load, does
         ' not show the previous part's picture.
-        picPartPhoto.Image = picBlankPhoto.Image
+        SetPartPhoto(picBlankPhoto.Image)
 
         GetSubstrate()
         GetJigging()
@@ -227,7 +227,9 @@ Partial Public Class frmParts
             Try
                 ' PicturePath is joined directly to the file name, so it must end with a path
                 ' separator.
-                picPartPhoto.Image = Image.FromFile(PicturePath & txtPhotoFile.Text)
+                Using FileImage As Image = Image.FromFile(PicturePath & txtPhotoFile.Text)
+                    SetPartPhoto(New Bitmap(FileImage))
+                End Using
 
             Catch ex As Exception
             End Try
@@ -285,6 +287,14 @@ Partial Public Class frmParts
 
     End Sub
 
+    Private Sub SetPartPhoto(ByVal NewImage As Image)
+        Dim OldImage As Image = picPartPhoto.Image
+        picPartPhoto.Image = NewImage
+        If OldImage IsNot Nothing AndAlso OldImage IsNot picBlankPhoto.Image AndAlso OldImage IsNot NewImage Then
+            OldImage.Dispose()
+        End If
+    End Sub
+
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
         Me.Dispose()
@@ -302,7 +312,7 @@ Partial Public Class frmParts
         ' The specific defaults below are set after the general clear, so they win over it.
         modValdavia.ClearTextBox(tabAddEditPart)
 
-        picPartPhoto.Image = picBlankPhoto.Image
+        SetPartPhoto(picBlankPhoto.Image)
         btnAddUpdatePart.Text = "Add"
         btnAddUpdatePart.Enabled = True
 
@@ -349,6 +359,8 @@ Partial Public Class frmParts
 
         chkReviewPrice.Checked = False
         chkShowInternalNotes.Checked = False
+        chkCoC.Checked = False
+        chkHide.Checked = False
         txtJigLoad.Text = "0"
         txtJigQty.Text = "0"
         txtLoadTime.Text = "0"
@@ -470,7 +482,7 @@ Partial Public Class frmParts
         ' Only the file name is cleared. Nothing is done to the file itself.
         If txtPhotoFile.Text <> "" Then
             If MsgBox("Are you sure you want to remove this photo for this part?", vbQuestion + vbYesNo, "Remove Photo") = MsgBoxResult.Yes Then
-                picPartPhoto.Image = picBlankPhoto.Image
+                SetPartPhoto(picBlankPhoto.Image)
                 txtPhotoFile.Text = ""
             End If
         End If
