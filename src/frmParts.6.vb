@@ -368,7 +368,7 @@ Partial Public Class frmParts
 
                 If SQL <> "" Then
 
-                    Dim mycon As OleDbConnection = New OleDbConnection
+                    Using mycon As OleDbConnection = New OleDbConnection
                     Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
                     Dim mytable As DataTable = New DataTable
                     mycon.ConnectionString = ValdaviaDBCS
@@ -383,6 +383,7 @@ Partial Public Class frmParts
                     mycmd2.Update(mytable)
                     mycon.Close()
                     mycon.Dispose()
+                    End Using
 
                 End If
             Next
