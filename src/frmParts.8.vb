@@ -14,10 +14,10 @@ Partial Public Class frmParts
     End Sub
 
     Private Sub txtSubCost_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSubCost.TextChanged
-        ' Pink only when both costs are positive and the price no longer equals their sum. In
-        ' every other case the price is shown as current.
+        ' Pink only when both costs are positive and the price no longer equals their sum as
+        ' formatted by Pricing. In every other case the price is shown as current.
         If Val(txtCost.Text) > 0 And Val(txtSubCost.Text) > 0 Then
-            If Val(txtPrice.Text) <> (Val(txtCost.Text) + Val(txtSubCost.Text)) Then txtPrice.BackColor = Color.LightPink : Exit Sub
+            If Val(txtPrice.Text) <> Val(Format(Val(txtCost.Text) + Val(txtSubCost.Text), "0.00##")) Then txtPrice.BackColor = Color.LightPink : Exit Sub
         End If
         txtPrice.BackColor = Color.LightGreen
     End Sub
