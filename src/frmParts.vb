@@ -208,7 +208,7 @@ Partial Public Class frmParts
     ''' match, so callers pass ordinary .NET strings. The attribute string follows the ODBC form of
     ''' keyword=value pairs, each ended by a null character, with one more null at the very end.
     ''' </summary>
-    Public Declare Auto Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, ByVal fRequest As Integer, ByVal lpszDriver As String, ByVal lpszAttributes As String) As Long 'Used to create the universal part in MS Access in the Blank_Database sub
+    Public Declare Auto Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, ByVal fRequest As Integer, ByVal lpszDriver As String, ByVal lpszAttributes As String) As Integer 'Used to create the universal part in MS Access in the Blank_Database sub
     Private PartSettings As String
 
     ''' <summary>
