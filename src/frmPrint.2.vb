@@ -393,7 +393,7 @@ Partial Public Class frmPrint
             Case "DOCUMENTNO", "CERTNO", "CERTIFICATENO"
                 TextItem = dgvCertificates.Rows(Row).Cells(0).Value
             Case "NOTES"
-                TextItem = dgvCertificates.Rows(Row).Cells(4).Value
+                TextItem = dgvCertificates.Rows(Row).Cells(4).Value & ""
             Case "COMMENTNOTES"
                 TextItem = dgvCertificates.Rows(Row).Cells(3).Value & vbCrLf & dgvCertificates.Rows(Row).Cells(4).Value
             Case "PAGE"
