@@ -82,6 +82,7 @@ Partial Public Class frmPrint
 			GetJobTreatments()
 			' Set the document type for the template. Then call PrintDocument which will set up for a normal print.
 			DocumentType = OutPutFile(2)
+			GetPrinterSettings()
 			PrintDocument()
 			' A failure on the second jobcard template is swallowed so the remaining jobs still
 			' print.
@@ -327,6 +328,7 @@ Partial Public Class frmPrint
 
 		' RecordMax is 12 unless the template has a RECO line. Val of unreadable text gives 0.
 		RecordMax = 12
+		PrinterTray = ""
 		varLine = ""
 		Dim pd As New System.Drawing.Printing.PrintDocument
 		TR = New StreamReader(DPXOutputPath & DocumentType)
@@ -349,6 +351,7 @@ Partial Public Class frmPrint
 				End If
 
 				If InStr(UCase(varLine), "PORTRAIT") Then
+					PageOrientation = "Portrait"
 				End If
 			End If
 
@@ -405,6 +408,7 @@ Partial Public Class frmPrint
 		AddHandler PrintDoc.PrintPage, AddressOf PrintStuff
 		If PrinterTray <> "" Then
 			printerSetting = New PrinterSettings
+			If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then printerSetting.PrinterName = CurrentPrinter
 			For Each ps As System.Drawing.Printing.PaperSource In printerSetting.PaperSources   'iterate through the paper sources of this Printer Object
 				' The tray name has to match SourceName exactly. If nothing matches, the default
 				' paper source stays.
