@@ -54,13 +54,14 @@ Partial Public Class frmPrint
                    " ORDER BY J.REC_ID"
             Case "MINIMUM ORDER INVOICE"
                 ToolType = "JOB"
-                ' The join on BATCH brings in the dispatch number, so a job with several batches
-                ' can come back once per batch.
+                ' The join on BATCH brings in the dispatch number; only the first batch of each
+                ' job is joined, so a job with several batches still comes back once.
                 sSQL = "SELECT DISTINCT(J.REC_ID), J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY, " & _
                    " J.UNITS, FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, FORMAT(B.DISPATCH_ID,'00000'), D.DEPT, J.REC_ID, J.JOB_INV_QTY, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID  " & _
                    " FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, BATCH B, DEPARTMENTS D " & _
                    " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " & _
-                   " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=? AND B.JOB_ID=J.REC_ID ORDER BY J.REC_ID"
+                   " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=? AND B.JOB_ID=J.REC_ID " & _
+                   " AND B.REC_ID=(SELECT MIN(B2.REC_ID) FROM BATCH B2 WHERE B2.JOB_ID=J.REC_ID) ORDER BY J.REC_ID"
             Case "MISC INVOICE"
             Case "CREDIT NOTE"
         End Select
@@ -98,6 +99,7 @@ Partial Public Class frmPrint
         fPriceMultiplier = 0
 
         For iCount = 0 To dgvEmailItems.Rows.Count - 1
+            fPriceMultiplier = 0
             ' A price-per of zero or less is set to 1 so the division below never divides by zero.
             If dgvEmailItems.Rows(iCount).Cells(12).Value <= 0 Then dgvEmailItems.Rows(iCount).Cells(12).Value = 1
             If dgvEmailItems.Rows(iCount).Cells(9).Value <= 0 Then
