@@ -249,9 +249,12 @@ Partial Public Class frmPurchase
 
                     If PrinterTray <> "" Then
                         ' Tray names are looked up in a new PrinterSettings, which lists the
-                        ' default printer's sources. The match is on the exact SourceName. If no
+                        ' target printer's sources. The match is on the exact SourceName. If no
                         ' name matches, the page keeps its default source.
                         Dim ps As PrinterSettings = New PrinterSettings
+                        If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then
+                            ps.PrinterName = CurrentPrinter
+                        End If
                         Dim source As PaperSource
                         For Each paperSrc As PaperSource In ps.PaperSources
                             If paperSrc.SourceName = PrinterTray Then
