@@ -63,6 +63,7 @@ Partial Public Class frmPurchase
         End If
 
         'Start with the first page of items (up to the item list recordmax)
+        Try
         Do While UCase(sText) <> "ENDF"
             FixedText = ""
             TextToDraw = ""
@@ -134,6 +135,7 @@ Partial Public Class frmPurchase
                     Item2X = Val(Mid(sText, 2, 3)) 'End X
                     Item2Y = Val(Mid(sText, 6, 3)) 'End Y
                     ev.Graphics.DrawLine(Point1, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
+                    Point1.Dispose()
                 Case 4
                     Try
 
@@ -167,13 +169,16 @@ Partial Public Class frmPurchase
                             Dim ImageFile As Image = Image.FromFile(FilePath)
                             Dim ImageWidth As Integer = ImageFile.Width
                             Dim ImageHeight As Integer = ImageFile.Height
+                            ImageFile.Dispose()
                             Dim NaturalRatio = ImageWidth / ImageHeight
                             'Item2x remains the same
                             'Adjust the vertical to apply the image ratio to the width given
                             Item2Y = Item2X / NaturalRatio
                         End If
 
-                        ev.Graphics.DrawImage(Image.FromFile(FilePath), ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
+                        Using DrawnImage As Image = Image.FromFile(FilePath)
+                            ev.Graphics.DrawImage(DrawnImage, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
+                        End Using
                     Catch ex As Exception
 
                     End Try
@@ -365,9 +370,9 @@ Partial Public Class frmPurchase
                         Next
                     Else
                         ' Address lists and unknown names leave RecordIndex at 0. Setting it to
-                        ' RecordMax stops such a list from pulling the end-of-page clamp below
-                        ' RecordMax.
-                        RecordIndex = RecordMax
+                        ' the grid row count stops such a list from pulling the end-of-page clamp
+                        ' below the item rows.
+                        RecordIndex = dgvItemLines.Rows.Count
                     End If
 
                 Case 8
@@ -396,6 +401,7 @@ Partial Public Class frmPurchase
                     Item2Y = Val(Mid(sText, 6, 3))
 
                     ev.Graphics.DrawRectangle(Point1, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
+                    Point1.Dispose()
 
                     'paragraph text
                 Case 11
@@ -453,10 +459,12 @@ Partial Public Class frmPurchase
             End Select
 
         Loop
+        Finally
         ' The file is closed before HasMorePages is set, so the next page reopens it from the
         ' start.
         oRead.Close()
         oRead.Dispose()
+        End Try
         ' Page, ListStart and ListFinish carry over between calls. On the last page they are reset
         ' so the next print run starts again at page 1, rows 1 to RecordMax. Otherwise the next
         ' page continues after the last printed row. For example, with RecordMax 20, page 1 prints
@@ -472,8 +480,8 @@ Partial Public Class frmPurchase
             ListStart = ListFinish + 1
             ListFinish = ListFinish + RecordMax 'Output block of records here
             ' RecordIndex here still holds the value from the last LIST command on the page. When
-            ' that command had no rows, RecordIndex was set to RecordMax, so the clamp uses
-            ' RecordMax.
+            ' that command had no rows, RecordIndex was set to the grid row count, so the clamp
+            ' uses the grid row count.
             If ListFinish > RecordIndex Then ListFinish = RecordIndex
         End If
     End Sub
