@@ -240,7 +240,7 @@ Partial Public Class frmQuality
         "N.REVIEW_NOTES, N.REVIEW_FREQ, N.NEXT_REVIEW, N.LAST_UPDATE " & _
         "FROM NCR N "
     ' Strictly after the chosen date, so NCRs dated that same day are excluded.
-    sql &= " WHERE N.NCR_DATE>FORMAT(#" & dtpNCRSince.Value & "#,'MM/DD/YYYY') "
+    sql &= " WHERE N.NCR_DATE>FORMAT(#" & dtpNCRSince.Value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/DD/YYYY') "
     ' A SelectedCoyID of 0 or less lists every company.
     If SelectedCoyID > 0 Then sql &= " AND COY_ID=" & SelectedCoyID
     sql &= " ORDER BY N.ID DESC"
@@ -315,6 +315,7 @@ Partial Public Class frmQuality
     Dim dbconn As New OleDb.OleDbConnection
     dbconn.ConnectionString = ValdaviaDBCS
     dbconn.Open()
+    Try
     da = New OleDb.OleDbDataAdapter(sql, dbconn)
     da.Fill(ds)
     If ds.Rows.Count > 0 Then
@@ -361,8 +362,10 @@ Partial Public Class frmQuality
     End If
     btnAttachNewDocument.Enabled = True
     GetAttachedDocuments()
+    Finally
     dbconn.Close()
     dbconn.Dispose()
+    End Try
   End Sub
 
 End Class
