@@ -547,6 +547,8 @@ Partial Public Class frmQuality
 
         ' With no MJC_TEXT row the certificate text is left as it was.
         If MJCDetailsDT.Rows.Count = 0 Then
+            MJCDetailsCN.Close()
+            MJCDetailsCN.Dispose()
             Exit Sub
         End If
         Try
