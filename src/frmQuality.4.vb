@@ -51,6 +51,7 @@ Partial Public Class frmQuality
         End If
 
 
+        Try
         ' The loop ends only on an ENDF line, so the template must contain one.
         While UCase(s1) <> "ENDF"
             fixedtext = ""
@@ -119,6 +120,7 @@ Partial Public Class frmQuality
                     H = Val(Mid(s1, 6, 3))
                     ' For LINE the second coordinate line is the end point, not a size.
                     ev.Graphics.DrawLine(GPen, X * MMF, AA * MMF, W * MMF, H * MMF)
+                    GPen.Dispose()
 
                 Case 4
                     ' Any failure, such as a missing or unreadable file, silently skips this
@@ -177,11 +179,16 @@ Partial Public Class frmQuality
                             Dim image1 As Image = Image.FromFile(ImagePath)
                             Dim iw As Integer = image1.Width
                             Dim ih As Integer = image1.Height
+                            image1.Dispose()
                             Dim Ratio As Double = iw / ih
                             H = W / Ratio
                         End If
 
-                        If ImagePath <> "" Then ev.Graphics.DrawImage(Image.FromFile(ImagePath), X * MMF, AA * MMF, W * MMF, H * MMF)
+                        If ImagePath <> "" Then
+                            Using img As Image = Image.FromFile(ImagePath)
+                                ev.Graphics.DrawImage(img, X * MMF, AA * MMF, W * MMF, H * MMF)
+                            End Using
+                        End If
                     Catch
                     End Try
 
@@ -232,9 +239,9 @@ Partial Public Class frmQuality
                     X = Val(Mid(s1, 2, 3))
                     AA = Val(Mid(s1, 6, 3))
 
-                    ' Filling starts at index 1 and index 0 is never used, so at most 256 selected
-                    ' rows fit; one more would overrun the array.
-                    Dim ListArray(256) As String
+                    ' Filling starts at index 1 and index 0 is never used, so the array is sized to
+                    ' hold one entry for every grid row.
+                    Dim ListArray(dgvBatches.Rows.Count) As String
                     ListCount = 0
 
                     Select Case ListText
@@ -585,7 +592,7 @@ Partial Public Class frmQuality
                     Else
                         ' Address blocks, unknown list names and lists with no selected rows all
                         ' land here, so ListFinish is never clamped against a count of zero.
-                        ListCount = RecordMax
+                        ListCount = ListFinish + RecordMax
                     End If
 
                 Case 10
@@ -604,6 +611,7 @@ Partial Public Class frmQuality
                     ' Here W and H are width and height, unlike LINE, where they are the end
                     ' point.
                     ev.Graphics.DrawRectangle(GPen, X * MMF, AA * MMF, W * MMF, H * MMF)
+                    GPen.Dispose()
 
                 Case 11
                     fixedtext = ""
@@ -661,8 +669,10 @@ Partial Public Class frmQuality
 
         End While
 
+        Finally
         oRead.Close()
         oRead.Dispose()
+        End Try
 
         ' Page, Pages, ListStart and ListFinish live outside this handler and carry state from one
         ' PrintPage call to the next. Every LIST item on a page prints the same ListStart to
@@ -682,7 +692,7 @@ Partial Public Class frmQuality
             ListStart = ListFinish + 1
             ListFinish = ListFinish + RecordMax
             ' ListCount here is whatever the last LIST item on this page left behind. That is
-            ' RecordMax if the item collected no rows.
+            ' ListFinish + RecordMax if the item collected no rows, so no clamp happens then.
             If ListFinish > ListCount Then ListFinish = ListCount
         End If
     End Sub
