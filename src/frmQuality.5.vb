@@ -174,6 +174,7 @@ Partial Public Class frmQuality
             ' reading END in any case.
             Do While UCase(F) <> "END"
                 F = objStream.ReadLine
+                If F Is Nothing Then Exit Do
 
                 'Work the field values out now
 
@@ -289,10 +290,13 @@ Partial Public Class frmQuality
 
                     If PrinterTray <> "" Then
                         Dim thisPaperSource As PaperSource
-                        ' A new PrinterSettings refers to the default printer, so the tray names
-                        ' come from that printer. If no name matches, the page keeps its default
+                        ' The tray names come from the document's printer, or from the default
+                        ' printer when none is named. If no name matches, the page keeps its default
                         ' source.
                         Dim ps As New System.Drawing.Printing.PrinterSettings
+                        If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then
+                            ps.PrinterName = CurrentPrinter
+                        End If
                         For Each p As PaperSource In ps.PaperSources
                             If p.SourceName = PrinterTray Then
                                 thisPaperSource = p
@@ -324,7 +328,7 @@ Partial Public Class frmQuality
 
             Catch ex As Exception
 
-                MessageBox.Show("There is a problem printing", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem printing")
 
             End Try
 
@@ -346,6 +350,7 @@ Partial Public Class frmQuality
         Dim DataSet As New DataTable
         Conn.ConnectionString = ValdaviaDBCS
         Conn.Open()
+        Try
 
         Dim Sql, SqlCmd As String : Sql = ""
         Sql = "UPDATE CERTIFICATES SET PRINTED=1 WHERE CERT_ID=" & CertRecID
@@ -356,8 +361,10 @@ Partial Public Class frmQuality
         Adaptor.Fill(DataSet)
         Adaptor.Update(DataSet)
 
+        Finally
         Conn.Close()
         Conn.Dispose()
+        End Try
 
     End Sub
 
@@ -371,6 +378,7 @@ Partial Public Class frmQuality
 
         Do While UCase(F) <> "ENDF"
             F = objStream.ReadLine
+            If F Is Nothing Then Exit Do
             'Get the printer settings target
             If Mid(UCase(F), 1, 4) = "PRIN" Then
                 If InStr(UCase(F), "TRAY") Then
