@@ -6,8 +6,7 @@ Partial Public Class frmQuality
 
 #Region "Reports"
     ''' <summary>
-    ''' Customer is looked up before part, so ReportCoyID is already set and GetPartRecID does not
-    ''' look the customer up again.
+    ''' Customer is looked up before part, and the part record id is taken from the job itself.
     ''' </summary>
     Private Sub GetSelectedJob()
         'The text ID is a job number
@@ -18,7 +17,7 @@ Partial Public Class frmQuality
         sSQL = "SELECT J.REC_ID, " _
             & "C.COMPANY_NAME, " _
             & " P.PART_REF & ' ' & P.PART_NO & ' ' & P.PART_NAME, " _
-            & "J.PROCESSED_QTY " _
+            & "J.PROCESSED_QTY, J.PART_ID " _
             & " FROM JOBS J, COMPANIES C, PARTS P" _
             & " WHERE " _
             & " J.COY_ID=C.REC_ID AND INSTR(COMPANY_TYPE,'CUSTOMER') " _
@@ -52,7 +51,7 @@ Partial Public Class frmQuality
                 ReportCoyID = 0
             End If
             If txtPart.Text <> "" Then
-                GetPartRecID()
+                ReportPartRecID = dt.Rows(0).Item(4)
             Else
                 ReportPartRecID = 0
             End If
@@ -243,6 +242,8 @@ Partial Public Class frmQuality
 
             dgvJobHistory.Columns(3).Width = 75
             dgvJobHistory.Columns(5).Width = 60
+        Else
+            dgvJobHistory.DataSource = Nothing
 
 
 
@@ -526,6 +527,7 @@ Partial Public Class frmQuality
         Dim dt As New DataTable
 
         oleCon.ConnectionString = ValdaviaDBCS
+        oleCon.Open()
         da = New OleDbDataAdapter(sSQL, oleCon)
         da.SelectCommand.Parameters.AddWithValue("?", txtReportUser.Text)
         da.SelectCommand.Parameters.AddWithValue("?", txtReportType.Text)
@@ -537,11 +539,19 @@ Partial Public Class frmQuality
         da.Fill(dt)
         da.Update(dt)
 
+        Dim cmdNewId As New OleDbCommand("SELECT @@IDENTITY", oleCon)
+        Dim newId As Object = cmdNewId.ExecuteScalar()
+
         oleCon.Close()
         oleCon.Dispose()
 
-        ' The highest ID in MEMOS is taken as the number of the report just inserted.
-        GetLastReportID()
+        ' The number of the report just inserted is read on the same connection as the insert.
+        ReportIDNo = newId
+        txtReportNo.Text = Format(ReportIDNo, "00000")
+        AttRecId = 0
+        AttCode = ""
+        btnAttachments.Text = "Attachments (0)"
+        btnAttachments.Enabled = False
 
         GetRecordAttachments()
 
@@ -841,6 +851,9 @@ Partial Public Class frmQuality
                 pd.PrinterSettings.PrintToFile = False
             Catch ex As Exception
                 MessageBox.Show("There is a problem attaching PDF to email", ex.ToString)
+                Page = 1
+                pnlAttachPDF.Visible = False
+                Exit Sub
             End Try
 
             ' Page is reset so the next print starts at page one.
