@@ -9,6 +9,7 @@ Partial Public Class frmQuotation
         ' PrintPage runs once per page and reopens the template each time, so every page redraws
         ' all fixed commands. Only the list slice changes between pages.
         Dim fileReader As New IO.StreamReader(DPXOutputPath & DocumentType)
+        Try
         Dim inputLine, MyList As String
         Dim PageType, ListCount As Short
         Dim NXT1 As Short
@@ -196,10 +197,10 @@ Partial Public Class frmQuotation
                         yPos1 = (Val(Mid(inputLine, 6, 3)))
 
                         '20140512 
+                        Using img As System.Drawing.Image = System.Drawing.Image.FromFile(PicName)
                         If AspectRatio = True Then
-                            ' Any load failure here or below is caught, and the picture is skipped
+                            ' Any load failure above or draw failure below is caught, and the picture is skipped
                             ' without stopping the page.
-                            Dim img As System.Drawing.Image = System.Drawing.Image.FromFile(PicName)
                             Dim w As Integer = img.Width
                             Dim h As Integer = img.Height
                             Dim ratio As Double = CDbl(w) / CDbl(h)
@@ -209,7 +210,8 @@ Partial Public Class frmQuotation
                             yPos1 = xPos1 / ratio
                         End If
 
-                        ev.Graphics.DrawImage(Image.FromFile(PicName), xPos * PDFRatio, yPos * PDFRatio, xPos1 * PDFRatio, yPos1 * PDFRatio)
+                        ev.Graphics.DrawImage(img, xPos * PDFRatio, yPos * PDFRatio, xPos1 * PDFRatio, yPos1 * PDFRatio)
+                        End Using
                     Catch ex As Exception
 
                     End Try
@@ -262,9 +264,9 @@ Partial Public Class frmQuotation
                     xPos = (Val(Mid(inputLine, 2, 3)))
                     yPos = (Val(Mid(inputLine, 6, 3)))
                     ListCount = 0
-                    ' Indexes 1 to 256 hold entries and index 0 is never used. The grid must not
-                    ' have more than 256 rows.
-                    Dim dgvArray(256) As String
+                    ' Indexes from 1 upward hold entries and index 0 is never used. The array has
+                    ' room for at least 256 entries and for every grid row.
+                    Dim dgvArray(Math.Max(256, dgvQuoteItems.Rows.Count)) As String
                     Select Case MyList
                         Case "MYADDRESS"
                             For cnt As Integer = 1 To 7
@@ -577,15 +579,17 @@ Partial Public Class frmQuotation
             Page += 1
             ListStart = ListFinish + 1
             ListFinish = ListFinish + RecordMax
-            ' ListCount comes from the last LIST command run on this page. An address list or an
-            ' unknown list name leaves it at RecordMax.
-            If ListFinish > ListCount Then
-                ListFinish = ListCount
+            ' The next slice is capped at the number of grid rows, whichever LIST ran last on
+            ' this page.
+            If ListFinish > dgvQuoteItems.Rows.Count Then
+                ListFinish = dgvQuoteItems.Rows.Count
             End If
         End If
 
+        Finally
         fileReader.Close()
         fileReader.Dispose()
+        End Try
 
     End Sub
 
