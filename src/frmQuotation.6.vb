@@ -158,7 +158,7 @@ Partial Public Class frmQuotation
         Dim MyPrintDoc As New PrintDocument
         Dim srPrinter As New StreamReader(DPXOutputPath & DocumentType)
 
-        While UCase(start) <> "ENDF"
+        While start IsNot Nothing AndAlso UCase(start) <> "ENDF"
             start = srPrinter.ReadLine
             If UCase(Mid(start, 1, 4)) = "PRIN" Then
                 If InStr(UCase(start), "TRAY") <> 0 Then
@@ -510,6 +510,8 @@ Partial Public Class frmQuotation
             dgvJobHistory.Columns(9).Width = 200
             dgvJobHistory.Columns(10).Visible = False
             dgvJobHistory.Columns(11).Visible = False
+        Else
+            dgvJobHistory.DataSource = Nothing
         End If
         conRead.Close()
         conRead.Dispose()
@@ -550,6 +552,7 @@ Partial Public Class frmQuotation
         dtjobs = New DataTable
         dbjobs.ConnectionString = ValdaviaDBCS
         dbjobs.Open()
+        Try
         dajobs = New OleDbDataAdapter(SQL, dbjobs)
         ' OLE DB binds ? placeholders by position and ignores these names. The order must stay
         ' file, path, type, notes.
@@ -561,8 +564,10 @@ Partial Public Class frmQuotation
         ' send.
         dajobs.Fill(dtjobs)
         dajobs.Update(dtjobs)
+        Finally
         dbjobs.Close()
         dbjobs.Dispose()
+        End Try
         btnAddUpdateDocument.Text = "Add"
         ResetDocuments()
         GetDocumentTypes()
