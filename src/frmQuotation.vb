@@ -68,7 +68,7 @@ Partial Public Class frmQuotation
             QuotationWhere = ""
         Else
             QuotationSinceDate = dtpQuotationSinceDate.Value
-            QuotationWhere = " AND Q.QUOTE_DATE>= FORMAT(#" & QuotationSinceDate & "#,'MM/dd/yyyy')"
+            QuotationWhere = " AND Q.QUOTE_DATE>= #" & QuotationSinceDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
         ' Column positions follow this SELECT list. The widths below and HighlightQ2O (cells 10
         ' and 11) depend on it, so a reordered or added column must be matched there.
@@ -266,6 +266,7 @@ Partial Public Class frmQuotation
                 txtStrapline.Text = DataTable.Rows(0).Item(15) + ""
             Else
                 CoyRecID = 0
+                txtAccNo.Text = ""
                 txtCustomerNotes.Text = ""
                 txtTel.Text = ""
                 txtFax.Text = ""
