@@ -9,6 +9,8 @@ Imports Newtonsoft.Json
 Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 
+    Private boldUserFont As Font
+
     ''' <summary>
     ''' Shows the stored option flags, either the network set or the local set depending on
     ''' LocalOptions. SettingsString is left pointing at the set shown.
@@ -470,8 +472,8 @@ Partial Public Class frmSettings
                 dgvUsers.DataSource = ValdaviaDataTable
                 With dgvUsers
                     ' Columns are looked up by name, so every name here must stay in the SELECT
-                    ' list. A missing one throws, and the empty Catch stops formatting at that
-                    ' point with no message.
+                    ' list. A missing one throws, and the Catch stops formatting at that point
+                    ' with a message; the rest of the refresh still runs.
                     .Columns("USERNAME").HeaderText = "User Name"
                     .Columns("USER_PASSWORD").HeaderText = "Password"
                     .Columns("PERMISSIONS").HeaderText = "Permissions"
@@ -493,12 +495,13 @@ Partial Public Class frmSettings
                 dgvUsers.RowHeadersVisible = False
             End Using
         Catch ex As Exception
-
+            MsgBox("Unable to refresh users. " & ex.Message, vbCritical + vbOKOnly, "Users")
         End Try
 
         ' When the box is off, rows keep the default style, because each refresh binds a new table
         ' and new rows.
         If chkHighligtUsers.Checked Then
+            If boldUserFont Is Nothing Then boldUserFont = New Font(dgvUsers.Font, FontStyle.Bold)
             ' Loop through each row in the dgvUsers DataGridView
             For Each row As DataGridViewRow In dgvUsers.Rows
                 ' A user counts as logged in when LOG_IN has a value and LOG_OUT has none.
@@ -515,7 +518,7 @@ Partial Public Class frmSettings
                 ' If LOG_IN is filled and LOG_OUT is empty, highlight and bold the row.
                 If logInIsFilled AndAlso Not logOutIsFilled Then
                     row.DefaultCellStyle.BackColor = Color.LightGreen
-                    row.DefaultCellStyle.Font = New Font(dgvUsers.Font, FontStyle.Bold)
+                    row.DefaultCellStyle.Font = boldUserFont
                 Else
                     ' For other rows, use a default back color and normal font
                     row.DefaultCellStyle.BackColor = Color.LightGray
@@ -536,6 +539,13 @@ Partial Public Class frmSettings
         picStamp.Image = Nothing
         txtUserEmail.Text = ""
 
+    End Sub
+
+    Private Sub DisposeBoldUserFont(sender As Object, e As EventArgs) Handles Me.Disposed
+        If boldUserFont IsNot Nothing Then
+            boldUserFont.Dispose()
+            boldUserFont = Nothing
+        End If
     End Sub
 
     ''' <summary>
