@@ -20,6 +20,7 @@ Partial Public Class frmSettings
 
         cn = New OleDbConnection
         cn.ConnectionString = ValdaviaDBCS
+        Try
         cn.Open()
         ' OLE DB parameters are positional. The eleven AddWithValue calls below must stay in the
         ' same order as the eleven "?" markers. PRIORITY_VAL is inlined, not a marker, so it has
@@ -41,6 +42,10 @@ Partial Public Class frmSettings
         ' Fill is what executes the UPDATE statement held in SelectCommand.
         dt.Fill(ab)
         dt.Update(ab)
+        Catch
+            cn.Dispose()
+            Throw
+        End Try
         cn.Close()
         cn.Dispose()
         ' These globals change only after the write succeeds. An exception from Open or Fill
@@ -54,10 +59,10 @@ Partial Public Class frmSettings
     ''' last leaves the same value.
     ''' </summary>
     Private Sub SaveEmailMessages()
+        Dim cn As OleDbConnection = Nothing
         Try
             Dim dt As New OleDbDataAdapter
             Dim ab As DataTable = New DataTable
-            Dim cn As OleDbConnection
 
             cn = New OleDbConnection
             cn.ConnectionString = ValdaviaDBCS
@@ -74,7 +79,9 @@ Partial Public Class frmSettings
             dt.Update(ab)
             cn.Close()
             cn.Dispose()
-        Catch
+        Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -150,6 +157,7 @@ Partial Public Class frmSettings
         Catch ex As Exception
             ' Any failure is shown with its full exception text, and the remaining steps are
             ' skipped.
+            cn.Dispose()
             MsgBox(ex.ToString)
         End Try
     End Sub
@@ -162,7 +170,12 @@ Partial Public Class frmSettings
         If SaveOK = False Then Exit Sub
         ' This runs over the whole form before any control value is read for saving.
         ReplaceIllegalChar(Me)
-        SaveInvoiceSettings()
+        Try
+            SaveInvoiceSettings()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+            Exit Sub
+        End Try
         SaveCompanyDetails()
     End Sub
 
