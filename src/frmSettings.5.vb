@@ -21,14 +21,14 @@ Partial Public Class frmSettings
     Private Sub btnSaveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAll.Click
         Call TrySave()
         If SaveOK Then
-            'save users
-            If txtUsername.Text <> "" Then Call AddEditUser()
             'check database connection works
             Call CheckDataConnection()
             If Not DBConnectionOK Then
                 MsgBox("The connection to the database failed! These settings were not saved.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Database Connection")
                 Exit Sub
             End If
+            'save users
+            If txtUsername.Text <> "" Then Call AddEditUser()
             'save all the other settings
             Call SaveInvoiceSettings()
             Call SaveLocalData()
@@ -113,8 +113,13 @@ Partial Public Class frmSettings
         Try
             FileCopy(strFile, LocalPath & "Training\dpx_trng.accdb")
         Catch ex As Exception
-            MkDir(LocalPath & "Training\")
-            FileCopy(strFile, LocalPath & "Training\dpx_trng.accdb")
+            Try
+                IO.Directory.CreateDirectory(LocalPath & "Training\")
+                FileCopy(strFile, LocalPath & "Training\dpx_trng.accdb")
+            Catch ex2 As Exception
+                MsgBox("Unable to reset the training database.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Training Database")
+                Exit Sub
+            End Try
         End Try
         btnResetTrainingDatabase.Enabled = False
     End Sub
@@ -138,6 +143,7 @@ Partial Public Class frmSettings
                 Background = txtBackground.Text
             End If
         Catch ex As Exception
+            MsgBox("Unable to load the selected background image.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Background")
         End Try
     End Sub
 
@@ -249,10 +255,13 @@ Partial Public Class frmSettings
             .AddWithValue("@STAMP", txtStamp.Text)
             .AddWithValue("@USER_EMAIL", txtUserEmail.Text)
         End With
-        MyOleDbAdapter.Fill(MyDataTable)
-        MyOleDbAdapter.Update(MyDataTable)
-        myOleDbConnection.Close()
-        myOleDbConnection.Dispose()
+        Try
+            MyOleDbAdapter.Fill(MyDataTable)
+            MyOleDbAdapter.Update(MyDataTable)
+        Finally
+            myOleDbConnection.Close()
+            myOleDbConnection.Dispose()
+        End Try
         Call UserChanged()
     End Sub
 
@@ -284,10 +293,13 @@ Partial Public Class frmSettings
         myOleDbConnection.ConnectionString = ValdaviaDBCS
         myOleDbConnection.Open()
         Dim MyOleDbAdapter As Object = New OleDb.OleDbDataAdapter("DELETE FROM USERS WHERE ID=" & UserID, myOleDbConnection)
-        MyOleDbAdapter.Fill(MyDataTable)
-        MyOleDbAdapter.Update(MyDataTable)
-        myOleDbConnection.Close()
-        myOleDbConnection.Dispose()
+        Try
+            MyOleDbAdapter.Fill(MyDataTable)
+            MyOleDbAdapter.Update(MyDataTable)
+        Finally
+            myOleDbConnection.Close()
+            myOleDbConnection.Dispose()
+        End Try
         Call ClearTextBox(tabUsers)
         Call UserChanged()
     End Sub
@@ -308,10 +320,12 @@ Partial Public Class frmSettings
                 IO.Directory.CreateDirectory(ServerPath & "Shared\ObmeRen\Backgrounds")
             End If
         Catch ex As Exception
-
+            MsgBox("Unable to create the shared folders in " & ServerPath, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Network Folder")
+            Exit Sub
         End Try
         If ServerPath = LocalPath Then
             MsgBox("ObmeRen does Not have a network path on this work station.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Network Folder")
+            Exit Sub
         End If
         Select Case MsgBox("Are you sure you want to copy this computers ObmeRen installed files to the network shared folder?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "File Copy")
             Case MsgBoxResult.Yes
@@ -337,6 +351,8 @@ Partial Public Class frmSettings
 
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)
 
+            Case Else
+                Exit Sub
         End Select
 
         Dim objStreamWriter As IO.StreamWriter
@@ -368,7 +384,7 @@ Partial Public Class frmSettings
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)
             Next
         Catch ex As Exception
-
+            MsgBox("Unable to copy all output files to the shared folder.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Network Install")
         End Try
     End Sub
 
@@ -387,7 +403,7 @@ Partial Public Class frmSettings
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)
             Next
         Catch ex As Exception
-
+            MsgBox("Unable to copy all bitmap files to the shared folder.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Network Install")
         End Try
     End Sub
 
@@ -406,7 +422,7 @@ Partial Public Class frmSettings
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)
             Next
         Catch ex As Exception
-
+            MsgBox("Unable to copy all report files to the shared folder.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Network Install")
         End Try
     End Sub
 
