@@ -76,6 +76,7 @@ Partial Public Class frmSettings
             objConnection.Dispose()
         Catch ex As Exception
             MsgBox("Error", MsgBoxStyle.Exclamation, "Payment Terms")
+            Exit Sub
         End Try
         MsgBox("Credit Terms " + txtPaymentDue.Text + " saved to all customers", MsgBoxStyle.Information, "Payment Terms")
     End Sub
@@ -87,7 +88,11 @@ Partial Public Class frmSettings
             DPXOutputPath = Replace(ServerPath + "Shared\ObmeRen\Output\", "\", IO.Path.DirectorySeparatorChar)
             ' Only the shared setting pushes local output files to the server. Switching back to
             ' local copies nothing.
-            SyncOutputFolder(Path.Combine(ServerPath, "Shared\ObmeRen\Output"), Path.Combine(LocalPath, "Output"))
+            Try
+                SyncOutputFolder(Path.Combine(ServerPath, "Shared\ObmeRen\Output"), Path.Combine(LocalPath, "Output"))
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Output Folder")
+            End Try
         Else
             DPXOutputPath = Replace(LocalPath + "Output\", "\", IO.Path.DirectorySeparatorChar)
         End If
@@ -142,7 +147,7 @@ Partial Public Class frmSettings
         Catch ex As Exception
         End Try
         Try
-            sfdFiles.ShowDialog()
+            If sfdFiles.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         Catch ex As Exception
         End Try
         If MsgBox("Are you sure you want to archive this database? " + vbCrLf + sfdFiles.FileName, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Archive Database") = MsgBoxResult.No Then
@@ -189,6 +194,8 @@ Partial Public Class frmSettings
             objConnection.Close()
             objConnection.Dispose()
         Catch ex As Exception
+            MsgBox("Error", MsgBoxStyle.Exclamation, "Product Stock Levels")
+            Exit Sub
         End Try
         MsgBox("All product stock levels set to zero.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Product Stock Levels")
     End Sub
@@ -496,6 +503,7 @@ Partial Public Class frmSettings
 
         objConnection.ConnectionString = ValdaviaDBCS
         objConnection.Open()
+        Try
         DBCmd = "SELECT TOP 1 REC_ID
                                 FROM JOBS
                                 WHERE DATE_COMPLETE IS NOT NULL
@@ -508,8 +516,10 @@ Partial Public Class frmSettings
         ' Rows(0) throws when no job qualifies, and there is no catch here, so the caller gets the
         ' exception.
         JPRecID = objDataTable.Rows(0).Item(0) + 0
+        Finally
         objConnection.Close()
         objConnection.Dispose()
+        End Try
     End Sub
 
     Private Sub DeleteOldLinks()
