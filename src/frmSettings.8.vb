@@ -28,7 +28,7 @@ Partial Public Class frmSettings
             sMessage = sMessage & " and purge all data older than " & dtpProcessEngine.Value.ToString
             ' OleDb binds "?" by position, not by name, so the single parameter added further down
             ' fills this placeholder.
-            sPurgeSQL = "DELETE FROM PROCESSING WHERE CLOSED = 0 AND BON < ?"
+            sPurgeSQL = "DELETE FROM PROCESSING WHERE BON < ?"
         End If
         If radAllClosed.Checked Then
             sMessage = sMessage & " and purge all closed ops."
@@ -168,6 +168,7 @@ Partial Public Class frmSettings
                     ' Quit first, then release the COM reference so the Access process can exit
                     ' and the files are not left locked.
                     System.Runtime.InteropServices.Marshal.ReleaseComObject(accessApp)
+                    accessApp = Nothing
 
                     ' Replace the old database file with the new compact file
                     File.Delete(DatabasePath & "proeng.accdb")
@@ -279,6 +280,7 @@ Partial Public Class frmSettings
                 ' Close the Access application
                 accessApp.Quit()
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(accessApp)
+                accessApp = Nothing
 
                 ' Replace the old database file with the new compact file
                 File.Delete(DatabasePath & "ObmeRen.accdb")
