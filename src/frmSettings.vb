@@ -32,10 +32,10 @@ Partial Public Class frmSettings
             btnBackUpNow.Enabled = False
         End If
 
+        Dim CN As New OleDbConnection
         Try
             Dim DA As New OleDbDataAdapter
             Dim DT As New DataTable
-            Dim CN As New OleDbConnection
             CN.ConnectionString = ValdaviaDBCS
             CN.Open()
 
@@ -211,13 +211,13 @@ Partial Public Class frmSettings
             txtSysInfo.Text += vbCrLf
 
 
-            ' This conversion sits outside the inner Try, so an empty LAST_UPLOAD throws to the
-            ' outer Catch rather than showing NA.
-            Dim [CDate] As Date = DT.Rows(0).Item("LAST_UPLOAD") & ""
+            ' This conversion sits inside the inner Try, so an empty LAST_UPLOAD shows NA.
+            Dim [CDate] As Date
             Dim ccDate As Date
 
             Try
 
+                [CDate] = DT.Rows(0).Item("LAST_UPLOAD") & ""
                 txtLastUpload.Text = Format([CDate], LDF)
                 txtSysInfo.Text += "Last system check: " & Format([CDate], LDF)
                 ' The upload check is offered only when the last upload was before today.
@@ -255,6 +255,7 @@ Partial Public Class frmSettings
             CN.Dispose()
 
         Catch ex As Exception
+            CN.Dispose()
 
             ' Any failure while reading the settings row removes these three tabs from the form.
             ' Loading then carries on with the system tab.
@@ -374,7 +375,9 @@ Partial Public Class frmSettings
             ' then left empty. Other exceptions are not caught here.
             Try
                 Using fs As New FileStream(JCIPic, FileMode.Open, FileAccess.Read)
-                    picJCI.Image = Image.FromStream(fs)
+                    Using img As Image = Image.FromStream(fs)
+                        picJCI.Image = New Bitmap(img)
+                    End Using
                 End Using
             Catch ex As OutOfMemoryException
                 picJCI.Image = Nothing
