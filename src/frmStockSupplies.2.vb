@@ -52,6 +52,7 @@ Partial Public Class frmStockSupplies
             dgvUnbookedIn.Columns(2).Width = 90
             dgvUnbookedIn.Columns(3).Width = 600
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
