@@ -32,7 +32,7 @@ Partial Public Class frmStockSupplies
         End If
 
         ' Only movements dated after the picker value are listed.
-        SQLString = SQLString & " AND S.STOCK_DATE>FORMAT(#" & dtpTransactions.Value & "#,'MM/DD/YYYY')  "
+        SQLString = SQLString & " AND S.STOCK_DATE>FORMAT(#" & dtpTransactions.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/DD/YYYY')  "
         SQLString = SQLString & " ORDER BY S.STOCK_DATE DESC "
 
         Dim cn As OleDbConnection = New OleDbConnection
