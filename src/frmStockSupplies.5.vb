@@ -41,7 +41,7 @@ Partial Public Class frmStockSupplies
 
     Private Sub GetBatchQtys()
         Dim strSQL As String = "SELECT SUM(QTY_IN_STOCK) FROM STOCK_TRANSACTIONS WHERE QTY_IN_STOCK>0 " & _
-                                      " AND LEN(BATCH_NO)>0 AND BATCH_NO=?"
+                                      " AND PRODUCT_ID=" & PBatchRecID & " AND LEN(BATCH_NO)>0 AND BATCH_NO=?"
         Dim cn As New OleDb.OleDbConnection
         Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
@@ -321,6 +321,12 @@ Partial Public Class frmStockSupplies
         BatchNo = txtBatchNo.Text
         ItemQty = Val(txtQtyInOut.Text)
         Dim iOpen As Short = Val(txtShelfLife.Text)
+        ProductPrice = dgvStockLevel.CurrentRow.Cells(7).Value
+        ProductPricePer = dgvStockLevel.CurrentRow.Cells(8).Value
+        ProductQtyUnit = dgvStockLevel.CurrentRow.Cells(12).Value
+        If ProductPricePer = 0 Then ProductPricePer = 1
+        If ProductQtyUnit = 0 Then ProductQtyUnit = 1
+        StockValue = ProductPrice * (ProductQtyUnit / ProductPricePer) * ItemQty
         ' Each stock-in row starts with QTY_IN_STOCK equal to the quantity received. That is the
         ' figure BatchStock later reduces.
         Dim strSQL As String = "INSERT INTO STOCK_TRANSACTIONS (STOCK_DATE, PRODUCT_ID, BATCH_NO, QTY_IN, QTY_IN_STOCK, USERNAME, STOCK_VALUE, BATCH_DETAIL, CERTIFICATE, GRN, OPEN_SHELF_LIFE"
@@ -336,10 +342,10 @@ Partial Public Class frmStockSupplies
         "FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & StockValue & ", ?, ?, ?, " & iOpen
 
         If chkUseBy.Checked = True Then
-            strSQL = strSQL & ",#" & dtpUseBy.Value & "#"
+            strSQL = strSQL & ",#" & dtpUseBy.Value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
         If chkExpiry.Checked = True Then
-            strSQL = strSQL & ",#" & dtpExpiry.Value & "#"
+            strSQL = strSQL & ",#" & dtpExpiry.Value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
 
         strSQL = strSQL & ")"
