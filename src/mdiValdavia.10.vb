@@ -211,6 +211,7 @@ Partial Public Class mdiValdavia
             ' Releases the COM reference so the Access process can exit before the files are
             ' deleted and moved.
             Marshal.ReleaseComObject(objApplication)
+            objApplication = Nothing
             ' Delete the original database
             System.IO.File.Delete(DBpath)
 
