@@ -591,7 +591,7 @@ Partial Public Class mdiValdavia
                     ' the slice counted back from Len falls inside the latest one's. Both offsets
                     ' rely on every entry keeping the same 10-character layout, so changing
                     ' vbNewLine, the dash or the tilde in any block shifts them.
-                    WriteDailyLogRecord("Database update; " & Mid(UpdateDetail, 2, 6) & " to " & Mid(UpdateDetail, Len(UpdateDetail) - 7, 6))
+                    WriteDailyLogRecord("Database update; " & Mid(UpdateDetail, 4, 6) & " to " & Mid(UpdateDetail, Len(UpdateDetail) - 6, 6))
                 End If
 
             End If
