@@ -185,7 +185,7 @@ Partial Public Class mdiValdavia
         End Try
         myConnection.Close()
         myConnection.Dispose()
-        ' Runs even if the ALTER failed. AddDataDate has no Try, so if DATA_DATE is missing its
+        ' Runs even if the ALTER failed. AddDataDate has no Catch, so if DATA_DATE is missing its
         ' error reaches the caller.
         AddDataDate()
     End Sub
@@ -198,15 +198,18 @@ Partial Public Class mdiValdavia
         Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
-        myConnection.Open()
-        ' Access reads # literals month first. Formatting as MM/dd/yyyy yields #01/01/2025#,
-        ' independent of the machine's regional date order.
-        Dim mySQL = "UPDATE SETTINGS SET DATA_DATE=#" & Format(#1/1/2025#, "MM/dd/yyyy") & "# WHERE ID=1"
-        myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
-        myDataAdapter.Fill(myData)
-        myDataAdapter.Update(myData)
-        myConnection.Close()
-        myConnection.Dispose()
+        Try
+            myConnection.Open()
+            ' Access reads # literals month first. Formatting as MM/dd/yyyy yields #01/01/2025#,
+            ' independent of the machine's regional date order.
+            Dim mySQL = "UPDATE SETTINGS SET DATA_DATE=#" & Format(#1/1/2025#, "MM/dd/yyyy") & "# WHERE ID=1"
+            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            myDataAdapter.Fill(myData)
+            myDataAdapter.Update(myData)
+        Finally
+            myConnection.Close()
+            myConnection.Dispose()
+        End Try
     End Sub
     Private Sub UpdateDB260724()
         Dim mySQL As String
@@ -253,7 +256,7 @@ Partial Public Class mdiValdavia
 
         mySQL = "UPDATE JOBS J
                 INNER JOIN ORDERS O ON J.ORDER_ID = O.REC_ID
-                SET J.START_DATE = FORMAT(O.ORDER_DATE,'DD/MM/YYYY')
+                SET J.START_DATE = FORMAT(O.ORDER_DATE,'YYYY-MM-DD')
                 WHERE O.ORDER_TYPE = 'SALES';"
         myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
         myDataAdapter.Fill(myData)
@@ -374,7 +377,7 @@ Partial Public Class mdiValdavia
         End Try
         Try
             ' LAST_PRICE copies PRICE row by row. Products with no PRICE get an empty LAST_PRICE.
-            mySQL = "UPDATE SUPPLIED_PRODUCTS SET LAST_PRICE=PRICE, LAST_PRICED=format(#" & Now() & "#,'MM/dd/yyyy') "
+            mySQL = "UPDATE SUPPLIED_PRODUCTS SET LAST_PRICE=PRICE, LAST_PRICED=#" & Now().ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# "
             myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
@@ -607,7 +610,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         ' The expiry is the quote date plus 90 days. For example, a quote dated 10 January in a
         ' non-leap year expires on 10 April.
-        mySQL = "UPDATE QUOTATIONS SET EXP_DATE=format(DATEADD('d',90,QUOTE_DATE),'dd/MM/yyyy')"
+        mySQL = "UPDATE QUOTATIONS SET EXP_DATE=format(DATEADD('d',90,QUOTE_DATE),'yyyy-MM-dd')"
         Dim myConnection As New OleDbConnection
         Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
