@@ -165,12 +165,14 @@ Partial Public Class mdiValdavia
         ' the table exists, and the error goes to the caller.
         strSQL = "CREATE TABLE SYSTEMCHECK (ID COUNTER CONSTRAINT PrimaryKey PRIMARY KEY, CDATE DATE DEFAULT NOW(), WORKSTATION TEXT(255), DBPATH TEXT(255), CUSER TEXT(255), CDATA MEMO, VAL1 SINGLE DEFAULT 0, VAL2 SINGLE DEFAULT 0, VAL3 SINGLE DEFAULT 0);"
 
-        Dim ocmd As New OleDb.OleDbDataAdapter(strSQL, cnData)
-        ocmd.Fill(dtData)
-        ocmd.Update(dtData)
-
-        cnData.Close()
-        cnData.Dispose()
+        Try
+            Dim ocmd As New OleDb.OleDbDataAdapter(strSQL, cnData)
+            ocmd.Fill(dtData)
+            ocmd.Update(dtData)
+        Finally
+            cnData.Close()
+            cnData.Dispose()
+        End Try
     End Sub
     Private Sub UpdateDB250121()
         Dim strSQL As String
