@@ -198,12 +198,14 @@ Partial Public Class mdiValdavia
         "JOBINFULL SINGLE DEFAULT 0 " &
          ");"
 
-        TDA = New OleDbDataAdapter(strSQL, DBEdit)
-        TDA.Fill(TDS)
-        TDA.Update(TDS)
-
-        DBEdit.Close()
-        DBEdit.Dispose()
+        Try
+            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            TDA.Fill(TDS)
+            TDA.Update(TDS)
+        Finally
+            DBEdit.Close()
+            DBEdit.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' JOBS.PART_ISS is only attempted after PARTS.ISS has been added. If PART_ISS fails, ISS stays
@@ -677,9 +679,9 @@ Partial Public Class mdiValdavia
     ''' no error is raised.
     ''' </summary>
     Private Sub UpdateDatabaseDate()
-        ' VB turns DatabaseDate into text and places it between # marks as a Jet date literal.
+        ' DatabaseDate is written as MM/dd/yyyy text and placed between # marks as a Jet date literal.
         ' Jet's format function then stores it as MM/dd/yyyy text.
-        Dim strSQL As String = "UPDATE SETTINGS SET DATABASE_DATE=format(#" & DatabaseDate & "#,'MM/dd/yyyy')  WHERE ID=1"
+        Dim strSQL As String = "UPDATE SETTINGS SET DATABASE_DATE=format(#" & DatabaseDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')  WHERE ID=1"
 
         Dim DBEdit As New OleDbConnection
         Dim TDA As New OleDbDataAdapter
