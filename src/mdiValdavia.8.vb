@@ -328,7 +328,7 @@ Partial Public Class mdiValdavia
         ServerPath = Replace(ServerPath, "Server Path=", "", 1, -1, CompareMethod.Binary)
         ' Later paths are built by plain concatenation, so the value must end in a backslash, e.g.
         ' "\\srv\jobs" becomes "\\srv\jobs\".
-        If Not Mid(ServerPath, Len(ServerPath), 1) = "\" Then ServerPath = ServerPath & "\" 'add trailing slash if not there - to server path value
+        If Len(ServerPath) > 0 AndAlso Not Mid(ServerPath, Len(ServerPath), 1) = "\" Then ServerPath = ServerPath & "\" 'add trailing slash if not there - to server path value
         DatabasePath = DPX_DataSource
         DatabasePath = Replace(DatabasePath, "Data Source=", "", 1, -1, CompareMethod.Binary)
         Dim sTempPathDB = DatabasePath
@@ -614,8 +614,12 @@ Partial Public Class mdiValdavia
         Else
             objWriter.WriteLine("Process Mode=PROCESS")
         End If
-        ' Nothing after Theme Colour is written; the reader treats those later lines as optional.
+        ' The lines after Theme Colour are written back as read; the reader treats them as optional.
         objWriter.WriteLine("Theme Colour=" & ThemeColour)
+        objWriter.WriteLine("Document Charactor=" & DocumentChar)
+        objWriter.WriteLine("Accounts " & If(String.IsNullOrEmpty(SageDSN), "DSN=", SageDSN))
+        objWriter.WriteLine("Accounts UserID=" & SageUserID)
+        objWriter.WriteLine("Accounts Password=" & SagePassword)
         objWriter.Close()
         objWriter.Dispose()
     End Sub
