@@ -280,6 +280,7 @@ Partial Public Class mdiValdavia
 
         vcnn.ConnectionString = ValdaviaDBCS
         vcnn.Open()
+        Try
 
         vChk = "SELECT ID FROM REFERENCE_TABLE WHERE (REF_TYPE='WORKSTATION' OR REF_TYPE='OLD WORKSTATION') AND REF_NAME=?"
         data_adapter = New OleDbDataAdapter(vChk, vcnn)
@@ -292,8 +293,10 @@ Partial Public Class mdiValdavia
             WorkstationID = 0
         End If
 
-        vcnn.Close()
-        vcnn.Dispose()
+        Finally
+            vcnn.Close()
+            vcnn.Dispose()
+        End Try
     End Sub
 
     Private Sub AddWorkstation()
@@ -332,9 +335,10 @@ Partial Public Class mdiValdavia
             data_adapter.SelectCommand.Parameters.AddWithValue("@REF_PATH", DatabasePath & "")
             data_adapter.Fill(dt)
             data_adapter.Update(dt)
+        Catch ex As Exception
+        Finally
             vcnn.Close()
             vcnn.Dispose()
-        Catch ex As Exception
         End Try
     End Sub
 
@@ -366,9 +370,10 @@ Partial Public Class mdiValdavia
             data_adapter.SelectCommand.Parameters.AddWithValue("@REF_PATH", DatabasePath & "")
             data_adapter.Fill(dt)
             data_adapter.Update(dt)
+        Catch ex As Exception
+        Finally
             vcnn.Close()
             vcnn.Dispose()
-        Catch ex As Exception
         End Try
     End Sub
 
