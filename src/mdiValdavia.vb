@@ -70,8 +70,7 @@ Partial Public Class mdiValdavia
     End Sub
 
     Private Sub ExitToolsStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
-        ' The user is logged off before the window starts closing.
-        LogOff()
+        ' The user is logged off by the closing handler once the close is confirmed.
         Me.Close()
     End Sub
 
@@ -164,14 +163,16 @@ Partial Public Class mdiValdavia
         End If
 
         ' Delete output files...
-        If ClearOutputFiles = True And ePDFs = False Then
+        If ClearOutputFiles = True And ePDFs = False And e.Cancel = False Then
             ' Output files are kept while ePDFs is True, even with ClearOutputFiles set.
             DeleteOutputFiles()
         End If
 
-        ' LogOff runs even when e.Cancel was set above, so a close the user cancels still reaches
-        ' it.
-        LogOff()
+        ' LogOff runs only when e.Cancel was not set above, so a close the user cancels does not
+        ' reach it.
+        If e.Cancel = False Then
+            LogOff()
+        End If
     End Sub
 
 End Class
