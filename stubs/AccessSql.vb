@@ -1,6 +1,6 @@
 ' Stands in for the Access database engine behind System.Data.OleDb: the Access SQL dialect the
 ' program writes, made to run on SQLite (see OleDb.vb). Statements are rewritten where SQLite's
-' grammar differs (#dates#, &, TOP, SELECT INTO, UNION branches, UPDATE with JOIN or alias, DDL
+' grammar differs (#dates#, @@IDENTITY, &, TOP, SELECT INTO, UNION branches, UPDATE with JOIN or alias, DDL
 ' types, multi-column ADD, ALTER COLUMN); Access's functions are SQLite user functions (Fn below).
 ' Dates are kept as 'yyyy-MM-dd HH:mm:ss' text in DATETIME columns and come back as Date.
 Imports System.Globalization
@@ -95,6 +95,12 @@ Namespace Global.System.Data.OleDb
                     If d Is Nothing Then Throw New OleDbException("Syntax error in date in query expression '" & sql.Substring(i, Math.Min(j + 1, sql.Length) - i) & "'.", Nothing)
                     t.Add(New Tok(K.Str, Quote(Iso(CDate(d)))))
                     i = j + 1
+                ElseIf String.Compare(sql, i, "@@IDENTITY", 0, 10, StringComparison.OrdinalIgnoreCase) = 0 Then
+                    ' the connection's last inserted ID
+                    t.Add(New Tok(K.Word, "last_insert_rowid"))
+                    t.Add(New Tok(K.LPar, "("))
+                    t.Add(New Tok(K.RPar, ")"))
+                    i += 10
                 ElseIf c = "?"c OrElse (c = "@"c AndAlso i + 1 < sql.Length AndAlso (Char.IsLetter(sql(i + 1)) OrElse sql(i + 1) = "_"c)) Then
                     Dim j As Integer = i + 1
                     If c = "@"c Then
