@@ -405,9 +405,7 @@ Partial Public Class frmChemical
                 pdocPrint.Print()
             End If
         Catch ex As Exception
-            ' The second argument is the caption, so the exception details appear in the title
-            ' bar.
-            MessageBox.Show("There is a problem printing", ex.ToString)
+            MessageBox.Show(ex.ToString, "There is a problem printing")
         End Try
         bolPrinterSelected = False
 

@@ -601,7 +601,7 @@ Partial Public Class frmCompany
                 End If
 
             Catch ex As Exception
-                MessageBox.Show("There is a problem printing", ex.ToString())
+                MessageBox.Show(ex.ToString(), "There is a problem printing")
             End Try
             Page = 1
         Next
@@ -646,7 +646,7 @@ Partial Public Class frmCompany
             pd.PrintController = New MonoPrintController
             pd.Print()
         Catch ex As Exception
-            MessageBox.Show("There is a problem attaching PDF to email", ex.ToString())
+            MessageBox.Show(ex.ToString(), "There is a problem attaching PDF to email")
         End Try
         Page = 1
         tmrAttachPDFtoEmail.Enabled = True

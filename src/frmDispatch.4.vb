@@ -210,9 +210,9 @@ Partial Public Class frmDispatch
                     sX = Val(Mid(line, 2, 3))
                     sY = Val(Mid(line, 6, 3))
                     Pos = 0
-                    ' Entries go in slots 1 to Pos and slot 0 is unused. The highest slot is 256,
-                    ' which caps how many selected rows one list can hold.
-                    Dim DataArray(256) As String
+                    ' Entries go in slots 1 to Pos and slot 0 is unused. The array is sized to hold
+                    ' one entry for every grid row.
+                    Dim DataArray(dgvBatches.Rows.Count) As String
                     Select Case strText
                         Case "ITEMNO"
                             For rc = 0 To dgvBatches.Rows.Count - 1

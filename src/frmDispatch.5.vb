@@ -50,11 +50,12 @@ Partial Public Class frmDispatch
         Try
             Dim Reader As New StreamReader(LocalPath & "Output\Printer.inf")
             Dim ReadString As String = "" : Dim ReadKey As String = "" : Dim ReadAttr As String = "" : Dim Index As Int16 = 0
-            ' The file holds key=value lines and must end with a line reading END. A key matches
-            ' when it equals DocumentType without the .dXof extension, and the last matching line
-            ' wins.
+            ' The file holds key=value lines and is read up to a line reading END or its end. A key
+            ' matches when it equals DocumentType without the .dXof extension, and the last matching
+            ' line wins.
             While UCase(ReadString) <> "END"
                 ReadString = Reader.ReadLine
+                If ReadString Is Nothing Then Exit While
                 Index = InStr(ReadString, "=")
                 ReadKey = "" : ReadAttr = ""
                 If Index > 0 Then
@@ -130,12 +131,13 @@ Partial Public Class frmDispatch
                         frmPrintPreview.Show()
                     End If
                 Else
-                    ' New PrinterSettings lists the trays of the system default printer, not
-                    ' CurrentPrinter. The tray name must match exactly, or the default source
+                    ' The trays are looked up on CurrentPrinter, or on the system default printer
+                    ' when none is named. The tray name must match exactly, or the default source
                     ' stays.
                     If PrinterTray <> "" Then
                         Dim pdstdt As PaperSource 'set the paper tray
                         Dim pStd As New PrinterSettings
+                        If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then pStd.PrinterName = CurrentPrinter
                         For Each ps As PaperSource In pStd.PaperSources
                             If ps.SourceName = PrinterTray Then
                                 pdstdt = ps
@@ -154,7 +156,7 @@ Partial Public Class frmDispatch
                     RefreshDispatched()
                 End If
             Catch ex As Exception
-                MessageBox.Show("There is a problem printing", ex.ToString())
+                MessageBox.Show(ex.ToString(), "There is a problem printing")
             End Try
             Page = 1
         Next
@@ -198,11 +200,12 @@ Partial Public Class frmDispatch
         Dim ReadString As String = "" : Dim Index
         Dim Pdoc As New PrintDocument
         Dim Reader As New StreamReader(DPXOutputPath & DocumentType)
-        ' The template is read up to its ENDF line. A PRIN line containing TRAY gives the tray
-        ' between braces, so {Tray 2} gives Tray 2. A RECO line gives lines per page between
-        ' brackets, so (12) gives 12.
+        ' The template is read up to its ENDF line or its end. A PRIN line containing TRAY gives
+        ' the tray between braces, so {Tray 2} gives Tray 2. A RECO line gives lines per page
+        ' between brackets, so (12) gives 12.
         While UCase(ReadString) <> "ENDF"
             ReadString = Reader.ReadLine
+            If ReadString Is Nothing Then Exit While
             If Mid(UCase(ReadString), 1, 4) = "PRIN" Then
                 If InStr(UCase(ReadString), "TRAY") <> 0 Then
                     Index = InStr(ReadString, "{")
@@ -382,7 +385,7 @@ Partial Public Class frmDispatch
                 doc.PrinterSettings.PrinterName = CurrentPrinter
                 doc.PrinterSettings.PrintToFile = False
             Catch ex As Exception
-                MessageBox.Show("There is a problem attaching PDF to email", ex.ToString())
+                MessageBox.Show(ex.ToString(), "There is a problem attaching PDF to email")
             End Try
             Page = 1
         Next

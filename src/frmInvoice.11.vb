@@ -325,7 +325,7 @@ Partial Public Class frmInvoice
             Dim strPrinter As String = ""
             Dim intPW As Short = 0
             fileReader = New System.IO.StreamReader(LocalPath & "Output\Printer.inf")
-            While (UCase(strS) <> "END")
+            While (UCase(strS) <> "END") AndAlso Not fileReader.EndOfStream
                 strS = fileReader.ReadLine()
                 intPW = InStr(strS, "=")
                 strProcess = ""
@@ -426,6 +426,7 @@ Partial Public Class frmInvoice
                         Dim sc2 As PaperSource
                         Dim sc3 As PrinterSettings
                         sc3 = New PrinterSettings
+                        If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then sc3.PrinterName = CurrentPrinter
                         For Each sc2 In sc3.PaperSources
                             ' If no paper source name matches PrinterTray, the document keeps its
                             ' default source.
@@ -445,7 +446,7 @@ Partial Public Class frmInvoice
                     Call InvoicePrinted()
                 End If
             Catch ex As Exception
-                MessageBox.Show("There is a problem printing", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem printing")
             End Try
             Page = 1
         Next
@@ -499,7 +500,7 @@ Partial Public Class frmInvoice
             Dim pd As New System.Drawing.Printing.PrintDocument
             Dim fileReader As System.IO.StreamReader
             fileReader = New System.IO.StreamReader(DPXOutputPath & DocumentType)
-            While (UCase(strS) <> "ENDF")
+            While (UCase(strS) <> "ENDF") AndAlso Not fileReader.EndOfStream
                 strS = fileReader.ReadLine()
                 ' Template header lines are read until ENDF. A line starting PRIN that contains
                 ' TRAY gives the tray name between braces, for example "PRINT TRAY{Tray 2}" gives

@@ -49,8 +49,8 @@ Partial Public Class frmInvoice
         End If
 
 
-        ' Only a line starting with ENDF leaves this loop, so every template has to end with one.
-        While UCase(StreamBuffer) <> "ENDF"
+        ' The loop ends at a line starting with ENDF or at the end of the file.
+        While UCase(StreamBuffer) <> "ENDF" AndAlso Not MyStream.EndOfStream
             FixedText = ""
             ThisText = ""
             ' Colour is reset to black for each item. A LINE or BOX gets another colour only from
@@ -115,6 +115,7 @@ Partial Public Class frmInvoice
                     FTR = Val(Mid(StreamBuffer, 2, 3))
                     FTC = Val(Mid(StreamBuffer, 6, 3))
                     ev.Graphics.DrawLine(DrawPen, X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                    DrawPen.Dispose()
 
                 Case 4
                     'PICT
@@ -180,11 +181,14 @@ Partial Public Class frmInvoice
                             Dim ImgHeight As Integer
                             ImgWidth = ObjImg.Width
                             ImgHeight = ObjImg.Height
+                            ObjImg.Dispose()
                             Dim AspectR As Double = ImgWidth / ImgHeight
                             FTC = FTR / AspectR
                         End If
                         ' Any failure, such as a missing file, skips only this picture.
-                        ev.Graphics.DrawImage(Image.FromFile(LogoString), X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                        Using PictureImage As Image = Image.FromFile(LogoString)
+                            ev.Graphics.DrawImage(PictureImage, X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                        End Using
                     Catch ex As Exception
                     End Try
 
@@ -245,9 +249,9 @@ Partial Public Class frmInvoice
                     ' column 0. Entry n of every list is then the same item. A new case has to
                     ' count exactly those rows, storing "" where it has nothing to show.
                     CheckCounter = 0
-                    ' Entries are stored from index 1 and index 0 is never filled, so one list
-                    ' holds at most 256 items.
-                    Dim ThisVarStr(256) As String
+                    ' Entries are stored from index 1 and index 0 is never filled. The array is
+                    ' sized to hold one entry for every row of either grid.
+                    Dim ThisVarStr(Math.Max(dgvMiscCredit.Rows.Count, dgvInvoiceItems.Rows.Count)) As String
 
                     'select case the var name for the current list entry
                     Select Case VarStr
@@ -1263,6 +1267,7 @@ Partial Public Class frmInvoice
                     FTR = Val(Mid(StreamBuffer, 2, 3))
                     FTC = Val(Mid(StreamBuffer, 6, 3))
                     ev.Graphics.DrawRectangle(DrawPen, X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                    DrawPen.Dispose()
 
                 Case 11
                     'THIS GETS THE PARAGRAPH AND SAVES IT TO A VARIABLE THEN PRINTS IT
@@ -1273,7 +1278,7 @@ Partial Public Class frmInvoice
                     ' with a line break.
                     Do Until Mid(UCase(StreamBuffer), 1, 1) = "X" And Mid(UCase(StreamBuffer), 5, 1) = "Y"
                         StreamBuffer = MyStream.ReadLine
-                        If Mid(UCase(StreamBuffer), 1, 1) = "X" And Mid(UCase(StreamBuffer), 5, 1) = "Y" Then Exit Do
+                        If StreamBuffer Is Nothing OrElse (Mid(UCase(StreamBuffer), 1, 1) = "X" And Mid(UCase(StreamBuffer), 5, 1) = "Y") Then Exit Do
                         FixedText = FixedText & StreamBuffer & vbCrLf
                     Loop
                     X = Val(Mid(StreamBuffer, 2, 3))
@@ -1289,7 +1294,7 @@ Partial Public Class frmInvoice
                     ' This runs on every page and rebuilds the same text each time.
                     Do Until Mid(UCase(StreamBuffer), 1, 2) = "/\"
                         StreamBuffer = MyStream.ReadLine
-                        If Mid(UCase(StreamBuffer), 1, 2) = "/\" Then Exit Do
+                        If StreamBuffer Is Nothing OrElse Mid(UCase(StreamBuffer), 1, 2) = "/\" Then Exit Do
                         EmailBody = EmailBody & StreamBuffer & vbCrLf
                     Loop
 

@@ -65,7 +65,7 @@ Partial Public Class frmInvoice
                 p.PrinterSettings.PrinterName = CurrentPrinter
                 p.PrinterSettings.PrintToFile = False
             Catch ex As System.Exception
-                MessageBox.Show("There is a problem attaching PDF to email", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem attaching PDF to email")
             End Try
 
             Page = 1

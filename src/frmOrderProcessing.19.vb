@@ -84,12 +84,14 @@ Partial Public Class frmOrderProcessing
         Do Until UCase(PassLine) = "ENDF" Or UCase(PassLine) = "\F"
 
             PassLine = SR.ReadLine()
+            If PassLine Is Nothing Then Exit Do
 
             ' Each line after a FORM line, except "\F", is listed as a format name until ENDF or
             ' "\F". The combo box only becomes visible once a name is added.
             If Mid(UCase(PassLine), 1, 4) = "FORM" Then
                 Do Until UCase(PassLine) = "ENDF" Or UCase(PassLine) = "\F"
                     PassLine = SR.ReadLine()
+                    If PassLine Is Nothing Then Exit Do
                     If PassLine <> "\F" Then
                         cboFormat.Items.Add(PassLine)
                         ' These names must match exactly, case included, to set NadComFormat.
@@ -139,6 +141,7 @@ Partial Public Class frmOrderProcessing
 
             PenColor = Color.Black
             PassLine = SR.ReadLine()
+            If PassLine Is Nothing Then Exit Do
 
             Oper = 0
 
@@ -150,6 +153,7 @@ Partial Public Class frmOrderProcessing
             If cboFormat.Text <> "" And FormatFound = False Then
                 Do Until Mid(UCase(PassLine), 1, 2) = "\F"
                     PassLine = SR.ReadLine()
+                    If PassLine Is Nothing Then Exit Do
                 Loop
                 PassLine = SR.ReadLine()
 

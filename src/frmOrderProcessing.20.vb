@@ -104,6 +104,7 @@ Partial Public Class frmOrderProcessing
                     Do While Not Mid(UCase(ThisLine), 1, 2) = "\F"
 
                         ThisLine = fileReader.ReadLine
+                        If ThisLine Is Nothing Then Exit Do
 
                     Loop
 
@@ -112,6 +113,7 @@ Partial Public Class frmOrderProcessing
                     Do While Not UCase(ThisLine) = UCase(cboFormat.Text)
 
                         ThisLine = fileReader.ReadLine
+                        If ThisLine Is Nothing Then Exit Do
 
                     Loop
 
@@ -122,6 +124,7 @@ Partial Public Class frmOrderProcessing
             End If
 
             ThisLine = fileReader.ReadLine
+            If ThisLine Is Nothing Then Exit Do
 
             ' Lines that match no keyword, including coordinate, ONPAGE, CASE and PJC2 lines, keep
             ' type 0, which no branch handles.
@@ -285,6 +288,7 @@ Partial Public Class frmOrderProcessing
                         ThisX2 = ThisX2 + PDFOffset
 
                         ev.Graphics.DrawLine(MyPen, ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                        MyPen.Dispose()
 
                     Case 4 'Picture
 
@@ -419,7 +423,7 @@ Partial Public Class frmOrderProcessing
 
                             If AspectRatio Then
 
-                                Dim myImg As System.Drawing.Image = System.Drawing.Image.FromFile(SpecPicture)
+                                Using myImg As System.Drawing.Image = System.Drawing.Image.FromFile(SpecPicture)
 
                                 Dim myWidth, myHeight As Integer
 
@@ -433,10 +437,13 @@ Partial Public Class frmOrderProcessing
                                 ' template height is ignored. Example: an 800 by 400 image with
                                 ' width 60 gets height 30.
                                 ThisY2 = ThisX2 / ImgRatio
+                                End Using
 
                             End If
 
-                            ev.Graphics.DrawImage(System.Drawing.Image.FromFile(SpecPicture), ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(SpecPicture)
+                                ev.Graphics.DrawImage(img, ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                            End Using
 
                         Catch
 
@@ -1212,6 +1219,7 @@ Partial Public Class frmOrderProcessing
                         ThisX2 = ThisX2 + PDFOffset
 
                         ev.Graphics.DrawRectangle(MyPen, ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                        MyPen.Dispose()
 
                     Case 11
 
@@ -1230,6 +1238,7 @@ Partial Public Class frmOrderProcessing
                             Else
 
                                 ThisLine = fileReader.ReadLine
+                                If ThisLine Is Nothing Then Exit Do
                                 If Mid(UCase(ThisLine), 1, 1) = "X" And Mid(UCase(ThisLine), 5, 1) = "Y" Then Exit Do
                                 ' Every line, including the last, ends with a line break.
                                 FixedTextItem = FixedTextItem & ThisLine & vbNewLine
@@ -1892,6 +1901,7 @@ Partial Public Class frmOrderProcessing
 
                                         MyPen = New System.Drawing.Pen(PenColor, PenSize)
                                         ev.Graphics.DrawLine(MyPen, ListLineWidth * ListID, TempListY * ListID, ListMidFix * ListID, ThisY2 * ListID)
+                                        MyPen.Dispose()
 
                                     End If
 
@@ -1899,6 +1909,7 @@ Partial Public Class frmOrderProcessing
 
                                         MyPen = New System.Drawing.Pen(PenColor, PenSize)
                                         ev.Graphics.DrawRectangle(MyPen, ListLineWidth * ListID, TempListY * ListID, ListMidFix * ListID, ThisY2 * ListID)
+                                        MyPen.Dispose()
 
                                     End If
 

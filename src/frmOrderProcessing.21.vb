@@ -27,6 +27,7 @@ Partial Public Class frmOrderProcessing
         ' orientation, and RECO lines carry the lines-per-page limit.
         While Not UCase(ThisRec) = "ENDF"
             ThisRec = dxof.ReadLine()
+            If ThisRec Is Nothing Then Exit While
             If Mid(UCase(ThisRec), 1, 4) = "PRIN" Then
                 If InStr(UCase(ThisRec), "TRAY") Then
                     FromPoint = InStr(ThisRec, "{")
@@ -80,6 +81,7 @@ Partial Public Class frmOrderProcessing
             Dim Tab As Short = 0
             While Not UCase(ThisRec) = "END"
                 ThisRec = prFile.ReadLine
+                If ThisRec Is Nothing Then Exit While
                 Tab = InStr(ThisRec, "=")
                 PrintDoc = ""
                 thisPrinter = ""
@@ -189,7 +191,7 @@ Partial Public Class frmOrderProcessing
                 RefreshJobsInProcess()
             End If
         Catch ex As Exception
-            MessageBox.Show("There is a problem printing", ex.ToString())
+            MessageBox.Show(ex.ToString(), "There is a problem printing")
         End Try
         FoundPrinter = False
 
@@ -385,7 +387,7 @@ Partial Public Class frmOrderProcessing
             End If
 
         Catch ex As Exception
-            MessageBox.Show("Sorry--there is a problem printing", ex.ToString())
+            MessageBox.Show(ex.ToString(), "Sorry--there is a problem printing")
         End Try
     End Sub
     Private Sub btnEditBatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditBatch.Click

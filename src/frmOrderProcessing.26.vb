@@ -71,8 +71,7 @@ Partial Public Class frmOrderProcessing
         Else
             Pages = 1
         End If
-        ' The template must contain an ENDF line, since reaching it is the only normal way out of
-        ' this loop.
+        ' The loop ends at an ENDF line or at the end of the template file.
         Do Until UCase(t) = "ENDF" '       read orderentry artwork file
             ItemValue = ""
             TextValue = ""
@@ -80,6 +79,7 @@ Partial Public Class frmOrderProcessing
             ' GetPenColor may set it again.
             PenColor = Color.Black
             t = sr.ReadLine
+            If t Is Nothing Then Exit Do
             ' Lines with none of the known prefixes keep bt at 0 and are skipped. Prefixes are
             ' matched case-insensitively on their first four characters, or three for BOX.
             bt = 0
@@ -243,8 +243,8 @@ Partial Public Class frmOrderProcessing
 
                     LineCount = 0
                     ' Entries are stored from index 1, and index 0 stays unused. The array holds
-                    ' up to 256 rows of dgvConfOrd.
-                    Dim ListItem(256) As String
+                    ' one entry for every row of dgvConfOrd.
+                    Dim ListItem(dgvConfOrd.Rows.Count) As String
 
                     Select Case ListValue
                         Case "ITEMNO"
@@ -583,6 +583,7 @@ Partial Public Class frmOrderProcessing
                     ' ends the paragraph early. Lines keep their case and are joined with CRLF.
                     Do While Not (Mid(UCase(t), 1, 1) = "X" And Mid(UCase(t), 5, 1) = "Y")  ' continue until X and Y coordinates so as not to store them in buffer....
                         t = sr.ReadLine
+                        If t Is Nothing Then Exit Do
 
                         If Mid(UCase(t), 1, 1) = "X" And Mid(UCase(t), 5, 1) = "Y" Then
                             Exit Do
@@ -601,6 +602,7 @@ Partial Public Class frmOrderProcessing
                     Do While Not Mid(UCase(t), 1, 2) = "/\"
 
                         t = sr.ReadLine
+                        If t Is Nothing Then Exit Do
 
                         If Mid(UCase(t), 1, 2) = "/\" Then
                             Exit Do

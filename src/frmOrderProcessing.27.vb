@@ -15,13 +15,13 @@ Partial Public Class frmOrderProcessing
 
 
 
-        ' The layout file must contain a line reading ENDF in any case, because reading stops only
-        ' there.
+        ' Reading stops at a line reading ENDF, in any case, or at the end of the file.
         Dim objReader As New System.IO.StreamReader(DPXOutputPath & DocumentType)
 
 
         Do While UCase(RecStr) <> "ENDF"
             RecStr = objReader.ReadLine()
+            If RecStr Is Nothing Then Exit Do
 
             ' Keywords are matched on the first four characters, ignoring case, so PRINT and
             ' RECORDS both qualify.

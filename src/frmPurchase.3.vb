@@ -288,7 +288,7 @@ Partial Public Class frmPurchase
                 End If
 
             Catch ex As Exception
-                MessageBox.Show("There is a problem printing", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem printing")
             End Try
 
         Next

@@ -71,6 +71,7 @@ Partial Public Class frmPurchase
             ' carries over to the next LINE or BOX.
             modValdavia.PenColor = Color.Black
             sText = oRead.ReadLine() 'Get a line of text from the file
+            If sText Is Nothing Then Exit Do
             ' Commands are matched on their first four characters in any case; only BOX uses
             ' three. A line that matches no prefix is skipped.
             sFunction = 0
@@ -225,8 +226,8 @@ Partial Public Class frmPurchase
                     sText = oRead.ReadLine() 'Get a line of text from the file
                     ItemX = Val(Mid(sText, 2, 3))
                     ItemY = Val(Mid(sText, 6, 3))
-                    ' Rows are stored from index 1 up to 256.
-                    Dim ListString(256) As String
+                    ' Rows are stored from index 1, one for every grid row.
+                    Dim ListString(dgvItemLines.Rows.Count) As String
                     Select Case VariableName
 
                         ' Address lines are not paged. All non-empty lines from 1 to 7 are printed
@@ -411,6 +412,7 @@ Partial Public Class frmPurchase
                     ' like this ends the paragraph early.
                     Do While Not (Mid(UCase(sText), 1, 1) = "X" And Mid(UCase(sText), 5, 1) = "Y")
                         sText = oRead.ReadLine() 'Get a line of text fromy the file
+                        If sText Is Nothing Then Exit Do
                         'Exit loop here if the next text line is X..y from the file
                         If Mid(UCase(sText), 1, 1) = "X" And Mid(UCase(sText), 5, 1) = "Y" Then Exit Do
                         FixedText = FixedText & sText & vbCrLf 'Append next line of text to paragraph string
@@ -425,6 +427,7 @@ Partial Public Class frmPurchase
                     ' is drawn.
                     Do While Not (Mid(UCase(sText), 1, 2) = "/\")
                         sText = oRead.ReadLine() 'Get a line of text fromy the file
+                        If sText Is Nothing Then Exit Do
                         If Mid(UCase(sText), 1, 2) = "/\" Then Exit Do
                         EmailBody = EmailBody & sText & vbCrLf 'Append next line of text to paragraph string
                     Loop
@@ -454,7 +457,7 @@ Partial Public Class frmPurchase
                     Dim drawRectF As New RectangleF(ItemX * ScaleFactor, ItemY * ScaleFactor, BoxWidth * ScaleFactor, BoxHeight * ScaleFactor)
                     ev.Graphics.DrawString(TextItem, NewFont, TextBrush, drawRectF, drawFormat)
                 Case 9
-                    ' ENDF ends the page. The template must contain it.
+                    ' ENDF ends the page.
                     Exit Do
             End Select
 

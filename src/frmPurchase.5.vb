@@ -108,10 +108,10 @@ Partial Public Class frmPurchase
         Dim Buffer As String = ""
         Dim PDoc As New Printing.PrintDocument
         SR = New StreamReader(DPXOutputPath & DocumentType)
-        ' Reading stops at a line that is exactly "ENDF" in any case, so the file must contain
-        ' one.
+        ' Reading stops at a line that is exactly "ENDF" in any case, or at end of file.
         Do While UCase(Buffer) <> "ENDF"
             Buffer = SR.ReadLine
+            If Buffer Is Nothing Then Exit Do
             If Mid(UCase(Buffer), 1, 4) = "PRIN" Then
                 If InStr(UCase(Buffer), "TRAY") <> 0 Then
                     Start = InStr(Buffer, "{")
@@ -331,7 +331,7 @@ Partial Public Class frmPurchase
                 PDoc.Print()
                 PDoc.PrinterSettings.PrinterName = CurrentPrinter
             Catch ex As Exception
-                MessageBox.Show("There is a problem attaching PDF to email", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem attaching PDF to email")
             End Try
             ' Page is reset so the next print starts numbering at 1.
             Page = 1

@@ -52,7 +52,7 @@ Partial Public Class frmQuality
 
 
         Try
-        ' The loop ends only on an ENDF line, so the template must contain one.
+        ' The loop ends on an ENDF line or at the end of the file.
         While UCase(s1) <> "ENDF"
             fixedtext = ""
             texted = ""
@@ -60,6 +60,7 @@ Partial Public Class frmQuality
             ' over to the next one.
             PenColor = Color.Black
             s1 = oRead.ReadLine
+            If s1 Is Nothing Then Exit While
 
             lineitem = 0
             ' Keywords match on their first four letters (BOX on three), case-insensitive, so
@@ -620,7 +621,7 @@ Partial Public Class frmQuality
                     ' its fifth character would end the paragraph early.
                     While Not (Mid(UCase(s1), 1, 1) = "X" And Mid(UCase(s1), 5, 1) = "Y")
                         s1 = oRead.ReadLine
-                        If Mid(UCase(s1), 1, 1) = "X" And Mid(UCase(s1), 5, 1) = "Y" Then Exit While
+                        If s1 Is Nothing OrElse (Mid(UCase(s1), 1, 1) = "X" And Mid(UCase(s1), 5, 1) = "Y") Then Exit While
                         fixedtext = fixedtext & s1 & vbCrLf
                     End While
 
@@ -634,7 +635,7 @@ Partial Public Class frmQuality
                     ' EmailBody is rebuilt on every page.
                     While Mid(UCase(s1), 1, 2) <> "/\"
                         s1 = oRead.ReadLine
-                        If Mid(UCase(s1), 1, 2) = "/\" Then Exit While
+                        If s1 Is Nothing OrElse Mid(UCase(s1), 1, 2) = "/\" Then Exit While
                         EmailBody = EmailBody & s1 & vbCrLf
                     End While
 

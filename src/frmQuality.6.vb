@@ -850,7 +850,7 @@ Partial Public Class frmQuality
                 pd.PrinterSettings.PrinterName = CurrentPrinter
                 pd.PrinterSettings.PrintToFile = False
             Catch ex As Exception
-                MessageBox.Show("There is a problem attaching PDF to email", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem attaching PDF to email")
                 Page = 1
                 pnlAttachPDF.Visible = False
                 Exit Sub

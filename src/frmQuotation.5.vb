@@ -49,6 +49,7 @@ Partial Public Class frmQuotation
             ' BOX does not carry over.
             PenColor = Color.Black
             inputLine = fileReader.ReadLine()
+            If inputLine Is Nothing Then Exit Do
 
             ' Commands are matched on their first four letters ("BOX" on three). Unmatched lines
             ' are skipped. PageType 7 has no branch below, so a RECO line draws nothing.
@@ -503,7 +504,7 @@ Partial Public Class frmQuotation
                     Do Until Mid(UCase(inputLine), 1, 1) = "X" And Mid(UCase(inputLine), 5, 1) = "Y"
                         inputLine = fileReader.ReadLine
 
-                        If Mid(UCase(inputLine), 1, 1) = "X" And Mid(UCase(inputLine), 5, 1) = "Y" Then
+                        If inputLine Is Nothing OrElse (Mid(UCase(inputLine), 1, 1) = "X" And Mid(UCase(inputLine), 5, 1) = "Y") Then
                             Exit Do
                         End If
 
@@ -522,7 +523,7 @@ Partial Public Class frmQuotation
                     ' EmailBody, which is rebuilt on every page.
                     Do Until Mid(UCase(inputLine), 1, 2) = "/\"
                         inputLine = fileReader.ReadLine
-                        If Mid(UCase(inputLine), 1, 2) = "/\" Then Exit Do '20170518
+                        If inputLine Is Nothing OrElse Mid(UCase(inputLine), 1, 2) = "/\" Then Exit Do '20170518
                         EmailBody = EmailBody & inputLine + vbCrLf
                     Loop
 

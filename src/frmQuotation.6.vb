@@ -109,8 +109,9 @@ Partial Public Class frmQuotation
             Else
                 If PrinterTray <> "" Then
                     Dim MyPrintSettings1 As New PrinterSettings
-                    ' A new PrinterSettings lists the trays of the default printer. Tray names
-                    ' must match SourceName exactly; with no match the tray is left unchanged.
+                    ' Trays come from CurrentPrinter, or the default printer when none is named. Tray
+                    ' names must match SourceName exactly; with no match the tray is left unchanged.
+                    If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then MyPrintSettings1.PrinterName = CurrentPrinter
                     For Each PrSource As PaperSource In MyPrintSettings1.PaperSources
                         If PrSource.SourceName = PrinterTray Then
                             Dim MyPaperSource As PaperSource = PrSource
@@ -127,7 +128,7 @@ Partial Public Class frmQuotation
 
             End If
         Catch ex As Exception
-            MessageBox.Show("There is a problem printing", ex.ToString)
+            MessageBox.Show(ex.ToString, "There is a problem printing")
         End Try
         ' Resets the page counter so the next print or preview starts at page 1.
         Page = 1
@@ -314,7 +315,10 @@ Partial Public Class frmQuotation
                 PrintDoc2.PrinterSettings.PrinterName = CurrentPrinter
                 PrintDoc2.PrinterSettings.PrintToFile = False
             Catch ex As Exception
-                MessageBox.Show("There is a problem attaching PDF to email", ex.ToString)
+                MessageBox.Show(ex.ToString, "There is a problem attaching PDF to email")
+                Page = 1
+                pnlAttachPDF.Visible = False
+                Exit Sub
             End Try
             Page = 1
         Next
