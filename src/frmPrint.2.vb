@@ -353,7 +353,7 @@ Partial Public Class frmPrint
             Case "MYSORTCODE"
                 TextItem = ThisCompany(17)
             Case "DATETIME"
-                TextItem = dgvCertificates.Rows(Row).Cells(1).Value
+                TextItem = dgvCertificates.Rows(Row).Cells(1).Value & ""
             Case "DATE"
                 ' DATE converts the cell to a Date and formats it with SDF, while DATETIME shows
                 ' the raw cell value.
@@ -387,9 +387,9 @@ Partial Public Class frmPrint
             Case "COMPANYNAME"
                 TextItem = dgvCertificates.Rows(Row).Cells(2).Value
             Case "ACCNO"
-                TextItem = dgvCertificates.Rows(Row).Cells(8).Value
+                TextItem = dgvCertificates.Rows(Row).Cells(8).Value & ""
             Case "COMMENT"
-                TextItem = dgvCertificates.Rows(Row).Cells(3).Value
+                TextItem = dgvCertificates.Rows(Row).Cells(3).Value & ""
             Case "DOCUMENTNO", "CERTNO", "CERTIFICATENO"
                 TextItem = dgvCertificates.Rows(Row).Cells(0).Value
             Case "NOTES"

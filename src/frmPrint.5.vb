@@ -174,15 +174,15 @@ Partial Public Class frmPrint
             Case "MINIMUM ORDER INVOICE"
                 'Minimum Order
                 InvoiceItemType = "JOB"
-                ' Joining BATCH gives one row per batch of the job. DISTINCT compares the whole
-                ' row, so a job repeats once per distinct dispatch number, and a job with no batch
-                ' gives no row.
+                ' Joining BATCH brings in the dispatch number; only the first batch of each job is
+                ' joined, so a job with several batches still comes back once, and a job with no
+                ' batch gives no row.
                 SqlString = "SELECT DISTINCT(J.REC_ID), J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY, " & _
                 " J.UNITS, FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, FORMAT(B.DISPATCH_ID,'00000'), D.DEPT, J.REC_ID, J.JOB_INV_QTY, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID, J.PART_ISS  " & _
                     " FROM JOBS J, FINISH F, SPECIFICATIONS S, PARTS P, ORDERS O, BATCH B, DEPARTMENTS D " & _
                     " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " & _
                     " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=" & Val(dgvInvoices.Rows(Row).Cells(0).Value) & " AND B.JOB_ID=J.REC_ID " & _
-                    "ORDER BY J.REC_ID"
+                    " AND B.REC_ID=(SELECT MIN(B2.REC_ID) FROM BATCH B2 WHERE B2.JOB_ID=J.REC_ID) ORDER BY J.REC_ID"
             Case "MISC INVOICE"
             Case "CREDIT NOTE"
 
@@ -223,6 +223,7 @@ Partial Public Class frmPrint
 
         TotalPrice = 0
         For i As Integer = 0 To dgvInvoiceItems.Rows.Count - 1
+            TotalPrice = 0
             ' A price-per of zero or less becomes 1, so the division below never divides by zero.
             If dgvInvoiceItems.Rows(i).Cells(12).Value <= 0 Then
                 dgvInvoiceItems.Rows(i).Cells(12).Value = 1

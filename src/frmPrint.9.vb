@@ -222,7 +222,7 @@ Partial Public Class frmPrint
                     X = Val(Mid(s1, 2, 3))
                     AA = Val(Mid(s1, 6, 3))
 
-                    Dim ListArray(256) As String
+                    Dim ListArray(ListGrid.Rows.Count) As String
                     ListCount = 0
                     ' -1 means no column; up to three cells are joined with spaces.
                     ColumnNo = -1
@@ -505,7 +505,7 @@ Partial Public Class frmPrint
                             AA = AA + NextRow
                         Next
                     Else
-                        ListCount = RecordMax
+                        ListCount = ListFinish + RecordMax
                     End If
 
                 Case 11
