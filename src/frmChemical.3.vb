@@ -309,8 +309,8 @@ Partial Public Class frmChemical
         End If
 
         SQL = "INSERT INTO PROCESS_SOLUTIONS(REC_ID, SOLUTION, MIN_TEMP, MAX_TEMP, MIN_PH, MAX_PH, NOTES) " &
-        "VALUES(" & SRecID & ", ?, " & Val(txtMinTemp.Text) & ", " &
-        Val(txtMaxTemp.Text) & ", " & Val(txtMinpH.Text) & ", " & Val(txtMaxpH.Text) & ", ?)"
+        "VALUES(" & SRecID & ", ?, " & Val(txtMinTemp.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " &
+        Val(txtMaxTemp.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " & Val(txtMinpH.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " & Val(txtMaxpH.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", ?)"
 
         prDa = New OleDb.OleDbDataAdapter(SQL, prCn)
         prDa.SelectCommand.Parameters.AddWithValue("@SOLUTION", txtSolutionName.Text)
@@ -328,9 +328,9 @@ Partial Public Class frmChemical
         Dim prDa As New OleDb.OleDbDataAdapter
         Dim prDs As New DataTable
         prCn.ConnectionString = ValdaviaDBCS
-        SQL = "UPDATE PROCESS_SOLUTIONS SET SOLUTION=?, MIN_TEMP=" & Val(txtMinTemp.Text) & ", " & _
-            "MAX_TEMP=" & Val(txtMaxTemp.Text) & ",MIN_PH=" & Val(txtMinpH.Text) & ", " & _
-            "MAX_PH=" & Val(txtMaxpH.Text) & ",  NOTES=? WHERE ID=" & SRecID
+        SQL = "UPDATE PROCESS_SOLUTIONS SET SOLUTION=?, MIN_TEMP=" & Val(txtMinTemp.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " & _
+            "MAX_TEMP=" & Val(txtMaxTemp.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ",MIN_PH=" & Val(txtMinpH.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " & _
+            "MAX_PH=" & Val(txtMaxpH.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ",  NOTES=? WHERE ID=" & SRecID
         prDa = New OleDb.OleDbDataAdapter(SQL, prCn)
         prDa.SelectCommand.Parameters.AddWithValue("@SOLUTION", txtSolutionName.Text)
         prDa.SelectCommand.Parameters.AddWithValue("@NOTES", txtSolutionNotes.Text)
@@ -392,10 +392,10 @@ Partial Public Class frmChemical
         PCID = CRecID
 
         cboChemical.Text = dgvSolutionChemistry.CurrentRow.Cells(1).Value + ""
-        txtMnOR.Text = dgvSolutionChemistry.CurrentRow.Cells(2).Value
-        txtMnIR.Text = dgvSolutionChemistry.CurrentRow.Cells(3).Value
-        txtMxIR.Text = dgvSolutionChemistry.CurrentRow.Cells(4).Value
-        txtMxOR.Text = dgvSolutionChemistry.CurrentRow.Cells(5).Value
+        txtMnOR.Text = Convert.ToString(dgvSolutionChemistry.CurrentRow.Cells(2).Value)
+        txtMnIR.Text = Convert.ToString(dgvSolutionChemistry.CurrentRow.Cells(3).Value)
+        txtMxIR.Text = Convert.ToString(dgvSolutionChemistry.CurrentRow.Cells(4).Value)
+        txtMxOR.Text = Convert.ToString(dgvSolutionChemistry.CurrentRow.Cells(5).Value)
 
         cboRangeUnits.Text = dgvSolutionChemistry.CurrentRow.Cells(6).Value + ""
 
@@ -460,9 +460,9 @@ Partial Public Class frmChemical
         Dim prDs As New DataTable
         prCn.ConnectionString = ValdaviaDBCS
 
-        SQL = "UPDATE PROCESS_CHEMISTRY SET PRODUCT_ID=" & CID & ", OUTER_MIN = " & Val(txtMnOR.Text) & ", " &
-            "SHOP_MIN=" & Val(txtMnIR.Text) & ", SHOP_MAX=" & Val(txtMxIR.Text) & ", " &
-            "OUTER_MAX=" & Val(txtMxOR.Text) & ", UNITS=?, " &
+        SQL = "UPDATE PROCESS_CHEMISTRY SET PRODUCT_ID=" & CID & ", OUTER_MIN = " & Val(txtMnOR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " &
+            "SHOP_MIN=" & Val(txtMnIR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", SHOP_MAX=" & Val(txtMxIR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", " &
+            "OUTER_MAX=" & Val(txtMxOR.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ", UNITS=?, " &
             "NOTES=? WHERE ID=" & PCID
 
         prDa = New OleDb.OleDbDataAdapter(SQL, prCn)

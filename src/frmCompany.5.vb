@@ -118,7 +118,7 @@ Partial Public Class frmCompany
                 "?, ?, ?, ?, " &
                 "?, " & onStop & "," & Approved & "," & Cert & "," & txtCreditLimit.Text & ", " &
                 "?, " & txtMinCharge.Text & ",'" & CoyType & "'," & CoyRecID & ", " & CoyNadcap & ", ?, '" & CoySettingString & "', ?, " &
-                txtCredit.Text & ", ?, FORMAT(#" & txtBalUpdated.Text & "#,'MM/dd/yyyy HH:mm')" &
+                txtCredit.Text & ", ?, FORMAT(#" & CDate(txtBalUpdated.Text).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm')" &
                 ApprovedDate & ReapproveDate & ", ?, ?, ?, " &
                 "?, ?)"
             Values = {txtCompanyName.Text, txtAccNo.Text, txtAddL1.Text,
@@ -147,7 +147,7 @@ Partial Public Class frmCompany
                 "ACC_COUNTRY=?, OTHER_REF=?, SETTINGS_STRING='" & CoySettingString & "', " &
                 "NOTES=?, ACCOUNTS_EMAIL=?, BALANCE=" & txtCredit.Text & ", " &
                 " STRAPLINE=?, " &
-                " BALANCE_UPDATED=FORMAT(#" & txtBalUpdated.Text & "#,'MM/dd/yyyy HH:mm'), " &
+                " BALANCE_UPDATED=FORMAT(#" & CDate(txtBalUpdated.Text).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm'), " &
                 Reapprove & NextApprovalDate & " APPROVED_NOTES=?, APPROVED_BY=?, ON_STOP=" & onStop & ", APPROVED=" & Approved & ", CERT_REQ=" & Cert & ", " &
                 "CREDIT_LIMIT=" & txtCreditLimit.Text & ", CREDIT_TERMS=?, MIN_ORDER_CHARGE=" & txtMinCharge.Text & ", " &
                 "COMPANY_TYPE=?, " &

@@ -692,7 +692,7 @@ Partial Public Class frmInvoice
         ' Once INVOICE_ID is non-zero, the job fails every INVOICE_ID=0 filter on this form and
         ' drops out of all the batch lists.
         sq = "UPDATE JOBS SET " &
-            " JOB_INV_QTY=" & MIJobQty & ", " &
+            " JOB_INV_QTY=" & MIJobQty.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", " &
             " INVOICE_ID=" & MIInvoiceRecID &
             " WHERE ID=" & MIJobID
 

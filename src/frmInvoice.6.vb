@@ -73,11 +73,11 @@ Partial Public Class frmInvoice
     Private Sub UpdateOrder()
         ' Any non-zero record id counts as True, so nothing is written when no order is loaded.
         If InOrdRID Then
-            Dim strSQL As String = "UPDATE ORDERS SET ORDER_VALUE= " & JobOrderValue & "  WHERE ORDER_TYPE='SALES' AND REC_ID=" & InOrdRID
+            Dim strSQL As String = "UPDATE ORDERS SET ORDER_VALUE= " & JobOrderValue.ToString(Globalization.CultureInfo.InvariantCulture) & "  WHERE ORDER_TYPE='SALES' AND REC_ID=" & InOrdRID
             ' A minimum-order invoice stores the typed minimum value in place of the job total.
             ' Val gives 0 for text that is not a number.
             If chkMinimumOrderInvoice.Checked = True Then
-                strSQL = "UPDATE ORDERS SET ORDER_VALUE= " & Val(txtMinOrderValue.Text) & "  WHERE ORDER_TYPE='SALES' AND REC_ID=" & InOrdRID
+                strSQL = "UPDATE ORDERS SET ORDER_VALUE= " & Val(txtMinOrderValue.Text).ToString(Globalization.CultureInfo.InvariantCulture) & "  WHERE ORDER_TYPE='SALES' AND REC_ID=" & InOrdRID
             End If
 
 

@@ -304,7 +304,7 @@ Partial Public Class frmPurchase
     Private Sub OrderReceived()
         If OrderRecID = 0 Then Exit Sub
         Dim sSQL As String
-        sSQL = "UPDATE ORDERS SET DATE_REC=FORMAT(#" & dtpRec.Value & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
+        sSQL = "UPDATE ORDERS SET DATE_REC=FORMAT(#" & dtpRec.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
         Dim DplateCon As New OleDbConnection
         Dim DPlateCmd As New OleDbDataAdapter
         Dim DplateDs As New DataTable
@@ -317,7 +317,7 @@ Partial Public Class frmPurchase
     End Sub
     Private Sub UpdateSupplierOrderDate()
         Dim sSQL As String
-        sSQL = "UPDATE COMPANIES SET LAST_ORDER=FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss')  WHERE COMPANY_TYPE='SUPPLIER' AND REC_ID=" & CoyRecID
+        sSQL = "UPDATE COMPANIES SET LAST_ORDER=FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss')  WHERE COMPANY_TYPE='SUPPLIER' AND REC_ID=" & CoyRecID
 
         Dim DplateCon As New OleDbConnection
         Dim DPlateCmd As New OleDbDataAdapter
@@ -357,7 +357,7 @@ Partial Public Class frmPurchase
         ' The parameters bind in column order: type, method, placed by, notes, then ORDER_NO,
         ' which is filled from txtOrderRef.
         sSQL = "INSERT INTO ORDERS" & "(REC_ID, ORDER_DATE, ORDER_TYPE, COY_ID, ORDER_VALUE, VAT, ORDER_METHOD, ORDER_PLACED_BY, NOTES, ORDER_NO, DATE_REQ) " & "" & _
-            "VALUES(" & OrderRecID & ", FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'))"
+            "VALUES(" & OrderRecID & ", FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'))"
 
         ' This reuses the same connection and table. Fill opens and closes the connection itself.
         DplateAdp = New OleDbDataAdapter(sSQL, DplateCon)

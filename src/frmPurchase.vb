@@ -84,7 +84,7 @@ Partial Public Class frmPurchase
             " FORMAT(O.DATE_REC,'DD/MM/YYYY HH:MM:SS') AS 'RECEIVED' " & _
                 " FROM COMPANIES C, ORDERS O " & _
             " WHERE O.COY_ID=C.REC_ID AND C.COMPANY_TYPE='SUPPLIER' AND " & TypeSQL & " "
-        If chkShowAll.Checked = False Then SQL = SQL & " AND O.ORDER_DATE>FORMAT(#" & dtpPurchaseDate.Value & "#,'MM/DD/YYYY') "
+        If chkShowAll.Checked = False Then SQL = SQL & " AND O.ORDER_DATE>FORMAT(#" & dtpPurchaseDate.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/DD/YYYY') "
         ' Newest record first.
         SQL = SQL & " ORDER BY O.REC_ID DESC "
 

@@ -295,7 +295,7 @@ Partial Public Class frmStockSupplies
 
         Dim SQL As String
         ' The delivery note number is stored in ORDER_NO. A non-numeric order box gives REC_ID 0.
-        SQL = "UPDATE ORDERS SET ORDER_NO=?, DATE_REC=FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss') WHERE ORDER_TYPE='PURCHASE' AND REC_ID=" & Val(txtPurchaseOrder.Text)
+        SQL = "UPDATE ORDERS SET ORDER_NO=?, DATE_REC=FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss') WHERE ORDER_TYPE='PURCHASE' AND REC_ID=" & Val(txtPurchaseOrder.Text)
 
         Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
@@ -395,12 +395,12 @@ Partial Public Class frmStockSupplies
         End If
         ' The ? placeholders are batch, username, certificate, GRN and delivery note, bound in
         ' that order below.
-        SQL = SQL & ") VALUES(FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & OrderItemID & ", " & StockValue & ", " & poosl & ", ?, ?, ?"
+        SQL = SQL & ") VALUES(FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & OrderItemID & ", " & StockValue & ", " & poosl & ", ?, ?, ?"
         If IsDate(UbDate) Then
-            SQL = SQL & ",#" & UbDate & "#"
+            SQL = SQL & ",#" & CDate(UbDate).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
         If IsDate(ExDate) Then
-            SQL = SQL & ",#" & ExDate & "#"
+            SQL = SQL & ",#" & CDate(ExDate).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
         SQL = SQL & ")"
 

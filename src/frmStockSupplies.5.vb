@@ -216,7 +216,7 @@ Partial Public Class frmStockSupplies
         ' OLE DB binds ? placeholders by position, not name, so the AddWithValue calls below must
         ' stay in the order BATCH_NO, USERNAME, BATCH_DETAIL.
         Dim strSQL As String = "INSERT INTO STOCK_TRANSACTIONS (STOCK_DATE, OPEN_DATE, OPEN_SHELF_LIFE, PRODUCT_ID, BATCH_NO, QTY_OUT, USERNAME, STOCK_VALUE, DEPT_ID, BATCH_DETAIL"
-        strSQL = strSQL & ") VALUES(FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), " & iOpen & ", " & ProductRecID & ", ?, " & ItemQty & ", ?, " & StockValue & ", " & DeptRecID & ", ?"
+        strSQL = strSQL & ") VALUES(FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & iOpen & ", " & ProductRecID & ", ?, " & ItemQty & ", ?, " & StockValue & ", " & DeptRecID & ", ?"
         strSQL = strSQL & ")"
         Dim cn As New OleDb.OleDbConnection
         Dim da As New OleDb.OleDbDataAdapter
@@ -339,7 +339,7 @@ Partial Public Class frmStockSupplies
             strSQL = strSQL & ", EXPIRY_DATE"
         End If
         strSQL = strSQL & ") VALUES(" & _
-        "FORMAT(#" & Now() & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & StockValue & ", ?, ?, ?, " & iOpen
+        "FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & StockValue & ", ?, ?, ?, " & iOpen
 
         If chkUseBy.Checked = True Then
             strSQL = strSQL & ",#" & dtpUseBy.Value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"

@@ -29,7 +29,7 @@ Partial Public Class frmStockSupplies
             "COMMON_NAME=?, " & _
             " HIDE= " & hide & ", " & _
             " OPEN_SHELF_LIFE=" & tempShelfLife & ", " & _
-            " LAST_PRICED=format(#" & dtpLastPriced.Value & "#,'MM/dd/yyyy') "
+            " LAST_PRICED=format(#" & dtpLastPriced.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy') "
 
         ' LAST_PRICE IS WRITTEN ONLY WHEN THE PRICE CHANGED, AND IT GETS THE PRICE LOADED AT EDIT
         ' TIME. E.G. ORIGINAL 10.00, NEW 12.50 GIVES LAST_PRICE=10. THIS CLAUSE MUST BE APPENDED
@@ -108,7 +108,7 @@ Partial Public Class frmStockSupplies
             ShelfLife & ", " & _
             hide & ", " & _
             Val(txtPrice.Text) & ", " & _
-            "format(#" & Now & "#,'MM/dd/yyyy')" & ") "
+            "format(#" & Now.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')" & ") "
 
         iCon.ConnectionString = ValdaviaDBCS
         Dim iCom1 As New OleDbDataAdapter(SQL, iCon)
