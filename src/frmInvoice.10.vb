@@ -155,7 +155,7 @@ Partial Public Class frmInvoice
     End Sub
     Private Sub SavePrice(ByVal UJRecID As Long, ByVal UPrice As Single, ByVal UMin As Short)
         Dim strSQLStatement As String = ""
-        strSQLStatement = "UPDATE JOBS SET PRICE=" & UPrice & ", MIN_CHARGE=" & UMin & " WHERE REC_ID=" & UJRecID
+        strSQLStatement = "UPDATE JOBS SET PRICE=" & UPrice.ToString(Globalization.CultureInfo.InvariantCulture) & ", MIN_CHARGE=" & UMin & " WHERE REC_ID=" & UJRecID
         Dim AppHTSOleDbConnection As New OleDb.OleDbConnection
         Dim AppHTSOleDbDataAdapter As New OleDb.OleDbDataAdapter
         Dim AppHTSDataTable As New DataTable
@@ -179,9 +179,10 @@ Partial Public Class frmInvoice
             For i As Integer = 0 To dgvUnpricedJobs.Rows.Count - 1
                 Dim PriceSymbol As String
                 PriceSymbol = dgvUnpricedJobs.Rows(i).Cells(13).Value
-                ' Val stops at the first character it cannot read: "£12.50" gives 12.5, "£1,200"
-                ' gives 1. The cell is rewritten with that number.
+                ' The pound sign and thousands commas are stripped: "£12.50" gives 12.5, "£1,200"
+                ' gives 1200. The cell is rewritten with that number.
                 PriceSymbol = Replace(PriceSymbol, "£", "")
+                PriceSymbol = Replace(PriceSymbol, ",", "")
                 dgvUnpricedJobs.Rows(i).Cells(13).Value = Val(PriceSymbol)
                 ' Zero, blank or negative prices are not saved and the job stays unpriced.
                 If Val(dgvUnpricedJobs.Rows(i).Cells(13).Value) > 0 Then

@@ -25,10 +25,11 @@ Partial Public Class frmInvoice
 
         For i = 0 To dgvUnpricedJobs.Rows.Count - 1
             Dim sCurr As String
-            ' Every row's column 13 is rewritten as a number with the "£" removed, ticked or not.
-            ' "£12.50" becomes 12.5, and text Val cannot read becomes 0.
+            ' Every row's column 13 is rewritten as a number with the "£" and thousands commas
+            ' removed, ticked or not. "£12.50" becomes 12.5, and text Val cannot read becomes 0.
             sCurr = CStr(dgvUnpricedJobs.Rows(i).Cells(13).Value)
             sCurr = Replace(sCurr, "£", "")
+            sCurr = Replace(sCurr, ",", "")
             dgvUnpricedJobs.Rows(i).Cells(13).Value = Val(sCurr)
 
             ' Cells(1) is the tick column. Only ticked rows are sent, keyed by the record ID in
@@ -85,6 +86,7 @@ Partial Public Class frmInvoice
             Dim sCurr As String
             sCurr = CStr(dgvUnpricedJobs.Rows(i).Cells(13).Value)
             sCurr = Replace(sCurr, "£", "")
+            sCurr = Replace(sCurr, ",", "")
             dgvUnpricedJobs.Rows(i).Cells(13).Value = Val(sCurr)
 
             If Val(dgvUnpricedJobs.Rows(i).Cells(1).Value) <> 0 Then 'save value
@@ -184,6 +186,7 @@ Partial Public Class frmInvoice
 
         dbConn.ConnectionString = ValdaviaDBCS
         dbConn.Open()
+        Try
 
         Dim SQLA As New OleDbDataAdapter(sQuery, dbConn)
         SQLA.Fill(dt)
@@ -212,15 +215,17 @@ Partial Public Class frmInvoice
         End If
         'UPDATE ORDERS WITH SUMMED VALUE
         UpdatePriceChangeOrder()
+        Finally
         dbConn.Close()
         dbConn.Dispose()
+        End Try
     End Sub
 
     Private Sub UpdatePriceChangeOrder()
         ' Order ID 0 means no order is set, so nothing is written.
         If PriceChangedJobOrderID = 0 Then Exit Sub
         Dim sQuery As String
-        sQuery = "UPDATE ORDERS SET ORDER_VALUE= " & JobPriceChangeOrderValue & "  WHERE ORDER_TYPE='SALES'" & " AND REC_ID=" & PriceChangedJobOrderID
+        sQuery = "UPDATE ORDERS SET ORDER_VALUE= " & JobPriceChangeOrderValue.ToString(Globalization.CultureInfo.InvariantCulture) & "  WHERE ORDER_TYPE='SALES'" & " AND REC_ID=" & PriceChangedJobOrderID
         Dim dbConn As OleDbConnection = New OleDbConnection
         Dim SQLJS As New OleDbDataAdapter
         Dim SQLAUP As OleDbDataAdapter

@@ -53,13 +53,13 @@ Partial Public Class frmInvoice
                 MIDRAdoDataConnect.ConnectionString = ValdaviaDBCS
                 ' Column 0 of each customer row holds the company REC_ID.
                 CoyRecIDMI = CInt(dgvMultiInvoiceCustomers.Rows(CustCount).Cells(0).Value)
-                ' Unlike GetMultiInvoiceTotal, this per-customer query has no FINISH_ID,
-                ' MIN_CHARGE or company type filter. The figures in columns 4 and 5 therefore need
-                ' not add up to the summary label.
+                ' This per-customer query uses the same FINISH_ID and MIN_CHARGE filters as
+                ' GetMultiInvoiceTotal and GetMINetVal, so columns 4 and 5 count only the jobs the
+                ' batch invoice will bill.
                 SelectString = "SELECT COUNT(J.ID), SUM(IIF(J.MIN_CHARGE=1,J.PRICE,(J.PRICE/J.PRICE_PER)*" & _
                     "(J.PROCESSED_QTY-J.BATCH_INV_QTY)))  FROM JOBS J " & _
                     " WHERE J.INVOICE_ID=0  AND J.FOC=0 AND J.PROCESSED_QTY-J.BATCH_INV_QTY>0 AND J.PRICE>0 AND " & _
-                    " J.DATE_COMPLETE IS NOT NULL AND J.COY_ID=" & CoyRecIDMI & " "
+                    " J.DATE_COMPLETE IS NOT NULL AND J.MIN_CHARGE<>2 AND J.FINISH_ID>0 AND J.COY_ID=" & CoyRecIDMI & " "
                 If DayBook = True Then
                     SelectString = SelectString & " AND J.DBS=0 "
                 End If

@@ -494,6 +494,7 @@ Partial Public Class frmInvoice
             'LOOP THROUGH EACH ITEM ADDED TO INVOICE
 
             For i = 0 To dgvInvoiceItems.Rows.Count - 1
+                LineTotal = 0
 
                 ' Column 12 holds PRICE_PER, the divisor of the per-unit total.
                 If dgvInvoiceItems.Rows(i).Cells(12).Value <= 0 Then
