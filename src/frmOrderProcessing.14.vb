@@ -364,7 +364,7 @@ Partial Public Class frmOrderProcessing
                     SQLParams = New List(Of Object) From {dgvTreatments.Rows(i).Cells(1).Value, dgvTreatments.Rows(i).Cells(6).Value, dgvTreatments.Rows(i).Cells(7).Value, dgvTreatments.Rows(i).Cells(3).Value & "", dgvTreatments.Rows(i).Cells(9).Value}
                 End If
                 If SQL <> "" Then
-                    Dim LTConnection As New OleDbConnection
+                    Using LTConnection As New OleDbConnection
                     Dim LTAdapter As New OleDbDataAdapter
                     Dim LTTable As New DataTable
                     LTConnection.ConnectionString = ValdaviaDBCS
@@ -378,6 +378,7 @@ Partial Public Class frmOrderProcessing
                     LTAdapter.Update(LTTable)
                     LTConnection.Close()
                     LTConnection.Dispose()
+                    End Using
                 End If
             Next
         End If

@@ -76,7 +76,9 @@ Partial Public Class frmOrderProcessing
 				chkPacking.Enabled = True
 				chkPic2.Enabled = True
 				chkPic3.Enabled = True
+				Dim oldPic As Image = picJimg.Image
 				picJimg.Image = Image.FromFile(FileToOpen)
+				If oldPic IsNot Nothing Then oldPic.Dispose()
 				picJimg.Visible = True
 
 
@@ -156,7 +158,9 @@ Partial Public Class frmOrderProcessing
 				chkMainPhoto.Enabled = True
 				chkJigging.Enabled = True
 				chkPacking.Enabled = True
+				Dim oldPic As Image = picJimg.Image
 				picJimg.Image = Image.FromFile(FileToOpen)
+				If oldPic IsNot Nothing Then oldPic.Dispose()
 				picJimg.Visible = True
 			Catch ex As OutOfMemoryException
 				chkMainPhoto.Enabled = False
@@ -283,7 +287,9 @@ Partial Public Class frmOrderProcessing
 			chkPacking.Enabled = True
 			chkPic2.Enabled = True
 			chkPic3.Enabled = True
+			Dim oldPic As Image = picJimg.Image
 			picJimg.Image = Image.FromFile(DocumentToOpen)
+			If oldPic IsNot Nothing Then oldPic.Dispose()
 			picJimg.Visible = True
 		Catch ex As Exception
 			chkMainPhoto.Enabled = False

@@ -346,7 +346,9 @@ Partial Public Class frmOrderProcessing
                     PicturePath = PicturePath & "\"
                 End If
                 Try
+                    Dim oldPic As Image = Me.picPartPic.Image
                     Me.picPartPic.Image = Image.FromFile(PicturePath & PicFile)
+                    If oldPic IsNot Nothing Then oldPic.Dispose()
                     Me.picPartPic.Visible = True
                     Me.picPartPhoto.BringToFront()
                 Catch ex As Exception

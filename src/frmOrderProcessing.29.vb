@@ -103,8 +103,10 @@ Partial Public Class frmOrderProcessing
         cboSubstrate.Text = SubstrateSelection
         ' Val reads only a leading number, so text that is not numeric gives 0. The format keeps 2
         ' to 4 decimals, e.g. 12.5 shows "12.50" and 12.34567 shows "12.3457".
-        OriginalPartPrice = Val(txtPartInfoPrice.Text)
-        txtOriginalPrice.Text = Format$(OriginalPartPrice, "0.00##")
+        If PartDataSaved Then
+            OriginalPartPrice = Val(txtPartInfoPrice.Text)
+            txtOriginalPrice.Text = Format$(OriginalPartPrice, "0.00##")
+        End If
         txtPartIss.Text = txtPIss.Text
         ProcessingSummary()
     End Sub

@@ -82,7 +82,9 @@ Partial Public Class frmOrderProcessing
                 ' The three parts are joined with no separator added, so ServerPath or REF_PATH
                 ' has to end with one.
                 PhotoPath = ServerPath & dt.Rows(0).Item(1) & dt.Rows(0).Item(2)
+                Dim oldPic As Image = picPartPhoto.Image
                 picPartPhoto.Image = Image.FromFile(PhotoPath)
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 txtAltPhoto.Text = PhotoPath
                 txtAltPhoto.Visible = True
                 txtPhotoFile.Visible = False
@@ -91,11 +93,13 @@ Partial Public Class frmOrderProcessing
 
                 ' With no JIMG=1 document, the part's own photo file from txtPhotoFile is shown
                 ' instead.
+                Dim oldPic As Image = picPartPhoto.Image
                 If txtPhotoFile.Text <> "" Then
                     picPartPhoto.Image = Image.FromFile(txtPhotoFile.Text)
                 Else
                     picPartPhoto.Image = Nothing
                 End If
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 txtAltPhoto.Visible = False
                 txtAltPhoto.Text = ""
                 txtPhotoFile.Visible = True

@@ -35,8 +35,7 @@ Partial Public Class frmParts
     Private Sub btnOpenPhoto_Click(sender As Object, e As EventArgs) Handles btnOpenPhoto.Click
         filPartPhoto.Filter = "Photos|*.jpg;*.bmp;*.gif"
         filPartPhoto.InitialDirectory = PicturePath
-        filPartPhoto.ShowDialog()
-        If filPartPhoto.FileName <> "" Then
+        If filPartPhoto.ShowDialog() = DialogResult.OK AndAlso filPartPhoto.FileName <> "" Then
             ' InStr returns 0 when PicturePath is not part of the chosen path. Photos must live
             ' under PicturePath because only the part after it is stored.
             If InStr(filPartPhoto.FileName, PicturePath) = 0 Then

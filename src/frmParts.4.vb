@@ -190,7 +190,12 @@ Partial Public Class frmParts
         ' DIMENSIONS is read as "L:<l>xW:<w>xH:<h> AREA:<a> WEIGHT:<wt>", each marker found from
         ' position 1, so each must appear once and in this order. Example "L:10xW:5xH:2 AREA:100
         ' WEIGHT:3.5" gives 10, 5, 2, 100 and 3.5. A missing marker gives a negative length, Mid
-        ' throws, and the boxes after that point keep their old text.
+        ' throws, and the boxes after that point stay 0.
+        txtLength.Text = "0"
+        txtWidth.Text = "0"
+        txtHeight.Text = "0"
+        txtSurfaceArea.Text = "0"
+        txtWeight.Text = "0"
         Try
             Dim pss1, pss2, ps1 As Int16
 

@@ -87,7 +87,9 @@ Partial Public Class frmParts
         strPicPath = dgvParts.CurrentRow.Cells(17).Value & ""
         If strPicPath = "" Then Exit Sub
         Try
+            Dim oldPic As Image = picPartPic.Image
             picPartPic.Image = Image.FromFile(PicturePath & strPicPath)
+            If oldPic IsNot Nothing Then oldPic.Dispose()
             picPartPic.Visible = True
         Catch ex As Exception
             picPartPic.Visible = False

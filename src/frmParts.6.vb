@@ -439,7 +439,7 @@ Partial Public Class frmParts
             ' This removes only the PARTS row. JOBS and LINK_TABLE rows keyed on the part are
             ' not touched here.
             SQL = "DELETE FROM PARTS WHERE REC_ID=" & PartRecID
-            Dim mycon As OleDbConnection = New OleDbConnection
+            Using mycon As OleDbConnection = New OleDbConnection
             Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
             Dim mytable As DataTable = New DataTable
             mycon.ConnectionString = ValdaviaDBCS
@@ -449,6 +449,7 @@ Partial Public Class frmParts
             mycmd2.Update(mytable)
             mycon.Close()
             mycon.Dispose()
+            End Using
             ResetPart()
         End If
     End Sub

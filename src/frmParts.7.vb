@@ -778,10 +778,10 @@ Partial Public Class frmParts
 
     Private Sub txtCost_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtCost.TextChanged
         ' The price is flagged only when both cost and sub-cost are above zero and the price is
-        ' not their exact sum. A zero or blank cost or sub-cost always shows green. This check
-        ' runs only when txtCost changes.
+        ' not their sum as formatted by Pricing. A zero or blank cost or sub-cost always shows
+        ' green. This check runs only when txtCost changes.
         If Val(txtCost.Text) > 0 And Val(txtSubCost.Text) > 0 Then
-            If Val(txtPrice.Text) <> Val(txtCost.Text) + Val(txtSubCost.Text) Then
+            If Val(txtPrice.Text) <> Val(Format(Val(txtCost.Text) + Val(txtSubCost.Text), "0.00##")) Then
                 txtPrice.BackColor = Color.LightPink
                 Exit Sub
             End If
