@@ -30,9 +30,14 @@ Partial Public Class frmSettings
             'save users
             If txtUsername.Text <> "" Then Call AddEditUser()
             'save all the other settings
-            Call SaveInvoiceSettings()
-            Call SaveLocalData()
-            Call SaveOptions()
+            Try
+                Call SaveInvoiceSettings()
+                Call SaveLocalData()
+                Call SaveOptions()
+            Catch ex As Exception
+                MsgBox(ex.ToString)
+                Exit Sub
+            End Try
             Call SaveCompanyDetails()
             Call SaveEmailMessages()
             Call SaveEmailSettings()

@@ -30,7 +30,7 @@ Partial Public Class frmSettings
             Next
 
         Catch ex As Exception
-
+            MsgBox("Unable to copy all background files to the shared folder.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Network Install")
         End Try
     End Sub
 
@@ -140,7 +140,11 @@ Partial Public Class frmSettings
 
     Private Sub btnSaveOptions_Click(sender As Object, e As EventArgs) Handles btnSaveOptions.Click
         ReplaceIllegalChar(Me)
-        SaveOptions()
+        Try
+            SaveOptions()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
     Private Sub chkAddEditCustomers_CheckedChanged(sender As Object, e As EventArgs) Handles chkAddEditCustomers.CheckedChanged
         If chkAddEditCustomers.Checked = True Then

@@ -472,6 +472,7 @@ Partial Public Class frmSettings
 
         objConnection.ConnectionString = ValdaviaDBCS
         objConnection.Open()
+        Try
         ' Fills part and finish IDs only for JOB links whose REC3_ID and REC4_ID are both still 0.
         ' Links already filled are left alone, so running this again changes nothing new.
         DBCmd = " UPDATE LINK_TABLE
@@ -485,8 +486,10 @@ Partial Public Class frmSettings
         objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
         objDataAdapter.Fill(objDataTable)
         objDataAdapter.Update(objDataTable)
+        Finally
         objConnection.Close()
         objConnection.Dispose()
+        End Try
 
     End Sub
 
@@ -531,6 +534,7 @@ Partial Public Class frmSettings
 
         objConnection.ConnectionString = ValdaviaDBCS
         objConnection.Open()
+        Try
         ' JPRecID is used as a record ID cutoff here, so GetJobRecID must run first. Otherwise
         ' JPRecID still holds the year count and the wrong links are deleted.
         DBCmd = "DELETE FROM LINK_TABLE WHERE LINK_TYPE='JOB' AND REC1_ID<" + CStr(JPRecID)
@@ -539,8 +543,10 @@ Partial Public Class frmSettings
         objDataAdapter.Fill(objDataTable)
         objDataAdapter.Update(objDataTable)
 
+        Finally
         objConnection.Close()
         objConnection.Dispose()
+        End Try
     End Sub
 
 End Class

@@ -14,7 +14,7 @@ Partial Public Class mdiValdavia
     'Declaration at global or form level
     'This API function allows the creation of a System DSN VIA ODBC for runtime rather than using ODBC Administrator
     '
-    Declare Auto Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, ByVal fRequest As Integer, ByVal lpszDriver As String, ByVal lpszAttributes As String) As Long
+    Declare Auto Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, ByVal fRequest As Integer, ByVal lpszDriver As String, ByVal lpszAttributes As String) As Integer
 
     Private Sub GetEmailSettings()
 
