@@ -171,6 +171,28 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ExitAnsweredNoKeepsTheUserLoggedIn()
+        WhenShown(Of frmLogin)(Sub(f)
+                                   f.txtUsername.Text = "ANNE"
+                                   f.txtPassword.Text = "pw"
+                                   f.btnLogin.PerformClick()
+                               End Sub)
+        Dim m As mdiValdavia = StartProgram("1111111101", Sub() Query("INSERT INTO USERS (USERNAME, USER_PASSWORD, PERMISSIONS) VALUES ('ANNE', 'pw', '1000000000')"))
+        Try
+            Dim stamp As String = Query("SELECT [LOGIN] FROM USERS WHERE USERNAME='ANNE'").Rows(0)(0).ToString()
+            Assert.StartsWith("LOGGED IN", stamp)
+            Answer(DialogResult.No)
+            m.ExitToolStripMenuItem.PerformClick()
+            Assert.Contains(Messages, Function(t) t.Contains("exit Valdavia"))
+            Assert.True(m.Visible)
+            Assert.Equal(stamp, Query("SELECT [LOGIN] FROM USERS WHERE USERNAME='ANNE'").Rows(0)(0).ToString())
+            Assert.Equal(CLng(Query("SELECT ID FROM USERS WHERE USERNAME='ANNE'").Rows(0)(0)), CLng(UserID))
+        Finally
+            Quit(m)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoginSetsTheUserAndItsRights()
         NewDatabase()
         Query("INSERT INTO USERS (USERNAME, USER_PASSWORD, PERMISSIONS, USER_TYPE) VALUES ('ANNE', 'Secret1', '1010101011', 'USER')")

@@ -435,6 +435,22 @@ Public Class frmCompanyTests
     End Sub
 
     <Fact>
+    Public Sub AnApprovalDateTypedOnADayFirstMachineIsStoredAsThatDay()
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim f = NewCompany()
+            Pick(f, "Acme Plating Ltd")
+            f.txtApprovedDate.Text = "05/03/2026"
+            f.btnAddUpdate.PerformClick()
+            Assert.Equal(#3/5/2026#, CDate(Query("SELECT APPROVED_DATE FROM COMPANIES WHERE ACC_REF='ACME01'").Rows(0)(0)))
+            f.Dispose()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AClickOnARowHeaderOfTheListShowsThatCompany()
         Dim f = NewCompany()
         f.tabCompany.SelectedIndex = 1

@@ -400,6 +400,25 @@ Public Class frmInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub AReviewedDayBookPriceWithAThousandsCommaIsSavedInFull()
+        Dim f = NewInvoice()
+        f.Dispose()
+        DayBook = True
+        Query("UPDATE JOBS SET DBS=2 WHERE REC_ID=1")
+        f = New frmInvoice
+        f.Show()
+        Pump(400)
+        f.tabInvoicing.SelectedTab = f.tabUnpriced
+        f.btnDB2.PerformClick()
+        f.dgvUnpricedJobs.Rows(0).Cells(13).Value = "1,250.00"
+        Answer(DialogResult.Yes)
+        f.btnPricesReviewed.PerformClick()
+        DayBook = False
+        Assert.Equal(1250.0, CDbl(Query("SELECT PRICE FROM JOBS WHERE REC_ID=1").Rows(0)(0)))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ChangesCustomerFinishPricesIncludingNeverChangedPartsButNotRecentOnes()
         Dim f = NewInvoice()
         Query("INSERT INTO PARTS (ID, REC_ID, COY_ID, PART_NO, PART_NAME, PRICE, OLD_PRICE, PRICE_CHANGED) VALUES (2, 2, 1, 'SH-200', 'Shaft', 2, 1.8, ?)", Now.AddDays(-3).ToString("yyyy-MM-dd HH:mm:ss"))

@@ -648,6 +648,26 @@ Public Class frmOrderProcessingTests
     End Sub
 
     <Fact>
+    Public Sub APartWithoutDimensionsPickedAfterAnotherIsSavedWithoutTheOthersDimensions()
+        Seed()
+        Query("UPDATE PARTS SET DIMENSIONS='L:10xW:5xH:2 AREA:100 WEIGHT:3' WHERE REC_ID=1")
+        Query("INSERT INTO PARTS (REC_ID, COY_ID, PART_REF, PART_NO, PART_NAME, PRICE, PRICE_PER, UNITS, SETTINGS, REV_STR, DIMENSIONS) VALUES " &
+              "(2,1,'CLP','CL-200','CLIP',1,1,'EA','000000000000000','','')")
+        Dim f = OpenOrders()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        TypeAndPick(f.txtPart, "BR", f.lstRecList)
+        Assert.Equal("10", f.txtLength.Text)
+        TypeAndPick(f.txtPart, "CL", f.lstRecList)
+        f.tabJobDetails.SelectTab(f.tabPartInformation)
+        Assert.Equal({"0", "0", "0", "0", "0"}, {f.txtLength.Text, f.txtWidth.Text, f.txtHeight.Text, f.txtSurfaceArea.Text, f.txtWeight.Text})
+        Answer()
+        f.btnSavePartDetails.PerformClick()
+        Assert.Empty(Messages)
+        Assert.Equal("L:0xW:0xH:0 AREA:0 WEIGHT:0", Query("SELECT DIMENSIONS FROM PARTS WHERE REC_ID=2").Rows(0)(0))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AQuotationInThePriceBookBecomesTheJob()
         Seed()
         Query("INSERT INTO QUOTATIONS (ID, REC_ID, QUOTE_NO, QUOTE_DATE, QUOTE_BY, TO_ORDER) VALUES (5, 1, 42, '2026-11-02 00:00:00', 'BOB', 0)")

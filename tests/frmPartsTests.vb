@@ -396,6 +396,23 @@ Public Class frmPartsTests
     End Sub
 
     <Fact>
+    Public Sub ANewPartAfterResetIsSavedWithoutTheLastPartsCoCAndHide()
+        Seed()
+        Query("UPDATE PARTS SET SETTINGS='001010000000000' WHERE REC_ID=1")
+        Dim f = OpenParts()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        OpenRow(f, "BRACKET")
+        Assert.True(f.chkCoC.Checked And f.chkHide.Checked)
+        f.btnReset.PerformClick()
+        TypeAndPick(f.txtCustomer, "ACME", f.lstRecList)
+        f.txtPartNo.Text = "NEW-1" : f.txtPartName.Text = "NEW PART" : f.cboUnits.Text = "EA"
+        f.btnAddUpdatePart.PerformClick()
+        Dim s = Query("SELECT SETTINGS FROM PARTS WHERE PART_NAME='NEW PART'").Rows(0)(0).ToString()
+        Assert.Equal({"0", "0"}, {s.Substring(2, 1), s.Substring(4, 1)})
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub SavingAnUnchangedPriceKeepsTheOldPrice()
         Seed()
         Query("UPDATE PARTS SET PRICE=3.55, OLD_PRICE=3.2 WHERE REC_ID=2")

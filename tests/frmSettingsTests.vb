@@ -411,11 +411,34 @@ Public Class frmSettingsTests
     End Sub
 
     <Fact>
+    Public Sub NetworkInstallAnsweredNoWritesNothingToTheShare()
+        Dim f = OpenSettings()
+        ServerPath = Path.Combine(LocalPath, "Server") & "/"
+        File.WriteAllText(LocalPath & "ObmeRen.exe", "program")
+        Answer(DialogResult.No)
+        f.btnNetworkInstall.PerformClick()
+        Dim share As String = Path.Combine(ServerPath, "Shared", "ObmeRen")
+        Assert.False(File.Exists(Path.Combine(share, "Install.inf")))
+        Assert.False(File.Exists(Path.Combine(share, "ObmeRen.exe")))
+        Assert.Equal({"Are you sure you want to copy this computers ObmeRen installed files to the network shared folder?"}, Messages.ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub UploadCheckShowsTodayOnceTried()
         Dim f = OpenSettings()
         f.btnUploadCheck.PerformClick()
         Assert.Equal(Format(Now.Date, LDF), f.txtLastUpload.Text)
         Assert.False(f.btnUploadCheck.Enabled)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyLastUploadShowsNAAndKeepsEveryTab()
+        Dim f = OpenSettings("UPDATE SETTINGS SET LAST_UPLOAD=NULL WHERE ID=1")
+        Assert.Equal(4, f.tabSettings.TabPages.Count)
+        Assert.False(f.tabUsers.IsDisposed Or f.tabAccountSettings.IsDisposed Or f.tabSQL.IsDisposed)
+        Assert.Equal("NA", f.txtLastUpload.Text)
         f.Dispose()
     End Sub
 
