@@ -200,7 +200,7 @@ Module modValdavia
 
     Public OutPutFile(14) As String
     Public CurrentPrinter As String
-    ' the PDF printer the code prints to (frmPrint.7.vb) and its settings file
+    ' the PDF printer the code prints to (frmPrint.ReprintAndEmailInvoices.vb) and its settings file
     Public PDFPrinterName As String = "PDF995"
     Public PDFPrinterINIFile As String = "C:\Program Files\pdf995\res\pdf995.ini"
     Public PDFOffset As Integer

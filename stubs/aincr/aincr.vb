@@ -1,7 +1,7 @@
 ' Stands in for aincr.exe, the maker's separate AI NCR analysis program, which frmQuality's AI Analysis
 ' button starts from the program's folder with no arguments ("This will run your NCR data through AI
 ' and create an html report."). It reads the NCR rows from the database that the local info file
-' beside it names (localinf.dpx, by line position as mdiValdavia.8.vb reads it; SQLite inside, as the
+' beside it names (localinf.dpx, by line position as mdiValdavia.StartupChecksAndLocalData.vb reads it; SQLite inside, as the
 ' OleDb stand-in opens it), sends them with the key of SETTINGS.AI_API_KEY to the AI service as
 ' frmAIQuery asks it (VALDAVIA_AI_URL, else stubs/aiservice.py on 127.0.0.1:8089), and writes an html
 ' report of the NCRs with the answer into the program's output folder. Built by stubs/prepare.sh.
@@ -56,7 +56,7 @@ Module AINCR
         Next
         html.Append("</tr></table><h2>Analysis</h2><p>" & Replace(Net.WebUtility.HtmlEncode(answer), vbLf, "<br>") & "</p></body></html>")
 
-        ' The output folder as mdiValdavia.7.vb sets DPXOutputPath: the server's shared one when option
+        ' The output folder as mdiValdavia.EarliestUpdatesAndFormLoad.vb sets DPXOutputPath: the server's shared one when option
         ' 57 (of the local options when they start with "L", else of SETTINGS_STRING) is on.
         Dim options As String = Replace(inf(17), "Local Options=", "")
         If Not options.StartsWith("L") Then options = settings.Rows(0)("SETTINGS_STRING") & ""
