@@ -129,10 +129,10 @@ Partial Public Class frmChemical
         Dim SolVal As Single
         Dim RangeMidPoint As Single
         Dim RangeCalc As Single
-        Dim AdditionVol As Single
+        Dim MeasuredValue As Single
         Dim TankCapacity As Single
-        Dim SolUnit As String
-        Dim AdditionUnit As String
+        Dim TotalUnit As String
+        Dim ResultUnit As String
         Dim TotalVol As Single
 
         TotalVol = 0
@@ -141,9 +141,9 @@ Partial Public Class frmChemical
         ResultVal = 0
         RangeMidPoint = 0
         RangeCalc = 0
-        AdditionVol = 0
-        SolUnit = ""
-        AdditionUnit = ""
+        MeasuredValue = 0
+        TotalUnit = ""
+        ResultUnit = ""
 
         TankCapacity = Val(txtTankVolume.Text)
 
@@ -156,11 +156,11 @@ Partial Public Class frmChemical
                 RangeHiVal = Val(dgvChemicalsToAnalyse.Rows(i).Cells(5).Value)
                 ResultVal = Val(dgvChemicalsToAnalyse.Rows(i).Cells(3).Value)
                 SolVal = Val(dgvChemicalsToAnalyse.Rows(i).Cells(6).Value)
-                AdditionVol = Val(dgvChemicalsToAnalyse.Rows(i).Cells(7).Value)
+                MeasuredValue = Val(dgvChemicalsToAnalyse.Rows(i).Cells(7).Value)
 
                 ' Additions are only worked out when the value is below the low limit; values in
                 ' or above range keep their existing cells.
-                If AdditionVol < RangeLoVal Then
+                If MeasuredValue < RangeLoVal Then
                     ' A range with no low limit is topped up to its high limit rather than half of
                     ' it.
                     If RangeLoVal = 0 Then
@@ -171,7 +171,7 @@ Partial Public Class frmChemical
 
                     ' The shortfall is truncated to one decimal. Example: range 20-30 and value
                     ' 22.37 give midpoint 25, shortfall 2.63, then 26.3, then 26, then 2.6.
-                    RangeCalc = RangeMidPoint - AdditionVol
+                    RangeCalc = RangeMidPoint - MeasuredValue
                     RangeCalc = RangeCalc * 10
                     RangeCalc = Int(RangeCalc)
                     RangeCalc = RangeCalc * 0.1
@@ -179,12 +179,12 @@ Partial Public Class frmChemical
 
                     ' The unit in cell 8 decides the total's unit; the names are matched exactly
                     ' after upper-casing.
-                    AdditionUnit = UCase(dgvChemicalsToAnalyse.Rows(i).Cells(8).Value)
+                    ResultUnit = UCase(dgvChemicalsToAnalyse.Rows(i).Cells(8).Value)
                     TotalVol = 0
-                    SolUnit = ""
-                    Select Case AdditionUnit
+                    TotalUnit = ""
+                    Select Case ResultUnit
                         Case "G/L", "G / L", "GRM/L", "G/LTR", "GRM/LTR"
-                            SolUnit = "Kg"
+                            TotalUnit = "Kg"
                             ' g/L times litres over 1000 gives Kg. Example: 2.6 g/L in a 1500 L
                             ' tank is 3900 g, or 3.9 Kg. The result is only Kg if the tank volume
                             ' is in litres.
@@ -192,7 +192,7 @@ Partial Public Class frmChemical
                             TotalVol = (TotalVol * 0.001)
                             dgvChemicalsToAnalyse.Rows(i).Cells(12).Value = TotalVol
                         Case "ML/L", "ML / L", "ML/LTR"
-                            SolUnit = "L"
+                            TotalUnit = "L"
                             TotalVol = (RangeCalc * TankCapacity)
                             TotalVol = (TotalVol * 0.001)
                             dgvChemicalsToAnalyse.Rows(i).Cells(12).Value = TotalVol
@@ -200,7 +200,7 @@ Partial Public Class frmChemical
 
                     'set total units
                     dgvChemicalsToAnalyse.Rows(i).Cells(12).Value = TotalVol
-                    dgvChemicalsToAnalyse.Rows(i).Cells(13).Value = SolUnit
+                    dgvChemicalsToAnalyse.Rows(i).Cells(13).Value = TotalUnit
 
                 End If
             End If
@@ -322,7 +322,6 @@ Partial Public Class frmChemical
 
         Dim bolPrinterSelected As Boolean
         Dim pdocPrint As PrintDocument
-        Dim ppsThisPrinter As PaperSource
         Dim pssPaper As PrinterSettings
         Dim pstPaperTray As PaperSource
 
@@ -389,8 +388,7 @@ Partial Public Class frmChemical
                     For Each pstPaperTray In pssPaper.PaperSources
 
                         If pstPaperTray.SourceName = PrinterTray Then
-                            ppsThisPrinter = pstPaperTray
-                            pdocPrint.DefaultPageSettings.PaperSource = ppsThisPrinter
+                            pdocPrint.DefaultPageSettings.PaperSource = pstPaperTray
                         End If
                     Next
                 End If

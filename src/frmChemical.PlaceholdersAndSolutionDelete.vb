@@ -98,11 +98,8 @@ Partial Public Class frmChemical
     End Sub
 
     Private Sub btnDeleteSolution_Click(sender As Object, e As EventArgs) Handles btnDeleteSolution.Click
-        Dim Ans As Integer
-        Ans = MsgBox("Are you sure you want to delete this solution?", vbQuestion + vbYesNo, "Delete Solution")
-
         ' Any answer other than Yes leaves the database and form unchanged.
-        If Ans = vbYes Then
+        If MsgBox("Are you sure you want to delete this solution?", vbQuestion + vbYesNo, "Delete Solution") = vbYes Then
             Dim sSQLString As String = ""
             Dim Connection As New OleDbConnection
             Dim DataAdapter As New OleDbDataAdapter
@@ -125,14 +122,14 @@ Partial Public Class frmChemical
 
             ' Must run while SRecID still holds the deleted solution's ID, because this call
             ' deletes its chemistry rows by that ID and only then resets it.
-            Call DeleteSolutionChemisrty()
+            Call DeleteSolutionChemistry()
         End If
     End Sub
     ''' <summary>
     ''' Deletes the chemistry rows of solution SRecID, resets the record IDs to 0, clears the
     ''' solution fields and refreshes the chemistry list.
     ''' </summary>
-    Private Sub DeleteSolutionChemisrty()
+    Private Sub DeleteSolutionChemistry()
         Dim sSQLString As String = ""
         Dim Connection As New OleDbConnection
         Dim DataAdapter As New OleDbDataAdapter

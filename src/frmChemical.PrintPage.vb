@@ -16,13 +16,13 @@ Partial Public Class frmChemical
         Dim RecTxt As String = ""
         Dim FromX, FromY, ToX, ToY As Integer
         Dim BracketPos As Short = 0
-        Dim EndListBit As Short = 0
+        Dim ListRowStep As Short = 0
         ' Every template coordinate and list spacing is multiplied by this before drawing.
         Dim CentimetreCoefficient As Single = 3.95
         Dim PointSize As Short = 10
-        Dim Font As String = "Arial"
+        Dim FontName As String = "Arial"
         ' Arial 10 bold is used until the template sets a font.
-        Dim thisfont As System.Drawing.Font = New System.Drawing.Font(Font, PointSize, FontStyle.Bold, GraphicsUnit.Point)
+        Dim thisfont As System.Drawing.Font = New System.Drawing.Font(FontName, PointSize, FontStyle.Bold, GraphicsUnit.Point)
         Dim PrintPen As System.Drawing.Pen
         Dim PenThickness As Single = 1
         Dim ThisImage As String = ""
@@ -119,9 +119,9 @@ Partial Public Class frmChemical
                         ' SIGN(n) and STAMP(n) for n from 1 to 32 map to Sign<n>.jpg and
                         ' Stamp<n>.jpg in the output folder. A later match overrides an earlier
                         ' one.
-                        For SignatureSupervisor As Integer = 1 To 32
-                            If InStr(UCase(str), "SIGN(" & SignatureSupervisor & ")") Then ThisImage = DPXOutputPath & "Sign" & SignatureSupervisor & ".jpg"
-                            If InStr(UCase(str), "STAMP(" & SignatureSupervisor & ")") Then ThisImage = DPXOutputPath & "Stamp" & SignatureSupervisor & ".jpg"
+                        For SignNo As Integer = 1 To 32
+                            If InStr(UCase(str), "SIGN(" & SignNo & ")") Then ThisImage = DPXOutputPath & "Sign" & SignNo & ".jpg"
+                            If InStr(UCase(str), "STAMP(" & SignNo & ")") Then ThisImage = DPXOutputPath & "Stamp" & SignNo & ".jpg"
 
                         Next
 
@@ -169,15 +169,15 @@ Partial Public Class frmChemical
 
                     str = sr.ReadLine()
                     'Here is the font name
-                    Font = str
+                    FontName = str
                     str = sr.ReadLine()
 
                     ' If the font cannot be created, the previous font stays in use.
                     Try
                         If InStr(UCase(str), "TRUE") Then
-                            thisfont = New System.Drawing.Font(Font, PointSize, FontStyle.Bold, GraphicsUnit.Point)
+                            thisfont = New System.Drawing.Font(FontName, PointSize, FontStyle.Bold, GraphicsUnit.Point)
                         Else
-                            thisfont = New System.Drawing.Font(Font, PointSize, FontStyle.Regular, GraphicsUnit.Point)
+                            thisfont = New System.Drawing.Font(FontName, PointSize, FontStyle.Regular, GraphicsUnit.Point)
                         End If
                     Catch ex As Exception
                     End Try
@@ -191,7 +191,7 @@ Partial Public Class frmChemical
                     ' "List.Result[4]" gives ListBit "RESULT" and a row spacing of 4, which is
                     ' 15.8 drawing units per row.
                     ListBit = Replace(ListBit, "[" & str & "]", "")
-                    EndListBit = Val(str)
+                    ListRowStep = Val(str)
 
                     ListBit = Replace(ListBit, "LIST", "")
                     ListBit = Replace(ListBit, ".", "")
@@ -208,7 +208,7 @@ Partial Public Class frmChemical
                             Dim x As Integer
                             For x = 0 To dgvChemicalsToAnalyse.Rows.Count - 1
                                 ev.Graphics.DrawString(dgvChemicalsToAnalyse.Rows(x).Cells(2).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(3).Value & " (" & dgvChemicalsToAnalyse.Rows(x).Cells(4).Value & ") - (" & dgvChemicalsToAnalyse.Rows(x).Cells(5).Value & ") " & dgvChemicalsToAnalyse.Rows(x).Cells(6).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(8).Value + "", thisfont, TextBrush, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient)
-                                FromY = FromY + EndListBit
+                                FromY = FromY + ListRowStep
                             Next
 
                         Case "RESULT"
@@ -218,10 +218,10 @@ Partial Public Class frmChemical
                                 ' and no gap is left for them.
                                 If chkRecordZeroValues.Checked = True Then
                                     ev.Graphics.DrawString(dgvChemicalsToAnalyse.Rows(x).Cells(2).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(7).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(8).Value + "", thisfont, TextBrush, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient)
-                                    FromY = FromY + EndListBit
+                                    FromY = FromY + ListRowStep
                                 ElseIf dgvChemicalsToAnalyse.Rows(x).Cells(7).Value > 0 Then
                                     ev.Graphics.DrawString(dgvChemicalsToAnalyse.Rows(x).Cells(2).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(7).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(8).Value + "", thisfont, TextBrush, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient)
-                                    FromY = FromY + EndListBit
+                                    FromY = FromY + ListRowStep
                                 End If
                             Next
 
@@ -232,7 +232,7 @@ Partial Public Class frmChemical
                                 ' name.
                                 If dgvChemicalsToAnalyse.Rows(x).Cells(10).Value > 0 And dgvChemicalsToAnalyse.Rows(x).Cells(9).Value <> "" Then
                                     ev.Graphics.DrawString(dgvChemicalsToAnalyse.Rows(x).Cells(9).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(10).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(11).Value & " (" & dgvChemicalsToAnalyse.Rows(x).Cells(12).Value & " " & dgvChemicalsToAnalyse.Rows(x).Cells(13).Value + ")", thisfont, TextBrush, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient)
-                                    FromY = FromY + EndListBit
+                                    FromY = FromY + ListRowStep
                                 End If
                             Next
 
@@ -241,7 +241,7 @@ Partial Public Class frmChemical
                             For x = 1 To 7
                                 If ThisCompany(x) <> "" Then
                                     ev.Graphics.DrawString(ThisCompany(x), thisfont, TextBrush, FromX * CentimetreCoefficient, FromY * CentimetreCoefficient)
-                                    FromY = FromY + EndListBit
+                                    FromY = FromY + ListRowStep
                                 End If
                             Next
                     End Select

@@ -12,7 +12,6 @@ Partial Public Class frmCompany
 
     Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs) Handles txtSearch.TextChanged
         lstCoy.Items.Clear()
-        Dim CLen As Int16 = Len(txtSearch.Text)
         If txtSearch.Text <> "" And txtSearch.Text <> "Search" Then
             ' OleDb binds "?" by position, so CoyType must be added before the search text. The
             ' prefix length is built into the SQL text, so searching "ab" compares
@@ -478,11 +477,11 @@ Partial Public Class frmCompany
     End Sub
 
     Private Sub ConfigureODBC()
-        Dim SourcePath2 As String = DatabasePath
+        Dim DatabaseFolder As String = DatabasePath
         ' While the local menu item is visible, the DSN points at LocalPath instead of
         ' DatabasePath.
         If mdiValdavia.tsmLocal.Visible = True Then
-            SourcePath2 = LocalPath
+            DatabaseFolder = LocalPath
         End If
 
         Dim sDriverName As String
@@ -496,8 +495,8 @@ Partial Public Class frmCompany
         sTemp.Append("DSN=ValdaviaDSN")
         sTemp.Append(ControlChars.NullChar)
         sTemp.Append("DBQ=")
-        sTemp.Append(SourcePath2)
-        ' SourcePath2 must have no trailing separator, because "\ObmeRen.accdb" is appended
+        sTemp.Append(DatabaseFolder)
+        ' DatabaseFolder must have no trailing separator, because "\ObmeRen.accdb" is appended
         ' here.
         sTemp.Append("\ObmeRen.accdb")
         sTemp.Append(ControlChars.NullChar)
@@ -578,17 +577,14 @@ Partial Public Class frmCompany
                     ppdPrintPreview.ShowDialog()
                 Else
                     If PrinterTray <> "" Then
-                        Dim pkCustomSize1 As PaperSource
-
                         Dim myPrinterSettings As New PrinterSettings
                         ' A new PrinterSettings refers to the default printer, so the tray names
                         ' are matched against that printer's paper sources.
                         For Each ps As PaperSource In myPrinterSettings.PaperSources
                             If ps.SourceName = PrinterTray Then
-                                pkCustomSize1 = ps
                                 ' If several sources share the name, the last match wins. If none
                                 ' match, the default tray is kept.
-                                pd.DefaultPageSettings.PaperSource = pkCustomSize1
+                                pd.DefaultPageSettings.PaperSource = ps
                             End If
                         Next
                     End If

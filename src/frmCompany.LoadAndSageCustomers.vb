@@ -256,8 +256,7 @@ Partial Public Class frmCompany
     Private Sub GetDPXCustomers()
 
         Dim DPXConnect As New OleDbConnection
-        Dim DPXAdptr As New OleDb.OleDbDataAdapter
-        Dim DPXPDelTable As New DataTable
+        Dim CustomerTable As New DataTable
 
         DPXConnect.ConnectionString = ValdaviaDBCS
         DPXConnect.Open()
@@ -268,8 +267,8 @@ Partial Public Class frmCompany
             " FROM COMPANIES WHERE COMPANY_TYPE='CUSTOMER' ORDER BY ACC_REF"
         Dim cmd As OleDbDataAdapter = New OleDb.OleDbDataAdapter(SQL, DPXConnect)
 
-        cmd.Fill(DPXPDelTable)
-        Me.dgvDPXCustomers.DataSource = DPXPDelTable
+        cmd.Fill(CustomerTable)
+        Me.dgvDPXCustomers.DataSource = CustomerTable
 
         DPXConnect.Close()
         DPXConnect.Dispose()
@@ -286,8 +285,7 @@ Partial Public Class frmCompany
         'check sage customer is in valdavia
 
         Dim DPXConnect As New OleDbConnection
-        Dim DPXAdptr As New OleDb.OleDbDataAdapter
-        Dim DPXPDelTable As New DataTable
+        Dim CustomerTable As New DataTable
 
         DPXConnect.ConnectionString = ValdaviaDBCS
         DPXConnect.Open()
@@ -304,11 +302,11 @@ Partial Public Class frmCompany
             cmd.SelectCommand.Parameters.AddWithValue("@AccRef", Convert.ToString(Me.dgvSage.Rows(i).Cells(0).Value))
             ' The table is reused for every row, so it must be cleared before each fill or an
             ' earlier match would hide a missing account.
-            DPXPDelTable.Clear()
-            cmd.Fill(DPXPDelTable)
+            CustomerTable.Clear()
+            cmd.Fill(CustomerTable)
 
 
-            If DPXPDelTable.Rows.Count = 0 Then
+            If CustomerTable.Rows.Count = 0 Then
                 ' Cells are read by position, so the SELECT column order in GetSageCustomers must
                 ' line up with dgvCTA's columns after its first one, which always starts ticked
                 ' (True: Mono shows 1 unticked). Thirteen ledger values follow, ACCOUNT_REF first.
@@ -339,31 +337,30 @@ Partial Public Class frmCompany
     Private Sub GetNextCoyRecID()
 
 
-        Dim IPRConnect As New OleDbConnection
-        Dim IPRAdapter As New OleDbDataAdapter
-        Dim IPRTable As New DataTable
-        IPRConnect.ConnectionString = ValdaviaDBCS
-        IPRConnect.Open()
+        Dim MaxConnect As New OleDbConnection
+        Dim MaxTable As New DataTable
+        MaxConnect.ConnectionString = ValdaviaDBCS
+        MaxConnect.Open()
 
         ' Only customer rows are counted, so suppliers never advance this number. Example: if the
         ' highest customer REC_ID is 41, CoyRecID becomes 42.
         SQL = "SELECT MAX(REC_ID) FROM COMPANIES WHERE COMPANY_TYPE='CUSTOMER'"
 
-        Dim cmd As OleDbDataAdapter = New OleDb.OleDbDataAdapter(SQL, IPRConnect)
-        cmd.Fill(IPRTable)
+        Dim cmd As OleDbDataAdapter = New OleDb.OleDbDataAdapter(SQL, MaxConnect)
+        cmd.Fill(MaxTable)
 
         ' MAX gives NULL when there are no customers, so numbering starts at 1. A maximum of -1
         ' would give 0, which is also raised to 1.
-        If Not IPRTable.Rows(0)(0) Is System.DBNull.Value Then
-            CoyRecID = IPRTable.Rows(0)(0) + 1
+        If Not MaxTable.Rows(0)(0) Is System.DBNull.Value Then
+            CoyRecID = MaxTable.Rows(0)(0) + 1
             If CoyRecID = 0 Then CoyRecID = 1
         Else
             CoyRecID = 1
         End If
 
 
-        IPRConnect.Close()
-        IPRConnect.Dispose()
+        MaxConnect.Close()
+        MaxConnect.Dispose()
     End Sub
 
 End Class

@@ -5,7 +5,6 @@ Partial Public Class frmCompany
 
     Private Sub GetRecIDAttached()
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         ' COUNT always returns exactly one row, so row 0 exists even when there are no
@@ -27,7 +26,6 @@ Partial Public Class frmCompany
         ' lists each value once.
         SQL = "SELECT DISTINCT(ACC_CRITERIA) FROM COMPANIES WHERE LEN(ACC_CRITERIA)>0"
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         Dim DA As New System.Data.OleDb.OleDbDataAdapter(SQL, OleDbConnection1)
@@ -47,14 +45,13 @@ Partial Public Class frmCompany
         ' Apostrophes are doubled so that an account ref containing a quote stays inside the
         ' string literal.
         Dim sqlstr As String = "SELECT SALES_LEDGER.BALANCE FROM SALES_LEDGER " & " WHERE SALES_LEDGER.ACCOUNT_REF='" & Replace(txtAccNo.Text, "'", "''") & "'"
-        Dim OleDbConnection1 As System.Data.Odbc.OdbcConnection = New System.Data.Odbc.OdbcConnection
-        Dim OleDbDataAdapter1 As System.Data.Odbc.OdbcDataAdapter = New System.Data.Odbc.OdbcDataAdapter
+        Dim SageConnection As System.Data.Odbc.OdbcConnection = New System.Data.Odbc.OdbcConnection
         Dim DT As DataTable = New DataTable
         ' Any failure, such as an unreachable ledger source, is swallowed. txtCredit then keeps
         ' its earlier value.
         Try
-            OleDbConnection1.ConnectionString = DSN
-            Dim DA As New System.Data.Odbc.OdbcDataAdapter(sqlstr, OleDbConnection1)
+            SageConnection.ConnectionString = DSN
+            Dim DA As New System.Data.Odbc.OdbcDataAdapter(sqlstr, SageConnection)
             DA.Fill(DT)
             If DT.Rows.Count > 0 Then
                 txtCredit.Text = DT.Rows(0).Item(0)
@@ -62,14 +59,13 @@ Partial Public Class frmCompany
             ' Val turns non-numeric text into 0. For example, "1234.5" becomes "1234.50". With no
             ' ledger row, the earlier text is only reformatted.
             txtCredit.Text = Format(Val(txtCredit.Text), "0.00")
-            OleDbConnection1.Close()
-            OleDbConnection1.Dispose()
+            SageConnection.Close()
+            SageConnection.Dispose()
         Catch ex As Exception
 
         End Try
     End Sub
     Private Sub GetAccountsPassword()
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         Dim SQL As String = "SELECT ACCOUNTS_PASSWORD FROM SETTINGS WHERE ID=1"
         Dim OleDbConnection1 As OleDb.OleDbConnection = New OleDb.OleDbConnection
@@ -101,7 +97,6 @@ Partial Public Class frmCompany
 
     Private Sub DeleteCheck()
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         OleDbConnection1.Open()
@@ -134,7 +129,6 @@ Partial Public Class frmCompany
         ' no rows.
         SQL = "DELETE FROM COMPANIES WHERE COMPANY_TYPE=? AND REC_ID=" & CoyRecID
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         OleDbConnection1.Open()
@@ -151,7 +145,6 @@ Partial Public Class frmCompany
 
     Private Sub RefreshContacts()
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         OleDbConnection1.Open()
@@ -186,7 +179,6 @@ Partial Public Class frmCompany
 
     Private Sub RefreshAddresses()
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         OleDbConnection1.Open()
@@ -213,7 +205,6 @@ Partial Public Class frmCompany
 
     Private Sub CheckDuplicateCompany()
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         OleDbConnection1.Open()
@@ -239,7 +230,6 @@ Partial Public Class frmCompany
 
     Private Sub CheckClosedAccounts()
         Dim OleDbConnection1 As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection
-        Dim OleDbDataAdapter1 As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         Dim DT As DataTable = New DataTable
         OleDbConnection1.ConnectionString = ValdaviaDBCS
         OleDbConnection1.Open()

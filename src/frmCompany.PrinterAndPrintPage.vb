@@ -5,7 +5,7 @@ Partial Public Class frmCompany
 
     Private Sub GetPrinterSettings()
         If File.Exists(DPXOutputPath & DocumentType) Then
-            Dim dblStrt As Object
+            Dim BracketPos As Object
             Dim strLine As String = ""
             Dim pd As New System.Drawing.Printing.PrintDocument
             Dim SR As System.IO.StreamReader
@@ -14,11 +14,11 @@ Partial Public Class frmCompany
                 strLine = SR.ReadLine
                 If Mid(UCase(strLine), 1, 4) = "PRIN" Then
                     If InStr(UCase(strLine), "TRAY") <> 0 Then
-                        dblStrt = InStr(strLine, "{")
+                        BracketPos = InStr(strLine, "{")
                         ' After this, strLine holds only the text between the braces, up to 50
                         ' characters. For example, "PRINTER TRAY {Tray 2}" gives "Tray 2". The
                         ' orientation checks below then test that text.
-                        strLine = Mid(strLine, dblStrt + 1, 50)
+                        strLine = Mid(strLine, BracketPos + 1, 50)
                         strLine = Replace(strLine, "}", "")
                         PrinterTray = strLine
                     End If
@@ -29,8 +29,8 @@ Partial Public Class frmCompany
                     End If
                 End If
                 If Mid(UCase(strLine), 1, 4) = "RECO" Then
-                    dblStrt = InStr(strLine, "(")
-                    strLine = Mid(strLine, dblStrt + 1, 20)
+                    BracketPos = InStr(strLine, "(")
+                    strLine = Mid(strLine, BracketPos + 1, 20)
                     strLine = Replace(strLine, ")", "")
                     RecordMax = Val(strLine)
                 End If
@@ -58,17 +58,17 @@ Partial Public Class frmCompany
         Dim Y As Integer = 0
         Dim W As Integer = 0
         Dim H As Integer = 0
-        Dim dblStrt As Int16 = 0
-        Dim ListType As Int16 = 0
+        Dim BracketPos As Int16 = 0
+        Dim ListRowStep As Int16 = 0
         ' Every template coordinate and size is multiplied by this factor before drawing. For
         ' example, X = 10 draws at 39.5 page units.
-        Dim FontPoints As Single = 3.95
+        Dim CentimetreCoefficient As Single = 3.95
         Dim FontSize As Int16 = 10
         Dim FaceName As String = "Arial"
         Dim nFont As New Font(FaceName, FontSize, FontStyle.Bold, GraphicsUnit.Point)
         Dim nPen As Pen
         Dim nThick As Single = 1
-        Dim sItem As String = ""
+        Dim ThisImage As String = ""
         Dim length As Int16 = 0
         While strLine IsNot Nothing AndAlso UCase(strLine) <> "ENDF"
             FixedText = ""
@@ -104,7 +104,7 @@ Partial Public Class frmCompany
                     ' that isn't numeric.
                     X = Val(Mid(strLine, 2, 3))
                     Y = Val(Mid(strLine, 6, 3))
-                    ev.Graphics.DrawString(TextItem, nFont, TextBrush, X * FontPoints, Y * FontPoints)
+                    ev.Graphics.DrawString(TextItem, nFont, TextBrush, X * CentimetreCoefficient, Y * CentimetreCoefficient)
                 Case 2
                     ' The prefix removal is case-sensitive. "$" prints as "£".
                     FixedText = Replace(strLine, "FixedText.", "")
@@ -112,11 +112,11 @@ Partial Public Class frmCompany
                     strLine = SR.ReadLine
                     X = Val(Mid(strLine, 2, 3))
                     Y = Val(Mid(strLine, 6, 3))
-                    ev.Graphics.DrawString(FixedText, nFont, TextBrush, X * FontPoints, Y * FontPoints)
+                    ev.Graphics.DrawString(FixedText, nFont, TextBrush, X * CentimetreCoefficient, Y * CentimetreCoefficient)
                 Case 3
                     GetPenColor(strLine)
-                    dblStrt = InStr(strLine, "(")
-                    strLine = Mid(strLine, dblStrt + 1, 5)
+                    BracketPos = InStr(strLine, "(")
+                    strLine = Mid(strLine, BracketPos + 1, 5)
                     strLine = Replace(strLine, ")", "")
                     nThick = Val(strLine)
                     nPen = New Pen(PenColor, nThick)
@@ -128,23 +128,23 @@ Partial Public Class frmCompany
                     H = Val(Mid(strLine, 6, 3))
                     ' For lines the second coordinate pair is the end point. For boxes it is the
                     ' width and height.
-                    ev.Graphics.DrawLine(nPen, X * FontPoints, Y * FontPoints, W * FontPoints, H * FontPoints)
+                    ev.Graphics.DrawLine(nPen, X * CentimetreCoefficient, Y * CentimetreCoefficient, W * CentimetreCoefficient, H * CentimetreCoefficient)
                 Case 4
                     Try
-                        If InStr(UCase(strLine), "LOGO(1)") Then sItem = DPXOutputPath & L1
-                        If InStr(UCase(strLine), "LOGO(2)") Then sItem = DPXOutputPath & L2
-                        If InStr(UCase(strLine), "LOGO(3)") Then sItem = DPXOutputPath & L3
-                        If InStr(UCase(strLine), "LOGO(4)") Then sItem = DPXOutputPath & L4
-                        If InStr(UCase(strLine), "LOGO(5)") Then sItem = DPXOutputPath & L5
-                        If InStr(UCase(strLine), "LOGO(6)") Then sItem = DPXOutputPath & L6
-                        If InStr(UCase(strLine), "LOGO(7)") Then sItem = DPXOutputPath & L7
-                        If InStr(UCase(strLine), "LOGO(8)") Then sItem = DPXOutputPath & L8
-                        If InStr(UCase(strLine), "LOGO(9)") Then sItem = DPXOutputPath & L9
+                        If InStr(UCase(strLine), "LOGO(1)") Then ThisImage = DPXOutputPath & L1
+                        If InStr(UCase(strLine), "LOGO(2)") Then ThisImage = DPXOutputPath & L2
+                        If InStr(UCase(strLine), "LOGO(3)") Then ThisImage = DPXOutputPath & L3
+                        If InStr(UCase(strLine), "LOGO(4)") Then ThisImage = DPXOutputPath & L4
+                        If InStr(UCase(strLine), "LOGO(5)") Then ThisImage = DPXOutputPath & L5
+                        If InStr(UCase(strLine), "LOGO(6)") Then ThisImage = DPXOutputPath & L6
+                        If InStr(UCase(strLine), "LOGO(7)") Then ThisImage = DPXOutputPath & L7
+                        If InStr(UCase(strLine), "LOGO(8)") Then ThisImage = DPXOutputPath & L8
+                        If InStr(UCase(strLine), "LOGO(9)") Then ThisImage = DPXOutputPath & L9
                         ' Signature and stamp numbers run from 1 to 32 and map to Sign<n>.jpg or
                         ' Stamp<n>.jpg in the output folder.
                         For a = 1 To 32
-                            If InStr(UCase(strLine), "SIGN(" & a & ")") Then sItem = DPXOutputPath & "Sign" & a & ".jpg"
-                            If InStr(UCase(strLine), "STAMP(" & a & ")") Then sItem = DPXOutputPath & "Stamp" & a & ".jpg"
+                            If InStr(UCase(strLine), "SIGN(" & a & ")") Then ThisImage = DPXOutputPath & "Sign" & a & ".jpg"
+                            If InStr(UCase(strLine), "STAMP(" & a & ")") Then ThisImage = DPXOutputPath & "Stamp" & a & ".jpg"
                         Next
                         strLine = SR.ReadLine
                         X = Val(Mid(strLine, 2, 3))
@@ -158,7 +158,7 @@ Partial Public Class frmCompany
                         ' gives H = 30. The local AspectRatio below shadows the flag only inside
                         ' this block.
                         If AspectRatio = True Then
-                            Using LoadedImage As Image = Image.FromFile(sItem)
+                            Using LoadedImage As Image = Image.FromFile(ThisImage)
 
                             Dim Width As Integer = LoadedImage.Width
                             Dim Height As Integer = LoadedImage.Height
@@ -168,16 +168,16 @@ Partial Public Class frmCompany
                         End If
                         ' If an image fails to load or draw, the catch below skips it and the rest
                         ' of the page still prints.
-                        Using PageImage As Image = Image.FromFile(sItem)
-                            ev.Graphics.DrawImage(PageImage, X * FontPoints, Y * FontPoints, W * FontPoints, H * FontPoints)
+                        Using PageImage As Image = Image.FromFile(ThisImage)
+                            ev.Graphics.DrawImage(PageImage, X * CentimetreCoefficient, Y * CentimetreCoefficient, W * CentimetreCoefficient, H * CentimetreCoefficient)
                         End Using
                     Catch ex As Exception
 
                     End Try
                 Case 5
                     GetTextBrush(strLine)
-                    dblStrt = InStr(strLine, "(")
-                    strLine = Mid(strLine, dblStrt + 1, 5)
+                    BracketPos = InStr(strLine, "(")
+                    strLine = Mid(strLine, BracketPos + 1, 5)
                     strLine = Replace(strLine, ")", "")
                     ' A FONT(size) record is followed by a face-name line and a bold line. If the
                     ' Font can't be built, the earlier font stays in use.
@@ -196,12 +196,12 @@ Partial Public Class frmCompany
                     End Try
                 Case 6
                     ListName = UCase(strLine)
-                    dblStrt = InStr(strLine, "[")
-                    strLine = Mid(strLine, dblStrt + 1, 5)
+                    BracketPos = InStr(strLine, "[")
+                    strLine = Mid(strLine, BracketPos + 1, 5)
                     strLine = Replace(strLine, "]", "")
-                    ' "LIST.MyAddress[5]" gives ListName "MYADDRESS" and ListType 5.
+                    ' "LIST.MyAddress[5]" gives ListName "MYADDRESS" and ListRowStep 5.
                     ListName = Replace(ListName, "[" & strLine & "]", "")
-                    ListType = Val(strLine)
+                    ListRowStep = Val(strLine)
                     ListName = Replace(ListName, "LIST", "")
                     ListName = Replace(ListName, ".", "")
                     ListName = Trim(ListName)
@@ -210,20 +210,19 @@ Partial Public Class frmCompany
                     Y = Val(Mid(strLine, 6, 3))
 
                     length = 0
-                    Dim sitem2(256) As String
                     If ListName = "MYADDRESS" Then
                         For a = 1 To 7
                             If ThisCompany(a) <> "" Then
-                                ev.Graphics.DrawString(ThisCompany(a), nFont, TextBrush, X * FontPoints, Y * FontPoints)
-                                ' ListType is the line spacing. Empty address lines leave no gap.
-                                Y = Y + ListType
+                                ev.Graphics.DrawString(ThisCompany(a), nFont, TextBrush, X * CentimetreCoefficient, Y * CentimetreCoefficient)
+                                ' ListRowStep is the line spacing. Empty address lines leave no gap.
+                                Y = Y + ListRowStep
                             End If
                         Next
                     End If
                 Case 10
                     GetPenColor(strLine)
-                    dblStrt = InStr(strLine, "(")
-                    strLine = Mid(strLine, dblStrt + 1, 5)
+                    BracketPos = InStr(strLine, "(")
+                    strLine = Mid(strLine, BracketPos + 1, 5)
                     strLine = Replace(strLine, ")", "")
                     nThick = Val(strLine)
                     nPen = New Pen(PenColor, nThick)
@@ -233,7 +232,7 @@ Partial Public Class frmCompany
                     strLine = SR.ReadLine
                     W = Val(Mid(strLine, 2, 3))
                     H = Val(Mid(strLine, 6, 3))
-                    ev.Graphics.DrawRectangle(nPen, X * FontPoints, Y * FontPoints, W * FontPoints, H * FontPoints)
+                    ev.Graphics.DrawRectangle(nPen, X * CentimetreCoefficient, Y * CentimetreCoefficient, W * CentimetreCoefficient, H * CentimetreCoefficient)
                 Case 11
                     FixedText = ""
                     ' A PARA record collects every following line, joined with CRLF, until a
@@ -247,7 +246,7 @@ Partial Public Class frmCompany
 
                     X = Val(Mid(strLine, 2, 3))
                     Y = Val(Mid(strLine, 6, 3))
-                    ev.Graphics.DrawString(FixedText, nFont, TextBrush, X * FontPoints, Y * FontPoints)
+                    ev.Graphics.DrawString(FixedText, nFont, TextBrush, X * CentimetreCoefficient, Y * CentimetreCoefficient)
             End Select
         End While
 Ender:
@@ -281,15 +280,15 @@ Ender:
             Dim strDocType As String = ""
             Dim strPrinter As String = ""
 
-            Dim strLdChar As Int16 = 0
+            Dim EqualPos As Int16 = 0
             While strPrntLine IsNot Nothing AndAlso UCase(strPrntLine) <> "END"
                 strPrntLine = SRP.ReadLine
                 ' Each line reads "DesignName=PrinterName". A line with no "=" matches nothing.
-                strLdChar = InStr(strPrntLine, "=")
+                EqualPos = InStr(strPrntLine, "=")
                 DesignFileName = "" : strPrinter = ""
-                If strLdChar > 0 Then
-                    DesignFileName = Mid(strPrntLine, 1, strLdChar - 1)
-                    strPrinter = Mid(strPrntLine, strLdChar + 1, 100)
+                If EqualPos > 0 Then
+                    DesignFileName = Mid(strPrntLine, 1, EqualPos - 1)
+                    strPrinter = Mid(strPrntLine, EqualPos + 1, 100)
                 End If
                 ' The match ignores case and adds ".DXOF" to the name. If several lines match, the
                 ' last one wins.

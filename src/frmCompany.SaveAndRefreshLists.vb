@@ -13,7 +13,7 @@ Partial Public Class frmCompany
     Inherits Form
 
     Private Sub btnAddUpdate_Click(sender As Object, e As EventArgs) Handles btnAddUpdate.Click
-        Dim Reapprove, ApprovedDate, NextApprovalDate, ReapproveDate As String
+        Dim ApprovedDateSql, ApprovedDate, NextApprovalDate, ReapproveDate As String
         Dim Values As String()
         Dim Con As New OleDbConnection
         Dim ds As New DataTable
@@ -80,10 +80,10 @@ Partial Public Class frmCompany
         CoySettingString = CoySettingString & "00000000"
         If CoyID = 0 Then     'New Company
             If IsDate(txtApprovedDate.Text) Then
-                Reapprove = ", APPROVED_DATE"
+                ApprovedDateSql = ", APPROVED_DATE"
                 ApprovedDate = ", FORMAT(#" & CDate(txtApprovedDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
             Else
-                Reapprove = ""
+                ApprovedDateSql = ""
                 ApprovedDate = ""
             End If
             If IsDate(txtNextApprovalDate.Text) Then
@@ -108,7 +108,7 @@ Partial Public Class frmCompany
                 " BACS_SORT_CODE, ACC_ADD1, ACC_ADD2, ACC_ADD3, ACC_TOWN, ACC_COUNTY, ACC_COUNTRY, ACC_CODE, " &
                 " NOTES, APPROVED_BY, ON_STOP, APPROVED, CERT_REQ, CREDIT_LIMIT, CREDIT_TERMS, MIN_ORDER_CHARGE, " &
                 " COMPANY_TYPE, REC_ID, NADCAP, OTHER_REF, SETTINGS_STRING, ACCOUNTS_EMAIL, BALANCE, STRAPLINE, BALANCE_UPDATED " &
-                Reapprove & NextApprovalDate & ", C_RISK, C_CAT, C_SCOPE, ACC_TYPE, ACC_CRITERIA)"
+                ApprovedDateSql & NextApprovalDate & ", C_RISK, C_CAT, C_SCOPE, ACC_TYPE, ACC_CRITERIA)"
             SQL = SQL & " VALUES (?, ?, ?, " &
                 "?, ?, ?, ?, " &
                 "?, ?, ?, ?, " &
@@ -134,7 +134,7 @@ Partial Public Class frmCompany
                 cboRisk.Text, cboCategory.Text, cboScope.Text,
                 cboAccType.Text, cboCriteria.Text}
         Else  'Modify company
-            If IsDate(txtApprovedDate.Text) Then Reapprove = " APPROVED_DATE=FORMAT(#" & CDate(txtApprovedDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')," Else Reapprove = ""
+            If IsDate(txtApprovedDate.Text) Then ApprovedDateSql = " APPROVED_DATE=FORMAT(#" & CDate(txtApprovedDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')," Else ApprovedDateSql = ""
             If IsDate(txtNextApprovalDate.Text) Then NextApprovalDate = " REAPPROVE_DATE=FORMAT(#" & CDate(txtNextApprovalDate.Text).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')," Else NextApprovalDate = ""
             SQL = "UPDATE COMPANIES SET COMPANY_NAME=?, ACC_REF=?, MAIN_ADD1=?, MAIN_ADD2=?, " &
                 "MAIN_ADD3=?, MAIN_TOWN=?, MAIN_COUNTY=?, " &
@@ -148,7 +148,7 @@ Partial Public Class frmCompany
                 "NOTES=?, ACCOUNTS_EMAIL=?, BALANCE=" & txtCredit.Text & ", " &
                 " STRAPLINE=?, " &
                 " BALANCE_UPDATED=FORMAT(#" & CDate(txtBalUpdated.Text).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm'), " &
-                Reapprove & NextApprovalDate & " APPROVED_NOTES=?, APPROVED_BY=?, ON_STOP=" & onStop & ", APPROVED=" & Approved & ", CERT_REQ=" & Cert & ", " &
+                ApprovedDateSql & NextApprovalDate & " APPROVED_NOTES=?, APPROVED_BY=?, ON_STOP=" & onStop & ", APPROVED=" & Approved & ", CERT_REQ=" & Cert & ", " &
                 "CREDIT_LIMIT=" & txtCreditLimit.Text & ", CREDIT_TERMS=?, MIN_ORDER_CHARGE=" & txtMinCharge.Text & ", " &
                 "COMPANY_TYPE=?, " &
                 " C_RISK=?, " &

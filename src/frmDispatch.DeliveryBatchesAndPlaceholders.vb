@@ -16,7 +16,6 @@ Partial Public Class frmDispatch
         SQL = SQL & " FROM ADDRESSES WHERE COY_ID=" & CoyRecID & " AND ID=" & DispatchAddID
 
         Dim myConnection As New System.Data.OleDb.OleDbConnection()
-        Dim myDataset As New System.Data.OleDb.OleDbDataAdapter()
         Dim myDataTable As New DataTable
 
         myConnection.ConnectionString = ValdaviaDBCS
@@ -89,7 +88,6 @@ Partial Public Class frmDispatch
         End If
 
         Dim myConnection As New System.Data.OleDb.OleDbConnection()
-        Dim myDataset As New System.Data.OleDb.OleDbDataAdapter()
         Dim myDataTable As New DataTable
 
         myConnection.ConnectionString = ValdaviaDBCS

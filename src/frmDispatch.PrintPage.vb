@@ -13,22 +13,22 @@ Partial Public Class frmDispatch
         Dim line As String = ""
         Dim LineType As Int16 = 0
         Dim strText As String = ""
-        Dim FlxID As String = ""
+        Dim TextKey As String = ""
         Dim FIValue As String = ""
         Dim sX As Integer = 0
         Dim sY As Integer = 0
         Dim eX As Integer = 0
         Dim eY As Integer = 0
-        Dim Commapos As Int16 = 0
-        Dim FontSize As Int16 = 0
+        Dim BracketPos As Int16 = 0
+        Dim ListRowStep As Int16 = 0
         ' Every template coordinate and size is multiplied by this factor before drawing.
-        Dim WidthConvert As Single = 3.95
-        Dim Fontsize2 As Int16 = 10
+        Dim CentimetreCoefficient As Single = 3.95
+        Dim FontSize As Int16 = 10
         Dim Fontname As String = "Arial"
-        Dim F As Font = New Font(Fontname, Fontsize2, FontStyle.Bold, GraphicsUnit.Point)
+        Dim F As Font = New Font(Fontname, FontSize, FontStyle.Bold, GraphicsUnit.Point)
         Dim MyPen As Pen
         Dim PenWidth As Single = 1
-        Dim PDFName As String = ""
+        Dim ThisImage As String = ""
         Dim Pos As Int16 = 0
 
         ' A sub-contract note takes precedence over the customer-specific note. Each special
@@ -49,7 +49,7 @@ Partial Public Class frmDispatch
         ' ignored.
         If mdiValdavia.tsmDBStatus.Visible Then
             Try
-                ev.Graphics.DrawImage(mdiValdavia.picSample.Image, 10 * WidthConvert, 80 * WidthConvert, 180 * WidthConvert, 190 * WidthConvert)
+                ev.Graphics.DrawImage(mdiValdavia.picSample.Image, 10 * CentimetreCoefficient, 80 * CentimetreCoefficient, 180 * CentimetreCoefficient, 190 * CentimetreCoefficient)
             Catch
             End Try
         End If
@@ -58,7 +58,7 @@ Partial Public Class frmDispatch
         ' ENDF line, so every template must end with one.
         Do While True
             FIValue = ""
-            FlxID = ""
+            TextKey = ""
             ' Pen colour goes back to black before each template line, so every LINE or BOX sets
             ' its own colour. Font and text colour carry over until the next FONT line.
             PenColor = Color.Black
@@ -81,16 +81,16 @@ Partial Public Class frmDispatch
             If Mid(UCase(line), 1, 4) = "WRAP" Then LineType = 13
             Select Case True
                 Case LineType = 1
-                    FlxID = UCase(line)
-                    GetText(FlxID)
+                    TextKey = UCase(line)
+                    GetText(TextKey)
                     line = sr.ReadLine
                     ' A coordinate line reads like "X050Y120". Three digits are taken from
-                    ' positions 2-4 and 6-8, and each is scaled by WidthConvert, so X050 becomes
+                    ' positions 2-4 and 6-8, and each is scaled by CentimetreCoefficient, so X050 becomes
                     ' 197.5.
                     sX = Val(Mid(line, 2, 3))
                     sY = Val(Mid(line, 6, 3))
-                    ' The text printed is whatever TextItem holds after GetText(FlxID).
-                    ev.Graphics.DrawString(TextItem, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
+                    ' The text printed is whatever TextItem holds after GetText(TextKey).
+                    ev.Graphics.DrawString(TextItem, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
                 Case LineType = 2
                     FIValue = Replace(line, "FixedText.", "")
                     ' Every "$" in fixed text prints as "£", so a dollar sign cannot appear in
@@ -99,14 +99,14 @@ Partial Public Class frmDispatch
                     line = sr.ReadLine
                     sX = Val(Mid(line, 2, 3))
                     sY = Val(Mid(line, 6, 3))
-                    ev.Graphics.DrawString(FIValue, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
+                    ev.Graphics.DrawString(FIValue, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
 
                 Case LineType = 3
                     GetPenColor(line)
                     ' The width is read from up to five characters after "(". For example,
                     ' "Line(2.5)" gives "2.5)", which becomes 2.5.
-                    Commapos = InStr(line, "(")
-                    line = Mid(line, Commapos + 1, 5)
+                    BracketPos = InStr(line, "(")
+                    line = Mid(line, BracketPos + 1, 5)
                     line = Replace(line, ")", "")
                     PenWidth = Val(line)
                     MyPen = New Pen(PenColor, PenWidth)
@@ -118,28 +118,28 @@ Partial Public Class frmDispatch
                     eY = Val(Mid(line, 6, 3))
                     ' For LINE, the second coordinate line is the end point. For PICT, BOX and
                     ' WRAP it is a width and height.
-                    ev.Graphics.DrawLine(MyPen, sX * WidthConvert, sY * WidthConvert, eX * WidthConvert, eY * WidthConvert)
+                    ev.Graphics.DrawLine(MyPen, sX * CentimetreCoefficient, sY * CentimetreCoefficient, eX * CentimetreCoefficient, eY * CentimetreCoefficient)
 
 
                 Case LineType = 4
                     'READ LOGO SOURCE
                     Try
-                        ' PDFName is not cleared between PICT lines. If a line has several tags,
+                        ' ThisImage is not cleared between PICT lines. If a line has several tags,
                         ' the last one that matches wins.
-                        If InStr(UCase(line), "LOGO(1)") Then PDFName = DPXOutputPath & L1
-                        If InStr(UCase(line), "LOGO(2)") Then PDFName = DPXOutputPath & L2
-                        If InStr(UCase(line), "LOGO(3)") Then PDFName = DPXOutputPath & L3
-                        If InStr(UCase(line), "LOGO(4)") Then PDFName = DPXOutputPath & L4
-                        If InStr(UCase(line), "LOGO(5)") Then PDFName = DPXOutputPath & L5
-                        If InStr(UCase(line), "LOGO(6)") Then PDFName = DPXOutputPath & L6
-                        If InStr(UCase(line), "LOGO(7)") Then PDFName = DPXOutputPath & L7
-                        If InStr(UCase(line), "LOGO(8)") Then PDFName = DPXOutputPath & L8
-                        If InStr(UCase(line), "LOGO(9)") Then PDFName = DPXOutputPath & L9
+                        If InStr(UCase(line), "LOGO(1)") Then ThisImage = DPXOutputPath & L1
+                        If InStr(UCase(line), "LOGO(2)") Then ThisImage = DPXOutputPath & L2
+                        If InStr(UCase(line), "LOGO(3)") Then ThisImage = DPXOutputPath & L3
+                        If InStr(UCase(line), "LOGO(4)") Then ThisImage = DPXOutputPath & L4
+                        If InStr(UCase(line), "LOGO(5)") Then ThisImage = DPXOutputPath & L5
+                        If InStr(UCase(line), "LOGO(6)") Then ThisImage = DPXOutputPath & L6
+                        If InStr(UCase(line), "LOGO(7)") Then ThisImage = DPXOutputPath & L7
+                        If InStr(UCase(line), "LOGO(8)") Then ThisImage = DPXOutputPath & L8
+                        If InStr(UCase(line), "LOGO(9)") Then ThisImage = DPXOutputPath & L9
                         For i = 1 To 32
                             ' SIGN(1) does not match SIGN(11) because the closing bracket is part
                             ' of the search.
-                            If InStr(UCase(line), "SIGN(" & i & ")") Then PDFName = DPXOutputPath & "Sign" & i & ".jpg"
-                            If InStr(UCase(line), "STAMP(" & i & ")") Then PDFName = DPXOutputPath & "Stamp" & i & ".jpg"
+                            If InStr(UCase(line), "SIGN(" & i & ")") Then ThisImage = DPXOutputPath & "Sign" & i & ".jpg"
+                            If InStr(UCase(line), "STAMP(" & i & ")") Then ThisImage = DPXOutputPath & "Stamp" & i & ".jpg"
                         Next
                         line = sr.ReadLine
                         sX = Val(Mid(line, 2, 3))
@@ -148,32 +148,31 @@ Partial Public Class frmDispatch
                         eX = Val(Mid(line, 2, 3))
                         eY = Val(Mid(line, 6, 3))
                         If AspectRatio = True Then
-                            Using im = Image.FromFile(PDFName)
+                            Using im = Image.FromFile(ThisImage)
                             Dim ow As Integer = im.Width
                             Dim ht As Integer = im.Height
                             Dim Aspect As Double = ow / ht
                             ' Height follows width to keep the image's shape. For example, a
                             ' 400×200 image with width 60 gets height 30.
-                            Dim nht As Integer = eX / Aspect
-                            eY = nht
+                            eY = eX / Aspect
                             End Using
                         End If
                         ' DrawImage takes a width and height here, so eX and eY are a size, not an
                         ' end corner. Any failure, such as a missing file or no matched tag, skips
                         ' the picture silently.
-                        Using pic = Image.FromFile(PDFName)
-                            ev.Graphics.DrawImage(pic, sX * WidthConvert, sY * WidthConvert, eX * WidthConvert, eY * WidthConvert)
+                        Using pic = Image.FromFile(ThisImage)
+                            ev.Graphics.DrawImage(pic, sX * CentimetreCoefficient, sY * CentimetreCoefficient, eX * CentimetreCoefficient, eY * CentimetreCoefficient)
                         End Using
                     Catch exc As Exception
                     End Try
                 Case LineType = 5
                     GetTextBrush(line)
-                    Commapos = InStr(line, "(")
-                    line = Mid(line, Commapos + 1, 5)
+                    BracketPos = InStr(line, "(")
+                    line = Mid(line, BracketPos + 1, 5)
                     line = Replace(line, ")", "")
-                    ' Fontsize2 is Int16, so fractional sizes round. For example, "10.5" becomes
+                    ' FontSize is Int16, so fractional sizes round. For example, "10.5" becomes
                     ' 10.
-                    Fontsize2 = Val(line)
+                    FontSize = Val(line)
                     line = sr.ReadLine
                     Fontname = line
                     line = sr.ReadLine
@@ -183,9 +182,9 @@ Partial Public Class frmDispatch
                         ' The third line of a FONT entry makes the font bold only if it contains
                         ' TRUE.
                         If InStr(UCase(line), "TRUE") Then
-                            F = New Font(Fontname, Fontsize2, FontStyle.Bold, GraphicsUnit.Point)
+                            F = New Font(Fontname, FontSize, FontStyle.Bold, GraphicsUnit.Point)
                         Else
-                            F = New Font(Fontname, Fontsize2, FontStyle.Regular, GraphicsUnit.Point)
+                            F = New Font(Fontname, FontSize, FontStyle.Regular, GraphicsUnit.Point)
                         End If
                     Catch exc As Exception
                     End Try
@@ -195,14 +194,14 @@ Partial Public Class frmDispatch
                     strText = UCase(line)
                     ' The list key is what remains after removing the bracket, "LIST" and dots.
                     ' For example, "List.PartNo[12]" gives key PARTNO and a row step of 12.
-                    Commapos = InStr(line, "[")
-                    line = Mid(line, Commapos + 1, 5)
+                    BracketPos = InStr(line, "[")
+                    line = Mid(line, BracketPos + 1, 5)
                     line = Replace(line, "]", "")
                     strText = Replace(strText, "[" & line & "]", "")
                     ' The bracketed number is the gap between list rows in template units, not a
                     ' font size. For example, "[5]" puts rows 5 × 3.95 = 19.75 drawing units
                     ' apart.
-                    FontSize = Val(line)
+                    ListRowStep = Val(line)
                     strText = Replace(strText, "LIST", "")
                     strText = Replace(strText, ".", "")
                     strText = Trim(strText)
@@ -533,47 +532,47 @@ Partial Public Class frmDispatch
                             ' touched, so the selected-row recount below runs.
                             For i = 2 To 8
                                 If DefaultAddress(i) <> "" Then
-                                    ev.Graphics.DrawString(DefaultAddress(i), F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                    sY += FontSize
+                                    ev.Graphics.DrawString(DefaultAddress(i), F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                    sY += ListRowStep
                                 End If
                             Next
 
                         Case "DELIVERYADDRESS"
                             If txtAddLine1.Text <> "" Then
-                                ev.Graphics.DrawString(txtAddLine1.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtAddLine1.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
                             If txtAddLine2.Text <> "" Then
-                                ev.Graphics.DrawString(txtAddLine2.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtAddLine2.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
                             If txtAddLine3.Text <> "" Then
-                                ev.Graphics.DrawString(txtAddLine3.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtAddLine3.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
                             If txtTown.Text <> "" Then
-                                ev.Graphics.DrawString(txtTown.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtTown.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
                             If txtCounty.Text <> "" Then
-                                ev.Graphics.DrawString(txtCounty.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtCounty.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
                             If txtPostCode.Text <> "" Then
-                                ev.Graphics.DrawString(txtPostCode.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtPostCode.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
                             If txtCountry.Text <> "" Then
-                                ev.Graphics.DrawString(txtCountry.Text, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                sY += FontSize
+                                ev.Graphics.DrawString(txtCountry.Text, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                sY += ListRowStep
                             End If
 
 
                         Case "MYADDRESS"
                             For i = 1 To 7
                                 If ThisCompany(i) <> "" Then
-                                    ev.Graphics.DrawString(ThisCompany(i), F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                                    sY += FontSize
+                                    ev.Graphics.DrawString(ThisCompany(i), F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                                    sY += ListRowStep
                                 End If
                             Next
 
@@ -617,8 +616,8 @@ Partial Public Class frmDispatch
                         ' computed from the clamped value.
                         If ListFinish > Pos Then ListFinish = Pos
                         For i = ListStart To ListFinish
-                            ev.Graphics.DrawString(DataArray(i), F, TextBrush, sX * WidthConvert, sY * WidthConvert)
-                            sY += FontSize
+                            ev.Graphics.DrawString(DataArray(i), F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
+                            sY += ListRowStep
                         Next
                     Else
                         ' Lists that fill no entries (address blocks, an unknown key, no ticked
@@ -633,8 +632,8 @@ Partial Public Class frmDispatch
                     End If
                 Case LineType = 10
                     GetPenColor(line)
-                    Commapos = InStr(line, "(")
-                    line = Mid(line, Commapos + 1, 5)
+                    BracketPos = InStr(line, "(")
+                    line = Mid(line, BracketPos + 1, 5)
                     line = Replace(line, ")", "")
                     PenWidth = Val(line)
                     MyPen = New Pen(PenColor, PenWidth)
@@ -646,7 +645,7 @@ Partial Public Class frmDispatch
                     eY = Val(Mid(line, 6, 3))
                     ' DrawRectangle takes the origin plus a width and height, so the second line
                     ' is the box size.
-                    ev.Graphics.DrawRectangle(MyPen, sX * WidthConvert, sY * WidthConvert, eX * WidthConvert, eY * WidthConvert)
+                    ev.Graphics.DrawRectangle(MyPen, sX * CentimetreCoefficient, sY * CentimetreCoefficient, eX * CentimetreCoefficient, eY * CentimetreCoefficient)
                 Case LineType = 11
                     FIValue = ""
                     ' Paragraph text runs until a coordinate line. Any body line starting with X
@@ -660,7 +659,7 @@ Partial Public Class frmDispatch
                     Loop
                     sX = Val(Mid(line, 2, 3))
                     sY = Val(Mid(line, 6, 3))
-                    ev.Graphics.DrawString(FIValue, F, TextBrush, sX * WidthConvert, sY * WidthConvert)
+                    ev.Graphics.DrawString(FIValue, F, TextBrush, sX * CentimetreCoefficient, sY * CentimetreCoefficient)
 
                 Case LineType = 12
                     EmailBody = ""
@@ -675,14 +674,13 @@ Partial Public Class frmDispatch
                 Case LineType = 13
                     Dim wid As Int16 = 0
                     Dim ht As Int16 = 0
-                    Dim MyFormat As SizeF
                     Dim WrapFormat As StringFormat = New StringFormat
                     ' Text wraps inside the box and is cut at a word. LineLimit drops a last line
                     ' that would only partly fit.
                     WrapFormat.Trimming = StringTrimming.Word
                     WrapFormat.FormatFlags = StringFormatFlags.LineLimit
-                    FlxID = UCase(line)
-                    GetText(FlxID)
+                    TextKey = UCase(line)
+                    GetText(TextKey)
                     line = sr.ReadLine
                     sX = Val(Mid(line, 2, 3))
                     sY = Val(Mid(line, 6, 3))
@@ -691,7 +689,7 @@ Partial Public Class frmDispatch
                     ht = Val(Mid(line, 6, 3))
                     ' Only wrapped text is shifted by PDFOffset. Every other entry ignores it.
                     sX = sX + PDFOffset
-                    Dim rect1 As New RectangleF(sX * WidthConvert, sY * WidthConvert, wid * WidthConvert, ht * WidthConvert)
+                    Dim rect1 As New RectangleF(sX * CentimetreCoefficient, sY * CentimetreCoefficient, wid * CentimetreCoefficient, ht * CentimetreCoefficient)
                     ev.Graphics.DrawString(TextItem, F, TextBrush, rect1, WrapFormat)
 
                 Case LineType = 9

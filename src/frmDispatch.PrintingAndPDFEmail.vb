@@ -86,12 +86,10 @@ Partial Public Class frmDispatch
         ' This must run after DocumentType is chosen and before GetSelectedCount, which needs
         ' RecordMax.
         GetPrinterSettings()
-        Dim Use_PrinterDialog
         ' These placeholder names force a choice, and cancelling leaves before anything is printed
         ' or marked.
         If CurrentPrinter = "<Printer Dialog>" Or CurrentPrinter = "<Select>" Then
             If pdgPrint.ShowDialog() = DialogResult.Cancel Then Exit Sub 'CANCEL IS HIT
-            Use_PrinterDialog = True
             CurrentPrinter = pdgPrint.PrinterSettings.PrinterName
         End If
         GetSelectedCount()
@@ -135,13 +133,11 @@ Partial Public Class frmDispatch
                     ' when none is named. The tray name must match exactly, or the default source
                     ' stays.
                     If PrinterTray <> "" Then
-                        Dim pdstdt As PaperSource 'set the paper tray
                         Dim pStd As New PrinterSettings
                         If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then pStd.PrinterName = CurrentPrinter
                         For Each ps As PaperSource In pStd.PaperSources
                             If ps.SourceName = PrinterTray Then
-                                pdstdt = ps
-                                doc.DefaultPageSettings.PaperSource = pdstdt
+                                doc.DefaultPageSettings.PaperSource = ps
                             End If
                         Next
                     End If
@@ -361,12 +357,10 @@ Partial Public Class frmDispatch
                 End If
                 AddHandler doc.PrintPage, AddressOf PrintStuff
                 If PrinterTray <> "" Then
-                    Dim pdstdt As PaperSource 'set the paper tray
                     Dim pStd As New PrinterSettings
                     For Each ps As PaperSource In pStd.PaperSources
                         If ps.SourceName = PrinterTray Then
-                            pdstdt = ps
-                            doc.DefaultPageSettings.PaperSource = pdstdt
+                            doc.DefaultPageSettings.PaperSource = ps
                         End If
                     Next
                 End If
@@ -499,7 +493,7 @@ Partial Public Class frmDispatch
         Try
             ' The implicit String to Date conversion throws on unparseable text, which restores
             ' the date held before editing.
-            Dim IsDate As Date = txtDeliveryDate.Text
+            Dim ParsedDate As Date = txtDeliveryDate.Text
         Catch ex As Exception
             MsgBox(txtDeliveryDate.Text & " is not a valid date!", MsgBoxStyle.Exclamation, "Date")
             txtDeliveryDate.Text = OriginalDate

@@ -9,7 +9,7 @@ Partial Public Class frmDispatch
     ''' <summary>
     ''' Copies the picked customer row into the address boxes and loads its open batches.
     ''' </summary>
-    Private Sub SubContractorSelecetd()
+    Private Sub SubContractorSelected()
         If dgvCustomers.Rows.Count = 0 Then
             Exit Sub
         End If

@@ -2,7 +2,7 @@ Partial Public Class frmDispatch
     Inherits System.Windows.Forms.Form
 
     Private CustomerOnStop As Boolean
-    Private DispactedSinceDate As Date
+    Private DispatchedSinceDate As Date
     Private DispatchedWhere As String
 
     Friend WithEvents colSettings As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -22,8 +22,8 @@ Partial Public Class frmDispatch
 
         ' The list starts one month back; opened on 15 March, it shows dispatches from 15
         ' February.
-        DispactedSinceDate = Now.Date.AddMonths(-1)
-        dtpDispatchedSinceDate.Value = DispactedSinceDate
+        DispatchedSinceDate = Now.Date.AddMonths(-1)
+        dtpDispatchedSinceDate.Value = DispatchedSinceDate
 
         ' Only the value 1 ticks two copies; any other value leaves it unticked.
         If modValdavia.DefaultPrint2DeliveryNotes = 1 Then
@@ -117,13 +117,13 @@ Partial Public Class frmDispatch
         Dim loDatAdapt As OleDb.OleDbDataAdapter
 
         ' GetDispatchMethods, called at the end, reads this same date.
-        DispactedSinceDate = dtpDispatchedSinceDate.Value
+        DispatchedSinceDate = dtpDispatchedSinceDate.Value
 
         If chkShowAll.Checked = True Then
             DispatchedWhere = ""
         Else
             ' Left empty under Show All, so both union halves return every dispatch.
-            DispatchedWhere = " AND D.DEL_DATE>= FORMAT(#" & CDate(DispactedSinceDate).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
+            DispatchedWhere = " AND D.DEL_DATE>= FORMAT(#" & DispatchedSinceDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
         End If
 
         ' The first half lists customer notes, joined on COY_ID to C.REC_ID. The second half lists
@@ -382,7 +382,7 @@ Partial Public Class frmDispatch
         cboMethod.Items.Clear()
 
         ' Only methods used since the chosen date are offered; blank methods are skipped.
-        SQL = "SELECT DISTINCT(METHOD) FROM DISPATCHED WHERE LEN(METHOD)>0 AND DEL_DATE>= FORMAT(#" & CDate(DispactedSinceDate).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
+        SQL = "SELECT DISTINCT(METHOD) FROM DISPATCHED WHERE LEN(METHOD)>0 AND DEL_DATE>= FORMAT(#" & DispatchedSinceDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')"
 
         loConn = New OleDb.OleDbConnection
         loDatAdapt = New OleDb.OleDbDataAdapter
@@ -582,7 +582,7 @@ Partial Public Class frmDispatch
         If chkSubCon.Checked = False Then
             CustomerSelected()
         Else
-            SubContractorSelecetd()
+            SubContractorSelected()
 
         End If
 

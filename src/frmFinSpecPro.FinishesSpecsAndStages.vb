@@ -16,7 +16,6 @@ Partial Public Class frmFinSpecPro
         ' Get a count of the jobs using this finish
         SQL = "SELECT COUNT(ID) FROM JOBS WHERE FINISH_ID=" & FinishRecID
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
 
@@ -57,7 +56,6 @@ Partial Public Class frmFinSpecPro
             SpecRecID = dgvSpecification.CurrentRow.Cells(3).Value
             SQL = "SELECT ID, SPECIFICATION, NOTES, REC_ID, FREEFORM FROM SPECIFICATIONS WHERE ID=" & SpecID
             Dim OLEDBConn As New OleDbConnection
-            Dim dad As New OleDbDataAdapter
             Dim dt As New DataTable
             OLEDBConn.ConnectionString = ValdaviaDBCS
             Dim da2 As OleDbDataAdapter
@@ -88,7 +86,6 @@ Partial Public Class frmFinSpecPro
     ''' </summary>
     Private Sub GetProcesses()
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         ' A reloaded stage list has no stage selected, so a stage of the other list is not updated.
         LinkID = 0
@@ -155,10 +152,9 @@ Partial Public Class frmFinSpecPro
     ''' The next REC_ID is the current maximum plus one. For example, a maximum of 41 gives 42. On
     ''' an empty table MAX returns NULL, which is treated as 0, so the first finish gets 1.
     ''' </summary>
-    Private Sub GetNextFinishID()
+    Private Sub GetNextFinishRecID()
         SQL = "SELECT MAX(REC_ID) FROM FINISH"
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da2 As OleDbDataAdapter
@@ -207,7 +203,7 @@ Partial Public Class frmFinSpecPro
         If (FinishRecID = 0) And (txtFinish.Text <> "[NONE]") Then
             ' This sets FinishRecID, which is concatenated into the INSERT below, so it has to run
             ' before the SQL string is built.
-            GetNextFinishID()
+            GetNextFinishRecID()
             btnAddFinProcesses.Enabled = True
             SQL = "INSERT INTO FINISH (FINISH, FINISH_DESC, NOTES, REC_ID, FINISH_TYPE, FREEFORM, ROHS) " _
                 & " VALUES (?, ?, ?, " _
@@ -221,7 +217,6 @@ Partial Public Class frmFinSpecPro
         End If
 
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da1 As OleDbDataAdapter
@@ -361,7 +356,6 @@ Partial Public Class frmFinSpecPro
     ''' </summary>
     Private Sub ProcessStageSelected()
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
 
         OLEDBConn.ConnectionString = ValdaviaDBCS
@@ -420,7 +414,6 @@ Partial Public Class frmFinSpecPro
                 procName = cboSpecProcess.Text
         End Select
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da2 As OleDbDataAdapter
@@ -465,7 +458,6 @@ Partial Public Class frmFinSpecPro
                 & linkPos & " WHERE ID=" & LinkID
         End If
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da2 As OleDbDataAdapter
@@ -503,14 +495,11 @@ Partial Public Class frmFinSpecPro
 
     Private Sub btnDelFinPro_Click(sender As Object, e As EventArgs) Handles btnDelFinPro.Click
         If LinkID = 0 Then Exit Sub
-        Dim d As Integer
-        d = MsgBox("Are you sure you want to delete this process operation from the finish?", vbYesNo + vbQuestion, "Delete Process")
-        If d = vbNo Then Exit Sub
+        If MsgBox("Are you sure you want to delete this process operation from the finish?", vbYesNo + vbQuestion, "Delete Process") = vbNo Then Exit Sub
         ' This removes only the link between the finish and the process. The process record itself
         ' stays.
         SQL = "DELETE FROM LINK_TABLE WHERE ID=" & LinkID
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da2 As OleDbDataAdapter
@@ -548,7 +537,6 @@ Partial Public Class frmFinSpecPro
     Private Sub GetNextSpecRecID()
         SQL = "SELECT MAX(REC_ID) FROM SPECIFICATIONS"
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da2 As OleDbDataAdapter
@@ -598,7 +586,6 @@ Partial Public Class frmFinSpecPro
         End If
 
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da1 As OleDbDataAdapter
@@ -651,7 +638,6 @@ Partial Public Class frmFinSpecPro
     End Sub
     Private Sub GetAttRecId()
         Dim OLEDBConn As New OleDbConnection
-        Dim dad As New OleDbDataAdapter
         Dim dt As New DataTable
         OLEDBConn.ConnectionString = ValdaviaDBCS
         Dim da2 As OleDbDataAdapter

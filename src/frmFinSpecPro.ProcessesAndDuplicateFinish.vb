@@ -359,7 +359,7 @@ Partial Public Class frmFinSpecPro
     Private Sub GetProcess()
         dgvProcess.Rows.Clear()
 
-        Dim PRO As String = "FINISH"
+        Dim LinkType As String = "FINISH"
         SQL = "SELECT " _
             & " P.REC_ID, " _
             & " P.PROCESS_TIME, " _
@@ -387,7 +387,7 @@ Partial Public Class frmFinSpecPro
             For w = 0 To datPRO.Rows.Count - 1
                 ' Column 5 starts with PROCESS_TIME as the default position. FillLinkedProcesses
                 ' overwrites it with the stored POS for processes already linked to this finish.
-                dgvProcess.Rows.Add("0", "0", PRO, FinishRecID, datPRO.Rows(w)(0), datPRO.Rows(w)(1), datPRO.Rows(w)(1), datPRO.Rows(w)(2), datPRO.Rows(w)(3), datPRO.Rows(w)(4), datPRO.Rows(w)(5))
+                dgvProcess.Rows.Add("0", "0", LinkType, FinishRecID, datPRO.Rows(w)(0), datPRO.Rows(w)(1), datPRO.Rows(w)(1), datPRO.Rows(w)(2), datPRO.Rows(w)(3), datPRO.Rows(w)(4), datPRO.Rows(w)(5))
 
             Next
         End If
@@ -627,7 +627,7 @@ Partial Public Class frmFinSpecPro
 
     End Sub
 
-    Private Sub CheckFinishNotExist()
+    Private Sub CheckFinishExists()
         ' Both sides are upper-cased, so names that differ only in letter case count as the same
         ' finish.
         SQL = "SELECT ID FROM FINISH WHERE UCASE(FINISH)=?"
@@ -660,16 +660,16 @@ Partial Public Class frmFinSpecPro
         ' Characters are replaced before the existence check, so the name compared is the same one
         ' that will be stored.
         Call ReplaceIllegalChar(tabFinishes)
-        CheckFinishNotExist()
+        CheckFinishExists()
         If FinishExists = True Then
             MsgBox("A finish exists with the name " & txtFinish.Text & vbNewLine & "You need to edit the name slightly to make it unique.", MsgBoxStyle.Exclamation, "Name Exists!")
             txtFinish.Focus()
             Exit Sub
         End If
 
-        ' GetNextFinishID must run first so that the new FINISH row and its copied links use the
+        ' GetNextFinishRecID must run first so that the new FINISH row and its copied links use the
         ' new REC_ID and not the source finish's REC_ID.
-        GetNextFinishID()
+        GetNextFinishRecID()
         DuplicateFinish()
 
         ProcessMode = "FINISH"

@@ -67,7 +67,6 @@ Partial Public Class frmFinSpecPro
         Dim DBX As New OleDbConnection
         Dim RSX As New OleDbDataAdapter
         Dim DTX As New DataTable
-        Dim Itm As String = ""
 
         DBX.ConnectionString = ValdaviaDBCS
         RSX = New OleDbDataAdapter(SQL, DBX)
@@ -76,7 +75,7 @@ Partial Public Class frmFinSpecPro
             Dim x As Integer
             With DTX
                 For x = 0 To DTX.Rows.Count - 1
-                    cboSubCon.Items.Add(DTX.Rows(x).Item(0) + Itm)
+                    cboSubCon.Items.Add(DTX.Rows(x).Item(0) + "")
                 Next
             End With
         End If

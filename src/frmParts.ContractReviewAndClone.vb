@@ -349,16 +349,16 @@ Partial Public Class frmParts
             ' carries on.
             SQL = "UPDATE PARTS SET " _
             & "REV_REP=0 "
-            Dim cmd As New System.Data.OleDb.OleDbConnection
+            Dim cn As New System.Data.OleDb.OleDbConnection
             Dim da As New System.Data.OleDb.OleDbDataAdapter
             Dim dt As New DataTable
 
-            cmd.ConnectionString = ValdaviaDBCS
-            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cmd)
+            cn.ConnectionString = ValdaviaDBCS
+            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cn)
             da.Fill(dt)
             da.Update(dt)
-            cmd.Close()
-            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
         Catch ex As Exception
 
         End Try
@@ -369,16 +369,16 @@ Partial Public Class frmParts
             SQL = "UPDATE PARTS SET " _
             & "REV_REP=1 " _
             & "WHERE ID=" & PartID
-            Dim cmd As New System.Data.OleDb.OleDbConnection
+            Dim cn As New System.Data.OleDb.OleDbConnection
             Dim da As New System.Data.OleDb.OleDbDataAdapter
             Dim dt As New DataTable
 
-            cmd.ConnectionString = ValdaviaDBCS
-            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cmd)
+            cn.ConnectionString = ValdaviaDBCS
+            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cn)
             da.Fill(dt)
             da.Update(dt)
-            cmd.Close()
-            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
         Catch ex As Exception
 
         End Try
@@ -402,7 +402,7 @@ Partial Public Class frmParts
     End Sub
 
     Private Sub ConfigureODBC()
-        Dim Descr As String
+        Dim DriverName As String
         Dim DBDir As String
         DBDir = DatabasePath
         ' The DSN points at the local database copy when the local menu item is visible, and
@@ -410,7 +410,7 @@ Partial Public Class frmParts
         If mdiValdavia.tsmLocal.Visible = True Then
             DBDir = LocalPath
         End If
-        Descr = "Microsoft Access Driver (*.mdb, *.accdb)"
+        DriverName = "Microsoft Access Driver (*.mdb, *.accdb)"
 
         Dim sb As StringBuilder = New StringBuilder()
 
@@ -425,7 +425,7 @@ Partial Public Class frmParts
         'Last string is terminated by two null characters!
         sb.Append(ControlChars.NullChar)
         'set property to create Data Source:
-        Call SQLConfigDataSource(0, 1, Descr, sb.ToString)
+        Call SQLConfigDataSource(0, 1, DriverName, sb.ToString)
         sb = Nothing
     End Sub
 
@@ -474,12 +474,12 @@ Partial Public Class frmParts
             & " P.COY_ID=C.REC_ID AND C.COMPANY_TYPE='CUSTOMER' " _
             & "ORDER BY C.COMPANY_NAME, P.PART_NAME "
 
-            Dim cmd As New System.Data.OleDb.OleDbConnection
+            Dim cn As New System.Data.OleDb.OleDbConnection
             Dim da As New System.Data.OleDb.OleDbDataAdapter
             Dim dt As New DataTable
 
-            cmd.ConnectionString = ValdaviaDBCS
-            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cmd)
+            cn.ConnectionString = ValdaviaDBCS
+            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cn)
             ' OleDb binds "?" placeholders by position, not by name. These three values fill the
             ' three INSTR slots in order. INSTR returns 0 when the text is not found, and any
             ' non-zero result counts as a match.
@@ -498,8 +498,8 @@ Partial Public Class frmParts
             For i As Integer = 0 To dt.Rows.Count - 1 Step 1
                 lstRecList2.Items.Add(dt.Rows.Item(i).Item(0) + "")
             Next i
-            cmd.Close()
-            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
         Else : pnlRecList2.Visible = False
         End If
     End Sub
@@ -514,12 +514,12 @@ Partial Public Class frmParts
         ' Only that job's profile is copied.
         SQL = SQL & " ORDER BY ID DESC"
 
-        Dim cmd As New System.Data.OleDb.OleDbConnection
+        Dim cn As New System.Data.OleDb.OleDbConnection
         Dim da As New System.Data.OleDb.OleDbDataAdapter
         Dim dt As New DataTable
 
-        cmd.ConnectionString = ValdaviaDBCS
-        da = New System.Data.OleDb.OleDbDataAdapter(SQL, cmd)
+        cn.ConnectionString = ValdaviaDBCS
+        da = New System.Data.OleDb.OleDbDataAdapter(SQL, cn)
         da.Fill(dt)
         If dt.Rows.Count > 0 Then
             DeptRecID = dt.Rows.Item(0).Item(13)
@@ -552,8 +552,8 @@ Partial Public Class frmParts
             btnUpdate.Text = "Update"
         Else : Call ResetJobProfile()
         End If
-        cmd.Close()
-        cmd.Dispose()
+        cn.Close()
+        cn.Dispose()
     End Sub
     Private Sub GetCloneID()
         If txtClone.Text <> "" Then
@@ -562,12 +562,12 @@ Partial Public Class frmParts
             & "C.COMPANY_NAME & ' - ' & P.PART_NO & ' ' & P.PART_NAME=?" _
             & "  AND P.COY_ID=C.REC_ID AND C.COMPANY_TYPE='CUSTOMER'"
 
-            Dim cmd As New System.Data.OleDb.OleDbConnection
+            Dim cn As New System.Data.OleDb.OleDbConnection
             Dim da As New System.Data.OleDb.OleDbDataAdapter
             Dim dt As New DataTable
 
-            cmd.ConnectionString = ValdaviaDBCS
-            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cmd)
+            cn.ConnectionString = ValdaviaDBCS
+            da = New System.Data.OleDb.OleDbDataAdapter(SQL, cn)
             da.SelectCommand.Parameters.AddWithValue("@Clone", txtClone.Text)
             da.Fill(dt)
 
@@ -578,8 +578,8 @@ Partial Public Class frmParts
             If dt.Rows.Count < 10 Then pnlRecList2.Height = dt.Rows.Count * 20 Else pnlRecList2.Height = (10 * 20)
             ' This reads the first matching row's REC_ID.
             CloneID = dt.Rows.Item(0).Item(0)
-            cmd.Close()
-            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
         Else : pnlRecList2.Visible = False
         End If
     End Sub

@@ -348,10 +348,10 @@ Partial Public Class frmParts
         Next
         cn.Close()
         cn.Dispose()
-        Call RefreshProcesses()
+        Call LayoutTreatmentColumns()
     End Sub
 
-    Private Sub RefreshProcesses()
+    Private Sub LayoutTreatmentColumns()
         If NadcapFreeForms = 1 Then
             ' NADCAP free-form mode shows the FREEFORM column in place of both notes columns.
             dgvTreatments.Columns(10).Visible = True

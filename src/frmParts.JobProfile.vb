@@ -9,20 +9,17 @@ Partial Public Class frmParts
     Private Sub AddEditJobProfile()
         ' ROHS is stored as 1 or 0 and written straight into the SQL text below; GetJobProfile
         ' reads the value 1 back as ticked.
-        Dim blnRoHS As Integer
+        Dim RoHSFlag As Integer
         If chkRoHSProfile.Checked = True Then
-            blnRoHS = 1
+            RoHSFlag = 1
         Else
-            blnRoHS = 0
+            RoHSFlag = 0
         End If
 
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
 
-        Dim MaxIDcon As OleDbConnection = New OleDbConnection
-        Dim MaxIDcmd As OleDbDataAdapter = New OleDbDataAdapter
-        Dim MaxIDable As DataTable = New DataTable
+        Dim MaxIDTable As DataTable = New DataTable
 
         mycon.ConnectionString = ValdaviaDBCS
         ' A JobProfileID of 0 means there is no profile row yet, so this inserts one; any
@@ -30,15 +27,15 @@ Partial Public Class frmParts
         If JobProfileID = 0 Then
             SQL = "SELECT MAX(REC_ID) FROM JOBS"
             Dim maxID As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
-            maxID.Fill(MaxIDable)
+            maxID.Fill(MaxIDTable)
 
             ' MAX over an empty JOBS table returns one row holding NULL, not zero rows, so the
             ' first profile gets REC_ID 1.
-            If MaxIDable.Rows(0)(0) Is System.DBNull.Value Then
+            If MaxIDTable.Rows(0)(0) Is System.DBNull.Value Then
                 JobProfileID = 1
             Else
-                If MaxIDable.Rows.Count > 0 Then
-                    JobProfileID = MaxIDable.Rows(0).Item(0)
+                If MaxIDTable.Rows.Count > 0 Then
+                    JobProfileID = MaxIDTable.Rows(0).Item(0)
                     ' The new REC_ID is one past the highest in use; for example, MAX 57 gives
                     ' 58.
                     JobProfileID += 1
@@ -50,10 +47,10 @@ Partial Public Class frmParts
             SQL = "INSERT INTO JOBS (JOB_NO, COY_ID, PART_ID, SERIAL_NO, RELEASE_NO, TEXT_LINE1, TEXT_LINE2, TEXT_LINE3, TEXT_LINE4, TEXT_LINE5, TEXT_LINE6, FINISH_ID, SPECIFICATION_ID, DEPT_ID, USERNAME, REC_ID, BATCH_NO, ROHS) "
             ' JOB_NO is "P" plus the part ID padded to six digits, so PartRecID 42 gives
             ' "P000042". BATCH_NO 'JOB PROFILE' is the marker that GetJobProfile filters on.
-            SQL += "VALUES ('" & "P" & Format(PartRecID, "000000") & "', " & CustomerRecID & ", " & PartRecID & ", ?, ?, ?, ?, ?, ?, ?, ?, " & FinishRecID & ", " & SpecRecID & ", " & DeptRecID & ", ?, " & JobProfileID & ", 'JOB PROFILE', " & blnRoHS & ")"
+            SQL += "VALUES ('" & "P" & Format(PartRecID, "000000") & "', " & CustomerRecID & ", " & PartRecID & ", ?, ?, ?, ?, ?, ?, ?, ?, " & FinishRecID & ", " & SpecRecID & ", " & DeptRecID & ", ?, " & JobProfileID & ", 'JOB PROFILE', " & RoHSFlag & ")"
         Else
             ' REC_ID and BATCH_NO are left unchanged, so the row stays the same profile.
-            SQL = "UPDATE JOBS SET JOB_NO='P" & Format(PartRecID, "000000") & "', COY_ID= " & CustomerRecID & ", PART_ID= " & PartRecID & ", SERIAL_NO= ?, RELEASE_NO= ?, TEXT_LINE1= ?, TEXT_LINE2= ?, TEXT_LINE3= ?, TEXT_LINE4= ?, TEXT_LINE5= ?, TEXT_LINE6= ?, FINISH_ID= " & FinishRecID & ", SPECIFICATION_ID= " & SpecRecID & ", DEPT_ID= " & DeptRecID & ", USERNAME= ?, ROHS=" & blnRoHS & " "
+            SQL = "UPDATE JOBS SET JOB_NO='P" & Format(PartRecID, "000000") & "', COY_ID= " & CustomerRecID & ", PART_ID= " & PartRecID & ", SERIAL_NO= ?, RELEASE_NO= ?, TEXT_LINE1= ?, TEXT_LINE2= ?, TEXT_LINE3= ?, TEXT_LINE4= ?, TEXT_LINE5= ?, TEXT_LINE6= ?, FINISH_ID= " & FinishRecID & ", SPECIFICATION_ID= " & SpecRecID & ", DEPT_ID= " & DeptRecID & ", USERNAME= ?, ROHS=" & RoHSFlag & " "
             SQL += " WHERE REC_ID=" & JobProfileID
         End If
 
@@ -93,7 +90,6 @@ Partial Public Class frmParts
     Private Sub GetDeptRecID()
         SQL = "SELECT REC_ID, DEPT, NOTES FROM DEPARTMENTS WHERE  UCASE(DEPT) & ' ' & UCASE(NOTES)=?"
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
         mycon.ConnectionString = ValdaviaDBCS
         Dim mycmd2 As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
@@ -149,7 +145,6 @@ Partial Public Class frmParts
         ' When a part has several profile rows, ORDER BY ID DESC makes the newest one win.
         SQL = "SELECT ID, REC_ID, JOB_NO, SERIAL_NO, RELEASE_NO, TEXT_LINE1, TEXT_LINE2, TEXT_LINE3, TEXT_LINE4, TEXT_LINE5, TEXT_LINE6, FINISH_ID, SPECIFICATION_ID, DEPT_ID, ROHS FROM JOBS  WHERE BATCH_NO='JOB PROFILE' AND PART_ID=" & PartRecID & " ORDER BY ID DESC"
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
         mycon.ConnectionString = ValdaviaDBCS
         Dim mycmd2 As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
@@ -202,7 +197,6 @@ Partial Public Class frmParts
         ' seed a new profile.
         SQL = "SELECT ID, REC_ID, JOB_NO, SERIAL_NO, RELEASE_NO, TEXT_LINE1, TEXT_LINE2, TEXT_LINE3, TEXT_LINE4, TEXT_LINE5, TEXT_LINE6, FINISH_ID, SPECIFICATION_ID, DEPT_ID, ROHS FROM JOBS  WHERE   PART_ID=" & PartRecID & " ORDER BY ID DESC"
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
         mycon.ConnectionString = ValdaviaDBCS
         Dim mycmd2 As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
@@ -246,7 +240,6 @@ Partial Public Class frmParts
         ' GetProfileSpec and GetProfileDept work the same way.
         SQL = "SELECT FINISH FROM FINISH WHERE REC_ID=" & FinishRecID
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
         mycon.ConnectionString = ValdaviaDBCS
         Dim mycmd2 As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
@@ -263,7 +256,6 @@ Partial Public Class frmParts
     Private Sub GetProfileSpec()
         SQL = "SELECT SPECIFICATION FROM SPECIFICATIONS WHERE REC_ID=" & SpecRecID
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
         mycon.ConnectionString = ValdaviaDBCS
         Dim mycmd2 As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
@@ -281,7 +273,6 @@ Partial Public Class frmParts
     Private Sub GetProfileDept()
         SQL = "SELECT DEPT FROM DEPARTMENTS WHERE REC_ID=" & DeptRecID
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
         mycon.ConnectionString = ValdaviaDBCS
         Dim mycmd2 As OleDbDataAdapter = New OleDbDataAdapter(SQL, mycon)
@@ -331,8 +322,6 @@ Partial Public Class frmParts
     ''' the treatment, Cells(8) the link type and Cells(9) the LINK_TABLE ID (0 when not stored).
     ''' </summary>
     Private Sub UpdateTreatments()
-        Dim t As Single
-        t = dgvTreatments.Rows.Count
         If dgvTreatments.Rows.Count > 0 Then
             For r As Integer = 0 To dgvTreatments.Rows.Count - 1
                 SQL = ""
@@ -369,7 +358,6 @@ Partial Public Class frmParts
                 If SQL <> "" Then
 
                     Using mycon As OleDbConnection = New OleDbConnection
-                    Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
                     Dim mytable As DataTable = New DataTable
                     mycon.ConnectionString = ValdaviaDBCS
                     mycon.Open()
@@ -395,7 +383,6 @@ Partial Public Class frmParts
         ' counted.
         SQL = "SELECT ID FROM PARTS WHERE LEN(PHOTO_FILE)>1 AND COY_ID=" & CustomerRecID
         Dim mycon As OleDbConnection = New OleDbConnection
-        Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
         Dim mytable As DataTable = New DataTable
 
         mycon.ConnectionString = ValdaviaDBCS
@@ -440,7 +427,6 @@ Partial Public Class frmParts
             ' not touched here.
             SQL = "DELETE FROM PARTS WHERE REC_ID=" & PartRecID
             Using mycon As OleDbConnection = New OleDbConnection
-            Dim mycmd As OleDbDataAdapter = New OleDbDataAdapter
             Dim mytable As DataTable = New DataTable
             mycon.ConnectionString = ValdaviaDBCS
             mycon.Open()

@@ -197,25 +197,25 @@ Partial Public Class frmParts
         txtSurfaceArea.Text = "0"
         txtWeight.Text = "0"
         Try
-            Dim pss1, pss2, ps1 As Int16
+            Dim ValueStart, WeightLength, MarkerPos As Int16
 
-            pss1 = InStr(1, PartDimensions, "L:") + 2
-            ps1 = InStr(1, PartDimensions, "xW:")
-            txtLength.Text = Mid(PartDimensions, pss1, ps1 - pss1)
-            pss1 = ps1 + 3
-            ps1 = InStr(1, PartDimensions, "xH:")
-            txtWidth.Text = Mid(PartDimensions, pss1, ps1 - pss1)
-            pss1 = ps1 + 3
-            ps1 = InStr(1, PartDimensions, " AREA:")
-            txtHeight.Text = Mid(PartDimensions, pss1, ps1 - pss1)
-            pss1 = ps1 + 6
-            ps1 = InStr(1, PartDimensions, " WEIGHT:")
-            txtSurfaceArea.Text = Mid(PartDimensions, pss1, ps1 - pss1)
-            ' pss1 lands on the colon of " WEIGHT:", so the weight starts one past it and runs to
-            ' the end. In the example pss1 = 29, the length is 32 - 29 = 3 and Mid(30, 3) = "3.5".
-            pss1 = ps1 + 7
-            pss2 = Len(PartDimensions) - pss1
-            txtWeight.Text = Mid(PartDimensions, pss1 + 1, pss2)
+            ValueStart = InStr(1, PartDimensions, "L:") + 2
+            MarkerPos = InStr(1, PartDimensions, "xW:")
+            txtLength.Text = Mid(PartDimensions, ValueStart, MarkerPos - ValueStart)
+            ValueStart = MarkerPos + 3
+            MarkerPos = InStr(1, PartDimensions, "xH:")
+            txtWidth.Text = Mid(PartDimensions, ValueStart, MarkerPos - ValueStart)
+            ValueStart = MarkerPos + 3
+            MarkerPos = InStr(1, PartDimensions, " AREA:")
+            txtHeight.Text = Mid(PartDimensions, ValueStart, MarkerPos - ValueStart)
+            ValueStart = MarkerPos + 6
+            MarkerPos = InStr(1, PartDimensions, " WEIGHT:")
+            txtSurfaceArea.Text = Mid(PartDimensions, ValueStart, MarkerPos - ValueStart)
+            ' ValueStart lands on the colon of " WEIGHT:", so the weight starts one past it and runs to
+            ' the end. In the example ValueStart = 29, the length is 32 - 29 = 3 and Mid(30, 3) = "3.5".
+            ValueStart = MarkerPos + 7
+            WeightLength = Len(PartDimensions) - ValueStart
+            txtWeight.Text = Mid(PartDimensions, ValueStart + 1, WeightLength)
         Catch ex As Exception
 
         End Try
