@@ -4,7 +4,7 @@ Partial Public Class frmInvoice
     Inherits System.Windows.Forms.Form
 
     Private Sub btnCSVTransfer_Click(sender As Object, e As EventArgs) Handles btnCSVTransfer.Click
-        Dim InvoiceRecID As Long
+        Dim TransferRecID As Long
         Dim strHeader As String = ""
         If CSVRedo Then
             ' Answering No reloads the list and ends without writing.
@@ -112,9 +112,9 @@ Partial Public Class frmInvoice
                     End Select
                     ' Each invoice is flagged right after its line is written. If a later row
                     ' fails, earlier rows remain flagged.
-                    InvoiceRecID = dgvCSVTransfer.Rows(i).Cells(0).Value
+                    TransferRecID = dgvCSVTransfer.Rows(i).Cells(0).Value
                     'update the flag to show that it has been invoiced through the Windows application
-                    InvoiceTransfered(InvoiceRecID)
+                    InvoiceTransfered(TransferRecID)
 
                     SuccessCount = SuccessCount + 1
                 End If
@@ -177,17 +177,17 @@ Partial Public Class frmInvoice
             Exit Sub
         Else
             For i As Integer = 0 To dgvUnpricedJobs.Rows.Count - 1
-                Dim PriceSymbol As String
-                PriceSymbol = dgvUnpricedJobs.Rows(i).Cells(13).Value
+                Dim PriceText As String
+                PriceText = dgvUnpricedJobs.Rows(i).Cells(13).Value
                 ' The pound sign and thousands commas are stripped: "£12.50" gives 12.5, "£1,200"
                 ' gives 1200. The cell is rewritten with that number.
-                PriceSymbol = Replace(PriceSymbol, "£", "")
-                PriceSymbol = Replace(PriceSymbol, ",", "")
-                dgvUnpricedJobs.Rows(i).Cells(13).Value = Val(PriceSymbol)
+                PriceText = Replace(PriceText, "£", "")
+                PriceText = Replace(PriceText, ",", "")
+                dgvUnpricedJobs.Rows(i).Cells(13).Value = Val(PriceText)
                 ' Zero, blank or negative prices are not saved and the job stays unpriced.
                 If Val(dgvUnpricedJobs.Rows(i).Cells(13).Value) > 0 Then
                     ' The minimum charge goes into a Short, so values above 32767 fail to convert.
-                    SavePrice(Val(dgvUnpricedJobs.Rows(i).Cells(0).Value), Val(PriceSymbol), Math.Abs(Val(dgvUnpricedJobs.Rows(i).Cells(12).Value)))
+                    SavePrice(Val(dgvUnpricedJobs.Rows(i).Cells(0).Value), Val(PriceText), Math.Abs(Val(dgvUnpricedJobs.Rows(i).Cells(12).Value)))
                     ' The order ID is passed through this field because the following call takes
                     ' no argument.
                     PriceChangedJobOrderID = dgvUnpricedJobs.Rows(i).Cells(15).Value

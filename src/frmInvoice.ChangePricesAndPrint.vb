@@ -208,7 +208,7 @@ Partial Public Class frmInvoice
         dgvParts.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         dgvParts.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         dgvParts.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        Call MsgBox(dgvParts.Rows.Count & " parts in list", 64 + 0, "Parts changed")
+        Call MsgBox(dgvParts.Rows.Count & " parts in list", MsgBoxStyle.Information, "Parts changed")
         cn.Close()
         cn.Dispose()
     End Sub
@@ -351,7 +351,7 @@ Partial Public Class frmInvoice
 
     End Sub
     Private Sub btnPrintInvoice_Click(sender As Object, e As EventArgs) Handles btnPrintInvoice.Click
-        Dim PrintDoc As Boolean
+        Dim UseDialogSettings As Boolean
         ' The pro-forma template is used only if its file exists. Otherwise the invoice or credit
         ' note template is used.
         If chkProformaInvoice.Checked And My.Computer.FileSystem.FileExists(DPXOutputPath & OutPutFile(14)) Then
@@ -376,19 +376,19 @@ Partial Public Class frmInvoice
         ' Preview skips the Printer.inf lookup, so CurrentPrinter keeps its previous value.
         If chkPrintPreview.Checked = False Then Call GetDocPrinter()
         Call GetPrinterSettings()
-        PrintDoc = False
+        UseDialogSettings = False
         ' These placeholder names force the print dialog. Cancelling there exits before anything
         ' prints or is marked printed.
         If CurrentPrinter = "<Printer Dialog>" Or CurrentPrinter = "<Select>" Then
             If pdgPrint.ShowDialog() = DialogResult.Cancel Then Exit Sub
-            PrintDoc = True
+            UseDialogSettings = True
             CurrentPrinter = pdgPrint.PrinterSettings.PrinterName()
         End If
-        Dim cp As Short
-        cp = 1
+        Dim Copies As Short
+        Copies = 1
         ' A second copy is only printed for real output, never in preview.
-        If chkPrint2Copies.Checked = True And chkPrintPreview.Checked = False Then cp = cp + 1
-        For counta As Integer = 1 To cp
+        If chkPrint2Copies.Checked = True And chkPrintPreview.Checked = False Then Copies = Copies + 1
+        For CopyNo As Integer = 1 To Copies
             ' Each copy restarts at page 1 and the first record, with RecordMax lines per page taken
             ' from the template.
             Page = 1
@@ -396,7 +396,7 @@ Partial Public Class frmInvoice
             ListFinish = RecordMax
             Try
                 Dim pdoc As System.Drawing.Printing.PrintDocument = New System.Drawing.Printing.PrintDocument
-                If PrintDoc = True Then pdoc.PrinterSettings = pdgPrint.PrinterSettings
+                If UseDialogSettings = True Then pdoc.PrinterSettings = pdgPrint.PrinterSettings
                 If UCase(PageOrientation) = "LANDSCAPE" Then
                     pdoc.DefaultPageSettings.Landscape = True
                 Else
@@ -422,17 +422,15 @@ Partial Public Class frmInvoice
                     End If
                 Else
                     If PrinterTray <> "" Then
-                        Dim sc1 As PaperSource
-                        Dim sc2 As PaperSource
-                        Dim sc3 As PrinterSettings
-                        sc3 = New PrinterSettings
-                        If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then sc3.PrinterName = CurrentPrinter
-                        For Each sc2 In sc3.PaperSources
+                        Dim Source As PaperSource
+                        Dim TraySettings As PrinterSettings
+                        TraySettings = New PrinterSettings
+                        If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then TraySettings.PrinterName = CurrentPrinter
+                        For Each Source In TraySettings.PaperSources
                             ' If no paper source name matches PrinterTray, the document keeps its
                             ' default source.
-                            If sc2.SourceName = PrinterTray Then
-                                sc1 = sc2
-                                pdoc.DefaultPageSettings.PaperSource = sc1
+                            If Source.SourceName = PrinterTray Then
+                                pdoc.DefaultPageSettings.PaperSource = Source
                             End If
                         Next
                     End If
@@ -450,7 +448,7 @@ Partial Public Class frmInvoice
             End Try
             Page = 1
         Next
-        PrintDoc = False
+        UseDialogSettings = False
     End Sub
 
 
@@ -495,7 +493,7 @@ Partial Public Class frmInvoice
 
     Private Sub GetPrinterSettings()
         Try
-            Dim iPW As Object
+            Dim iPW As Integer
             Dim strS As String = ""
             Dim pd As New System.Drawing.Printing.PrintDocument
             Dim fileReader As System.IO.StreamReader

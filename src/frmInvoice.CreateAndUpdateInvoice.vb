@@ -26,13 +26,13 @@ Partial Public Class frmInvoice
         dadOrders.Fill(dtbInvoice)
 
         If dtbInvoice.Rows.Count > 0 Then
-            Dim intParaValue As Single = 1
+            Dim sngPricePer As Single = 1
             Dim sngOrderQty As Single = 0
             Dim sngPriceValue As Single = 0
             For intCount As Integer = 0 To dtbInvoice.Rows.Count - 1
 
                 sngPriceValue = CSng(dtbInvoice.Rows(intCount)(0))
-                intParaValue = CSng(dtbInvoice.Rows(intCount)(1))
+                sngPricePer = CSng(dtbInvoice.Rows(intCount)(1))
                 sngOrderQty = CSng(dtbInvoice.Rows(intCount)(2))
                 Dim intMinCharge As Integer = CInt(dtbInvoice.Rows(intCount)(3))
 
@@ -53,7 +53,7 @@ Partial Public Class frmInvoice
 
                     ' PRICE is quoted per PRICE_PER units. For example, price 12.50 per 100 with a
                     ' quantity of 250 adds 12.50 * 2.5 = 31.25.
-                    JobOrderValue += (sngPriceValue * (sngOrderQty / intParaValue))
+                    JobOrderValue += (sngPriceValue * (sngOrderQty / sngPricePer))
 
 
                 End If
@@ -638,8 +638,6 @@ Partial Public Class frmInvoice
 
         dtbtInvoices.Clear()
 
-        Dim strNotes As String = "RAISED " & Format(Now, FDTF) & " " & User
-
         ' Dates are written as #MM/dd/yyyy# literals, in month-first order whatever the machine's
         ' regional settings are.
         ' An invoice to e-mail is written with PRINTED=10, which puts it in frmPrint's e-mail list.
@@ -697,8 +695,6 @@ Partial Public Class frmInvoice
 
         dtbtInvoices.Clear()
 
-        Dim strNotes As String = "RAISED " & Format(Now, FDTF) & " " & User
-
         'DISSUR_VALUE holds discount/surcharge value
         ' An invoice to e-mail is written with PRINTED=10, which puts it in frmPrint's e-mail list.
 
@@ -748,7 +744,6 @@ Partial Public Class frmInvoice
 
     Private Sub UpdateInvoice()
         Dim strSQL As String = ""
-        Dim strNotes As String = "EDITED " & Format(Now, FDTF) & " " & User
 
         ' A zero record id means no saved invoice is selected, so there is nothing to update.
         If InvoiceRecId = 0 Then Exit Sub
@@ -777,30 +772,30 @@ Partial Public Class frmInvoice
 
 
         Dim oleDbConn As New System.Data.OleDb.OleDbConnection
-        Dim dadOrderValue As New System.Data.OleDb.OleDbDataAdapter
-        Dim dtbOrderValue As New DataTable
+        Dim dadInvoices As New System.Data.OleDb.OleDbDataAdapter
+        Dim dtbInvoices As New DataTable
 
         oleDbConn.ConnectionString = ValdaviaDBCS
 
-        dadOrderValue = New OleDbDataAdapter(strSQL, oleDbConn)
+        dadInvoices = New OleDbDataAdapter(strSQL, oleDbConn)
         ' Fourteen positional parameters, in the order of the ? markers. INV_TYPE is the last
         ' marker because it sits in the WHERE clause, so it stays last.
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", cboAdditionalCharge.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtNetValue.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", cboDisSur.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtDiscount.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtSubTotal.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtVat.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtTotal.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtInvoiceText.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", cboCurrency.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", cboTaxCode.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", cboDeptCode.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", cboNominalCode.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", txtInvoiceNotes.Text)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", InvoiceType)
-        dadOrderValue.Fill(dtbOrderValue)
-        dadOrderValue.Update(dtbOrderValue)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboAdditionalCharge.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtNetValue.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboDisSur.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtDiscount.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtSubTotal.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtVat.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtTotal.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtInvoiceText.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboCurrency.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboTaxCode.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboDeptCode.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", cboNominalCode.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", txtInvoiceNotes.Text)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", InvoiceType)
+        dadInvoices.Fill(dtbInvoices)
+        dadInvoices.Update(dtbInvoices)
 
         oleDbConn.Close()
         oleDbConn.Dispose()
@@ -808,7 +803,6 @@ Partial Public Class frmInvoice
 
     Private Sub UpdateInvoiceType()
         Dim strSQL As String = ""
-        Dim strNotes As String = "EDITED " & Format(Now, FDTF) & " " & User
 
         ' Without a selected invoice record there is nothing to convert.
         If InvoiceRecId = 0 Then Exit Sub
@@ -829,15 +823,15 @@ Partial Public Class frmInvoice
 
 
         Dim oleDbConn As New System.Data.OleDb.OleDbConnection
-        Dim dadOrderValue As New System.Data.OleDb.OleDbDataAdapter
-        Dim dtbOrderValue As New DataTable
+        Dim dadInvoices As New System.Data.OleDb.OleDbDataAdapter
+        Dim dtbInvoices As New DataTable
 
         oleDbConn.ConnectionString = ValdaviaDBCS
 
-        dadOrderValue = New OleDbDataAdapter(strSQL, oleDbConn)
-        dadOrderValue.SelectCommand.Parameters.AddWithValue("?", InvoiceType)
-        dadOrderValue.Fill(dtbOrderValue)
-        dadOrderValue.Update(dtbOrderValue)
+        dadInvoices = New OleDbDataAdapter(strSQL, oleDbConn)
+        dadInvoices.SelectCommand.Parameters.AddWithValue("?", InvoiceType)
+        dadInvoices.Fill(dtbInvoices)
+        dadInvoices.Update(dtbInvoices)
 
         oleDbConn.Close()
         oleDbConn.Dispose()

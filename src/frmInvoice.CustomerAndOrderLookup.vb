@@ -35,7 +35,7 @@ Partial Public Class frmInvoice
         TotalInvoiceValue = CSng(DRAdoDataTable.Rows(0).Item(1))
         DRAdoDataConnect.Close()
         DRAdoDataConnect.Dispose()
-        lblMultiInvoiceTotal.Text = CStr(JobCount) & " jobs ready for invoicing at a value of " & Format(TotalInvoiceValue, "0.00")
+        lblMultiInvoiceTotal.Text = JobCount & " jobs ready for invoicing at a value of " & Format(TotalInvoiceValue, "0.00")
     End Sub
 
     Private Sub GetMultiInvoiceItems()
@@ -517,7 +517,7 @@ Partial Public Class frmInvoice
         Next No
         If DRAdoDataTable.Rows.Count > 0 Then
             cboOrderNo.Enabled = True
-            lblOrders.Text = CStr(DRAdoDataTable.Rows.Count) & " Order(s)"
+            lblOrders.Text = DRAdoDataTable.Rows.Count & " Order(s)"
         Else
             cboOrderNo.Enabled = False
             lblOrders.Text = ""

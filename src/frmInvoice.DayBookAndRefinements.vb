@@ -181,7 +181,6 @@ Partial Public Class frmInvoice
         Dim sQuery As String = "SELECT J.PRICE, J.PRICE_PER, J.ORDER_QTY, J.MIN_CHARGE, J.FOC, O.ORDER_VALUE " &
             "FROM JOBS J, ORDERS O  WHERE J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.FOC=0 AND O.REC_ID=" & PriceChangedJobOrderID
         Dim dbConn As OleDbConnection = New OleDbConnection
-        Dim SQLJS As New OleDbDataAdapter
         Dim dt As New DataTable
 
         dbConn.ConnectionString = ValdaviaDBCS
@@ -194,21 +193,21 @@ Partial Public Class frmInvoice
         If dt.Rows.Count > 0 Then
             Dim ppr As Single = 1
             Dim qty As Single = 0
-            Dim val As Single = 0
+            Dim price As Single = 0
             For i = 0 To dt.Rows.Count - 1
-                val = dt.Rows(i)(0)
+                price = dt.Rows(i)(0)
                 ppr = dt.Rows(i)(1)
                 qty = dt.Rows(i)(2)
                 Dim mnc As Integer = dt.Rows(i)(3)
                 ' FOC jobs contribute nothing to the order value, whatever price is stored.
-                If CInt(dt.Rows(i)(4)) > 0 Then val = 0 'ignore FOC jobs
+                If CInt(dt.Rows(i)(4)) > 0 Then price = 0 'ignore FOC jobs
                 If mnc = 1 Then
-                    JobPriceChangeOrderValue += val
+                    JobPriceChangeOrderValue += price
                 Else
                     ' The price is per PRICE_PER units. Price 2.50, qty 200, per 100 gives 2.50 *
                     ' (200 / 100) = 5.00. When MIN_CHARGE is 1, the price is added once as a flat
                     ' charge instead.
-                    JobPriceChangeOrderValue += val * (qty / ppr)
+                    JobPriceChangeOrderValue += price * (qty / ppr)
                 End If
 
             Next
@@ -227,7 +226,6 @@ Partial Public Class frmInvoice
         Dim sQuery As String
         sQuery = "UPDATE ORDERS SET ORDER_VALUE= " & JobPriceChangeOrderValue.ToString(Globalization.CultureInfo.InvariantCulture) & "  WHERE ORDER_TYPE='SALES'" & " AND REC_ID=" & PriceChangedJobOrderID
         Dim dbConn As OleDbConnection = New OleDbConnection
-        Dim SQLJS As New OleDbDataAdapter
         Dim SQLAUP As OleDbDataAdapter
         Dim dt As New DataTable
 
@@ -262,7 +260,6 @@ Partial Public Class frmInvoice
         sQuery = "UPDATE INVOICES SET EMAIL=2 " &
                 " WHERE EMAIL=1"
         Dim dbConn As OleDbConnection = New OleDbConnection
-        Dim SQLJS As New OleDbDataAdapter
         Dim SQLAUP As OleDbDataAdapter
         Dim dt As New DataTable
 
@@ -284,7 +281,6 @@ Partial Public Class frmInvoice
         sQuery = "SELECT ID FROM  INVOICES WHERE EMAIL=1"
 
         Dim dbConn As OleDbConnection = New OleDbConnection
-        Dim SQLJS As New OleDbDataAdapter
         Dim SQLAUP As OleDbDataAdapter
         Dim dt As New DataTable
 
@@ -308,25 +304,25 @@ Partial Public Class frmInvoice
 
     Private Sub btnAddMore_Click(sender As Object, e As EventArgs) Handles btnAddMore.Click
         'Add more chargeable jobs to this invoice
-        Dim UnitPrice As Single = 0
+        Dim RoundedQty As Single = 0
         Dim i As Integer
         Dim sQuery As String = ""
         ' Reset first, because the value is only set again when rows come back for a minimum-order
         ' invoice.
         txtMinOrderValue.Text = "0.00"
-        Dim SearchCoy As String = ""
+        Dim criteria As String = ""
 
         If cboOrderNo.Text <> "" Then
-            SearchCoy = " AND O.ORDER_NO=? "
+            criteria = " AND O.ORDER_NO=? "
         Else
-            SearchCoy = ""
+            criteria = ""
         End If
 
-        ' This local hides the form-level InvoiceType. The field read by GetAttRecId and
-        ' btnAttachments_Click is left unchanged here.
-        Dim InvoiceType As String = ""
+        ' The row kind, JOB or BATCH. The form-level InvoiceType, read by GetAttRecId and
+        ' btnAttachments_Click, is left unchanged here.
+        Dim ItemType As String = ""
         If chkIncludeBatches.Checked = False Then
-            InvoiceType = "JOB"
+            ItemType = "JOB"
             ' A proforma takes uncompleted jobs (DATE_COMPLETE IS NULL) at their ordered quantity,
             ' and only if none of the job has been batch-invoiced. The other branch takes
             ' completed jobs, for the processed quantity not yet batch-invoiced.
@@ -338,7 +334,7 @@ Partial Public Class frmInvoice
                  " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                  " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=0 " &
                  " AND J.FOC<>1 AND J.BATCH_INV_QTY=0 AND (J.FOC=2 OR J.PRICE>0) AND  " &
-                  " J.DATE_COMPLETE IS NULL AND J.MIN_CHARGE<>2 AND J.COY_ID=" & CoyRecID & SearchCoy &
+                  " J.DATE_COMPLETE IS NULL AND J.MIN_CHARGE<>2 AND J.COY_ID=" & CoyRecID & criteria &
                   " ORDER BY J.REC_ID"
             Else
                 sQuery = "SELECT J.REC_ID, J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY, " &
@@ -348,7 +344,7 @@ Partial Public Class frmInvoice
                      " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                      " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=0 " &
                      " AND J.FOC<>1 AND J.PROCESSED_QTY-J.BATCH_INV_QTY>0 AND (J.FOC=2 OR J.PRICE>0) AND " &
-                     " J.DATE_COMPLETE IS NOT NULL AND J.MIN_CHARGE<>2 AND J.COY_ID=" & CoyRecID & SearchCoy & " "
+                     " J.DATE_COMPLETE IS NOT NULL AND J.MIN_CHARGE<>2 AND J.COY_ID=" & CoyRecID & criteria & " "
                 ' The DayBook filter applies to completed jobs and batches only. Proforma rows are
                 ' never filtered by DBS.
                 If DayBook = True Then
@@ -358,7 +354,7 @@ Partial Public Class frmInvoice
 
             End If
         Else 'if BATCH BILLING
-            InvoiceType = "BATCH"
+            ItemType = "BATCH"
 
             ' Batch billing only picks jobs with MIN_CHARGE=0, and only while PROCESSED_QTY is
             ' larger than what has already been invoiced by batch and by job.
@@ -369,7 +365,7 @@ Partial Public Class frmInvoice
                      " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                      " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.PROCESSED_QTY>(J.BATCH_INV_QTY+J.JOB_INV_QTY) " &
                      " AND B.INVOICE_ID=0 AND B.JOB_BATCH=0 AND J.FOC<>1 AND J.MIN_CHARGE=0 AND (J.FOC=2 OR J.PRICE>0) AND B.JOB_ID=J.REC_ID " &
-                     " AND J.DATE_COMPLETE IS NULL AND J.COY_ID=" & CoyRecID & SearchCoy & "  "
+                     " AND J.DATE_COMPLETE IS NULL AND J.COY_ID=" & CoyRecID & criteria & "  "
             If DayBook = True Then
                 sQuery += " AND J.DBS=0 "
             End If
@@ -377,10 +373,10 @@ Partial Public Class frmInvoice
         End If
 
         ' This replaces whatever query the branches above built, so the proforma, batch and
-        ' DayBook choices do not apply to minimum-order charges. SearchCoy still puts the ORDER_NO
+        ' DayBook choices do not apply to minimum-order charges. criteria still puts the ORDER_NO
         ' placeholder first, so the single parameter added below stays in place.
         If chkMinimumOrderInvoice.Checked = True Then
-            SearchCoy += " AND J.MIN_CHARGE=2 AND O.MIN_ORDER=1 "
+            criteria += " AND J.MIN_CHARGE=2 AND O.MIN_ORDER=1 "
             sQuery = "SELECT J.REC_ID, J.JOB_NO, FORMAT(J.MJC,'00000'), O.ORDER_NO, P.PART_NO, P.PART_NAME, J.BATCH_NO, J.PROCESSED_QTY-J.BATCH_INV_QTY, " &
                      " J.UNITS, FORMAT(J.PRICE,'0.00##'), J.PRICE_PER, J.MIN_CHARGE, F.FINISH, F.FINISH_DESC, S.SPECIFICATION, '', D.DEPT, J.REC_ID, J.BATCH_INV_QTY, O.ORDER_VALUE, O.REC_ID, J.FOC, J.ID, J.PART_ISS, " &
                      " J.TEXT_LINE1, J.TEXT_LINE2, J.TEXT_LINE3, J.TEXT_LINE4, J.TEXT_LINE5, J.TEXT_LINE6, D.NOTES, J.PRIORITY_TEXT " &
@@ -388,11 +384,10 @@ Partial Public Class frmInvoice
                      " WHERE J.PART_ID=P.REC_ID AND J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' AND J.DEPT_ID=D.REC_ID " &
                      " AND J.FINISH_ID=F.REC_ID AND J.SPECIFICATION_ID=S.REC_ID AND J.INVOICE_ID=0 " &
                      " AND J.FOC<1 AND J.PROCESSED_QTY-J.BATCH_INV_QTY>0 AND  " &
-                     "  J.COY_ID=" & CoyRecID & SearchCoy & " ORDER BY J.REC_ID"
+                     "  J.COY_ID=" & CoyRecID & criteria & " ORDER BY J.REC_ID"
         End If
 
         Dim dbConn As OleDbConnection = New OleDbConnection
-        Dim SQLJS As New OleDbDataAdapter
         Dim dt As New DataTable
 
         dbConn.ConnectionString = ValdaviaDBCS
@@ -400,18 +395,18 @@ Partial Public Class frmInvoice
 
         Dim SQLA As New OleDbDataAdapter(sQuery, dbConn)
         ' OLE DB binds "?" placeholders by position, not by name. The parameter is added under the
-        ' same condition that put the "?" into SearchCoy, so the two always match.
+        ' same condition that put the "?" into criteria, so the two always match.
         If cboOrderNo.Text <> "" Then SQLA.SelectCommand.Parameters.AddWithValue("@ORDER_NO", cboOrderNo.Text)
         SQLA.Fill(dt)
 
 
         For i = 0 To dt.Rows.Count - 1
             Dim ForMinOrder As Short = 0
-            Dim PPR As Short = 0
-            ' PPR copies MIN_CHARGE for 0, 1 and 2. Any other value is shown as 0.
-            If dt.Rows(i)(11) = 1 Then PPR = 1
-            If dt.Rows(i)(11) = 2 Then PPR = 2
-            If dt.Rows(i)(11) = 0 Then PPR = 0
+            Dim MinChargeStatus As Short = 0
+            ' MinChargeStatus copies MIN_CHARGE for 0, 1 and 2. Any other value is shown as 0.
+            If dt.Rows(i)(11) = 1 Then MinChargeStatus = 1
+            If dt.Rows(i)(11) = 2 Then MinChargeStatus = 2
+            If dt.Rows(i)(11) = 0 Then MinChargeStatus = 0
             If chkMinimumOrderInvoice.Checked = True Then
                 ForMinOrder = 1
                 ' With several rows, the box ends up with the last row's ORDER_VALUE.
@@ -420,15 +415,15 @@ Partial Public Class frmInvoice
             ' Column 7 holds the quantity chosen by the query: ORDER_QTY for proformas,
             ' PROCESSED_QTY minus BATCH_INV_QTY for completed jobs, and BATCH_QTY for batches. It
             ' is rounded half up to two decimals, so 12.345 becomes 1234.5, then 1235, then 12.35.
-            UnitPrice = CSng(Val(dt.Rows(i)(7)))
-            UnitPrice *= 100
-            UnitPrice = Int(UnitPrice + 0.5)
-            UnitPrice *= 0.01
+            RoundedQty = CSng(Val(dt.Rows(i)(7)))
+            RoundedQty *= 100
+            RoundedQty = Int(RoundedQty + 0.5)
+            RoundedQty *= 0.01
             ' Arguments must follow the grid's column order. Column 9 gets the rounded quantity,
-            ' 13 the PPR code, 17 a "0.00" placeholder, 20 the price again and 21 the raw
+            ' 13 the MinChargeStatus code, 17 a "0.00" placeholder, 20 the price again and 21 the raw
             ' quantity. Source column 21 (FOC) and 22 (ID) go before 20 (order REC_ID), so the
             ' grid order differs from the query order from there on.
-            dgvInvoiceItems.Rows.Add(ForMinOrder, dt.Rows(i)(0), InvoiceType, dt.Rows(i)(1), dt.Rows(i)(2), dt.Rows(i)(3), dt.Rows(i)(4), dt.Rows(i)(5), dt.Rows(i)(6), UnitPrice, dt.Rows(i)(8), dt.Rows(i)(9), dt.Rows(i)(10), CType(PPR, CheckState), dt.Rows(i)(12), dt.Rows(i)(13), dt.Rows(i)(14), "0.00", dt.Rows(i)(15), dt.Rows(i)(16), dt.Rows(i)(9), dt.Rows(i)(7), dt.Rows(i)(17), dt.Rows(i)(18), dt.Rows(i)(19), dt.Rows(i)(21), dt.Rows(i)(22), dt.Rows(i)(20), dt.Rows(i)(23), dt.Rows(i)(24), dt.Rows(i)(25), dt.Rows(i)(26), dt.Rows(i)(27), dt.Rows(i)(28), dt.Rows(i)(29), dt.Rows(i)(30), dt.Rows(i)(31))
+            dgvInvoiceItems.Rows.Add(ForMinOrder, dt.Rows(i)(0), ItemType, dt.Rows(i)(1), dt.Rows(i)(2), dt.Rows(i)(3), dt.Rows(i)(4), dt.Rows(i)(5), dt.Rows(i)(6), RoundedQty, dt.Rows(i)(8), dt.Rows(i)(9), dt.Rows(i)(10), CType(MinChargeStatus, CheckState), dt.Rows(i)(12), dt.Rows(i)(13), dt.Rows(i)(14), "0.00", dt.Rows(i)(15), dt.Rows(i)(16), dt.Rows(i)(9), dt.Rows(i)(7), dt.Rows(i)(17), dt.Rows(i)(18), dt.Rows(i)(19), dt.Rows(i)(21), dt.Rows(i)(22), dt.Rows(i)(20), dt.Rows(i)(23), dt.Rows(i)(24), dt.Rows(i)(25), dt.Rows(i)(26), dt.Rows(i)(27), dt.Rows(i)(28), dt.Rows(i)(29), dt.Rows(i)(30), dt.Rows(i)(31))
 
             ' OrderRecID is left holding the order of the last row added.
             OrderRecID = dt.Rows(i)(20)
@@ -456,12 +451,12 @@ Partial Public Class frmInvoice
         dgvInvoiceItems.Columns(21).Visible = False
 
         If chkMinimumOrderInvoice.Checked = True Then
-            dgvInvoiceItems.Columns(13).Visible = False 'PPR
+            dgvInvoiceItems.Columns(13).Visible = False 'MinChargeStatus
             dgvInvoiceItems.Columns(0).Visible = False 'FOR MIN ORDER
             txtMinOrderValue.Visible = True
             lblMinOrderValue.Visible = True
         Else
-            dgvInvoiceItems.Columns(13).Visible = True 'PPR
+            dgvInvoiceItems.Columns(13).Visible = True 'MinChargeStatus
             dgvInvoiceItems.Columns(0).Visible = True 'FOR MIN ORDER
             txtMinOrderValue.Visible = False
             lblMinOrderValue.Visible = False
@@ -518,8 +513,8 @@ Partial Public Class frmInvoice
     Private Sub txtSearch_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtSearch.KeyPress
         ' Enter runs the search. Any other key that is not a digit or a control key is dropped, so
         ' the box only takes numbers.
-        If e.KeyChar = ChrW(13) Then
-            e.KeyChar = ChrW(0)
+        If e.KeyChar = ControlChars.Cr Then
+            e.KeyChar = ControlChars.NullChar
             SearchRecord()
         End If
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
@@ -569,7 +564,6 @@ Partial Public Class frmInvoice
     Private Sub GetAttRecId()
 
         Dim dbConn As OleDbConnection = New OleDbConnection
-        Dim SQLA As New OleDbDataAdapter
         Dim dt As New DataTable
         dbConn.ConnectionString = ValdaviaDBCS
         Dim Query As String = "SELECT ID FROM INVOICES WHERE INV_TYPE<>'CREDIT NOTE' AND REC_ID=" & InvoiceRecId
@@ -584,7 +578,7 @@ Partial Public Class frmInvoice
             SQLAdapter.Update(dt)
             ' If no row matches, dt(0) throws and the empty Catch leaves AttRecId at the 0 set by
             ' the caller.
-            AttRecId = dt.Rows(0)(0) + 0
+            AttRecId = dt.Rows(0)(0)
 
             dbConn.Close()
             dbConn.Dispose()

@@ -22,11 +22,11 @@ Partial Public Class frmInvoice
         pnlAttachPDF.Visible = True
         PDFEmail = 1
         Dim l As Integer
-        Dim ADodgyCounter As Integer
+        Dim CopyNo As Integer
         GetPrinterSettings()
         l = 1
         ' l is fixed at 1, so the body runs once per click.
-        For ADodgyCounter = 1 To l
+        For CopyNo = 1 To l
             Page = 1
             ListStart = 1
             ' The whole record range, 1 to RecordMax, goes into the PDF.
@@ -42,14 +42,12 @@ Partial Public Class frmInvoice
 
                 AddHandler p.PrintPage, AddressOf PrintStuff
 
-                Dim s As PaperSource
+                Dim Source As PaperSource
                 If PrinterTray <> "" Then
-                    Dim c As New PrinterSettings()
-                    For Each s In c.PaperSources
-                        If s.SourceName = PrinterTray Then
-                            Dim ps As PaperSource
-                            ps = s
-                            p.DefaultPageSettings.PaperSource = ps
+                    Dim TraySettings As New PrinterSettings()
+                    For Each Source In TraySettings.PaperSources
+                        If Source.SourceName = PrinterTray Then
+                            p.DefaultPageSettings.PaperSource = Source
                         End If
                     Next
                 End If
@@ -211,7 +209,7 @@ Partial Public Class frmInvoice
     Private Sub BalanceTransfer()
         Dim SageAccRef As String = ""
         Dim cBalance As Single = 0
-        Dim getBal As String = ""
+        Dim UpdateBalanceSql As String = ""
         Dim ConnectDB As New OleDb.OleDbConnection
         Dim CoyAdapter As New OleDb.OleDbDataAdapter
         Dim CoyDataTable As New DataTable
@@ -225,11 +223,11 @@ Partial Public Class frmInvoice
             ' Appending "" turns a null cell into an empty string.
             SageAccRef = dgvSage.Rows(UpdRows).Cells(0).Value + "" 'Account_Ref Field; gathered initially from Sage DB
             cBalance = dgvSage.Rows(UpdRows).Cells(2).Value 'Balance Field (2)
-            getBal = "UPDATE COMPANIES SET BALANCE=?, BALANCE_UPDATED=? WHERE COMPANY_TYPE='CUSTOMER' AND ACC_REF=?"
+            UpdateBalanceSql = "UPDATE COMPANIES SET BALANCE=?, BALANCE_UPDATED=? WHERE COMPANY_TYPE='CUSTOMER' AND ACC_REF=?"
             ' The one connection is reused for every row. Each Fill opens and closes it.
             ConnectDB.ConnectionString = ValdaviaDBCS
 
-            CoyAdapter = New OleDb.OleDbDataAdapter(getBal, ConnectDB)
+            CoyAdapter = New OleDb.OleDbDataAdapter(UpdateBalanceSql, ConnectDB)
             ' OLE DB binds "?" markers by position, not by name, so these three Adds must stay in
             ' the order of BALANCE, BALANCE_UPDATED, ACC_REF in the statement above.
             CoyAdapter.SelectCommand.Parameters.Add("?", OleDb.OleDbType.Single).Value = cBalance
@@ -501,8 +499,8 @@ Partial Public Class frmInvoice
                     Dim UJRecID As Long = Val(dgvUnpricedJobs.Rows(rr).Cells(0).Value)
                     ' 2 matches the J.DBS=2 filter in RefreshDayBook2, so jobs sent here show up
                     ' in the day book review list.
-                    Dim UMin As Short = 2
-                    SubmitToDB(UJRecID, UMin)
+                    Dim DBFlag As Short = 2
+                    SubmitToDB(UJRecID, DBFlag)
                 End If
             Next rr
             RefreshDayBook1()
@@ -518,9 +516,9 @@ Partial Public Class frmInvoice
         End If
     End Sub
 
-    Private Sub SubmitToDB(ByVal UJRecID As Long, ByVal UMin As Short)
+    Private Sub SubmitToDB(ByVal UJRecID As Long, ByVal DBFlag As Short)
         ' Both values are numeric types, so only digits go into the SQL text.
-        Dim Updjob As String = "UPDATE JOBS SET DBS=" & UMin & " WHERE REC_ID=" & UJRecID
+        Dim Updjob As String = "UPDATE JOBS SET DBS=" & DBFlag & " WHERE REC_ID=" & UJRecID
         Dim ConnectDB As New OleDb.OleDbConnection
         Dim JobAdapter As New OleDb.OleDbDataAdapter
         Dim JobDataTable As New DataTable

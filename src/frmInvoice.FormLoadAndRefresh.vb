@@ -98,17 +98,17 @@ Partial Public Class frmInvoice
 
     Private Sub GetDXOF()
         cboOutput.Items.Clear()
-        Dim ThumbDirectory As New DirectoryInfo(DPXOutputPath)
+        Dim LayoutDirectory As New DirectoryInfo(DPXOutputPath)
 
         ' Only output layouts whose file name contains "Invoice" are offered.
-        Dim  fileThumbs As FileInfo() = ThumbDirectory.GetFiles("*Invoice*.dxof")
-        Dim fileThumb As FileInfo
-        For Each fileThumb In fileThumbs
-            Dim fSize As Double = fileThumb.Length
+        Dim  layoutFiles As FileInfo() = LayoutDirectory.GetFiles("*Invoice*.dxof")
+        Dim layoutFile As FileInfo
+        For Each layoutFile In layoutFiles
+            Dim fSize As Double = layoutFile.Length
             fSize = fSize / 1024
             fSize = Math.Round(fSize)
             Dim fIn As String = fSize.ToString
-            Dim fIn_Name As String = fileThumb.Name
+            Dim fIn_Name As String = layoutFile.Name
             ' Replace is case-sensitive here, so only names ending exactly in ".dXof" lose the
             ' extension.
             fIn_Name = Replace(fIn_Name, ".dXof", "")
@@ -125,7 +125,6 @@ Partial Public Class frmInvoice
         SQLstmt = "SELECT ORDER_DATE FROM ORDERS WHERE ID=1 "
 
         Dim cnT As New OleDbConnection
-        Dim cmT As New OleDbDataAdapter
         Dim dtT As New DataTable
 
 
@@ -170,7 +169,6 @@ Partial Public Class frmInvoice
         SQLstmt = "SELECT REC_ID, ACC_REF, COMPANY_NAME, LAST_ORDER FROM COMPANIES  WHERE COMPANY_TYPE='CUSTOMER' ORDER BY COMPANY_NAME"
 
         Dim cnT As New OleDbConnection
-        Dim cmT As New OleDbDataAdapter
         Dim dtT As New DataTable
 
 
@@ -236,7 +234,6 @@ Partial Public Class frmInvoice
 
 
         Dim cnT As New OleDbConnection
-        Dim cmT As New OleDbDataAdapter
         Dim dtT As New DataTable
 
 
@@ -303,7 +300,6 @@ Partial Public Class frmInvoice
         SQLstmt = "SELECT COUNT(REC_ID) FROM JOBS WHERE MIN_CHARGE=2 AND ORDER_ID=" & OrderRecID
 
         Dim cnB As New OleDbConnection
-        Dim cmB As New OleDbDataAdapter
         Dim dtB As New DataTable
 
         cnB.ConnectionString = ValdaviaDBCS
@@ -345,7 +341,6 @@ Partial Public Class frmInvoice
         SQLstmt = SQLstmt & " ORDER BY J.REC_ID"
 
         Dim cnX As New OleDbConnection
-        Dim cmX As New OleDbDataAdapter
         Dim dtX As New DataTable
 
         cnX.ConnectionString = ValdaviaDBCS
@@ -415,7 +410,6 @@ Partial Public Class frmInvoice
         SQLstmt = SQLstmt & " ORDER BY J.REC_ID"
 
         Dim cnX As New OleDbConnection
-        Dim cmX As New OleDbDataAdapter
         Dim dtX As New DataTable
 
         cnX.ConnectionString = ValdaviaDBCS
@@ -473,7 +467,6 @@ Partial Public Class frmInvoice
         End If
 
         Dim cnC As New OleDbConnection
-        Dim cmC As New OleDbDataAdapter
         Dim dtC As New DataTable
 
 

@@ -9,7 +9,6 @@ Partial Public Class frmInvoice
         Dim SQLQuery As String = ""
         Dim ItemParams As New List(Of Object)
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
 
@@ -87,7 +86,6 @@ Partial Public Class frmInvoice
     Private Sub CreateDelivery()
         Dim SQLQuery As String
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
 
@@ -129,7 +127,6 @@ Partial Public Class frmInvoice
         SQLQuery = "SELECT REC_ID FROM BATCH WHERE (DISPATCH_ID=0 OR DISPATCH_ID=" & DispatchRecID & ") AND JOB_ID=" &
             InItemRecID
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
         Dim da1 As New OleDbDataAdapter(SQLQuery, conn)
@@ -144,7 +141,6 @@ Partial Public Class frmInvoice
     Private Sub BatchOnDelivery()
 
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         Dim SQLQuery As String = ""
         conn.ConnectionString = ValdaviaDBCS
@@ -171,7 +167,6 @@ Partial Public Class frmInvoice
         Dim SQLQuery As String = ""
         Dim ItemParams As New List(Of Object)
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
 
@@ -224,7 +219,6 @@ Partial Public Class frmInvoice
         Dim SQLQuery As String = ""
         Dim InvoicedQty As Single
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
         SQLQuery = "SELECT BATCH_INV_QTY FROM JOBS WHERE REC_ID=?"
@@ -259,13 +253,12 @@ Partial Public Class frmInvoice
         ' Lines can only be inserted against a saved invoice.
         If InvoiceRecId = 0 Then Exit Sub
         Dim SQLQuery As String = ""
-        Dim LastRecID As String = ""
-        LastRecID = "SELECT MAX(REC_ID) FROM JOBS"
+        Dim MaxRecIdSql As String = ""
+        MaxRecIdSql = "SELECT MAX(REC_ID) FROM JOBS"
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
-        Dim da2 As New OleDbDataAdapter(LastRecID, conn)
+        Dim da2 As New OleDbDataAdapter(MaxRecIdSql, conn)
         da2.Fill(dt)
         ' The new line takes MAX+1 as REC_ID. Writing it back to cell 0 makes the next save update
         ' this row instead of inserting it again.
@@ -288,22 +281,19 @@ Partial Public Class frmInvoice
     End Sub
     Private Sub MiscCreditItems()
         Dim SQLQuery As String = ""
-        Dim ItemCount As Double = 0
-        Dim CurrentVal As Double = 0
+        Dim PriceTotal As Double = 0
         For G = 0 To dgvMiscCredit.Rows.Count - 1
             ' Only positive prices are totalled, so a grid whose prices are all zero or negative
             ' is refused.
             If dgvMiscCredit.Rows(G).Cells(3).Value > 0 Then
-                CurrentVal = dgvMiscCredit.Rows(G).Cells(3).Value
-                ItemCount += CurrentVal
+                PriceTotal += dgvMiscCredit.Rows(G).Cells(3).Value
             End If
         Next
-        If ItemCount = 0 Then
+        If PriceTotal = 0 Then
             MsgBox("You need to have a value to create this invoice or credit note.", MsgBoxStyle.Information, "Values")
             Exit Sub
         End If
         Dim conn As New OleDbConnection
-        Dim da As New OleDbDataAdapter
         Dim dt As New DataTable
         conn.ConnectionString = ValdaviaDBCS
         For L = 0 To dgvMiscCredit.Rows.Count - 1
@@ -349,7 +339,6 @@ Partial Public Class frmInvoice
         Dim SQLQuery As String = ""
         If InvoiceRecId > 0 Then
             Dim conn As New OleDbConnection
-            Dim da As New OleDbDataAdapter
             Dim dt As New DataTable
             conn.ConnectionString = ValdaviaDBCS
 
@@ -392,12 +381,10 @@ Partial Public Class frmInvoice
             ' same rule.
             For L = 0 To dgvMiscCredit.Rows.Count - 1
                 Dim MiscVal As Double = 0
-                Dim MiscVal2 As Double = 0
                 If dgvMiscCredit.Rows(L).Cells(4).Value <> 0 Then
                     MiscVal = dgvMiscCredit.Rows(L).Cells(3).Value
                 Else
-                    MiscVal2 = dgvMiscCredit.Rows(L).Cells(3).Value
-                    MiscVal = dgvMiscCredit.Rows(L).Cells(2).Value * MiscVal2
+                    MiscVal = dgvMiscCredit.Rows(L).Cells(2).Value * CDbl(dgvMiscCredit.Rows(L).Cells(3).Value)
                 End If
                 dgvMiscCredit.Rows(L).Cells(5).Value = Format(MiscVal, "0.00")
             Next

@@ -24,7 +24,7 @@ Partial Public Class frmInvoice
         Dim MyStream As New StreamReader(DPXOutputPath & DocumentType)
         Dim StreamBuffer As String = "", FunctionNumber As Short
         Dim FixedText As String = "", VarStr As String = ""
-        Dim ThisText As String = "", X As Integer, Y As Integer, FTR As Integer, FTC As Integer
+        Dim ThisText As String = "", X As Integer, Y As Integer, X2 As Integer, Y2 As Integer
         Dim NewChar As Short, ListField As Short
         ' Every position and size from the template is multiplied by this scale before drawing,
         ' e.g. 100 becomes 395.
@@ -112,9 +112,9 @@ Partial Public Class frmInvoice
                     X = Val(Mid(StreamBuffer, 2, 3))
                     Y = Val(Mid(StreamBuffer, 6, 3))
                     StreamBuffer = MyStream.ReadLine
-                    FTR = Val(Mid(StreamBuffer, 2, 3))
-                    FTC = Val(Mid(StreamBuffer, 6, 3))
-                    ev.Graphics.DrawLine(DrawPen, X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                    X2 = Val(Mid(StreamBuffer, 2, 3))
+                    Y2 = Val(Mid(StreamBuffer, 6, 3))
+                    ev.Graphics.DrawLine(DrawPen, X * PDFX, Y * PDFX, X2 * PDFX, Y2 * PDFX)
                     DrawPen.Dispose()
 
                 Case 4
@@ -170,8 +170,8 @@ Partial Public Class frmInvoice
                         Y = Val(Mid(StreamBuffer, 6, 3))
                         StreamBuffer = MyStream.ReadLine
                         ' For PICT the second line is width and height.
-                        FTR = Val(Mid(StreamBuffer, 2, 3))
-                        FTC = Val(Mid(StreamBuffer, 6, 3))
+                        X2 = Val(Mid(StreamBuffer, 2, 3))
+                        Y2 = Val(Mid(StreamBuffer, 6, 3))
                         ' With AspectRatio set, the template height is replaced so the image keeps
                         ' its proportions. A 400 by 300 image with width 50 gets height 37.5,
                         ' stored as 38 in the Integer.
@@ -183,11 +183,11 @@ Partial Public Class frmInvoice
                             ImgHeight = ObjImg.Height
                             ObjImg.Dispose()
                             Dim AspectR As Double = ImgWidth / ImgHeight
-                            FTC = FTR / AspectR
+                            Y2 = X2 / AspectR
                         End If
                         ' Any failure, such as a missing file, skips only this picture.
                         Using PictureImage As Image = Image.FromFile(LogoString)
-                            ev.Graphics.DrawImage(PictureImage, X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                            ev.Graphics.DrawImage(PictureImage, X * PDFX, Y * PDFX, X2 * PDFX, Y2 * PDFX)
                         End Using
                     Catch ex As Exception
                     End Try
@@ -1264,9 +1264,9 @@ Partial Public Class frmInvoice
                     ' For BOX the second line is width and height, unlike LINE. X010Y010 then
                     ' X190Y050 gives a 190 by 50 box, not one ending at 190, 50.
                     StreamBuffer = MyStream.ReadLine
-                    FTR = Val(Mid(StreamBuffer, 2, 3))
-                    FTC = Val(Mid(StreamBuffer, 6, 3))
-                    ev.Graphics.DrawRectangle(DrawPen, X * PDFX, Y * PDFX, FTR * PDFX, FTC * PDFX)
+                    X2 = Val(Mid(StreamBuffer, 2, 3))
+                    Y2 = Val(Mid(StreamBuffer, 6, 3))
+                    ev.Graphics.DrawRectangle(DrawPen, X * PDFX, Y * PDFX, X2 * PDFX, Y2 * PDFX)
                     DrawPen.Dispose()
 
                 Case 11
@@ -1300,7 +1300,7 @@ Partial Public Class frmInvoice
 
                 Case 13
                     ' notes string wrapping within bounding box
-                    Dim DGTR As Short, DGTC As Short
+                    Dim BoxWidth As Short, BoxHeight As Short
 
                     Dim MyFormatStr As New StringFormat
                     ' LineLimit draws only lines that fit wholly inside the box, and Word trimming
@@ -1316,12 +1316,12 @@ Partial Public Class frmInvoice
                     ' The second line is the box width and height. X020Y200 then X170Y030 gives a
                     ' box at 79, 790, 671.5 wide and 118.5 high when PDFOffset is 0.
                     StreamBuffer = MyStream.ReadLine
-                    DGTR = Val(Mid(StreamBuffer, 2, 3))
-                    DGTC = Val(Mid(StreamBuffer, 6, 3))
+                    BoxWidth = Val(Mid(StreamBuffer, 2, 3))
+                    BoxHeight = Val(Mid(StreamBuffer, 6, 3))
                     ' Only WRAP adds PDFOffset, in template units before scaling. With PDFOffset
                     ' 2, X 20 becomes 22 and is drawn at 86.9.
                     X = X + PDFOffset
-                    Dim MyBox As New RectangleF(X * PDFX, Y * PDFX, DGTR * PDFX, DGTC * PDFX)
+                    Dim MyBox As New RectangleF(X * PDFX, Y * PDFX, BoxWidth * PDFX, BoxHeight * PDFX)
                     ev.Graphics.DrawString(TextItem, ThisFont, TextBrush, MyBox, MyFormatStr)
 
                 Case 9

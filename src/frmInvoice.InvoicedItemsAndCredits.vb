@@ -12,7 +12,7 @@ Partial Public Class frmInvoice
 
         dgvInvoiceItems.Rows.Clear()
         Dim ItemType As String = ""
-        Dim UnitPrice As Single = 0
+        Dim RoundedQty As Single = 0
         ' Every query must return the same 33 columns in the same order, because the loop below
         ' reads them by position. A column added to or moved in one SELECT must be matched in all
         ' the others and in the Rows.Add call.
@@ -108,26 +108,26 @@ Partial Public Class frmInvoice
         adp.Fill(InvoiceTable)
 
         For i = 0 To InvoiceTable.Rows.Count - 1
-            Dim CSVTrasfer As Int16 = 0
+            Dim MinChargeStatus As Int16 = 0
 
             ' Column 11 is J.MIN_CHARGE. Only the values 0, 1 and 2 are carried over; any other
             ' value leaves 0.
             If InvoiceTable.Rows(i).Item(11) = 1 Then
-                CSVTrasfer = 1
+                MinChargeStatus = 1
             End If
             If InvoiceTable.Rows(i).Item(11) = 0 Then
-                CSVTrasfer = 0
+                MinChargeStatus = 0
             End If
             If InvoiceTable.Rows(i).Item(11) = 2 Then
-                CSVTrasfer = 2
+                MinChargeStatus = 2
             End If
             ' Column 7 is the quantity expression of each query. It is rounded half-up to two
             ' places, e.g. 3.456 -> 345.6 + 0.5 -> Int 346 -> 3.46. Int floors, so -1.235 gives
             ' -1.23.
-            UnitPrice = Val(InvoiceTable.Rows(i).Item(7))
-            UnitPrice = UnitPrice * 100
-            UnitPrice = Int(UnitPrice + 0.5)
-            UnitPrice = UnitPrice * 0.01
+            RoundedQty = Val(InvoiceTable.Rows(i).Item(7))
+            RoundedQty = RoundedQty * 100
+            RoundedQty = Int(RoundedQty + 0.5)
+            RoundedQty = RoundedQty * 0.01
 
             ' The arguments are positional and follow the grid's column order; the tick is True, as
             ' Mono's grid ticks only a Boolean. Items 21 and 22 come before item 20, and items 9 and
@@ -136,9 +136,9 @@ Partial Public Class frmInvoice
             dgvInvoiceItems.Rows.Add(True, InvoiceTable.Rows(i).Item(0), ItemType, InvoiceTable.Rows(i).Item(1),
                                      InvoiceTable.Rows(i).Item(2), InvoiceTable.Rows(i).Item(3),
                                      InvoiceTable.Rows(i).Item(4), InvoiceTable.Rows(i).Item(5),
-                                     InvoiceTable.Rows(i).Item(6), UnitPrice, InvoiceTable.Rows(i).Item(8),
+                                     InvoiceTable.Rows(i).Item(6), RoundedQty, InvoiceTable.Rows(i).Item(8),
                                      InvoiceTable.Rows(i).Item(9), InvoiceTable.Rows(i).Item(10),
-                                     CType(CSVTrasfer, CheckState), InvoiceTable.Rows(i).Item(12), InvoiceTable.Rows(i).Item(13), InvoiceTable.Rows(i).Item(14),
+                                     CType(MinChargeStatus, CheckState), InvoiceTable.Rows(i).Item(12), InvoiceTable.Rows(i).Item(13), InvoiceTable.Rows(i).Item(14),
                                      "0.00", InvoiceTable.Rows(i).Item(15), InvoiceTable.Rows(i).Item(16), InvoiceTable.Rows(i).Item(9), InvoiceTable.Rows(i).Item(7),
                 InvoiceTable.Rows(i).Item(17), InvoiceTable.Rows(i).Item(18), InvoiceTable.Rows(i).Item(19),
                 InvoiceTable.Rows(i).Item(21), InvoiceTable.Rows(i).Item(22),

@@ -3,7 +3,7 @@ Partial Public Class frmInvoice
     Inherits System.Windows.Forms.Form
 
     Private Sub GetItemsToInvoice()
-        Dim vatrate As Single = 0
+        Dim RoundedQty As Single = 0
         ' All four SELECTs must return the same 32 columns in the same order, because the loop
         ' below reads them by position.
         Dim Query As String = ""
@@ -112,7 +112,6 @@ Partial Public Class frmInvoice
         End If
 
         Dim Cn As New OleDbConnection
-        Dim Ad As New OleDbDataAdapter
         Dim dtInvoiceItems As New DataTable
         Cn.ConnectionString = ValdaviaDBCS
         'Display all jobs not invoiced and price entered into the invoice grid.
@@ -125,13 +124,13 @@ Partial Public Class frmInvoice
         For i = 0 To dtInvoiceItems.Rows.Count - 1
 
             Dim incInMinOrder As Int16 = 0
-            Dim FocStatus As Int16 = 0
+            Dim MinChargeStatus As Int16 = 0
 
             ' Item 11 is J.MIN_CHARGE. CalculateValues treats 1 as a lot price, 0 as per-unit and
             ' 2 as minimum-order, and any other value is stored as 0.
-            If dtInvoiceItems.Rows(i).Item(11) = 1 Then FocStatus = 1
-            If dtInvoiceItems.Rows(i).Item(11) = 2 Then FocStatus = 2
-            If dtInvoiceItems.Rows(i).Item(11) = 0 Then FocStatus = 0
+            If dtInvoiceItems.Rows(i).Item(11) = 1 Then MinChargeStatus = 1
+            If dtInvoiceItems.Rows(i).Item(11) = 2 Then MinChargeStatus = 2
+            If dtInvoiceItems.Rows(i).Item(11) = 0 Then MinChargeStatus = 0
 
             If chkMinimumOrderInvoice.Checked = True Then
                 incInMinOrder = 1
@@ -143,10 +142,10 @@ Partial Public Class frmInvoice
             ' Item 7 is the quantity column in every query: order qty for proforma, processed less
             ' batch-invoiced for jobs, and batch qty for batches. It is rounded half up to 2 dp
             ' for grid column 9, e.g. 12.345 -> 1234.5 + 0.5 -> 1235 -> 12.35.
-            vatrate = Val(dtInvoiceItems.Rows(i).Item(7))
-            vatrate = vatrate * 100
-            vatrate = Int(vatrate + 0.5)
-            vatrate = vatrate * 0.01
+            RoundedQty = Val(dtInvoiceItems.Rows(i).Item(7))
+            RoundedQty = RoundedQty * 100
+            RoundedQty = Int(RoundedQty + 0.5)
+            RoundedQty = RoundedQty * 0.01
 
             ' Grid columns by position: 0 min-order flag, 1 record id, 2 JOB/BATCH, 9 rounded qty,
             ' 11 price, 12 price per, 13 min-charge status, 17 line total, 20 price copy, 21 raw
@@ -161,11 +160,11 @@ Partial Public Class frmInvoice
                                      dtInvoiceItems.Rows(i).Item(4),
                                      dtInvoiceItems.Rows(i).Item(5),
                                      dtInvoiceItems.Rows(i).Item(6),
-                                     vatrate,
+                                     RoundedQty,
                                      dtInvoiceItems.Rows(i).Item(8),
                                      dtInvoiceItems.Rows(i).Item(9),
                                      dtInvoiceItems.Rows(i).Item(10),
-                                     CType(FocStatus, CheckState), dtInvoiceItems.Rows(i).Item(12),
+                                     CType(MinChargeStatus, CheckState), dtInvoiceItems.Rows(i).Item(12),
                                      dtInvoiceItems.Rows(i).Item(13),
                                      dtInvoiceItems.Rows(i).Item(14), "0.00",
                                      dtInvoiceItems.Rows(i).Item(15),
@@ -309,7 +308,6 @@ Partial Public Class frmInvoice
         Query = "SELECT CURR, CONV FROM SETTINGS WHERE ID=1"
 
         Dim Cn As New OleDbConnection
-        Dim Ad As New OleDbDataAdapter
         Dim dtCurrencies As New DataTable
         Cn.ConnectionString = ValdaviaDBCS
         Dim D As New OleDbDataAdapter(Query, Cn)
@@ -339,7 +337,6 @@ Partial Public Class frmInvoice
         Query = "SELECT CONV FROM SETTINGS WHERE CURR=? AND ID=1"
 
         Dim Cn As New OleDbConnection
-        Dim Ad As New OleDbDataAdapter
         Dim dtCurrencyVal As New DataTable
         Cn.ConnectionString = ValdaviaDBCS
         Dim D As New OleDbDataAdapter(Query, Cn)
@@ -396,7 +393,6 @@ Partial Public Class frmInvoice
         Query = "SELECT REF_VALUE FROM REFERENCE_TABLE WHERE REF_TYPE='TAX CODE' AND REF_NAME=?"
 
         Dim Cn As New OleDbConnection
-        Dim Ad As New OleDbDataAdapter
         Dim dtVatRate As New DataTable
         Cn.ConnectionString = ValdaviaDBCS
         Dim D As New OleDbDataAdapter(Query, Cn)
@@ -426,7 +422,6 @@ Partial Public Class frmInvoice
             Query = "SELECT REF_VALUE FROM REFERENCE_TABLE WHERE REF_TYPE='TAX CODE' AND REF_NAME=?"
 
             Dim Cn As New OleDbConnection
-            Dim Ad As New OleDbDataAdapter
             Dim dtVatRate As New DataTable
             Cn.ConnectionString = ValdaviaDBCS
             Dim D As New OleDbDataAdapter(Query, Cn)
@@ -454,7 +449,6 @@ Partial Public Class frmInvoice
         Query = "UPDATE ORDERS SET ORDER_VALUE=" & Val(Me.txtMinOrderValue.Text) & " WHERE ORDER_TYPE='SALES' AND REC_ID=" & OrderRecID
 
         Dim Cn As New OleDbConnection
-        Dim Ad As New OleDbDataAdapter
         Dim dtUpdateOrderValue As New DataTable
         Cn.ConnectionString = ValdaviaDBCS
         Dim D As New OleDbDataAdapter(Query, Cn)

@@ -24,7 +24,7 @@ Partial Public Class frmInvoice
 
         Dim NoOfAttached As Int16
         ' COUNT always returns one row, so ds(0)(0) exists even when there are no attachments.
-        NoOfAttached = ds.Rows(0)(0) + 0
+        NoOfAttached = ds.Rows(0)(0)
         btnAttachments.Text = "Attachments (" & NoOfAttached & ")"
         connection.Close()
         connection.Dispose()
@@ -330,11 +330,11 @@ Partial Public Class frmInvoice
     End Sub
 
     Private Sub btnReCSV_Click(sender As Object, e As EventArgs) Handles btnReCSV.Click
-        Dim xx As MsgBoxResult
+        Dim Answer As MsgBoxResult
         ' The dialog offers only Yes and No, so only Yes goes on to RedoCSV.
-        xx = MsgBox("You are about to recall invoices dated from " & dtpRedoCSV.Value & " to select and create a CSV file output again. This could create duplicate entries. Are you sure you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Recall Invoices")
+        Answer = MsgBox("You are about to recall invoices dated from " & dtpRedoCSV.Value & " to select and create a CSV file output again. This could create duplicate entries. Are you sure you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Recall Invoices")
 
-        If xx = MsgBoxResult.No Then Exit Sub
+        If Answer = MsgBoxResult.No Then Exit Sub
 
         RedoCSV()
     End Sub

@@ -52,16 +52,16 @@ Partial Public Class frmInvoice
                 ' Left padding so amounts line up on the printout. Each check overrides the one
                 ' before, so the smallest matching band wins. For example, 7.50 gets 8 spaces,
                 ' 75.00 gets 6, 750.00 gets 4, 7500.00 gets 2, and 75000.00 or more gets none.
-                Dim Zeros As String = ""
-                If Val(txtAdditionalValue.Text) < 100000 Then Zeros = ""
-                If Val(txtAdditionalValue.Text) < 10000 Then Zeros = "  "
-                If Val(txtAdditionalValue.Text) < 1000 Then Zeros = "    "
-                If Val(txtAdditionalValue.Text) < 100 Then Zeros = "      "
-                If Val(txtAdditionalValue.Text) < 10 Then Zeros = "        "
+                Dim PadStr As String = ""
+                If Val(txtAdditionalValue.Text) < 100000 Then PadStr = ""
+                If Val(txtAdditionalValue.Text) < 10000 Then PadStr = "  "
+                If Val(txtAdditionalValue.Text) < 1000 Then PadStr = "    "
+                If Val(txtAdditionalValue.Text) < 100 Then PadStr = "      "
+                If Val(txtAdditionalValue.Text) < 10 Then PadStr = "        "
 
                 ' An additional value of zero or less prints blank, even on the last page.
                 If Page = Pages And Val(txtAdditionalValue.Text) > 0 Then
-                    TextItem = Zeros & txtAdditionalValue.Text
+                    TextItem = PadStr & txtAdditionalValue.Text
                 Else
                     TextItem = ""
                 End If
@@ -72,14 +72,14 @@ Partial Public Class frmInvoice
                     TextItem = ""
                 End If
             Case "SURCHARGEVALUE"
-                Dim Zeros As String = ""
-                If Val(txtDiscount.Text) < 100000 Then Zeros = ""
-                If Val(txtDiscount.Text) < 10000 Then Zeros = "  "
-                If Val(txtDiscount.Text) < 1000 Then Zeros = "    "
-                If Val(txtDiscount.Text) < 100 Then Zeros = "      "
-                If Val(txtDiscount.Text) < 10 Then Zeros = "        "
+                Dim PadStr As String = ""
+                If Val(txtDiscount.Text) < 100000 Then PadStr = ""
+                If Val(txtDiscount.Text) < 10000 Then PadStr = "  "
+                If Val(txtDiscount.Text) < 1000 Then PadStr = "    "
+                If Val(txtDiscount.Text) < 100 Then PadStr = "      "
+                If Val(txtDiscount.Text) < 10 Then PadStr = "        "
                 If Page = Pages And Val(txtDiscount.Text) > 0 Then
-                    TextItem = Zeros & txtDiscount.Text
+                    TextItem = PadStr & txtDiscount.Text
 
                 Else
                     TextItem = ""
@@ -114,40 +114,40 @@ Partial Public Class frmInvoice
                     If radSurcharge.Checked Then TextItem = TextItem & " Surcharge"
                 End If
             Case "NETVALUE"
-                Dim Zeros As String = ""
-                If Val(txtNetValue.Text) < 100000 Then Zeros = ""
-                If Val(txtNetValue.Text) < 10000 Then Zeros = "  "
-                If Val(txtNetValue.Text) < 1000 Then Zeros = "    "
-                If Val(txtNetValue.Text) < 100 Then Zeros = "      "
-                If Val(txtNetValue.Text) < 10 Then Zeros = "        "
+                Dim PadStr As String = ""
+                If Val(txtNetValue.Text) < 100000 Then PadStr = ""
+                If Val(txtNetValue.Text) < 10000 Then PadStr = "  "
+                If Val(txtNetValue.Text) < 1000 Then PadStr = "    "
+                If Val(txtNetValue.Text) < 100 Then PadStr = "      "
+                If Val(txtNetValue.Text) < 10 Then PadStr = "        "
                 If Page = Pages And Val(txtNetValue.Text) > 0 Then
-                    TextItem = Zeros & txtNetValue.Text
+                    TextItem = PadStr & txtNetValue.Text
                 Else
                     TextItem = ""
                 End If
             Case "SUBTOTAL"
-                Dim Zeros As String = ""
-                If Val(txtSubTotal.Text) < 100000 Then Zeros = ""
-                If Val(txtSubTotal.Text) < 10000 Then Zeros = "  "
-                If Val(txtSubTotal.Text) < 1000 Then Zeros = "    "
-                If Val(txtSubTotal.Text) < 100 Then Zeros = "      "
-                If Val(txtSubTotal.Text) < 10 Then Zeros = "        "
+                Dim PadStr As String = ""
+                If Val(txtSubTotal.Text) < 100000 Then PadStr = ""
+                If Val(txtSubTotal.Text) < 10000 Then PadStr = "  "
+                If Val(txtSubTotal.Text) < 1000 Then PadStr = "    "
+                If Val(txtSubTotal.Text) < 100 Then PadStr = "      "
+                If Val(txtSubTotal.Text) < 10 Then PadStr = "        "
                 If Page = Pages And Val(txtSubTotal.Text) > 0 Then
-                    TextItem = Zeros & txtSubTotal.Text
+                    TextItem = PadStr & txtSubTotal.Text
                 Else
                     TextItem = ""
                 End If
             Case "VAT"
-                Dim Zeros As String = ""
-                If Val(txtVat.Text) < 100000 Then Zeros = ""
-                If Val(txtVat.Text) < 10000 Then Zeros = "  "
-                If Val(txtVat.Text) < 1000 Then Zeros = "    "
-                If Val(txtVat.Text) < 100 Then Zeros = "      "
-                If Val(txtVat.Text) < 10 Then Zeros = "        "
+                Dim PadStr As String = ""
+                If Val(txtVat.Text) < 100000 Then PadStr = ""
+                If Val(txtVat.Text) < 10000 Then PadStr = "  "
+                If Val(txtVat.Text) < 1000 Then PadStr = "    "
+                If Val(txtVat.Text) < 100 Then PadStr = "      "
+                If Val(txtVat.Text) < 10 Then PadStr = "        "
                 ' Unlike the net, subtotal and charge values, VAT and TOTAL print on the last page
                 ' even when they are zero.
                 If Page = Pages Then
-                    TextItem = Zeros & txtVat.Text
+                    TextItem = PadStr & txtVat.Text
                 Else
                     TextItem = ""
                 End If
@@ -164,15 +164,15 @@ Partial Public Class frmInvoice
                     TextItem = ""
                 End If
             Case "TOTAL"
-                Dim Zeros As String = ""
-                If Val(txtTotal.Text) < 100000 Then Zeros = ""
-                If Val(txtTotal.Text) < 10000 Then Zeros = "  "
-                If Val(txtTotal.Text) < 1000 Then Zeros = "    "
-                If Val(txtTotal.Text) < 100 Then Zeros = "      "
-                If Val(txtTotal.Text) < 10 Then Zeros = "        "
+                Dim PadStr As String = ""
+                If Val(txtTotal.Text) < 100000 Then PadStr = ""
+                If Val(txtTotal.Text) < 10000 Then PadStr = "  "
+                If Val(txtTotal.Text) < 1000 Then PadStr = "    "
+                If Val(txtTotal.Text) < 100 Then PadStr = "      "
+                If Val(txtTotal.Text) < 10 Then PadStr = "        "
 
                 If Page = Pages Then
-                    TextItem = Zeros & txtTotal.Text
+                    TextItem = PadStr & txtTotal.Text
                 Else
                     TextItem = ""
                 End If

@@ -17,11 +17,11 @@ Partial Public Class frmPrint
         Select Case SentText
 
             Case "DATE"
-                Dim X As Date
+                Dim DeliveryDate As Date
                 ' Converted to a Date and formatted with SDF, while DATETIME returns the cell's
                 ' default text.
-                X = dgvDispatched.Rows(Row).Cells(2).Value
-                TextItem = Format(X, SDF)
+                DeliveryDate = dgvDispatched.Rows(Row).Cells(2).Value
+                TextItem = Format(DeliveryDate, SDF)
 
             Case "DATETIME"
 

@@ -41,26 +41,26 @@ Partial Public Class frmPrint
         Dim MyDataConnection As New OleDbConnection
 
         Dim SqlDataAdapt As New OleDbDataAdapter
-        Dim DataSet As New DataTable
+        Dim ResultTable As New DataTable
 
         MyDataConnection.ConnectionString = ValdaviaDBCS
 
         SqlDataAdapt = New OleDbDataAdapter(SqlString, MyDataConnection)
 
-        SqlDataAdapt.Fill(DataSet)
-        For i As Integer = 0 To DataSet.Rows.Count - 1
+        SqlDataAdapt.Fill(ResultTable)
+        For i As Integer = 0 To ResultTable.Rows.Count - 1
             If i = 0 Then
-                Dim FinishRecId As Object = Val(DataSet.Rows(i).Item(0))
+                Dim FinishRecId As Object = Val(ResultTable.Rows(i).Item(0))
             End If
             ' Only JOB links keep REC1_ID in grid column 6; finish and specification rows store 0
             ' there. Appending "" turns a null text field into an empty string.
-            If DataSet.Rows(i).Item(7) + "" = "JOB" Then
+            If ResultTable.Rows(i).Item(7) + "" = "JOB" Then
                 ' Column 0 is set to "1" so GetPages counts the step. GetPages reads REC2_ID from
                 ' column 7 and FREEFORM from column 10, so this column order must stay in step
                 ' with it.
-                dgvTreatments.Rows.Add("1", DataSet.Rows(i).Item(0), DataSet.Rows(i).Item(1) + "", DataSet.Rows(i).Item(2) + "", DataSet.Rows(i).Item(3) + "", DataSet.Rows(i).Item(4) + "", DataSet.Rows(i).Item(5), DataSet.Rows(i).Item(6), DataSet.Rows(i).Item(7) + "", DataSet.Rows(i).Item(8), DataSet.Rows(i).Item(9) + "")
+                dgvTreatments.Rows.Add("1", ResultTable.Rows(i).Item(0), ResultTable.Rows(i).Item(1) + "", ResultTable.Rows(i).Item(2) + "", ResultTable.Rows(i).Item(3) + "", ResultTable.Rows(i).Item(4) + "", ResultTable.Rows(i).Item(5), ResultTable.Rows(i).Item(6), ResultTable.Rows(i).Item(7) + "", ResultTable.Rows(i).Item(8), ResultTable.Rows(i).Item(9) + "")
             Else
-                dgvTreatments.Rows.Add("1", DataSet.Rows(i).Item(0), DataSet.Rows(i).Item(1) + "", DataSet.Rows(i).Item(2) + "", DataSet.Rows(i).Item(3) + "", DataSet.Rows(i).Item(4) + "", 0, DataSet.Rows(i).Item(6), DataSet.Rows(i).Item(7) + "", DataSet.Rows(i).Item(8), DataSet.Rows(i).Item(9) + "")
+                dgvTreatments.Rows.Add("1", ResultTable.Rows(i).Item(0), ResultTable.Rows(i).Item(1) + "", ResultTable.Rows(i).Item(2) + "", ResultTable.Rows(i).Item(3) + "", ResultTable.Rows(i).Item(4) + "", 0, ResultTable.Rows(i).Item(6), ResultTable.Rows(i).Item(7) + "", ResultTable.Rows(i).Item(8), ResultTable.Rows(i).Item(9) + "")
             End If
         Next
         MyDataConnection.Close()
@@ -107,15 +107,15 @@ Partial Public Class frmPrint
         Dim MyDataConnection As New OleDbConnection
         Dim SqlDataAdapt As New OleDbDataAdapter
 
-        Dim DataSet As New DataTable
+        Dim ResultTable As New DataTable
 
         MyDataConnection.ConnectionString = ValdaviaDBCS
 
         SqlDataAdapt = New OleDbDataAdapter(SqlString, MyDataConnection)
 
-        SqlDataAdapt.Fill(DataSet)
-        For i As Integer = 0 To DataSet.Rows.Count - 1
-            dgvBatches.Rows.Add(1, DataSet.Rows(i).Item(0), DataSet.Rows(i).Item(1), DataSet.Rows(i).Item(2), DataSet.Rows(i).Item(3), DataSet.Rows(i).Item(4), DataSet.Rows(i).Item(5), DataSet.Rows(i).Item(6), DataSet.Rows(i).Item(7), DataSet.Rows(i).Item(8), DataSet.Rows(i).Item(9), DataSet.Rows(i).Item(10), DataSet.Rows(i).Item(11), DataSet.Rows(i).Item(12), DataSet.Rows(i).Item(13), DataSet.Rows(i).Item(14), DataSet.Rows(i).Item(15), DataSet.Rows(i).Item(16), DataSet.Rows(i).Item(17), DataSet.Rows(i).Item(18), DataSet.Rows(i).Item(19), DataSet.Rows(i).Item(20), DataSet.Rows(i).Item(21), DataSet.Rows(i).Item(22), DataSet.Rows(i).Item(23), DataSet.Rows(i).Item(24))
+        SqlDataAdapt.Fill(ResultTable)
+        For i As Integer = 0 To ResultTable.Rows.Count - 1
+            dgvBatches.Rows.Add(1, ResultTable.Rows(i).Item(0), ResultTable.Rows(i).Item(1), ResultTable.Rows(i).Item(2), ResultTable.Rows(i).Item(3), ResultTable.Rows(i).Item(4), ResultTable.Rows(i).Item(5), ResultTable.Rows(i).Item(6), ResultTable.Rows(i).Item(7), ResultTable.Rows(i).Item(8), ResultTable.Rows(i).Item(9), ResultTable.Rows(i).Item(10), ResultTable.Rows(i).Item(11), ResultTable.Rows(i).Item(12), ResultTable.Rows(i).Item(13), ResultTable.Rows(i).Item(14), ResultTable.Rows(i).Item(15), ResultTable.Rows(i).Item(16), ResultTable.Rows(i).Item(17), ResultTable.Rows(i).Item(18), ResultTable.Rows(i).Item(19), ResultTable.Rows(i).Item(20), ResultTable.Rows(i).Item(21), ResultTable.Rows(i).Item(22), ResultTable.Rows(i).Item(23), ResultTable.Rows(i).Item(24))
         Next
         MyDataConnection.Close()
         MyDataConnection.Dispose()
@@ -190,33 +190,33 @@ Partial Public Class frmPrint
 
         Dim MyDataConnection As New OleDbConnection
         Dim SqlDataAdapt As New OleDbDataAdapter
-        Dim DataSet As New DataTable
+        Dim ResultTable As New DataTable
 
         MyDataConnection.ConnectionString = ValdaviaDBCS
 
         SqlDataAdapt = New OleDbDataAdapter(SqlString, MyDataConnection)
 
-        SqlDataAdapt.Fill(DataSet)
+        SqlDataAdapt.Fill(ResultTable)
 
         Dim MinCharge As Short
 
-        For i As Integer = 0 To DataSet.Rows.Count - 1
+        For i As Integer = 0 To ResultTable.Rows.Count - 1
 
             ' Any MIN_CHARGE other than 0, 1 or 2 is treated as 0.
             MinCharge = 0
-            If DataSet.Rows(i).Item(11) = 1 Then
+            If ResultTable.Rows(i).Item(11) = 1 Then
                 MinCharge = 1
             End If
-            If DataSet.Rows(i).Item(11) = 0 Then
+            If ResultTable.Rows(i).Item(11) = 0 Then
                 MinCharge = 0
             End If
-            If DataSet.Rows(i).Item(11) = 2 Then
+            If ResultTable.Rows(i).Item(11) = 2 Then
                 MinCharge = 2
             End If
             ' Grid layout: 9 quantity, 11 price, 12 price-per, 13 min-charge flag, 17 total
             ' (filled below), 20 and 21 copies of price and quantity as loaded, 25 FOC. O.REC_ID
             ' (position 20) is not copied.
-            dgvInvoiceItems.Rows.Add(1, DataSet.Rows(i).Item(0), InvoiceItemType, DataSet.Rows(i).Item(1), DataSet.Rows(i).Item(2), DataSet.Rows(i).Item(3), DataSet.Rows(i).Item(4), DataSet.Rows(i).Item(5), DataSet.Rows(i).Item(6), DataSet.Rows(i).Item(7), DataSet.Rows(i).Item(8), DataSet.Rows(i).Item(9), DataSet.Rows(i).Item(10), MinCharge, DataSet.Rows(i).Item(12), DataSet.Rows(i).Item(13), DataSet.Rows(i).Item(14), "0.00", DataSet.Rows(i).Item(15), DataSet.Rows(i).Item(16), DataSet.Rows(i).Item(9), DataSet.Rows(i).Item(7), DataSet.Rows(i).Item(17), DataSet.Rows(i).Item(18), DataSet.Rows(i).Item(19), DataSet.Rows(i).Item(21), DataSet.Rows(i).Item(22), DataSet.Rows(i).Item(23))
+            dgvInvoiceItems.Rows.Add(1, ResultTable.Rows(i).Item(0), InvoiceItemType, ResultTable.Rows(i).Item(1), ResultTable.Rows(i).Item(2), ResultTable.Rows(i).Item(3), ResultTable.Rows(i).Item(4), ResultTable.Rows(i).Item(5), ResultTable.Rows(i).Item(6), ResultTable.Rows(i).Item(7), ResultTable.Rows(i).Item(8), ResultTable.Rows(i).Item(9), ResultTable.Rows(i).Item(10), MinCharge, ResultTable.Rows(i).Item(12), ResultTable.Rows(i).Item(13), ResultTable.Rows(i).Item(14), "0.00", ResultTable.Rows(i).Item(15), ResultTable.Rows(i).Item(16), ResultTable.Rows(i).Item(9), ResultTable.Rows(i).Item(7), ResultTable.Rows(i).Item(17), ResultTable.Rows(i).Item(18), ResultTable.Rows(i).Item(19), ResultTable.Rows(i).Item(21), ResultTable.Rows(i).Item(22), ResultTable.Rows(i).Item(23))
         Next
         MyDataConnection.Close()
         MyDataConnection.Dispose()
@@ -259,7 +259,7 @@ Partial Public Class frmPrint
         ' The layout file is named by DocumentType under DPXOutputPath. It is read until a line
         ' reading ENDF in any case, the first free-form OPER block, or the end of the file.
         Dim sr As StreamReader = New StreamReader(DPXOutputPath & DocumentType)
-        Dim sml As String = ""
+        Dim TemplateLine As String = ""
 
         Dim i As Integer
         Dim FrmBinCount As Integer
@@ -278,10 +278,10 @@ Partial Public Class frmPrint
         ' The form is one page unless the free-form block spills over.
         Pages = 1
 
-        While UCase(sml) <> "ENDF"
+        While UCase(TemplateLine) <> "ENDF"
             PenColor = Color.Black
-            sml = sr.ReadLine
-            If sml Is Nothing Then Exit While
+            TemplateLine = sr.ReadLine
+            If TemplateLine Is Nothing Then Exit While
             Prct = 0
             FrmBinCount = 0
             strippedtext = ""
@@ -289,35 +289,35 @@ Partial Public Class frmPrint
             i = 0
             StartPos = 0
             linect = 0
-            If Mid(UCase(sml), 1, 4) = "OPER" Then
+            If Mid(UCase(TemplateLine), 1, 4) = "OPER" Then
                 Prct = 1
             End If
             If Prct = 1 Then
                 ReDim FFOPLines(256)
                 ReDim FFOPNo(256)
                 linect = 275
-                strippedtext = UCase(sml)
+                strippedtext = UCase(TemplateLine)
                 ' Op is the number in brackets. The bracket is removed from strippedtext only when
                 ' it ends the line or holds exactly five characters. For example, "OPER FREEFORM
                 ' [2]" gives Op 2 and name FREEFORM; other layouts make the name compare below
                 ' fail.
-                StartPos = InStr(sml, "[")
-                sml = Mid(sml, StartPos + 1, 5)
-                sml = Replace(sml, "]", "")
-                strippedtext = Replace(strippedtext, "[" & sml & "]", "")
-                Op = Val(sml)
+                StartPos = InStr(TemplateLine, "[")
+                TemplateLine = Mid(TemplateLine, StartPos + 1, 5)
+                TemplateLine = Replace(TemplateLine, "]", "")
+                strippedtext = Replace(strippedtext, "[" & TemplateLine & "]", "")
+                Op = Val(TemplateLine)
                 strippedtext = Replace(strippedtext, "OPER", "")
                 strippedtext = Replace(strippedtext, ".", "")
                 strippedtext = Trim(strippedtext)
-                sml = sr.ReadLine
+                TemplateLine = sr.ReadLine
                 ' The next line holds fixed three-character fields starting at positions 2, 6, 10,
                 ' 14 and 18. For example, "X010 040 020 060 001" gives i 10, FFLines 40,
                 ' PageCharCount 20, linect 60 and FrmBinCount 1.
-                i = CInt(Val(Mid(sml, 2, 3)))
-                FFLines = CInt(Val(Mid(sml, 6, 3)))
-                PageCharCount = CInt(Val(Mid(sml, 10, 3)))
-                linect = CInt(Val(Mid(sml, 14, 3)))
-                FrmBinCount = CInt(Val(Mid(sml, 18, 3)))
+                i = CInt(Val(Mid(TemplateLine, 2, 3)))
+                FFLines = CInt(Val(Mid(TemplateLine, 6, 3)))
+                PageCharCount = CInt(Val(Mid(TemplateLine, 10, 3)))
+                linect = CInt(Val(Mid(TemplateLine, 14, 3)))
+                FrmBinCount = CInt(Val(Mid(TemplateLine, 18, 3)))
                 If strippedtext = "OPFREEFORM" OrElse strippedtext = "FREEFORM" Then
                     ' FFOPLines and FFOPNo use indexes 1 to 256, one per ticked treatment.
                     For c As Integer = 0 To dgvTreatments.Rows.Count - 1

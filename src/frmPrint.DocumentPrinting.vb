@@ -11,12 +11,12 @@ Partial Public Class frmPrint
 	''' </summary>
 	Private Sub GetFreeform()
 		Dim SubFF As String
-		Dim FFLen As Object
-		Dim param As Integer
+		Dim FFText As String
+		Dim CharPos As Integer
 		Dim Dta As OleDb.OleDbDataAdapter
 		Dim Cnn As OleDb.OleDbConnection
 		Dim dtb As DataTable, varSQL As String
-		Dim x As Integer = 0
+		Dim Allowance As Integer = 0
 
 		If Len(FreeFormDGV) > 250 Then '---new method allows large ff to be run (255 is the field max)
 			Cnn = New OleDb.OleDbConnection
@@ -38,15 +38,15 @@ Partial Public Class frmPrint
 			txtFF.Text = FreeFormDGV
 		End If
 
-		FFLen = txtFF.Text
+		FFText = txtFF.Text
 		ProcOpLines = 1
 		' A non-empty text counts as one extra line on top of the base of 1. Each vbCr then adds
 		' one more.
-		If Len(FFLen) > 0 Then
+		If Len(FFText) > 0 Then
 			ProcOpLines += 1
 		End If
-		For param = 1 To Len(FFLen)
-			SubFF = Mid(FFLen, param, 1)
+		For CharPos = 1 To Len(FFText)
+			SubFF = Mid(FFText, CharPos, 1)
 			If SubFF = vbCr Then
 				ProcOpLines += 1
 			End If
@@ -56,15 +56,15 @@ Partial Public Class frmPrint
 		' example, 10 lines becomes 7 and 15 lines becomes 10.
 		Select Case ProcOpLines
 			Case 0 To 6
-				x = 0
+				Allowance = 0
 			Case 6 To 7
-				x = 2
+				Allowance = 2
 			Case 7 To 14
-				x = 3
+				Allowance = 3
 			Case Is >= 14
-				x = 5
+				Allowance = 5
 		End Select
-		ProcOpLines -= x
+		ProcOpLines -= Allowance
 	End Sub
 
 	Private Sub PrintJobcards()
@@ -324,7 +324,7 @@ Partial Public Class frmPrint
 	Private Sub GetPrinterSettings()
 		Dim TR As StreamReader
 		Dim varLine As String
-		Dim BidS As Object
+		Dim StartPos As Integer
 
 		' RecordMax is 12 unless the template has a RECO line. Val of unreadable text gives 0.
 		RecordMax = 12
@@ -340,8 +340,8 @@ Partial Public Class frmPrint
 			If Mid(UCase(varLine), 1, 4) = "PRIN" Then
 				If InStr(UCase(varLine), "TRAY") Then
 					' The tray name is the text after "{", up to 50 characters, with "}" removed.
-					BidS = InStr(varLine, "{")
-					varLine = Mid(varLine, (BidS + 1), 50)
+					StartPos = InStr(varLine, "{")
+					varLine = Mid(varLine, (StartPos + 1), 50)
 					varLine = Replace(varLine, "}", "")
 					PrinterTray = varLine
 				End If
@@ -357,8 +357,8 @@ Partial Public Class frmPrint
 
 			If Mid(UCase(varLine), 1, 4) = "RECO" Then
 				' The record count is the text after "(", with ")" removed.
-				BidS = InStr(varLine, "(")
-				varLine = Mid(varLine, (BidS + 1), 20)
+				StartPos = InStr(varLine, "(")
+				varLine = Mid(varLine, (StartPos + 1), 20)
 				varLine = Replace(varLine, ")", "")
 				RecordMax = Val(varLine)
 			End If
@@ -383,7 +383,6 @@ Partial Public Class frmPrint
 	End Sub
 
 	Private Sub PrintDocument()
-		Dim paperSource As System.Drawing.Printing.PaperSource
 		Dim printerSetting As PrinterSettings
 
 		If Jobcards Then GetPages()
@@ -413,8 +412,7 @@ Partial Public Class frmPrint
 				' The tray name has to match SourceName exactly. If nothing matches, the default
 				' paper source stays.
 				If ps.SourceName = PrinterTray Then
-					paperSource = ps
-					PrintDoc.DefaultPageSettings.PaperSource = paperSource
+					PrintDoc.DefaultPageSettings.PaperSource = ps
 				End If
 			Next ' sets the printer to the tray.
 		End If

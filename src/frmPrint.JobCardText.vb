@@ -14,15 +14,15 @@ Partial Public Class frmPrint
         TextItem = ""
         ' Adding "" turns an empty (Nothing) cell into an empty string, so Mid and comparisons
         ' below work on text.
-        Dim S As String = dgvJobs.Rows(Row).Cells(89).Value + ""
-        Dim SBy As String = dgvJobs.Rows(Row).Cells(90).Value + ""
-        Dim SDate As Date
+        Dim RevStr As String = dgvJobs.Rows(Row).Cells(89).Value + ""
+        Dim RevBy As String = dgvJobs.Rows(Row).Cells(90).Value + ""
+        Dim RevDate As Date
         ' If cell 91 does not hold a date, the current date is used. CONTRACTREVIEWED then
         ' prints today's date rather than leaving the date blank.
         If IsDate(dgvJobs.Rows(Row).Cells(91).Value) Then
-            SDate = CDate(dgvJobs.Rows(Row).Cells(91).Value)
+            RevDate = CDate(dgvJobs.Rows(Row).Cells(91).Value)
         Else
-            SDate = Now
+            RevDate = Now
         End If
         ' FrozenProcess is a class-level flag that is recalculated on every call from this
         ' row's cell 73. The FROZENPROCESS cases below depend on it being set before the
@@ -116,17 +116,17 @@ Partial Public Class frmPrint
             Case "JOBPARTISS", "JOB_PART_ISS"
                 TextItem = dgvJobs.Rows(Row).Cells(88).Value + ""
             Case "CRYESNO"
-                ' Only the 51st character of S marks the contract as reviewed. Mid returns an
-                ' empty string when S is shorter than 51 characters, so a short or empty S
+                ' Only the 51st character of RevStr marks the contract as reviewed. Mid returns an
+                ' empty string when RevStr is shorter than 51 characters, so a short or empty RevStr
                 ' prints "No".
-                If Mid(S, 51, 1) = "1" Then
+                If Mid(RevStr, 51, 1) = "1" Then
                     TextItem = "Yes"
                 Else
                     TextItem = "No"
                 End If
             Case "CONTRACTREVIEWED"
-                If Mid(S, 51, 1) = "1" Then
-                    TextItem = "Contract Reviewed by " & SBy & " on " & Format(SDate, SDF)
+                If Mid(RevStr, 51, 1) = "1" Then
+                    TextItem = "Contract Reviewed by " & RevBy & " on " & Format(RevDate, SDF)
                 Else
                     TextItem = "Contract not Reviewed"
                 End If
@@ -437,14 +437,6 @@ Partial Public Class frmPrint
                 End If
             Case "NADCAPFREEFORM"
                 TextItem = dgvJobs.Rows(Row).Cells(41).Value + ""
-                Dim NC As Integer = 0
-                If Len(TextItem) > 0 Then
-                    For FC As Integer = 1 To Len(TextItem)
-                        If Mid(TextItem, FC, 1) = vbCr Then
-                            NC = NC + 1
-                        End If
-                    Next
-                End If
             Case "PRINTED"
                 ' Now is converted using the current culture's default date and time format.
                 TextItem = "Printed " & Now

@@ -386,7 +386,7 @@ Partial Public Class frmPrint
 
                     ' Val of an empty piece is 0, so a leading comma or two commas together pass 0
                     ' as the number.
-                    RPECID = Val(ValueString)
+                    RePrintNo = Val(ValueString)
 
 
                     If radInv.Checked Then RePrintInvoice()
@@ -405,7 +405,7 @@ Partial Public Class frmPrint
                     ' between updates.
                     For t = Val(ValueString) To Val(ValueString2)
 
-                        RPECID = t
+                        RePrintNo = t
 
                         If radInv.Checked Then RePrintInvoice()
                         If radDel.Checked Then RePrintDeliveryNote()
@@ -477,7 +477,7 @@ Partial Public Class frmPrint
 
         ' PRINTED=1 marks the invoice as printed, and 0 queues it to print again. Credit notes are
         ' excluded, so a number only changes rows of other invoice types.
-        Dim SQLSTRING As String = "UPDATE INVOICES SET PRINTED=" & PrintedStatus & " WHERE INV_TYPE<>'CREDIT NOTE' AND INV_NO=" & RPECID
+        Dim SQLSTRING As String = "UPDATE INVOICES SET PRINTED=" & PrintedStatus & " WHERE INV_TYPE<>'CREDIT NOTE' AND INV_NO=" & RePrintNo
         Dim RePrintInvoiceCon As New OleDbConnection
         Dim RePrintInvoiceDA As New OleDbDataAdapter
         Dim RePrintInvoiceDT As New DataTable
@@ -505,7 +505,7 @@ Partial Public Class frmPrint
             PrintedStatus = 1
         End If
 
-        Dim SQLSTRING As String = "UPDATE DISPATCHED SET PRINTED=" & PrintedStatus & " WHERE DEL_NO=" & RPECID
+        Dim SQLSTRING As String = "UPDATE DISPATCHED SET PRINTED=" & PrintedStatus & " WHERE DEL_NO=" & RePrintNo
         Dim RePrintDeliveryNoteCon As New OleDbConnection
         Dim RePrintDeliveryNoteDA As New OleDbDataAdapter
         Dim RePrintDeliveryNoteDT As New DataTable
@@ -531,7 +531,7 @@ Partial Public Class frmPrint
             PrintedStatus = 1
         End If
 
-        Dim SQLSTRING As String = "UPDATE CERTIFICATES SET PRINTED=" & PrintedStatus & " WHERE CERT_ID=" & RPECID
+        Dim SQLSTRING As String = "UPDATE CERTIFICATES SET PRINTED=" & PrintedStatus & " WHERE CERT_ID=" & RePrintNo
         Dim RePrintCertificateCon As New OleDbConnection
         Dim RePrintCertificateDA As New OleDbDataAdapter
         Dim RePrintCertificateDT As New DataTable
@@ -696,28 +696,28 @@ Partial Public Class frmPrint
 
             ListStart = 1
             ListFinish = RecordMax
-            Dim pdLabel As New PrintDocument()
+            Dim pdInvoice As New PrintDocument()
 
             If UCase(PageOrientation) = "LANDSCAPE" Then
-                pdLabel.DefaultPageSettings.Landscape = True
+                pdInvoice.DefaultPageSettings.Landscape = True
             Else
-                pdLabel.DefaultPageSettings.Landscape = False
+                pdInvoice.DefaultPageSettings.Landscape = False
             End If
-            AddHandler pdLabel.PrintPage, AddressOf PrintStuff
+            AddHandler pdInvoice.PrintPage, AddressOf PrintStuff
 
 
             'trayAddress
 
             If PrinterTray <> "" Then
 
-                Dim MyLaserSettings As New PrinterSettings()
+                Dim TraySettings As New PrinterSettings()
 
                 Dim trayAddress As PaperSource
                 ' The tray is chosen by exact SourceName match. If nothing matches, the page
                 ' settings keep their default source.
-                For Each trayAddress In MyLaserSettings.PaperSources 'find the tray address for the tray assigned
+                For Each trayAddress In TraySettings.PaperSources 'find the tray address for the tray assigned
                     If trayAddress.SourceName = PrinterTray Then
-                        pdLabel.DefaultPageSettings.PaperSource = trayAddress
+                        pdInvoice.DefaultPageSettings.PaperSource = trayAddress
                     End If
                 Next trayAddress
 
@@ -725,14 +725,14 @@ Partial Public Class frmPrint
 
             ' PDF995 is used only for this print, and the previous printer name is put back
             ' afterwards.
-            CurrentPrinter = pdLabel.PrinterSettings.PrinterName
-            pdLabel.PrinterSettings.PrinterName = "PDF995"
+            CurrentPrinter = pdInvoice.PrinterSettings.PrinterName
+            pdInvoice.PrinterSettings.PrinterName = "PDF995"
             ' The PDF goes to the file WritePDFini names and MakePDFEmail attaches.
-            pdLabel.PrinterSettings.PrintFileName = Strings.Replace(LocalPath & "Output\" & "Invoice " & EmailINVNo & ".pdf", "\", IO.Path.DirectorySeparatorChar)
-            pdLabel.PrinterSettings.PrintToFile = True
-            pdLabel.PrintController = New MonoPrintController
-            pdLabel.Print()
-            pdLabel.PrinterSettings.PrinterName = CurrentPrinter
+            pdInvoice.PrinterSettings.PrintFileName = Strings.Replace(LocalPath & "Output\" & "Invoice " & EmailINVNo & ".pdf", "\", IO.Path.DirectorySeparatorChar)
+            pdInvoice.PrinterSettings.PrintToFile = True
+            pdInvoice.PrintController = New MonoPrintController
+            pdInvoice.Print()
+            pdInvoice.PrinterSettings.PrinterName = CurrentPrinter
 
             Page = 1
         Next

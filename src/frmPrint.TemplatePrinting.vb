@@ -13,18 +13,18 @@ Partial Public Class frmPrint
     Private Sub PrintStuff(sender As Object, ev As PrintPageEventArgs)
 
         Dim oRead As New System.IO.StreamReader(DPXOutputPath & DocumentType)
-        Dim s1 As String = ""
-        Dim lineitem As Short = 0
+        Dim TemplateLine As String = ""
+        Dim FunctionNumber As Short = 0
         Dim fixedtext As String = ""
         Dim ListText As String = ""
         Dim texted As String = ""
 
         Dim X As Integer = 0
-        Dim AA As Integer = 0
+        Dim Y As Integer = 0
         Dim W As Integer = 0
         Dim H As Integer = 0
 
-        Dim GSTValue As Short = 0
+        Dim BracketPos As Short = 0
         Dim NextRow As Single = 0
         Dim ColumnNo As Short = 0
         Dim ColumnNo2 As Short = 0
@@ -42,7 +42,7 @@ Partial Public Class frmPrint
         Dim ImagePath As String = ""
         Dim ListCount As Short = 0
         Dim OperCount As Integer = 0
-        Dim LastInLastOut As Integer = 0
+        Dim FirstOverflow As Integer = 0
 
         ' The document row being printed and the grid whose ticked rows make the lists.
         Dim DocGrid As DataGridView = dgvJobs
@@ -76,130 +76,130 @@ Partial Public Class frmPrint
             End Try
         End If
 
-        While UCase(s1) <> "ENDF"
+        While UCase(TemplateLine) <> "ENDF"
             fixedtext = ""
             texted = ""
             PenColor = Color.Black
-            s1 = oRead.ReadLine
+            TemplateLine = oRead.ReadLine
             ' A template without its ENDF line ends here instead of reading past the end.
-            If s1 Is Nothing Then Exit While
+            If TemplateLine Is Nothing Then Exit While
 
-            lineitem = 0
-            If Mid(UCase(s1), 1, 4) = "TEXT" Then lineitem = 1
-            If Mid(UCase(s1), 1, 4) = "FIXE" Then lineitem = 2
-            If Mid(UCase(s1), 1, 4) = "LINE" Then lineitem = 3
-            If Mid(UCase(s1), 1, 4) = "PICT" Then lineitem = 4
-            If Mid(UCase(s1), 1, 4) = "FONT" Then lineitem = 5
-            If Mid(UCase(s1), 1, 4) = "LIST" Then lineitem = 6
-            If Mid(UCase(s1), 1, 4) = "RECO" Then lineitem = 7
-            If Mid(UCase(s1), 1, 4) = "ENDF" Then lineitem = 9
-            If Mid(UCase(s1), 1, 3) = "BOX" Then lineitem = 10
-            If Mid(UCase(s1), 1, 4) = "PARA" Then lineitem = 11
-            If Mid(UCase(s1), 1, 4) = "EMAI" Then lineitem = 12
-            If Mid(UCase(s1), 1, 4) = "WRAP" Then lineitem = 13
-            If Mid(UCase(s1), 1, 4) = "OPER" Then lineitem = 14
+            FunctionNumber = 0
+            If Mid(UCase(TemplateLine), 1, 4) = "TEXT" Then FunctionNumber = 1
+            If Mid(UCase(TemplateLine), 1, 4) = "FIXE" Then FunctionNumber = 2
+            If Mid(UCase(TemplateLine), 1, 4) = "LINE" Then FunctionNumber = 3
+            If Mid(UCase(TemplateLine), 1, 4) = "PICT" Then FunctionNumber = 4
+            If Mid(UCase(TemplateLine), 1, 4) = "FONT" Then FunctionNumber = 5
+            If Mid(UCase(TemplateLine), 1, 4) = "LIST" Then FunctionNumber = 6
+            If Mid(UCase(TemplateLine), 1, 4) = "RECO" Then FunctionNumber = 7
+            If Mid(UCase(TemplateLine), 1, 4) = "ENDF" Then FunctionNumber = 9
+            If Mid(UCase(TemplateLine), 1, 3) = "BOX" Then FunctionNumber = 10
+            If Mid(UCase(TemplateLine), 1, 4) = "PARA" Then FunctionNumber = 11
+            If Mid(UCase(TemplateLine), 1, 4) = "EMAI" Then FunctionNumber = 12
+            If Mid(UCase(TemplateLine), 1, 4) = "WRAP" Then FunctionNumber = 13
+            If Mid(UCase(TemplateLine), 1, 4) = "OPER" Then FunctionNumber = 14
 
-            Select Case lineitem
+            Select Case FunctionNumber
 
                 Case 1, 13
                     ' The text of the key comes from the resolver of the mode being printed.
-                    texted = Replace(UCase(s1), "WRAP", "")
+                    texted = Replace(UCase(TemplateLine), "WRAP", "")
                     If Jobcards Then GetJobText(texted)
                     If Certificates Then GetCertText(texted)
                     If DeliveryNotes Then GetDeliveryText(texted)
                     If Invoices Or EmailInvoices Then GetInvoiceText(texted)
-                    s1 = oRead.ReadLine
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    If lineitem = 1 Then
-                        ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, X * MMF, AA * MMF)
+                    TemplateLine = oRead.ReadLine
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
+                    If FunctionNumber = 1 Then
+                        ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, X * MMF, Y * MMF)
                     Else
                         ' WRAP: the second coordinate line is the box width and height.
                         Dim sf As New StringFormat
                         sf.Trimming = StringTrimming.Word
                         sf.FormatFlags = StringFormatFlags.LineLimit
-                        s1 = oRead.ReadLine
-                        W = Val(Mid(s1, 2, 3))
-                        H = Val(Mid(s1, 6, 3))
-                        Dim rf As New RectangleF(X * MMF, AA * MMF, W * MMF, H * MMF)
+                        TemplateLine = oRead.ReadLine
+                        W = Val(Mid(TemplateLine, 2, 3))
+                        H = Val(Mid(TemplateLine, 6, 3))
+                        Dim rf As New RectangleF(X * MMF, Y * MMF, W * MMF, H * MMF)
                         ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, rf, sf)
                     End If
 
                 Case 2
-                    fixedtext = Replace(s1, "FixedText.", "")
+                    fixedtext = Replace(TemplateLine, "FixedText.", "")
                     fixedtext = Replace(fixedtext, "$", "£")
-                    s1 = oRead.ReadLine
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, AA * MMF)
+                    TemplateLine = oRead.ReadLine
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
+                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, Y * MMF)
 
                 Case 3, 10
-                    GetPenColor(s1)
-                    GSTValue = InStr(s1, "(")
-                    s1 = Mid(s1, GSTValue + 1, 5)
-                    s1 = Replace(s1, ")", "")
-                    PenWidth = Val(s1)
+                    GetPenColor(TemplateLine)
+                    BracketPos = InStr(TemplateLine, "(")
+                    TemplateLine = Mid(TemplateLine, BracketPos + 1, 5)
+                    TemplateLine = Replace(TemplateLine, ")", "")
+                    PenWidth = Val(TemplateLine)
                     GPen = New Pen(PenColor, PenWidth)
-                    s1 = oRead.ReadLine
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    s1 = oRead.ReadLine
-                    W = Val(Mid(s1, 2, 3))
-                    H = Val(Mid(s1, 6, 3))
+                    TemplateLine = oRead.ReadLine
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
+                    TemplateLine = oRead.ReadLine
+                    W = Val(Mid(TemplateLine, 2, 3))
+                    H = Val(Mid(TemplateLine, 6, 3))
                     ' LINE runs to the second point; BOX takes it as width and height.
-                    If lineitem = 3 Then
-                        ev.Graphics.DrawLine(GPen, X * MMF, AA * MMF, W * MMF, H * MMF)
+                    If FunctionNumber = 3 Then
+                        ev.Graphics.DrawLine(GPen, X * MMF, Y * MMF, W * MMF, H * MMF)
                     Else
-                        ev.Graphics.DrawRectangle(GPen, X * MMF, AA * MMF, W * MMF, H * MMF)
+                        ev.Graphics.DrawRectangle(GPen, X * MMF, Y * MMF, W * MMF, H * MMF)
                     End If
 
                 Case 4
                     ImagePath = ""
-                    If InStr(UCase(s1), "LOGO(1)") <> 0 Then ImagePath = DPXOutputPath & L1
-                    If InStr(UCase(s1), "LOGO(2)") <> 0 Then ImagePath = DPXOutputPath & L2
-                    If InStr(UCase(s1), "LOGO(3)") <> 0 Then ImagePath = DPXOutputPath & L3
-                    If InStr(UCase(s1), "LOGO(4)") <> 0 Then ImagePath = DPXOutputPath & L4
-                    If InStr(UCase(s1), "LOGO(5)") <> 0 Then ImagePath = DPXOutputPath & L5
-                    If InStr(UCase(s1), "LOGO(6)") <> 0 Then ImagePath = DPXOutputPath & L6
-                    If InStr(UCase(s1), "LOGO(7)") <> 0 Then ImagePath = DPXOutputPath & L7
-                    If InStr(UCase(s1), "LOGO(8)") <> 0 Then ImagePath = DPXOutputPath & L8
-                    If InStr(UCase(s1), "LOGO(9)") <> 0 Then ImagePath = DPXOutputPath & L9
+                    If InStr(UCase(TemplateLine), "LOGO(1)") <> 0 Then ImagePath = DPXOutputPath & L1
+                    If InStr(UCase(TemplateLine), "LOGO(2)") <> 0 Then ImagePath = DPXOutputPath & L2
+                    If InStr(UCase(TemplateLine), "LOGO(3)") <> 0 Then ImagePath = DPXOutputPath & L3
+                    If InStr(UCase(TemplateLine), "LOGO(4)") <> 0 Then ImagePath = DPXOutputPath & L4
+                    If InStr(UCase(TemplateLine), "LOGO(5)") <> 0 Then ImagePath = DPXOutputPath & L5
+                    If InStr(UCase(TemplateLine), "LOGO(6)") <> 0 Then ImagePath = DPXOutputPath & L6
+                    If InStr(UCase(TemplateLine), "LOGO(7)") <> 0 Then ImagePath = DPXOutputPath & L7
+                    If InStr(UCase(TemplateLine), "LOGO(8)") <> 0 Then ImagePath = DPXOutputPath & L8
+                    If InStr(UCase(TemplateLine), "LOGO(9)") <> 0 Then ImagePath = DPXOutputPath & L9
                     For I As Integer = 1 To 32
-                        If InStr(UCase(s1), "SIGN(" & I & ")") <> 0 Then ImagePath = DPXOutputPath & "Sign" & I & ".jpg"
-                        If InStr(UCase(s1), "STAMP(" & I & ")") <> 0 Then ImagePath = DPXOutputPath & "Stamp" & I & ".jpg"
+                        If InStr(UCase(TemplateLine), "SIGN(" & I & ")") <> 0 Then ImagePath = DPXOutputPath & "Sign" & I & ".jpg"
+                        If InStr(UCase(TemplateLine), "STAMP(" & I & ")") <> 0 Then ImagePath = DPXOutputPath & "Stamp" & I & ".jpg"
                     Next
                     ' A certificate carries the signature and stamp of the user who made it.
                     If Certificates Then
-                        If InStr(UCase(s1), "USERSIGN") <> 0 And dgvCertificates.Rows(Row).Cells(18).Value & "" <> "" Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(18).Value, "\", IO.Path.DirectorySeparatorChar)
-                        If InStr(UCase(s1), "USERSTAMP") <> 0 And dgvCertificates.Rows(Row).Cells(19).Value & "" <> "" Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(19).Value, "\", IO.Path.DirectorySeparatorChar)
+                        If InStr(UCase(TemplateLine), "USERSIGN") <> 0 And dgvCertificates.Rows(Row).Cells(18).Value & "" <> "" Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(18).Value, "\", IO.Path.DirectorySeparatorChar)
+                        If InStr(UCase(TemplateLine), "USERSTAMP") <> 0 And dgvCertificates.Rows(Row).Cells(19).Value & "" <> "" Then ImagePath = Replace(ServerPath & "Shared\ObmeRen\Output" & dgvCertificates.Rows(Row).Cells(19).Value, "\", IO.Path.DirectorySeparatorChar)
                     End If
-                    s1 = oRead.ReadLine
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    s1 = oRead.ReadLine
-                    W = Val(Mid(s1, 2, 3))
-                    H = Val(Mid(s1, 6, 3))
+                    TemplateLine = oRead.ReadLine
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
+                    TemplateLine = oRead.ReadLine
+                    W = Val(Mid(TemplateLine, 2, 3))
+                    H = Val(Mid(TemplateLine, 6, 3))
                     ' A missing or unreadable picture is left out.
                     Try
                         If ImagePath <> "" Then
                             Dim image1 As Image = Image.FromFile(ImagePath)
                             If AspectRatio = True Then H = W / (image1.Width / image1.Height)
-                            ev.Graphics.DrawImage(image1, X * MMF, AA * MMF, W * MMF, H * MMF)
+                            ev.Graphics.DrawImage(image1, X * MMF, Y * MMF, W * MMF, H * MMF)
                         End If
                     Catch
                     End Try
 
                 Case 5
-                    GetTextBrush(s1)
-                    GSTValue = InStr(s1, "(")
-                    s1 = Mid(s1, GSTValue + 1, 5)
-                    s1 = Replace(s1, ")", "")
-                    TextSize = Val(s1)
-                    s1 = oRead.ReadLine
-                    TextFont = s1
-                    s1 = oRead.ReadLine
+                    GetTextBrush(TemplateLine)
+                    BracketPos = InStr(TemplateLine, "(")
+                    TemplateLine = Mid(TemplateLine, BracketPos + 1, 5)
+                    TemplateLine = Replace(TemplateLine, ")", "")
+                    TextSize = Val(TemplateLine)
+                    TemplateLine = oRead.ReadLine
+                    TextFont = TemplateLine
+                    TemplateLine = oRead.ReadLine
                     Try
-                        If InStr(UCase(s1), "TRUE") <> 0 Then
+                        If InStr(UCase(TemplateLine), "TRUE") <> 0 Then
                             PrintFont = New Font(TextFont, TextSize, FontStyle.Bold, GraphicsUnit.Point)
                         Else
                             PrintFont = New Font(TextFont, TextSize, FontStyle.Regular, GraphicsUnit.Point)
@@ -208,19 +208,19 @@ Partial Public Class frmPrint
                     End Try
 
                 Case 6
-                    ListText = UCase(s1)
-                    GSTValue = InStr(s1, "[")
-                    s1 = Mid(s1, GSTValue + 1, 5)
-                    s1 = Replace(s1, "]", "")
-                    ListText = Replace(ListText, "[" & s1 & "]", "")
-                    NextRow = Val(s1)
+                    ListText = UCase(TemplateLine)
+                    BracketPos = InStr(TemplateLine, "[")
+                    TemplateLine = Mid(TemplateLine, BracketPos + 1, 5)
+                    TemplateLine = Replace(TemplateLine, "]", "")
+                    ListText = Replace(ListText, "[" & TemplateLine & "]", "")
+                    NextRow = Val(TemplateLine)
                     ListText = Replace(ListText, "LIST", "")
                     ListText = Replace(ListText, ".", "")
                     ListText = Trim(ListText)
 
-                    s1 = oRead.ReadLine
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
+                    TemplateLine = oRead.ReadLine
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
 
                     Dim ListArray(ListGrid.Rows.Count) As String
                     ListCount = 0
@@ -236,16 +236,16 @@ Partial Public Class frmPrint
                         Case "MYADDRESS"
                             For I As Integer = 1 To 7
                                 If ThisCompany(I) <> "" Then
-                                    ev.Graphics.DrawString(ThisCompany(I), PrintFont, TextBrush, X * MMF, AA * MMF)
-                                    AA = AA + NextRow
+                                    ev.Graphics.DrawString(ThisCompany(I), PrintFont, TextBrush, X * MMF, Y * MMF)
+                                    Y = Y + NextRow
                                 End If
                             Next
 
                         Case "COMPANYADDRESS"
                             For I As Integer = AddressCell To AddressCell + 6
                                 If DocGrid.Rows(Row).Cells(I).Value & "" <> "" Then
-                                    ev.Graphics.DrawString(DocGrid.Rows(Row).Cells(I).Value & "", PrintFont, TextBrush, X * MMF, AA * MMF)
-                                    AA = AA + NextRow
+                                    ev.Graphics.DrawString(DocGrid.Rows(Row).Cells(I).Value & "", PrintFont, TextBrush, X * MMF, Y * MMF)
+                                    Y = Y + NextRow
                                 End If
                             Next
 
@@ -268,8 +268,8 @@ Partial Public Class frmPrint
                                 If ColumnNo > -1 Then
                                     For r As Integer = 0 To dgvTreatments.Rows.Count - 1
                                         If dgvTreatments.Rows(r).Cells(2).Value & "" <> "" Then
-                                            ev.Graphics.DrawString(dgvTreatments.Rows(r).Cells(ColumnNo).Value & "", PrintFont, TextBrush, X * MMF, AA * MMF)
-                                            AA = AA + NextRow
+                                            ev.Graphics.DrawString(dgvTreatments.Rows(r).Cells(ColumnNo).Value & "", PrintFont, TextBrush, X * MMF, Y * MMF)
+                                            Y = Y + NextRow
                                         End If
                                     Next
                                 End If
@@ -501,8 +501,8 @@ Partial Public Class frmPrint
                     If ListCount > 0 Then
                         If ListFinish > ListCount Then ListFinish = ListCount
                         For z As Integer = ListStart To ListFinish
-                            ev.Graphics.DrawString(ListArray(z), PrintFont, TextBrush, X * MMF, AA * MMF)
-                            AA = AA + NextRow
+                            ev.Graphics.DrawString(ListArray(z), PrintFont, TextBrush, X * MMF, Y * MMF)
+                            Y = Y + NextRow
                         Next
                     Else
                         ListCount = ListFinish + RecordMax
@@ -510,23 +510,23 @@ Partial Public Class frmPrint
 
                 Case 11
                     fixedtext = ""
-                    While Not (Mid(UCase(s1), 1, 1) = "X" And Mid(UCase(s1), 5, 1) = "Y")
-                        s1 = oRead.ReadLine
-                        If s1 Is Nothing Then Exit While
-                        If Mid(UCase(s1), 1, 1) = "X" And Mid(UCase(s1), 5, 1) = "Y" Then Exit While
-                        fixedtext = fixedtext & s1 & vbCrLf
+                    While Not (Mid(UCase(TemplateLine), 1, 1) = "X" And Mid(UCase(TemplateLine), 5, 1) = "Y")
+                        TemplateLine = oRead.ReadLine
+                        If TemplateLine Is Nothing Then Exit While
+                        If Mid(UCase(TemplateLine), 1, 1) = "X" And Mid(UCase(TemplateLine), 5, 1) = "Y" Then Exit While
+                        fixedtext = fixedtext & TemplateLine & vbCrLf
                     End While
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, AA * MMF)
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
+                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, Y * MMF)
 
                 Case 12
                     ' The e-mail body block is not printed; the invoice mail has its own text.
-                    While Mid(UCase(s1), 1, 2) <> "/\"
-                        s1 = oRead.ReadLine
-                        If s1 Is Nothing Then Exit While
+                    While Mid(UCase(TemplateLine), 1, 2) <> "/\"
+                        TemplateLine = oRead.ReadLine
+                        If TemplateLine Is Nothing Then Exit While
                     End While
-                    s1 = ""
+                    TemplateLine = ""
 
                 Case 14
                     ' OPER list of the job card's ticked treatments: the same layout as GetPages
@@ -538,32 +538,32 @@ Partial Public Class frmPrint
                     Dim ListOP As Integer = 0
                     Dim ListStartY As Integer = 0
                     Dim BuildHeight As Integer = 275
-                    Dim GBBeforeBox As String = ""
-                    Dim ListLineWidth As Integer = 0
-                    Dim ListMidFix As Integer = 0
+                    Dim BorderSpec As String = ""
+                    Dim BorderLeftX As Integer = 0
+                    Dim BorderEndX As Integer = 0
 
-                    ListText = UCase(s1)
-                    GSTValue = InStr(s1, "[")
-                    s1 = Mid(s1, GSTValue + 1, 5)
-                    s1 = Replace(s1, "]", "")
-                    ListText = Replace(ListText, "[" & s1 & "]", "")
-                    NextRow = Val(s1)
+                    ListText = UCase(TemplateLine)
+                    BracketPos = InStr(TemplateLine, "[")
+                    TemplateLine = Mid(TemplateLine, BracketPos + 1, 5)
+                    TemplateLine = Replace(TemplateLine, "]", "")
+                    ListText = Replace(ListText, "[" & TemplateLine & "]", "")
+                    NextRow = Val(TemplateLine)
                     ListText = Replace(ListText, "OPER", "")
                     ListText = Replace(ListText, ".", "")
                     ListText = Trim(ListText)
 
-                    s1 = oRead.ReadLine
-                    X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    ListStartY = Val(Mid(s1, 10, 3))
-                    BuildHeight = Val(Mid(s1, 14, 3))
-                    ListOP = Val(Mid(s1, 18, 3))
+                    TemplateLine = oRead.ReadLine
+                    X = Val(Mid(TemplateLine, 2, 3))
+                    Y = Val(Mid(TemplateLine, 6, 3))
+                    ListStartY = Val(Mid(TemplateLine, 10, 3))
+                    BuildHeight = Val(Mid(TemplateLine, 14, 3))
+                    ListOP = Val(Mid(TemplateLine, 18, 3))
                     If BuildHeight = 0 Then BuildHeight = 275
-                    If Page > 1 Then AA = ListStartY
+                    If Page > 1 Then Y = ListStartY
                     If Page = 1 Then ListStart = 1
 
                     OperCount = 0
-                    LastInLastOut = 0
+                    FirstOverflow = 0
                     For r As Integer = 0 To dgvTreatments.Rows.Count - 1
                         If dgvTreatments.Rows(r).Cells(0).Value = 1 Then
                             OperCount = OperCount + 1
@@ -599,38 +599,38 @@ Partial Public Class frmPrint
                     If OperCount > 0 Then
                         ' The style line: NONE or empty for no borders, otherwise LINE and/or BOX
                         ' with a pen, then the left X and the width (BOX) or end X (LINE).
-                        s1 = oRead.ReadLine
-                        GBBeforeBox = UCase(s1 & "")
-                        If GBBeforeBox <> "" And InStr(GBBeforeBox, "NONE") = 0 Then
-                            GetPenColor(s1)
-                            GSTValue = InStr(s1, "(")
-                            s1 = Mid(s1, GSTValue + 1, 5)
-                            s1 = Replace(s1, ")", "")
-                            PenWidth = Val(s1)
-                            s1 = oRead.ReadLine
-                            ListLineWidth = Val(Mid(s1, 2, 3))
-                            s1 = oRead.ReadLine
-                            ListMidFix = Val(Mid(s1, 2, 3))
+                        TemplateLine = oRead.ReadLine
+                        BorderSpec = UCase(TemplateLine & "")
+                        If BorderSpec <> "" And InStr(BorderSpec, "NONE") = 0 Then
+                            GetPenColor(TemplateLine)
+                            BracketPos = InStr(TemplateLine, "(")
+                            TemplateLine = Mid(TemplateLine, BracketPos + 1, 5)
+                            TemplateLine = Replace(TemplateLine, ")", "")
+                            PenWidth = Val(TemplateLine)
+                            TemplateLine = oRead.ReadLine
+                            BorderLeftX = Val(Mid(TemplateLine, 2, 3))
+                            TemplateLine = oRead.ReadLine
+                            BorderEndX = Val(Mid(TemplateLine, 2, 3))
                         End If
 
                         For LineLoop As Integer = ListStart To OperCount
                             If ListHeights(LineLoop) > 3 Then ListHeights(LineLoop) = ListHeights(LineLoop) - 1
                             ' An item is drawn only when it ends above the limit; the first that
                             ' does not fit, and all after it, go to the next page.
-                            If AA + NextRow * ListHeights(LineLoop) < BuildHeight And LastInLastOut = 0 Then
-                                ev.Graphics.DrawString(ListLines(LineLoop), PrintFont, TextBrush, X * MMF, AA * MMF)
-                                If InStr(GBBeforeBox, "LINE") Then
+                            If Y + NextRow * ListHeights(LineLoop) < BuildHeight And FirstOverflow = 0 Then
+                                ev.Graphics.DrawString(ListLines(LineLoop), PrintFont, TextBrush, X * MMF, Y * MMF)
+                                If InStr(BorderSpec, "LINE") Then
                                     GPen = New Pen(PenColor, PenWidth)
-                                    ev.Graphics.DrawLine(GPen, ListLineWidth * MMF, (AA - 2) * MMF, ListMidFix * MMF, (AA - 2) * MMF)
+                                    ev.Graphics.DrawLine(GPen, BorderLeftX * MMF, (Y - 2) * MMF, BorderEndX * MMF, (Y - 2) * MMF)
                                 End If
-                                If InStr(GBBeforeBox, "BOX") Then
+                                If InStr(BorderSpec, "BOX") Then
                                     GPen = New Pen(PenColor, PenWidth)
-                                    ev.Graphics.DrawRectangle(GPen, ListLineWidth * MMF, (AA - 2) * MMF, ListMidFix * MMF, NextRow * ListHeights(LineLoop) * MMF)
+                                    ev.Graphics.DrawRectangle(GPen, BorderLeftX * MMF, (Y - 2) * MMF, BorderEndX * MMF, NextRow * ListHeights(LineLoop) * MMF)
                                 End If
                             Else
-                                If LastInLastOut = 0 Then LastInLastOut = LineLoop
+                                If FirstOverflow = 0 Then FirstOverflow = LineLoop
                             End If
-                            AA = AA + NextRow * ListHeights(LineLoop)
+                            Y = Y + NextRow * ListHeights(LineLoop)
                         Next
                     End If
 
@@ -655,8 +655,8 @@ Partial Public Class frmPrint
             ev.HasMorePages = True
             Page = Page + 1
             If Jobcards Then
-                If LastInLastOut > 0 Then
-                    ListStart = LastInLastOut
+                If FirstOverflow > 0 Then
+                    ListStart = FirstOverflow
                 Else
                     ListStart = OperCount + 1
                 End If

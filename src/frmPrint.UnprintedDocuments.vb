@@ -106,7 +106,6 @@ Partial Public Class frmPrint
             & " ORDER BY J.ID "
 
         Dim Conn As New OleDbConnection
-        Dim DA As New OleDbDataAdapter
         Dim DT As New DataTable
         Dim Adapter As OleDbDataAdapter
 
@@ -163,7 +162,6 @@ Partial Public Class frmPrint
         strSQL = strSQL & " ORDER BY T.CERT_ID DESC "
 
         Dim Conn As New OleDbConnection
-        Dim DA As New OleDbDataAdapter
         Dim DT As New DataTable
         Dim Adapter As OleDbDataAdapter
 
@@ -225,7 +223,6 @@ Partial Public Class frmPrint
             & " WHERE D.COY_ID=C.REC_ID AND C.COMPANY_TYPE='CUSTOMER' AND D.PRINTED=0 ORDER BY D.REC_ID DESC "
 
         Dim Conn As New OleDbConnection
-        Dim DA As New OleDbDataAdapter
         Dim DT As New DataTable
         Dim Adapter As OleDbDataAdapter
 
@@ -286,7 +283,6 @@ Partial Public Class frmPrint
         strSQL = strSQL & " ORDER BY  I.REC_ID "
 
         Dim Conn As New OleDbConnection
-        Dim DA As New OleDbDataAdapter
         Dim DT As New DataTable
         Dim Adapter As OleDbDataAdapter
 
@@ -357,8 +353,8 @@ Partial Public Class frmPrint
             Case "DATE"
                 ' DATE converts the cell to a Date and formats it with SDF, while DATETIME shows
                 ' the raw cell value.
-                Dim Fred As Date = dgvCertificates.Rows(Row).Cells(1).Value
-                TextItem = Format(Fred, SDF)
+                Dim CertDate As Date = dgvCertificates.Rows(Row).Cells(1).Value
+                TextItem = Format(CertDate, SDF)
             Case "USERNAME", "USER"
                 ' Appending "" turns a null USERNAME into an empty string.
                 TextItem = dgvCertificates.Rows(Row).Cells(17).Value & ""

@@ -63,7 +63,7 @@ Partial Public Class frmPrint
     Dim InvoiceType As String
     Dim DelNoJBID As Long
     Dim DeliveryNote As String
-    Dim RPECID As Integer
+    Dim RePrintNo As Integer
     Dim EmailINVNo As String
     Dim CustomerEmail As String
     ''' <summary>
