@@ -255,11 +255,9 @@ Partial Public Class frmPurchase
                         If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then
                             ps.PrinterName = CurrentPrinter
                         End If
-                        Dim source As PaperSource
                         For Each paperSrc As PaperSource In ps.PaperSources
                             If paperSrc.SourceName = PrinterTray Then
-                                source = paperSrc
-                                docToPrint.DefaultPageSettings.PaperSource = source
+                                docToPrint.DefaultPageSettings.PaperSource = paperSrc
                             End If
                         Next
                     End If

@@ -24,20 +24,19 @@ Partial Public Class frmPurchase
                     "PRICE=" & Val(txtPrice.Text) & ", " & "UNIT_QTY=" & Val(txtUnitQty.Text) & ", PRICE_PER=" & Val(txtPricePer.Text) & ", NOTES=? WHERE ID=" & ItemRecID
         End If
 
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
 
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtItemLine.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", cboItemNotes.Text)
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.SelectCommand.Parameters.AddWithValue("?", txtItemLine.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", cboItemNotes.Text)
         ' Fill runs the INSERT or UPDATE. Fill loads rows as unchanged, so the Update call after
         ' it sends nothing.
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
         Dim PrevPrice As Single, PrevPricePer As Single, PrevQtyUnit As Single
         ' The line's pricing is read here, before ClearItemLine resets the text boxes to their
         ' defaults.
@@ -71,44 +70,41 @@ Partial Public Class frmPurchase
 
     Private Sub UpdateProductPricing()
         Dim sSQL As String = "UPDATE SUPPLIED_PRODUCTS SET PRICE=" & Val(txtPrice.Text) & ", QTY_UNIT=" & Val(txtUnitQty.Text) & ", PRICE_PER=" & Val(txtPricePer.Text) & "  WHERE REC_ID=" & ProdRecID
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
     End Sub
     Private Sub CheckZeroPer()
         ' This sets every zero PRICE_PER in the table to 1, because PRICE_PER is the divisor in
         ' the TOTAL column of RefreshItems.
         Dim sSQL As String = "UPDATE ORDERED_ITEMS SET PRICE_PER=1 WHERE PRICE_PER=0"
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
     End Sub
     Private Sub RefreshItems()
         ' The column order fixes the cell indexes used below and in dgvItemLines_CellClick: 0 ID,
         ' 1 item, 2 unit qty, 3 qty, 4 price, 5 per, 6 total, 7 notes, 8 product id.
         Dim sSQL As String = "SELECT ID, ITEM_LINE AS 'ITEM', UNIT_QTY AS 'L/Kg/Ea', ITEM_QTY AS 'QTY', FORMAT(PRICE,'0.00##') AS 'PRICE', PRICE_PER AS 'PER', " & _
         "FORMAT(((UNIT_QTY/PRICE_PER)*PRICE)*ITEM_QTY,'0.00') AS 'TOTAL', NOTES, PRODUCT_ID FROM ORDERED_ITEMS WHERE ORDER_ID=" & OrderRecID & " ORDER BY ID"
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
-        dgvItemLines.DataSource = (DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
+        dgvItemLines.DataSource = (dt)
+        Conn.Close()
+        Conn.Dispose()
         With dgvItemLines
             .Columns(0).Visible = False
             .Columns(1).Width = 400 : .Columns(2).Width = 60 : .Columns(3).Width = 50 : .Columns(4).Width = 60
@@ -202,20 +198,19 @@ Partial Public Class frmPurchase
     End Sub
     Private Sub GetVATRate()
         Dim sSQL As String = "SELECT VAT FROM SETTINGS WHERE ID=1"
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
         ' This expects a SETTINGS row with ID 1. A null VAT shows as 0.0.
-        If DplateDs.Rows(0).Item(0) Is System.DBNull.Value Then
+        If dt.Rows(0).Item(0) Is System.DBNull.Value Then
             txtVatRate.Text = "0.0"
         Else
-            txtVatRate.Text = Format(DplateDs.Rows(0).Item(0), "0.0##")
+            txtVatRate.Text = Format(dt.Rows(0).Item(0), "0.0##")
         End If
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Conn.Close()
+        Conn.Dispose()
     End Sub
     Private Sub OrderSelected()
         If dgvOrderList.Rows.Count = 0 Then Exit Sub
@@ -256,19 +251,18 @@ Partial Public Class frmPurchase
         sSQL = "UPDATE ORDERS SET ORDER_VALUE=" & Val(txtOrderValue.Text) & ", VAT=" & Val(txtVatRate.Text) & ", ORDER_METHOD=?, ORDER_PLACED_BY=?," & _
             " ORDER_NO=?, NOTES=?, ORDER_TYPE='CANCELLED'  WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
 
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", cboOrderMethod.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtUsername.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtOrderRef.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtNotes.Text)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.SelectCommand.Parameters.AddWithValue("?", cboOrderMethod.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtUsername.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtOrderRef.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtNotes.Text)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
         RefreshOrders()
         ResetPurchase()
     End Sub
@@ -278,20 +272,19 @@ Partial Public Class frmPurchase
         sSQL = "UPDATE ORDERS SET ORDER_VALUE=" & Val(txtOrderValue.Text) & ", VAT=" & Val(txtVatRate.Text) & ", ORDER_METHOD=?, ORDER_PLACED_BY=?," & _
             " ORDER_NO=?, NOTES=?, ORDER_TYPE=?, DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
 
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", cboOrderMethod.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtUsername.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtOrderRef.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtNotes.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", cboOrderType.Text)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.SelectCommand.Parameters.AddWithValue("?", cboOrderMethod.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtUsername.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtOrderRef.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtNotes.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", cboOrderType.Text)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
         btnSave.Enabled = False
         btnPrint.Enabled = True
 
@@ -305,47 +298,44 @@ Partial Public Class frmPurchase
         If OrderRecID = 0 Then Exit Sub
         Dim sSQL As String
         sSQL = "UPDATE ORDERS SET DATE_REC=FORMAT(#" & dtpRec.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
     End Sub
     Private Sub UpdateSupplierOrderDate()
         Dim sSQL As String
         sSQL = "UPDATE COMPANIES SET LAST_ORDER=FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss')  WHERE COMPANY_TYPE='SUPPLIER' AND REC_ID=" & CoyRecID
 
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
     End Sub
     Private Sub CreatePurchaseOrder()
         Dim sSQL As String
         ' The new order's ID is one above the highest purchase, requisition or cancelled order ID,
         ' as these share ORDERED_ITEMS.ORDER_ID and the UPDATEs by REC_ID.
         sSQL = "SELECT MAX(REC_ID) FROM ORDERS WHERE ORDER_TYPE='PURCHASE' OR ORDER_TYPE='REQUISITION' OR ORDER_TYPE='CANCELLED'"
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
         ' With no purchase orders, MAX returns null, so numbering starts at 1.
-        If DplateDs.Rows(0).Item(0) Is System.DBNull.Value Then
+        If dt.Rows(0).Item(0) Is System.DBNull.Value Then
             OrderRecID = 1
         Else
-            If DplateDs.Rows.Count > 0 Then
-                OrderRecID = DplateDs.Rows(0).Item(0) + 1
+            If dt.Rows.Count > 0 Then
+                OrderRecID = dt.Rows(0).Item(0) + 1
 
             Else
                 OrderRecID = 1
@@ -360,16 +350,16 @@ Partial Public Class frmPurchase
             "VALUES(" & OrderRecID & ", FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'))"
 
         ' This reuses the same connection and table. Fill opens and closes the connection itself.
-        DplateAdp = New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", cboOrderType.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", cboOrderMethod.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtUsername.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtNotes.Text)
-        DplateAdp.SelectCommand.Parameters.AddWithValue("?", txtOrderRef.Text)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        da = New OleDbDataAdapter(sSQL, Conn)
+        da.SelectCommand.Parameters.AddWithValue("?", cboOrderType.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", cboOrderMethod.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtUsername.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtNotes.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtOrderRef.Text)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
         ' The supplier's LAST_ORDER is stamped only when a new order header is created.
         UpdateSupplierOrderDate()
     End Sub
@@ -407,15 +397,14 @@ Partial Public Class frmPurchase
         Dim sSQL As String
         sSQL = "DELETE FROM ORDERED_ITEMS WHERE ID=" & ItemRecID
 
-        Dim DplateCon As New OleDbConnection
-        Dim DPlateCmd As New OleDbDataAdapter
-        Dim DplateDs As New DataTable
-        DplateCon.ConnectionString = ValdaviaDBCS
-        Dim DplateAdp As New OleDbDataAdapter(sSQL, DplateCon)
-        DplateAdp.Fill(DplateDs)
-        DplateAdp.Update(DplateDs)
-        DplateCon.Close()
-        DplateCon.Dispose()
+        Dim Conn As New OleDbConnection
+        Dim dt As New DataTable
+        Conn.ConnectionString = ValdaviaDBCS
+        Dim da As New OleDbDataAdapter(sSQL, Conn)
+        da.Fill(dt)
+        da.Update(dt)
+        Conn.Close()
+        Conn.Dispose()
         ' The grid still holds the deleted row here. The caller's RefreshItems recounts pages
         ' afterwards.
         If dgvItemLines.Rows.Count > 0 Then

@@ -37,10 +37,10 @@ Partial Public Class frmPurchase
         Dim ItemY As Integer = 0
         Dim Item2X As Integer = 0
         Dim Item2Y As Integer = 0
-        Dim Point1 As Pen
-        Dim PenIndex As Short
+        Dim LinePen As Pen
+        Dim BracketPos As Short
         Dim ContentIndex As Short
-        Dim CommaIndex As Short
+        Dim RowSpacing As Short
         Dim PrintIndex As Short
         ' Template units are multiplied by this before drawing. For example, X050 lands at 197.5.
         Dim ScaleFactor As Single = 3.95
@@ -92,8 +92,7 @@ Partial Public Class frmPurchase
             Select Case sFunction
                     'Draw Text with variable maximum length  textbrush
                 Case 1
-                    VariableName = UCase(sText)
-                    GetText(VariableName)
+                    GetText(UCase(sText))
                     'Get the XY for the text line
                     sText = oRead.ReadLine() 'Get a line of text from the file
                     ' Coordinate lines have the form X050Y120: three digits after X in column 1
@@ -118,13 +117,13 @@ Partial Public Class frmPurchase
                     GetPenColor(sText)
 
                     'Strip out the cm/mm setting
-                    PenIndex = InStr(sText, "(")
+                    BracketPos = InStr(sText, "(")
                     ' The width is taken from up to five characters after the first "(" with ")"
                     ' removed. For example, LINE(0.5) gives 0.5.
-                    sText = Mid(sText, PenIndex + 1, 5)
+                    sText = Mid(sText, BracketPos + 1, 5)
                     sText = Replace(sText, ")", "")
                     pixels = Val(sText)
-                    Point1 = New Pen(PenColor, pixels)
+                    LinePen = New Pen(PenColor, pixels)
                     sText = oRead.ReadLine() 'Get a line of text fromy the file
 
                     ItemX = Val(Mid(sText, 2, 3)) 'Start X
@@ -135,8 +134,8 @@ Partial Public Class frmPurchase
                     ' and height, because DrawRectangle takes a size, not a corner.
                     Item2X = Val(Mid(sText, 2, 3)) 'End X
                     Item2Y = Val(Mid(sText, 6, 3)) 'End Y
-                    ev.Graphics.DrawLine(Point1, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
-                    Point1.Dispose()
+                    ev.Graphics.DrawLine(LinePen, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
+                    LinePen.Dispose()
                 Case 4
                     Try
 
@@ -188,10 +187,10 @@ Partial Public Class frmPurchase
                 Case 5
                     GetTextBrush(sText)
                     'Strip out the font size here
-                    PenIndex = InStr(sText, "(")
+                    BracketPos = InStr(sText, "(")
                     ' For example, FONT(12) gives size 12. The next two lines hold the font name
                     ' and a style line; any line containing TRUE gives bold.
-                    sText = Mid(sText, PenIndex + 1, 5)
+                    sText = Mid(sText, BracketPos + 1, 5)
                     sText = Replace(sText, ")", "")
                     FontSize = Val(sText)
 
@@ -214,11 +213,11 @@ Partial Public Class frmPurchase
                     ' For example, LIST.QTY[6] gives VariableName QTY and a row spacing of 6
                     ' template units.
                     VariableName = UCase(sText)
-                    PenIndex = InStr(sText, "[")
-                    sText = Mid(sText, PenIndex + 1, 5)
+                    BracketPos = InStr(sText, "[")
+                    sText = Mid(sText, BracketPos + 1, 5)
                     sText = Replace(sText, "]", "")
                     VariableName = Replace(VariableName, "[" & sText & "]", "")
-                    CommaIndex = Val(sText)
+                    RowSpacing = Val(sText)
                     VariableName = Replace(VariableName, "LIST", "")
                     VariableName = Replace(VariableName, ".", "")
                     VariableName = Trim(VariableName)
@@ -236,7 +235,7 @@ Partial Public Class frmPurchase
                             For PrintIndex = 1 To 7
                                 If ThisCompany(PrintIndex) <> "" Then
                                     ev.Graphics.DrawString(ThisCompany(PrintIndex), NewFont, TextBrush, ItemX * ScaleFactor, ItemY * ScaleFactor)
-                                    ItemY = ItemY + CommaIndex
+                                    ItemY = ItemY + RowSpacing
                                 End If
                             Next
 
@@ -245,7 +244,7 @@ Partial Public Class frmPurchase
                             For PrintIndex = 1 To 7
                                 If SupplierAddress(PrintIndex) <> "" Then
                                     ev.Graphics.DrawString(SupplierAddress(PrintIndex), NewFont, TextBrush, ItemX * ScaleFactor, ItemY * ScaleFactor)
-                                    ItemY = ItemY + CommaIndex
+                                    ItemY = ItemY + RowSpacing
                                 End If
                             Next
 
@@ -367,7 +366,7 @@ Partial Public Class frmPurchase
                         If ListFinish > RecordIndex Then ListFinish = RecordIndex
                         For PrintIndex = ListStart To ListFinish
                             ev.Graphics.DrawString(ListString(PrintIndex), NewFont, TextBrush, ItemX * ScaleFactor, ItemY * ScaleFactor)
-                            ItemY = ItemY + CommaIndex
+                            ItemY = ItemY + RowSpacing
                         Next
                     Else
                         ' Address lists and unknown names leave RecordIndex at 0. Setting it to
@@ -378,8 +377,8 @@ Partial Public Class frmPurchase
 
                 Case 8
                     If InStr(UCase(sText), "TRAY") <> 0 Then
-                        PenIndex = InStr(sText, "(")
-                        sText = Mid(sText, PenIndex + 1, 5)
+                        BracketPos = InStr(sText, "(")
+                        sText = Mid(sText, BracketPos + 1, 5)
                         sText = Replace(sText, ")", "")
                         ContentIndex = Val(sText)
                         '.........Not used
@@ -388,11 +387,11 @@ Partial Public Class frmPurchase
                     'Draw variable penstyle thick lines
                 Case 10
                     GetPenColor(sText) 'Get the pen color
-                    PenIndex = InStr(sText, "(")
-                    sText = Mid(sText, PenIndex + 1, 5)
+                    BracketPos = InStr(sText, "(")
+                    sText = Mid(sText, BracketPos + 1, 5)
                     sText = Replace(sText, ")", "")
                     pixels = Val(sText) 'Get size of box lines here
-                    Point1 = New Pen(PenColor, pixels)
+                    LinePen = New Pen(PenColor, pixels)
 
                     sText = oRead.ReadLine() 'Get a line of text from the file
                     ItemX = Val(Mid(sText, 2, 3))
@@ -401,8 +400,8 @@ Partial Public Class frmPurchase
                     Item2X = Val(Mid(sText, 2, 3))
                     Item2Y = Val(Mid(sText, 6, 3))
 
-                    ev.Graphics.DrawRectangle(Point1, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
-                    Point1.Dispose()
+                    ev.Graphics.DrawRectangle(LinePen, ItemX * ScaleFactor, ItemY * ScaleFactor, Item2X * ScaleFactor, Item2Y * ScaleFactor)
+                    LinePen.Dispose()
 
                     'paragraph text
                 Case 11
@@ -443,8 +442,7 @@ Partial Public Class frmPurchase
                     drawFormat.Trimming = StringTrimming.Word
                     drawFormat.FormatFlags = StringFormatFlags.LineLimit
 
-                    VariableName = UCase(sText)
-                    GetText(VariableName)
+                    GetText(UCase(sText))
                     'Get the XY for the text line
                     sText = oRead.ReadLine() 'Get a line of text from the file
                     ItemX = Val(Mid(sText, 2, 3))

@@ -252,7 +252,6 @@ Partial Public Class frmPurchase
         '----------------------------------------
         EmailTimeSQL = "SELECT PDF_TIME " & " FROM SETTINGS" & " WHERE ID=1"
         Dim EmailTimeCon As New OleDbConnection
-        Dim EmailTimeCmd As OleDbCommand
         EmailTimeAdp = New OleDbDataAdapter
         EmailTimeDT = New DataTable
         EmailTimeCon.ConnectionString = ValdaviaDBCS
@@ -270,11 +269,8 @@ Partial Public Class frmPurchase
     End Sub
     Private Sub btnEmailPDF_Click(sender As Object, e As EventArgs) Handles btnEmailPDF.Click
 
-        Dim PrinterX As String
-        Dim PrintX As Integer
         Dim CurrentPageNo As Integer
         Dim PDoc As Printing.PrintDocument
-        Dim PaperTray As Printing.PaperSource
         Dim NewPrinterSettings As Printing.PrinterSettings
         ' On-stop accounts are refused before anything is printed, and the form is reset.
         If OnStop = 1 Then
@@ -313,8 +309,7 @@ Partial Public Class frmPurchase
                     ' by exact SourceName against that printer's sources.
                     For Each NewTray As Printing.PaperSource In NewPrinterSettings.PaperSources
                         If NewTray.SourceName = PrinterTray Then
-                            PaperTray = NewTray
-                            PDoc.DefaultPageSettings.PaperSource = PaperTray
+                            PDoc.DefaultPageSettings.PaperSource = NewTray
                         End If
                     Next
                 End If
@@ -474,7 +469,7 @@ Partial Public Class frmPurchase
         If e.KeyChar = ChrW(Keys.Enter) Then
             ' Enter is replaced by char 0, which still counts as a control character, so it is not
             ' blocked below.
-            e.KeyChar = ChrW(0)
+            e.KeyChar = vbNullChar
 
             SearchRecord()
         End If

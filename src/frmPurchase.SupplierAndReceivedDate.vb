@@ -17,7 +17,7 @@ Partial Public Class frmPurchase
         cmd.Fill(dt)
         cmd.Update(dt)
         Dim myCount As Int16 = dt.Rows(0)(0) + 0
-        btnAttachments.Text = "Attachments (" & CStr(myCount) & ")"
+        btnAttachments.Text = "Attachments (" & myCount & ")"
         con.Close()
         con.Dispose()
 

@@ -57,7 +57,7 @@ Partial Public Class frmQuality
     Private Sub btnOpenDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenDocument.Click
         ' The full path is rebuilt as ServerPath + stored folder + file name, the same way it was
         ' split when the file was chosen.
-        DocumentToOpen = ServerPath & (Me.txtDocumentPath.Text & (CType(Me.txtDocument.Text, String)))
+        DocumentToOpen = ServerPath & (Me.txtDocumentPath.Text & Me.txtDocument.Text)
         Try
             Process.Start(DocumentToOpen)
         Catch ex As Exception
@@ -126,38 +126,35 @@ Partial Public Class frmQuality
             Exit Sub
         End If
 
-        Dim FirstFilename As String = ""
-        Dim SecondFilename As String = ""
-
-        FirstFilename = filAttachedDocuments.FileName
+        Dim DocumentFileName As String = ""
 
         ' Chr(39) is the apostrophe, and names containing it are turned away.
-        If InStr(FirstFilename, Chr(39)) <> 0 Then
+        If InStr(Filename, Chr(39)) <> 0 Then
             MsgBox("This file name contains a charactor (') that is not compatible with the database system." & vbCrLf & "Either rename the file or select another file", vbOKOnly + vbExclamation, "Document File")
-            FirstFilename = ""
+            Filename = ""
             Exit Sub
         End If
 
         Dim LenFirstFileName As Int16 = 0
-        LenFirstFileName = Len(FirstFilename)
+        LenFirstFileName = Len(Filename)
 
-        Dim Backslash As Int16 = 0
+        Dim FileNameStart As Int16 = 0
 
-        ' This scans backwards for the last backslash. Backslash becomes the position just after
+        ' This scans backwards for the last backslash. FileNameStart becomes the position just after
         ' it, where the file name starts. For "X:\Q\NCR\rep.doc" (16 chars) the last "\" is at 9,
         ' so Mid(..., 10, 7) gives "rep.doc".
         For i As Integer = LenFirstFileName To 1 Step -1
-            If Mid(FirstFilename, i, 1) = "\" And Backslash = 0 Then
-                Backslash = i + 1
+            If Mid(Filename, i, 1) = "\" And FileNameStart = 0 Then
+                FileNameStart = i + 1
                 Exit For
             End If
         Next
-        SecondFilename = Mid(FirstFilename, Backslash, LenFirstFileName + 1 - Backslash)
+        DocumentFileName = Mid(Filename, FileNameStart, LenFirstFileName + 1 - FileNameStart)
 
-        Me.txtDocument.Text = SecondFilename
-        'NOW PUT THE FIRST FILENAME INTO THE OTHER PATH BOX AFTER REMOVING THE SECONDFILENAME PART
-        Me.txtDocumentPath.Text = Replace(FirstFilename, ServerPath, "")
-        Me.txtDocumentPath.Text = Replace(Me.txtDocumentPath.Text, SecondFilename, "")
+        Me.txtDocument.Text = DocumentFileName
+        'NOW PUT THE FILENAME INTO THE OTHER PATH BOX AFTER REMOVING THE DOCUMENTFILENAME PART
+        Me.txtDocumentPath.Text = Replace(Filename, ServerPath, "")
+        Me.txtDocumentPath.Text = Replace(Me.txtDocumentPath.Text, DocumentFileName, "")
         pnlAttachedDocuments.Visible = True
     End Sub
 
@@ -403,10 +400,10 @@ Partial Public Class frmQuality
     End Sub
 
     Private Sub txtSearch_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSearch.KeyPress
-        ' Enter runs the search and is replaced by Chr(0). Chr(0) is a control character, so the
+        ' Enter runs the search and is replaced by vbNullChar. vbNullChar is a control character, so the
         ' filter below lets it through without adding text.
         If e.KeyChar = ChrW(Keys.Enter) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = vbNullChar
             SearchRecord()
         End If
         ' Only digits and control keys such as Backspace reach the search box.

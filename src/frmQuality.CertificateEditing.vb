@@ -392,7 +392,6 @@ Partial Public Class frmQuality
     End Sub
 
     Private Sub btnEditCertificate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditCertificate.Click
-        Dim CertText As String
         If dgvCertificates.Rows.Count = 0 Then
             Exit Sub
         End If
@@ -406,7 +405,6 @@ Partial Public Class frmQuality
         txtCertificateDate.Text = dgvCertificates.CurrentRow.Cells(1).Value
         txtCustomer.Text = dgvCertificates.CurrentRow.Cells(2).Value
         txtCertificateText.Text = dgvCertificates.CurrentRow.Cells(3).Value
-        CertText = dgvCertificates.CurrentRow.Cells(3).Value + ""
 
 
         txtCertificateNotes.Text = dgvCertificates.CurrentRow.Cells(4).Value

@@ -16,14 +16,13 @@ Partial Public Class frmQuality
         Dim lineitem As Short = 0
         Dim fixedtext As String = ""
         Dim ListText As String = ""
-        Dim texted As String = ""
 
         Dim X As Integer = 0
-        Dim AA As Integer = 0
+        Dim Y As Integer = 0
         Dim W As Integer = 0
         Dim H As Integer = 0
 
-        Dim GSTValue As Short = 0
+        Dim BracketPos As Short = 0
         Dim NextRow As Short = 0
         Dim ColumnNo As Short = 0
 
@@ -55,7 +54,6 @@ Partial Public Class frmQuality
         ' The loop ends on an ENDF line or at the end of the file.
         While UCase(s1) <> "ENDF"
             fixedtext = ""
-            texted = ""
             ' The colour resets to black for every item, so a LINE or BOX colour never carries
             ' over to the next one.
             PenColor = Color.Black
@@ -82,17 +80,16 @@ Partial Public Class frmQuality
             Select Case lineitem
 
                 Case 1
-                    texted = UCase(s1)
                     ' TextItem is what gets drawn after GetText receives the upper-cased keyword
                     ' line.
-                    Call GetText(texted)
+                    Call GetText(UCase(s1))
                     s1 = oRead.ReadLine
                     ' Coordinate lines have a fixed layout, X###Y###, with X in characters 2-4 and
                     ' Y in 6-8, both scaled by MMF. "X020Y045" gives 20 and 45, but "X20Y45" would
                     ' read as 20 and 5.
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, X * MMF, AA * MMF)
+                    Y = Val(Mid(s1, 6, 3))
+                    ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, X * MMF, Y * MMF)
 
                 Case 2
                     ' Only the exact case "FixedText." is stripped, and every $ prints as £.
@@ -100,27 +97,27 @@ Partial Public Class frmQuality
                     fixedtext = Replace(fixedtext, "$", "£")
                     s1 = oRead.ReadLine
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, AA * MMF)
+                    Y = Val(Mid(s1, 6, 3))
+                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, Y * MMF)
 
 
                 Case 3
                     Call GetPenColor(s1)
                     ' The width is read from up to five characters after "(", so "Line(2.5)" gives
                     ' 2.5. With no "(" the width reads as 0.
-                    GSTValue = InStr(s1, "(")
-                    s1 = Mid(s1, GSTValue + 1, 5)
+                    BracketPos = InStr(s1, "(")
+                    s1 = Mid(s1, BracketPos + 1, 5)
                     s1 = Replace(s1, ")", "")
                     PenWidth = Val(s1)
                     GPen = New Pen(PenColor, PenWidth)
                     s1 = oRead.ReadLine
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
+                    Y = Val(Mid(s1, 6, 3))
                     s1 = oRead.ReadLine
                     W = Val(Mid(s1, 2, 3))
                     H = Val(Mid(s1, 6, 3))
                     ' For LINE the second coordinate line is the end point, not a size.
-                    ev.Graphics.DrawLine(GPen, X * MMF, AA * MMF, W * MMF, H * MMF)
+                    ev.Graphics.DrawLine(GPen, X * MMF, Y * MMF, W * MMF, H * MMF)
                     GPen.Dispose()
 
                 Case 4
@@ -168,7 +165,7 @@ Partial Public Class frmQuality
                         ' missing image never leaves the reader on the wrong line.
                         s1 = oRead.ReadLine
                         X = Val(Mid(s1, 2, 3))
-                        AA = Val(Mid(s1, 6, 3))
+                        Y = Val(Mid(s1, 6, 3))
                         s1 = oRead.ReadLine
                         W = Val(Mid(s1, 2, 3))
                         H = Val(Mid(s1, 6, 3))
@@ -187,7 +184,7 @@ Partial Public Class frmQuality
 
                         If ImagePath <> "" Then
                             Using img As Image = Image.FromFile(ImagePath)
-                                ev.Graphics.DrawImage(img, X * MMF, AA * MMF, W * MMF, H * MMF)
+                                ev.Graphics.DrawImage(img, X * MMF, Y * MMF, W * MMF, H * MMF)
                             End Using
                         End If
                     Catch
@@ -195,8 +192,8 @@ Partial Public Class frmQuality
 
                 Case 5
                     Call GetTextBrush(s1)
-                    GSTValue = InStr(s1, "(")
-                    s1 = Mid(s1, GSTValue + 1, 5)
+                    BracketPos = InStr(s1, "(")
+                    s1 = Mid(s1, BracketPos + 1, 5)
                     s1 = Replace(s1, ")", "")
                     ' The size comes from the parentheses, as the width does for LINE, so
                     ' "Font(12)" gives 12. The next two lines hold the font name and a bold flag
@@ -225,8 +222,8 @@ Partial Public Class frmQuality
                     ' "List.PartNo[5]" gives NextRow 5 and ListText "PARTNO". Without brackets the
                     ' first five characters are read instead, NextRow becomes 0 and every row
                     ' prints on the same spot.
-                    GSTValue = InStr(s1, "[")
-                    s1 = Mid(s1, GSTValue + 1, 5)
+                    BracketPos = InStr(s1, "[")
+                    s1 = Mid(s1, BracketPos + 1, 5)
                     s1 = Replace(s1, "]", "")
                     ListText = Replace(ListText, "[" & s1 & "]", "")
                     NextRow = Val(s1)
@@ -238,7 +235,7 @@ Partial Public Class frmQuality
 
                     s1 = oRead.ReadLine
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
+                    Y = Val(Mid(s1, 6, 3))
 
                     ' Filling starts at index 1 and index 0 is never used, so the array is sized to
                     ' hold one entry for every grid row.
@@ -265,16 +262,16 @@ Partial Public Class frmQuality
                             ' gap.
                             For I As Integer = 1 To 7
                                 If ThisCompany(I) <> "" Then
-                                    ev.Graphics.DrawString(ThisCompany(I), PrintFont, TextBrush, X * MMF, AA * MMF)
-                                    AA = AA + NextRow
+                                    ev.Graphics.DrawString(ThisCompany(I), PrintFont, TextBrush, X * MMF, Y * MMF)
+                                    Y = Y + NextRow
                                 End If
                             Next
 
                         Case "COMPANYADDRESS"
                             For I As Integer = 1 To 7
                                 If CustomerAddress(I) <> "" Then
-                                    ev.Graphics.DrawString(CustomerAddress(I), PrintFont, TextBrush, X * MMF, AA * MMF)
-                                    AA = AA + NextRow
+                                    ev.Graphics.DrawString(CustomerAddress(I), PrintFont, TextBrush, X * MMF, Y * MMF)
+                                    Y = Y + NextRow
                                 End If
                             Next
 
@@ -587,8 +584,8 @@ Partial Public Class frmQuality
                         ' ListStart must be at least 1 because the array is filled from index 1. A
                         ' window past the end draws nothing.
                         For z As Short = ListStart To ListFinish
-                            ev.Graphics.DrawString(ListArray(z), PrintFont, TextBrush, X * MMF, AA * MMF)
-                            AA = AA + NextRow
+                            ev.Graphics.DrawString(ListArray(z), PrintFont, TextBrush, X * MMF, Y * MMF)
+                            Y = Y + NextRow
                         Next
                     Else
                         ' Address blocks, unknown list names and lists with no selected rows all
@@ -598,20 +595,20 @@ Partial Public Class frmQuality
 
                 Case 10
                     Call GetPenColor(s1)
-                    GSTValue = InStr(s1, "(")
-                    s1 = Mid(s1, GSTValue + 1, 5)
+                    BracketPos = InStr(s1, "(")
+                    s1 = Mid(s1, BracketPos + 1, 5)
                     s1 = Replace(s1, ")", "")
                     PenWidth = Val(s1)
                     GPen = New Pen(PenColor, PenWidth)
                     s1 = oRead.ReadLine
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
+                    Y = Val(Mid(s1, 6, 3))
                     s1 = oRead.ReadLine
                     W = Val(Mid(s1, 2, 3))
                     H = Val(Mid(s1, 6, 3))
                     ' Here W and H are width and height, unlike LINE, where they are the end
                     ' point.
-                    ev.Graphics.DrawRectangle(GPen, X * MMF, AA * MMF, W * MMF, H * MMF)
+                    ev.Graphics.DrawRectangle(GPen, X * MMF, Y * MMF, W * MMF, H * MMF)
                     GPen.Dispose()
 
                 Case 11
@@ -626,8 +623,8 @@ Partial Public Class frmQuality
                     End While
 
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
-                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, AA * MMF)
+                    Y = Val(Mid(s1, 6, 3))
+                    ev.Graphics.DrawString(fixedtext, PrintFont, TextBrush, X * MMF, Y * MMF)
 
                 Case 12
                     EmailBody = ""
@@ -648,11 +645,10 @@ Partial Public Class frmQuality
                     ' height is dropped rather than cut through.
                     sf.FormatFlags = StringFormatFlags.LineLimit
 
-                    texted = UCase(s1)
-                    Call GetText(texted)
+                    Call GetText(UCase(s1))
                     s1 = oRead.ReadLine
                     X = Val(Mid(s1, 2, 3))
-                    AA = Val(Mid(s1, 6, 3))
+                    Y = Val(Mid(s1, 6, 3))
                     ' For WRAP the second coordinate line gives the box width and height.
                     s1 = oRead.ReadLine
                     PrintWidth = Val(Mid(s1, 2, 3))
@@ -660,7 +656,7 @@ Partial Public Class frmQuality
                     ' Only wrapped text is shifted by PDFOffset; every other item prints at its
                     ' template position.
                     X = X + PDFOffset
-                    Dim rf As New RectangleF((X * MMF), ((AA) * MMF), ((PrintWidth) * MMF), ((PrintHeight) * MMF))
+                    Dim rf As New RectangleF((X * MMF), ((Y) * MMF), ((PrintWidth) * MMF), ((PrintHeight) * MMF))
                     ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, rf, sf)
 
                 Case 9

@@ -289,7 +289,6 @@ Partial Public Class frmQuality
 
 
                     If PrinterTray <> "" Then
-                        Dim thisPaperSource As PaperSource
                         ' The tray names come from the document's printer, or from the default
                         ' printer when none is named. If no name matches, the page keeps its default
                         ' source.
@@ -299,8 +298,7 @@ Partial Public Class frmQuality
                         End If
                         For Each p As PaperSource In ps.PaperSources
                             If p.SourceName = PrinterTray Then
-                                thisPaperSource = p
-                                PageToPrint.DefaultPageSettings.PaperSource = thisPaperSource
+                                PageToPrint.DefaultPageSettings.PaperSource = p
                             End If
                         Next
 
@@ -352,12 +350,11 @@ Partial Public Class frmQuality
         Conn.Open()
         Try
 
-        Dim Sql, SqlCmd As String : Sql = ""
+        Dim Sql As String : Sql = ""
         Sql = "UPDATE CERTIFICATES SET PRINTED=1 WHERE CERT_ID=" & CertRecID
-        SqlCmd = Sql
         ' Fill executes the UPDATE as its select command. No rows come back, so Update has nothing
         ' further to write.
-        Adaptor = New OleDbDataAdapter(SqlCmd, Conn)
+        Adaptor = New OleDbDataAdapter(Sql, Conn)
         Adaptor.Fill(DataSet)
         Adaptor.Update(DataSet)
 

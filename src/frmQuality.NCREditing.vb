@@ -289,14 +289,14 @@ Partial Public Class frmQuality
     Private Sub UpdateNCR()
 
         Dim sSQL As String
-        Dim sUser As String
-        sUser = ""
+        Dim LastUpdateText As String
+        LastUpdateText = ""
         ' LAST_UPDATE holds the save time in dd/MM/yyyy HH:mm:ss form, followed by " by " and the
         ' user when one is known.
         If User = "" Then
-            sUser = Format(Now(), "dd/MM/yyyy HH:mm:ss")
+            LastUpdateText = Format(Now(), "dd/MM/yyyy HH:mm:ss")
         Else
-            sUser = Format(Now(), "dd/MM/yyyy HH:mm:ss") & " by " & User
+            LastUpdateText = Format(Now(), "dd/MM/yyyy HH:mm:ss") & " by " & User
         End If
 
         sSQL = "UPDATE NCR SET NCR_USER=?" _
@@ -331,7 +331,7 @@ Partial Public Class frmQuality
         objDBConnection1.ConnectionString = ValdaviaDBCS
         objDBAdapter1 = New OleDb.OleDbDataAdapter(sSQL, objDBConnection1)
         ' There are 15 positional markers here. The first 14 follow the same order as NewNCR, and
-        ' sUser fills the LAST_UPDATE marker just before WHERE. Adding a column means inserting
+        ' LastUpdateText fills the LAST_UPDATE marker just before WHERE. Adding a column means inserting
         ' its value at the matching position.
         With objDBAdapter1.SelectCommand.Parameters
             .AddWithValue("?", txtNCRRaisedBy.Text)
@@ -348,7 +348,7 @@ Partial Public Class frmQuality
             .AddWithValue("?", cboNCCode.Text)
             .AddWithValue("?", cboRCCode.Text)
             .AddWithValue("?", cboCACode.Text)
-            .AddWithValue("?", sUser)
+            .AddWithValue("?", LastUpdateText)
         End With
         objDBAdapter1.Fill(dt)
         objDBAdapter1.Update(dt)
@@ -620,7 +620,7 @@ Partial Public Class frmQuality
     End Sub
 
     Private Sub txtNCRJobNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNCRJobNo.KeyPress
-        If e.KeyChar = Chr(13) And Len(txtNCRJobNo.Text) > 6 Then
+        If e.KeyChar = ChrW(Keys.Enter) And Len(txtNCRJobNo.Text) > 6 Then
             ' Replacing the key with a null character stops Enter reaching the text box.
             e.KeyChar = vbNullChar
 
@@ -637,7 +637,7 @@ Partial Public Class frmQuality
 
     End Sub
     Private Sub txtNCRNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNCRNo.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             e.KeyChar = vbNullChar
             OpenNCR()
         End If
@@ -708,7 +708,7 @@ Partial Public Class frmQuality
                 Exit Sub
             End If
             Dim AttachedFileName As String = ""
-            Dim Path As String = ""
+            Dim DocumentFileName As String = ""
             AttachedFileName = filAttachedDocuments.FileName
             ' Names containing an apostrophe are refused outright.
             If InStr(AttachedFileName, "'") <> 0 Then
@@ -731,13 +731,13 @@ Partial Public Class frmQuality
                     Exit For
                 End If
             Next intFor
-            Path = Mid(AttachedFileName, iStart, iLen + 1 - iStart)
+            DocumentFileName = Mid(AttachedFileName, iStart, iLen + 1 - iStart)
 
-            txtDocument.Text = Path
+            txtDocument.Text = DocumentFileName
             ' For a file chosen as ServerPath & "QA\Report.pdf", txtDocument gets "Report.pdf" and
             ' txtDocumentPath gets "QA\".
             txtDocumentPath.Text = Replace(AttachedFileName, ServerPath, "")
-            txtDocumentPath.Text = Replace(txtDocumentPath.Text, Path, "")
+            txtDocumentPath.Text = Replace(txtDocumentPath.Text, DocumentFileName, "")
             pnlAttachedDocuments.Visible = True
             btnAddUpdateDocument.Text = "Add"
         End If

@@ -702,10 +702,10 @@ Partial Public Class frmQuality
     Private Sub tmrPanelMove_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPanelMove.Tick
         Dim CurrentPosition As Point = Me.Location
         Dim CurrentCursorPosition As Point = Cursor.Position
-        Dim CursorPosition As New Point(85, 125)
+        Dim PanelOffset As New Point(85, 125)
         ' The panel follows the cursor in form coordinates less a fixed offset. With the cursor at
         ' (500,400) and the form at (100,50), it goes to (315,225).
-        pnlCustomerNotes.Location = CurrentCursorPosition - CurrentPosition - CursorPosition
+        pnlCustomerNotes.Location = CurrentCursorPosition - CurrentPosition - PanelOffset
 
         ' Reaching any edge pins the panel just inside it and stops the drag.
         If pnlCustomerNotes.Top <= 0 Then
@@ -825,12 +825,9 @@ Partial Public Class frmQuality
                     ' there. If names repeat, the last match wins.
                     Dim aInstalledPrinters As New PrinterSettings
 
-                    Dim myTray As PaperSource
-
                     For Each oPaperSource As PaperSource In aInstalledPrinters.PaperSources
                         If oPaperSource.SourceName = PrinterTray Then
-                            myTray = oPaperSource
-                            pd.DefaultPageSettings.PaperSource = myTray
+                            pd.DefaultPageSettings.PaperSource = oPaperSource
                         End If
 
                     Next

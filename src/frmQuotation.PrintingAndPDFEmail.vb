@@ -37,21 +37,21 @@ Partial Public Class frmQuotation
         Try
 
             Dim sr As New StreamReader(LocalPath & "Output\Printer.inf")
-            Dim a As String = ""
+            Dim PrinterLine As String = ""
             Dim DocName As String = ""
             Dim PrtName As String = ""
             Dim Pos As Short = 0
-            While UCase(a) <> "END"
-                a = sr.ReadLine
-                If a Is Nothing Then Exit While
-                Pos = InStr(a, "=")
+            While UCase(PrinterLine) <> "END"
+                PrinterLine = sr.ReadLine
+                If PrinterLine Is Nothing Then Exit While
+                Pos = InStr(PrinterLine, "=")
                 DocName = ""
                 PrtName = ""
                 If Pos > 0 Then
-                    DocName = Mid(a, 1, Pos - 1)
+                    DocName = Mid(PrinterLine, 1, Pos - 1)
                     ' Takes at most 100 characters after the first "=", so a printer name may
                     ' itself contain "=".
-                    PrtName = Mid(a, Pos + 1, 100)
+                    PrtName = Mid(PrinterLine, Pos + 1, 100)
                 End If
                 If UCase(DocumentType) = UCase(DocName) & ".DXOF" Then CurrentPrinter = PrtName
 
@@ -114,8 +114,7 @@ Partial Public Class frmQuotation
                     If CurrentPrinter <> "" And CurrentPrinter <> "<Default>" Then MyPrintSettings1.PrinterName = CurrentPrinter
                     For Each PrSource As PaperSource In MyPrintSettings1.PaperSources
                         If PrSource.SourceName = PrinterTray Then
-                            Dim MyPaperSource As PaperSource = PrSource
-                            PrintDoc.DefaultPageSettings.PaperSource = MyPaperSource
+                            PrintDoc.DefaultPageSettings.PaperSource = PrSource
                         End If
                     Next
                 End If
@@ -153,34 +152,34 @@ Partial Public Class frmQuotation
     ''' landscape orientation and RecordMax, then shows them on the status bar.
     ''' </summary>
     Private Sub GetPrinterSettings()
-        Dim start As String
+        Dim LayoutLine As String
         Dim Loc As Object
-        start = ""
+        LayoutLine = ""
         Dim MyPrintDoc As New PrintDocument
         Dim srPrinter As New StreamReader(DPXOutputPath & DocumentType)
 
-        While start IsNot Nothing AndAlso UCase(start) <> "ENDF"
-            start = srPrinter.ReadLine
-            If UCase(Mid(start, 1, 4)) = "PRIN" Then
-                If InStr(UCase(start), "TRAY") <> 0 Then
-                    Loc = InStr(start, "{")
+        While LayoutLine IsNot Nothing AndAlso UCase(LayoutLine) <> "ENDF"
+            LayoutLine = srPrinter.ReadLine
+            If UCase(Mid(LayoutLine, 1, 4)) = "PRIN" Then
+                If InStr(UCase(LayoutLine), "TRAY") <> 0 Then
+                    Loc = InStr(LayoutLine, "{")
                     ' The tray name is the text after "{" with "}" removed. For example, "PRINTER
                     ' TRAY {Tray 2}" gives "Tray 2".
-                    start = Mid(start, Loc + 1, 50)
-                    start = Replace(start, "}", "")
-                    PrinterTray = start
+                    LayoutLine = Mid(LayoutLine, Loc + 1, 50)
+                    LayoutLine = Replace(LayoutLine, "}", "")
+                    PrinterTray = LayoutLine
                 End If
-                If InStr(UCase(start), "LANDSCAPE") <> 0 Then PageOrientation = "Landscape"
-                If InStr(UCase(start), "PORTRAIT") <> 0 Then
+                If InStr(UCase(LayoutLine), "LANDSCAPE") <> 0 Then PageOrientation = "Landscape"
+                If InStr(UCase(LayoutLine), "PORTRAIT") <> 0 Then
                 End If
             End If
-            If UCase(Mid(start, 1, 4)) = "RECO" Then
-                Loc = InStr(start, "(")
+            If UCase(Mid(LayoutLine, 1, 4)) = "RECO" Then
+                Loc = InStr(LayoutLine, "(")
                 ' The lines-per-page value sits in brackets. For example, "RECORDS(12)" gives
                 ' "12)", then "12", then 12. Text that is not a number gives 0.
-                start = Mid(start, Loc + 1, 20)
-                start = Replace(start, ")", "")
-                RecordMax = Val(start)
+                LayoutLine = Mid(LayoutLine, Loc + 1, 20)
+                LayoutLine = Replace(LayoutLine, ")", "")
+                RecordMax = Val(LayoutLine)
             End If
         End While
         If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then CurrentPrinter = MyPrintDoc.PrinterSettings.PrinterName
@@ -198,14 +197,14 @@ Partial Public Class frmQuotation
     End Sub
 
     Private Sub tmrPanelMove_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrPanelMove.Tick
-        Dim DX, CX, FX As Point
-        DX = Location
-        CX = Cursor.Position
-        FX.X = 85
-        FX.Y = 100
+        Dim FormLocation, CursorPos, PanelOffset As Point
+        FormLocation = Location
+        CursorPos = Cursor.Position
+        PanelOffset.X = 85
+        PanelOffset.Y = 100
         ' While lblMove is held, the panel follows the cursor. Its spot is the screen position
         ' minus the form location minus an 85,100 offset.
-        pnlCustomerNotes.Location = CX - DX - FX
+        pnlCustomerNotes.Location = CursorPos - FormLocation - PanelOffset
         ' At any edge the panel is kept just inside tabQuote and the timer stops. This ends the
         ' drag even while the button is still down. The far edges keep a 15-pixel strip visible.
         If pnlCustomerNotes.Top <= 0 Then
@@ -294,8 +293,7 @@ Partial Public Class frmQuotation
                     Dim MyPrintSettings1 As New PrinterSettings
                     For Each PrSource As PaperSource In MyPrintSettings1.PaperSources
                         If PrSource.SourceName = PrinterTray Then
-                            Dim MyPaperSource As PaperSource = PrSource
-                            PrintDoc2.DefaultPageSettings.PaperSource = MyPaperSource
+                            PrintDoc2.DefaultPageSettings.PaperSource = PrSource
                         End If
                     Next
                 End If
@@ -548,29 +546,29 @@ Partial Public Class frmQuotation
         Else
             SQL = "UPDATE REFERENCE_TABLE SET REF_FILE=?, REF_PATH=?, DOC_TYPE=?, NOTES=? WHERE ID=" & DocumentID
         End If
-        Dim dbjobs As OleDbConnection
-        Dim dajobs As OleDbDataAdapter
-        Dim dtjobs As DataTable
-        dbjobs = New OleDbConnection
-        dajobs = New OleDbDataAdapter
-        dtjobs = New DataTable
-        dbjobs.ConnectionString = ValdaviaDBCS
-        dbjobs.Open()
+        Dim docConn As OleDbConnection
+        Dim docAdapter As OleDbDataAdapter
+        Dim docTable As DataTable
+        docConn = New OleDbConnection
+        docAdapter = New OleDbDataAdapter
+        docTable = New DataTable
+        docConn.ConnectionString = ValdaviaDBCS
+        docConn.Open()
         Try
-        dajobs = New OleDbDataAdapter(SQL, dbjobs)
+        docAdapter = New OleDbDataAdapter(SQL, docConn)
         ' OLE DB binds ? placeholders by position and ignores these names. The order must stay
         ' file, path, type, notes.
-        dajobs.SelectCommand.Parameters.AddWithValue("@REF_FILE", txtDocument.Text)
-        dajobs.SelectCommand.Parameters.AddWithValue("@REF_PATH", txtDocumentPath.Text)
-        dajobs.SelectCommand.Parameters.AddWithValue("@DOC_TYPE", cboDocumentType.Text)
-        dajobs.SelectCommand.Parameters.AddWithValue("@NOTES", txtDocumentNotes.Text)
+        docAdapter.SelectCommand.Parameters.AddWithValue("@REF_FILE", txtDocument.Text)
+        docAdapter.SelectCommand.Parameters.AddWithValue("@REF_PATH", txtDocumentPath.Text)
+        docAdapter.SelectCommand.Parameters.AddWithValue("@DOC_TYPE", cboDocumentType.Text)
+        docAdapter.SelectCommand.Parameters.AddWithValue("@NOTES", txtDocumentNotes.Text)
         ' Fill is what runs the INSERT or UPDATE. The table stays empty, so Update has nothing to
         ' send.
-        dajobs.Fill(dtjobs)
-        dajobs.Update(dtjobs)
+        docAdapter.Fill(docTable)
+        docAdapter.Update(docTable)
         Finally
-        dbjobs.Close()
-        dbjobs.Dispose()
+        docConn.Close()
+        docConn.Dispose()
         End Try
         btnAddUpdateDocument.Text = "Add"
         ResetDocuments()

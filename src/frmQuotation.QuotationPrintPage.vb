@@ -11,15 +11,14 @@ Partial Public Class frmQuotation
         Dim fileReader As New IO.StreamReader(DPXOutputPath & DocumentType)
         Try
         Dim inputLine, MyList As String
-        Dim PageType, ListCount As Short
-        Dim NXT1 As Short
+        Dim TemplateCommand, ListCount As Short
+        Dim BracketPos As Short
         Dim ItemPrint As String
-        Dim LinePrint As String
         Dim xPos As Integer
         Dim yPos As Integer
         Dim xPos1 As Integer
         Dim yPos1 As Integer
-        Dim ColCount As Short
+        Dim ColumnNo As Short
         Dim PDFRatio As Single = 3.95
         Dim fontsize As Short = 10
         Dim fontname As String = "Arial"
@@ -29,7 +28,7 @@ Partial Public Class frmQuotation
         Dim MyPen As Pen
         Dim penwidth As Single = 1
         Dim PicName As String = ""
-        Dim RecCnt As Short = 0
+        Dim RowSpacing As Short = 0
 
         If mdiValdavia.tsmDBStatus.Visible = True Then
             Try
@@ -43,7 +42,6 @@ Partial Public Class frmQuotation
 
         Do
             ItemPrint = ""
-            LinePrint = ""
 
             ' The colour is set back to black before every command, so a colour from one LINE or
             ' BOX does not carry over.
@@ -52,59 +50,57 @@ Partial Public Class frmQuotation
             If inputLine Is Nothing Then Exit Do
 
             ' Commands are matched on their first four letters ("BOX" on three). Unmatched lines
-            ' are skipped. PageType 7 has no branch below, so a RECO line draws nothing.
-            PageType = 0
+            ' are skipped. TemplateCommand 7 has no branch below, so a RECO line draws nothing.
+            TemplateCommand = 0
             If Mid(UCase(inputLine), 1, 4) = "TEXT" Then
-                PageType = 1
+                TemplateCommand = 1
             End If
 
             If Mid(UCase(inputLine), 1, 4) = "FIXE" Then
-                PageType = 2
+                TemplateCommand = 2
             End If
 
             If Mid(UCase(inputLine), 1, 4) = "LINE" Then
-                PageType = 3
+                TemplateCommand = 3
             End If
 
             If Mid(UCase(inputLine), 1, 4) = "PICT" Then
-                PageType = 4
+                TemplateCommand = 4
             End If
             If Mid(UCase(inputLine), 1, 4) = "FONT" Then
-                PageType = 5
+                TemplateCommand = 5
             End If
 
             If Mid(UCase(inputLine), 1, 4) = "LIST" Then
-                PageType = 6
+                TemplateCommand = 6
             End If
 
             If Mid(UCase(inputLine), 1, 4) = "RECO" Then
-                PageType = 7
+                TemplateCommand = 7
             End If
             If Mid(UCase(inputLine), 1, 4) = "ENDF" Then
-                PageType = 9
+                TemplateCommand = 9
             End If
 
             If Mid(UCase(inputLine), 1, 3) = "BOX" Then
-                PageType = 10
+                TemplateCommand = 10
             End If
             If Mid(UCase(inputLine), 1, 4) = "PARA" Then
-                PageType = 11
+                TemplateCommand = 11
             End If
             If Mid(UCase(inputLine), 1, 4) = "EMAI" Then
-                PageType = 12
+                TemplateCommand = 12
             End If
             If Mid(UCase(inputLine), 1, 4) = "WRAP" Then
-                PageType = 13
+                TemplateCommand = 13
             End If
 
             ' Each branch reads its own following lines from the template, so those lines must
             ' come right after the command.
-            Select Case PageType
+            Select Case TemplateCommand
                 Case 1 '"TEXT"
 
-                    LinePrint = UCase(inputLine)
-
-                    GetText(LinePrint)
+                    GetText(UCase(inputLine))
 
                     inputLine = fileReader.ReadLine
                     ' A coordinate line reads like "X076Y020": characters 2-4 give x and 6-8 give
@@ -128,8 +124,8 @@ Partial Public Class frmQuotation
                 Case 3 '"LINE"
                     GetPenColor(inputLine)
                     'drawline use MyPen
-                    NXT1 = InStr(inputLine, "(")
-                    inputLine = Mid(inputLine, NXT1 + 1, 5)
+                    BracketPos = InStr(inputLine, "(")
+                    inputLine = Mid(inputLine, BracketPos + 1, 5)
                     inputLine = Replace(inputLine, ")", "")
                     penwidth = Val(inputLine)
                     MyPen = New Pen(PenColor, penwidth)
@@ -204,7 +200,7 @@ Partial Public Class frmQuotation
                             ' without stopping the page.
                             Dim w As Integer = img.Width
                             Dim h As Integer = img.Height
-                            Dim ratio As Double = CDbl(w) / CDbl(h)
+                            Dim ratio As Double = w / h
                             ' Only the width is kept, and the height follows the picture's shape.
                             ' For a 300x200 image with width 50, the ratio is 1.5 and the height
                             ' becomes 33.33, stored as 33 in the Integer.
@@ -221,8 +217,8 @@ Partial Public Class frmQuotation
 
                     GetTextBrush(inputLine)
 
-                    NXT1 = InStr(inputLine, "(")
-                    inputLine = Mid(inputLine, NXT1 + 1, 5)
+                    BracketPos = InStr(inputLine, "(")
+                    inputLine = Mid(inputLine, BracketPos + 1, 5)
 
                     inputLine = Replace(inputLine, ")", "")
 
@@ -247,13 +243,13 @@ Partial Public Class frmQuotation
 
                 Case 6 '"LIST"
                     MyList = UCase(inputLine)
-                    NXT1 = InStr(inputLine, "[")
-                    inputLine = Mid(inputLine, NXT1 + 1, 5)
+                    BracketPos = InStr(inputLine, "[")
+                    inputLine = Mid(inputLine, BracketPos + 1, 5)
                     inputLine = Replace(inputLine, "]", "")
                     MyList = Replace(MyList, "[" & inputLine & "]", "")
                     ' The number in brackets is the vertical step between entries, in template
-                    ' units. For "LIST[ 06].PARTNO", RecCnt is 6 and MyList ends as "PARTNO".
-                    RecCnt = CShort(Val(inputLine))
+                    ' units. For "LIST[ 06].PARTNO", RowSpacing is 6 and MyList ends as "PARTNO".
+                    RowSpacing = CShort(Val(inputLine))
 
                     'LIST[ 06].MYBUSINESS.ADDRESSLIST, 076, 020
                     MyList = Replace(MyList, "LIST", "")
@@ -275,23 +271,23 @@ Partial Public Class frmQuotation
                                 ' prints without gaps.
                                 If ThisCompany(cnt) <> "" Then
                                     ev.Graphics.DrawString(ThisCompany(cnt), printfont, TextBrush, xPos * PDFRatio, yPos * PDFRatio)
-                                    yPos = yPos + RecCnt
+                                    yPos = yPos + RowSpacing
                                 End If
                             Next cnt
                         Case "COMPANYADDRESS"
                             For cnt As Integer = 1 To 7
                                 If CustomerAddress(cnt) <> "" Then
                                     ev.Graphics.DrawString(CustomerAddress(cnt), printfont, TextBrush, xPos * PDFRatio, yPos * PDFRatio)
-                                    yPos = yPos + RecCnt
+                                    yPos = yPos + RowSpacing
                                 End If
                             Next cnt
                         Case "PARTNO"
-                            ColCount = 1
+                            ColumnNo = 1
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
                                 ' Column 1 is used as the part number. The names below map to
                                 ' columns 2-16 of dgvQuoteItems.
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
                         Case "ITEMNO"
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
@@ -300,147 +296,147 @@ Partial Public Class frmQuotation
                             Next cnt
 
                         Case "PARTNAME"
-                            ColCount = 2
+                            ColumnNo = 2
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
                         Case "PARTS"
-                            ColCount = 1
+                            ColumnNo = 1
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value + ""
                             Next cnt
                         Case "FULLPARTS"
-                            ColCount = 1
+                            ColumnNo = 1
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value + " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 15).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value + " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 15).Value + ""
                             Next cnt
                         Case "PARTNOISSNAME" 'used in Delivery notes and Returns notes
-                            ColCount = 1
+                            ColumnNo = 1
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 15).Value + " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 15).Value + " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value + ""
                             Next cnt
 
                         Case "PARTISS" 'used in invoice notes
-                            ColCount = 16
+                            ColumnNo = 16
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & ""
                             Next cnt
 
                         Case "FINISH"
-                            ColCount = 3
+                            ColumnNo = 3
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value + ""
                             Next cnt
                         Case "FINISHSPECIFICATION"
-                            ColCount = 3
+                            ColumnNo = 3
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + "" & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 2).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + "" & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 2).Value + ""
                             Next cnt
                         Case "FINISHDESCSPECIFICATION"
-                            ColCount = 3
+                            ColumnNo = 3
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value + "" & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 2).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value + "" & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 2).Value + ""
                             Next cnt
 
                         Case "FINISHNAME"
-                            ColCount = 3
+                            ColumnNo = 3
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
                         Case "FINISHDESC"
-                            ColCount = 4
+                            ColumnNo = 4
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
                         Case "SPECIFICATION"
-                            ColCount = 5
+                            ColumnNo = 5
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
                         Case "QTY"
-                            ColCount = 6
+                            ColumnNo = 6
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value
                             Next cnt
                         Case "UNITS"
-                            ColCount = 7
+                            ColumnNo = 7
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
 
                         Case "QTYUNITS"
-                            ColCount = 6
+                            ColumnNo = 6
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value + ""
                             Next cnt
 
                         Case "CHARGE"
-                            ColCount = 8
+                            ColumnNo = 8
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
                                 ' "0.00##" gives two to four decimals. For example, 12.5 becomes
                                 ' "12.50" and 1.23456 becomes "1.2346".
-                                dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColCount).Value, "0.00##")
+                                dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value, "0.00##")
                             Next cnt
                         Case "PRICEPER"
-                            ColCount = 9
+                            ColumnNo = 9
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value
                             Next cnt
                         Case "MINCHARGE"
-                            ColCount = 10
+                            ColumnNo = 10
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                If dgvQuoteItems.Rows(cnt).Cells(ColCount).Value = 1 Then
+                                If dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value = 1 Then
                                     dgvArray(ListCount) = "MIN CHARGE"
                                 Else
                                     dgvArray(ListCount) = ""
                                 End If
                             Next cnt
                         Case "PRICE"
-                            ColCount = 8
+                            ColumnNo = 8
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                If dgvQuoteItems.Rows(cnt).Cells(ColCount + 2).Value = 1 Then
+                                If dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 2).Value = 1 Then
 
                                     ' The flag in column 10 replaces the unit text from column 7
                                     ' with " MIN CHARGE".
-                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColCount).Value, "0.00##") & " MIN CHARGE"
+                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value, "0.00##") & " MIN CHARGE"
                                 Else
-                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColCount).Value, "0.00##") & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount - 1).Value + ""
+                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value, "0.00##") & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo - 1).Value + ""
                                 End If
                             Next cnt
                         Case "LINEPRICE"
-                            ColCount = 8
+                            ColumnNo = 8
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                If dgvQuoteItems.Rows(cnt).Cells(ColCount + 2).Value = 1 Then
-                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColCount).Value, "0.00##") & " MIN CHARGE"
+                                If dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 2).Value = 1 Then
+                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value, "0.00##") & " MIN CHARGE"
                                 Else
-                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColCount).Value, "0.00##") & " : " & dgvQuoteItems.Rows(cnt).Cells(ColCount + 1).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColCount - 1).Value + ""
+                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value, "0.00##") & " : " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 1).Value & " " & dgvQuoteItems.Rows(cnt).Cells(ColumnNo - 1).Value + ""
                                 End If
                             Next cnt
                         Case "LINETOTAL"
-                            ColCount = 8
+                            ColumnNo = 8
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                If dgvQuoteItems.Rows(cnt).Cells(ColCount + 2).Value = 1 Then
-                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColCount).Value, "0.00")
+                                If dgvQuoteItems.Rows(cnt).Cells(ColumnNo + 2).Value = 1 Then
+                                    dgvArray(ListCount) = Format(dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value, "0.00")
                                 Else
                                     Dim ttl As Single = 0.00
                                     ' Column 6 divided by column 9, times column 8. For example,
@@ -451,10 +447,10 @@ Partial Public Class frmQuotation
                                 End If
                             Next cnt
                         Case "NOTES"
-                            ColCount = 11
+                            ColumnNo = 11
                             For cnt As Integer = 0 To dgvQuoteItems.Rows.Count - 1
                                 ListCount = ListCount + 1
-                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColCount).Value + ""
+                                dgvArray(ListCount) = dgvQuoteItems.Rows(cnt).Cells(ColumnNo).Value + ""
                             Next cnt
 
                     End Select
@@ -469,7 +465,7 @@ Partial Public Class frmQuotation
                         ' ListFinish, nothing is drawn.
                         For cnt As Short = ListStart To ListFinish
                             ev.Graphics.DrawString(dgvArray(cnt), printfont, TextBrush, xPos * PDFRatio, yPos * PDFRatio)
-                            yPos = yPos + RecCnt
+                            yPos = yPos + RowSpacing
                         Next cnt
                     Else
                         ' Address lists and unknown names fill no array, so ListCount is set to a
@@ -480,8 +476,8 @@ Partial Public Class frmQuotation
                 Case 10 '"BOX"
                     GetPenColor(inputLine)
                     'drawline use MyPen
-                    NXT1 = InStr(inputLine, "(")
-                    inputLine = Mid(inputLine, NXT1 + 1, 5)
+                    BracketPos = InStr(inputLine, "(")
+                    inputLine = Mid(inputLine, BracketPos + 1, 5)
                     inputLine = Replace(inputLine, ")", "")
                     penwidth = Val(inputLine)
                     MyPen = New Pen(PenColor, penwidth)
@@ -536,8 +532,7 @@ Partial Public Class frmQuotation
                     ' With LineLimit, only whole lines that fit the box height are drawn. Word
                     ' trimming breaks the text at words.
                     stFormat1.FormatFlags = StringFormatFlags.LineLimit
-                    LinePrint = UCase(inputLine)
-                    GetText(LinePrint)
+                    GetText(UCase(inputLine))
 
                     inputLine = fileReader.ReadLine
                     xPos = (Val(Mid(inputLine, 2, 3)))
