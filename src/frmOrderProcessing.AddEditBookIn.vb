@@ -28,7 +28,6 @@ Partial Public Class frmOrderProcessing
         Dim OleDbConn As New OleDbConnection
         Dim OleDbAdapter As New OleDbDataAdapter
         Dim OleDbDataTable As New DataTable
-        Dim RowCount As New Integer
         OleDbConn.ConnectionString = ValdaviaDBCS
 
         OleDbAdapter = New OleDbDataAdapter(SQL, OleDbConn)
@@ -85,7 +84,6 @@ Partial Public Class frmOrderProcessing
         Dim OleDbAdapter As New OleDbDataAdapter
         Dim OleDbDataTable As New DataTable
         Dim Adapter As New OleDbDataAdapter
-        Dim oleconn As New OleDbConnection
         Dim JobsDataTable As New DataTable
         Dim OnHold As Short = 0
         If chkOnHold.Checked = True Then OnHold = 1
@@ -107,12 +105,12 @@ Partial Public Class frmOrderProcessing
             txtRemainingQty.Text = txtOrderQty.Text
             txtProcessedQty.Text = "0"
             txtProcessQty.Text = txtProcessedQty.Text
-            Dim lets As String
+            Dim monthLetter As String
             Dim NewNo As Integer = 0
             Dim StoredNo As Integer = 0
             ' The month becomes a letter by adding 64 to its number, so January gives "A" (65),
             ' March gives "C" and December gives "L".
-            lets = Chr(Val(Format(Now, "MM")) + 64)
+            monthLetter = Chr(Val(Format(Now, "MM")) + 64)
             SQL = "SELECT JOB_LET, JOB_NO FROM SETTINGS WHERE ID=1"
             OleDbConn.Open()
             OleDbAdapter = New OleDbDataAdapter(SQL, OleDbConn)
@@ -121,7 +119,7 @@ Partial Public Class frmOrderProcessing
             StoredNo = OleDbDataTable.Rows(0).Item(1)
             ' The counter restarts at 1 only when the stored letter differs from this month's
             ' letter. Otherwise it goes up by one from the stored value.
-            If StoredLet <> lets Then
+            If StoredLet <> monthLetter Then
                 NewNo = 1
             End If
             If NewNo = 0 Then
@@ -129,14 +127,14 @@ Partial Public Class frmOrderProcessing
             End If
             ' The counter is written back before the job row is inserted, so a job number is used
             ' up even if a later step fails.
-            SQL = "UPDATE SETTINGS SET JOB_LET='" & lets & "', JOB_NO=" & NewNo & " WHERE ID=1"
+            SQL = "UPDATE SETTINGS SET JOB_LET='" & monthLetter & "', JOB_NO=" & NewNo & " WHERE ID=1"
             OleDbAdapter = New OleDbDataAdapter(SQL, OleDbConn)
             OleDbAdapter.Fill(OleDbDataTable)
             OleDbAdapter.Update(OleDbDataTable)
 
             ' The job number is the month letter, a two-digit year and a four-digit counter. In
             ' March with counter 12 it is "C", the year, then "0012".
-            txtJobNo.Text = lets & Format(Now, "yy") & Format(NewNo, "0000")
+            txtJobNo.Text = monthLetter & Format(Now, "yy") & Format(NewNo, "0000")
             OleDbDataTable.Rows.Clear()
 
             ' The new REC_ID is the highest existing one plus one. MAX returns NULL on an empty
@@ -336,12 +334,12 @@ Partial Public Class frmOrderProcessing
     ''' </summary>
     Private Sub UpdateJobBatches()
         Dim BatchSql As String
-        Dim Batches As Short = 0
+        Dim cocFlag As Short = 0
         If chkCertificate.Checked = True Then
-            Batches = 1
+            cocFlag = 1
         End If
 
-        BatchSql = "UPDATE BATCH SET COC=" & Batches & " WHERE JOB_ID=" & JobRecID
+        BatchSql = "UPDATE BATCH SET COC=" & cocFlag & " WHERE JOB_ID=" & JobRecID
 
         Dim OleDbConn As New OleDbConnection
         Dim OleDbAdapter As New OleDbDataAdapter
@@ -372,7 +370,6 @@ Partial Public Class frmOrderProcessing
         Dim OleDbConn As New OleDbConnection
         Dim OleDbAdapter As New OleDbDataAdapter
         Dim OleDbDataTable As New DataTable
-        Dim RowCount As New Integer
         OleDbConn.ConnectionString = ValdaviaDBCS
 
         OleDbAdapter = New OleDbDataAdapter(SQL, OleDbConn)

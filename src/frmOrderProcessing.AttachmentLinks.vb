@@ -46,8 +46,7 @@ Partial Public Class frmOrderProcessing
                         ' FromHtml throws on colour text it cannot parse. Swallowing the error
                         ' leaves that grid row uncoloured instead of stopping the whole pass.
                         Try
-                            Dim SetColour As Color = ColorTranslator.FromHtml(TurnaroundText(u, 2))
-                            dgvJobsInProcess.Rows(ColrRows).DefaultCellStyle.BackColor = SetColour
+                            dgvJobsInProcess.Rows(ColrRows).DefaultCellStyle.BackColor = ColorTranslator.FromHtml(TurnaroundText(u, 2))
                         Catch ex As Exception
                         End Try
                     End If
@@ -95,12 +94,9 @@ Partial Public Class frmOrderProcessing
     End Sub
 
     Private Sub btnDuplicateSaveButton_Click(sender As Object, e As EventArgs) Handles btnDuplicateSaveButton.Click
-        Dim SubstrateSelection As String
-
         UpdatePartData()
-        SubstrateSelection = cboSubstrate.Text
 
-        cboSubstrate.Text = SubstrateSelection
+        cboSubstrate.Text = cboSubstrate.Text
         ' Val reads only a leading number, so text that is not numeric gives 0. The format keeps 2
         ' to 4 decimals, e.g. 12.5 shows "12.50" and 12.34567 shows "12.3457".
         If PartDataSaved Then

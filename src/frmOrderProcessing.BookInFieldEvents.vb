@@ -177,23 +177,23 @@ Partial Public Class frmOrderProcessing
                                                     Exit Sub
                                                 End If
                                             End If
-                                            ' This local JobValue hides the shared JobValue that
+                                            ' This local enteredJobValue is separate from the shared JobValue that
                                             ' ClearPartInfo resets, so only the local value is set
                                             ' here. With a minimum job or order charge ticked,
                                             ' txtPrice is the whole job value. Otherwise the value
                                             ' is price times quantity, e.g. 0.45 x 200 = 90.00.
-                                            Dim JobValue As Single
-                                            JobValue = 0
+                                            Dim enteredJobValue As Single
+                                            enteredJobValue = 0
                                             If chkMinJobCharge.Checked = True Or chkMinOrderCharge.Checked = True Then
-                                                JobValue = Val(txtPrice.Text)
+                                                enteredJobValue = Val(txtPrice.Text)
                                             Else
-                                                JobValue = (Val(txtPrice.Text) * Val(txtOrderQty.Text))
+                                                enteredJobValue = (Val(txtPrice.Text) * Val(txtOrderQty.Text))
                                             End If
                                             ' The warning applies only to a value above zero and
                                             ' below txtMinCharge, and only while MinOrder is 0. A
                                             ' zero-value job passes without this prompt.
-                                            If JobValue > 0 And JobValue < Val(txtMinCharge.Text) And MinOrder = 0 Then
-                                                If MsgBox("The job value is " & Format(JobValue, "0.00##") & " and minimum charge is " & txtMinCharge.Text & "! Are you sure you want to book this job in at that value?", vbYesNo + vbQuestion, "Job Value") = vbNo Then
+                                            If enteredJobValue > 0 And enteredJobValue < Val(txtMinCharge.Text) And MinOrder = 0 Then
+                                                If MsgBox("The job value is " & Format(enteredJobValue, "0.00##") & " and minimum charge is " & txtMinCharge.Text & "! Are you sure you want to book this job in at that value?", vbYesNo + vbQuestion, "Job Value") = vbNo Then
                                                     txtPrice.Focus()
                                                     btnBookIn.Enabled = True
                                                     Exit Sub

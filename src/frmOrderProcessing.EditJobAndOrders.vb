@@ -203,7 +203,7 @@ Partial Public Class frmOrderProcessing
             btnOpenJob.Enabled = True
     End Sub
     ''' <summary>
-    ''' Adds up the job values on this sales order. Column 0 is J.PRICE, so OrderValue holds the
+    ''' Adds up the job values on this sales order. Column 0 is J.PRICE, so jobPrice holds the
     ''' unit price here, not the order total. A free-of-charge job adds nothing, a minimum-charge
     ''' job adds its price once, and any other job adds price × (qty / price-per). For example, 2.50
     ''' per 100 with a quantity of 400 adds 10.00.
@@ -217,8 +217,8 @@ Partial Public Class frmOrderProcessing
         Dim ADpt As New OleDbDataAdapter
         Dim dTable As New DataTable
 
-        Dim PricePer As Single = 1, NewQty As Single = 0, Qty As Single = 0
-        Dim MinCharge As Integer, FOC As Integer, OrderValue As Single
+        Dim PricePer As Single = 1, Qty As Single = 0
+        Dim MinCharge As Integer, FOC As Integer, jobPrice As Single
 
         Conn.ConnectionString = ValdaviaDBCS
         Conn.Open()
@@ -228,19 +228,19 @@ Partial Public Class frmOrderProcessing
 
         If dTable.Rows.Count > 0 Then
             For i As Integer = 0 To dTable.Rows.Count - 1
-                OrderValue = dTable.Rows(i).Item(0)
+                jobPrice = dTable.Rows(i).Item(0)
                 PricePer = dTable.Rows(i).Item(1)
                 Qty = dTable.Rows(i).Item(2)
                 MinCharge = dTable.Rows(i).Item(3)
                 FOC = dTable.Rows(i).Item(4)
                 If FOC > 0 Then
-                    OrderValue = 0
+                    jobPrice = 0
                 End If
                 If MinCharge = 1 Then
-                    JobOrderValue += OrderValue
+                    JobOrderValue += jobPrice
                 Else
                     ' A PRICE_PER of zero makes the Single division Qty / PricePer infinite.
-                    JobOrderValue += OrderValue * (Qty / PricePer)
+                    JobOrderValue += jobPrice * (Qty / PricePer)
                 End If
             Next
             ' When the minimum-order charge is ticked, the typed order value replaces the
@@ -355,12 +355,12 @@ Partial Public Class frmOrderProcessing
         Dim JobNoAdpt As New OleDbDataAdapter
         Dim JobNoTbl As New DataTable
         JobNoConn.ConnectionString = ValdaviaDBCS
-        Dim JobNoStr = ""
+        Dim monthLetter = ""
         Dim JobNo As Integer = 0
         Dim CurrentNum As Integer = 0
 
         ' Month 1 gives A (1 + 64 = 65) and month 12 gives L.
-        JobNoStr = Chr(Val(Format(Now, "MM")) + 64)
+        monthLetter = Chr(Val(Format(Now, "MM")) + 64)
 
         SQL = "SELECT JOB_LET, JOB_NO FROM SETTINGS WHERE ID=1"
         JobNoConn.Open()
@@ -371,7 +371,7 @@ Partial Public Class frmOrderProcessing
         JobNo = JobNoTbl.Rows(0).Item(1)
         ' When the stored letter is not this month's letter, the counter restarts at 1. Otherwise
         ' it continues from JOB_NO + 1.
-        If JobLet <> JobNoStr Then
+        If JobLet <> monthLetter Then
             CurrentNum = 1
         End If
         If CurrentNum = 0 Then
@@ -380,7 +380,7 @@ Partial Public Class frmOrderProcessing
 
         ' A counter above 9999 prints five digits, which makes the job number one character
         ' longer.
-        txtJobNo.Text = JobNoStr & Format(Now, "yy") & Format(CurrentNum, "0000")
+        txtJobNo.Text = monthLetter & Format(Now, "yy") & Format(CurrentNum, "0000")
 
         JobNoConn.Close()
         JobNoConn.Dispose()
@@ -431,7 +431,7 @@ Partial Public Class frmOrderProcessing
             ' The count covers every match, but the list shows at most the five newest, because
             ' rows are ordered by J.ID descending.
             JobCount = dTable.Rows.Count
-            AlertStr = CInt(JobCount) & "  job(s) were booked in on order number " & txtOrderNo.Text & " for " & txtCustomer.Text & " in the last month. Most recent: - " & vbCrLf & vbCrLf
+            AlertStr = JobCount & "  job(s) were booked in on order number " & txtOrderNo.Text & " for " & txtCustomer.Text & " in the last month. Most recent: - " & vbCrLf & vbCrLf
             If JobCount > 5 Then JobCount = 5
             For i As Integer = 0 To JobCount - 1
                 AlertStr &= dTable.Rows(i).Item(0) & " | " & dTable.Rows(i).Item(1) & " | " & dTable.Rows(i).Item(2) & " " & dTable.Rows(i).Item(3) & " | " & dTable.Rows(i).Item(4) & " | " & dTable.Rows(i).Item(5) & vbCrLf
@@ -584,8 +584,7 @@ Partial Public Class frmOrderProcessing
         ' Zero means no part is loaded, so no PARTS row is touched.
         If PartRecID <> 0 Then
             txtLastProcessed.Text = Now
-            Dim NowDate As Date = Now
-            SQL = "UPDATE PARTS SET LAST_PROCESSED= FORMAT(#" & Format(NowDate, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
+            SQL = "UPDATE PARTS SET LAST_PROCESSED= FORMAT(#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
                     " WHERE REC_ID=" & PartRecID
             Dim Conn As New OleDb.OleDbConnection
             Dim ADpt As New OleDbDataAdapter
@@ -603,8 +602,7 @@ Partial Public Class frmOrderProcessing
     Private Sub UpdateLastOrdered()
         ' Only CUSTOMER companies get LAST_ORDER updated. Zero skips the update.
         If CoyRecID <> 0 Then
-            Dim NowDate As Date = Now
-            SQL = "UPDATE COMPANIES SET LAST_ORDER= FORMAT(#" & Format(NowDate, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
+            SQL = "UPDATE COMPANIES SET LAST_ORDER= FORMAT(#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
                     " WHERE COMPANY_TYPE='CUSTOMER' AND REC_ID=" & CoyRecID
             Dim Conn As New OleDb.OleDbConnection
             Dim ADpt As New OleDbDataAdapter

@@ -343,8 +343,8 @@ Partial Public Class frmOrderProcessing
         txtDateComplete.Text = dgvJobsInProcess.CurrentRow.Cells(62).Value + ""
         txtCustomerNotes.Text = dgvJobsInProcess.CurrentRow.Cells(63).Value + ""
 
-        For numberOfAddressLines As Integer = 1 To 7
-            CustomerAddress(numberOfAddressLines) = dgvJobsInProcess.CurrentRow.Cells(63 + numberOfAddressLines).Value + ""
+        For addressLine As Integer = 1 To 7
+            CustomerAddress(addressLine) = dgvJobsInProcess.CurrentRow.Cells(63 + addressLine).Value + ""
         Next
 
         OtherRef = dgvJobsInProcess.CurrentRow.Cells(71).Value + ""
@@ -503,12 +503,12 @@ Partial Public Class frmOrderProcessing
             chkOnHold.Checked = False
         End If
 
-        Dim tmpAG As Object = dgvJobsInProcess.CurrentRow.Cells(111).Value
+        Dim premiumPrice As Object = dgvJobsInProcess.CurrentRow.Cells(111).Value
 
         ' With a premium price, the price from cell 112 replaces the one set earlier from cell 32.
-        If tmpAG > 0 Then
+        If premiumPrice > 0 Then
             GetPremiumPercent()
-            txtAOGPrice.Text = Format(tmpAG, "0.00##")
+            txtAOGPrice.Text = Format(premiumPrice, "0.00##")
             txtAOGPrice.Visible = True
             lblPremium.Visible = True
             lblPercent.Visible = True

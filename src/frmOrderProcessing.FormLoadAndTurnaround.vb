@@ -148,18 +148,18 @@ Partial Public Class frmOrderProcessing
             DBDA.SelectCommand.Parameters.AddWithValue("@Priority", cboUrgency.Text)
             DBDA.Fill(DBDT)
             If DBDT.Rows.Count > 0 Then
-                Dim dblJobs As Single = 0.0
+                Dim jobCount As Single = 0.0
                 If Not IsDBNull(DBDT.Rows(0).Item(0)) Then
-                    dblJobs = DBDT.Rows(0).Item(0)
+                    jobCount = DBDT.Rows(0).Item(0)
                 End If
-                Dim dblParts As Single = 0.0
+                Dim partCount As Single = 0.0
                 If Not IsDBNull(DBDT.Rows(0).Item(1)) Then
-                    dblParts = DBDT.Rows(0).Item(1)
+                    partCount = DBDT.Rows(0).Item(1)
                 End If
-                If dblJobs = 0.0 And dblParts > 0.0 Then dblJobs = 1
-                If dblJobs > JobCon Or dblParts > PartCon Then
+                If jobCount = 0.0 And partCount > 0.0 Then jobCount = 1
+                If jobCount > JobCon Or partCount > PartCon Then
                     ConstraintText = "Constraint for " & cboUrgency.Text & " is " & JobCon & " jobs and " & PartCon & " parts for " & Action & vbCrLf & vbCrLf &
-                        "There are " & dblJobs & " jobs with a total of " & dblParts & " parts for " & Action & " with a turnaround of " & cboUrgency.Text & "."
+                        "There are " & jobCount & " jobs with a total of " & partCount & " parts for " & Action & " with a turnaround of " & cboUrgency.Text & "."
                     cboUrgency.BackColor = Color.Pink
                 End If
                 If ConstraintText <> "" Then
@@ -199,24 +199,24 @@ Partial Public Class frmOrderProcessing
             DBDA.SelectCommand.Parameters.AddWithValue("@Priority", cboUrgency.Text)
             DBDA.Fill(DBDT)
             If DBDT.Rows.Count > 0 Then
-                Dim dblJobs As Single = 0.0
+                Dim jobCount As Single = 0.0
                 If Not IsDBNull(DBDT.Rows(0).Item(0)) Then
-                    dblJobs = DBDT.Rows(0).Item(0)
+                    jobCount = DBDT.Rows(0).Item(0)
                 End If
-                Dim dblParts As Single = 0.0
+                Dim partCount As Single = 0.0
                 If Not IsDBNull(DBDT.Rows(0).Item(1)) Then
-                    dblParts = DBDT.Rows(0).Item(1)
+                    partCount = DBDT.Rows(0).Item(1)
                 End If
-                If dblJobs = 0.0 And dblParts > 0.0 Then dblJobs = 1
+                If jobCount = 0.0 And partCount > 0.0 Then jobCount = 1
                 If JobCon > 0 Or PartCon > 0 Then
                     cboUrgency.BackColor = Color.Yellow
                     ConstraintText = "Constraint for " & cboUrgency.Text & " is " & JobCon & " jobs and " & PartCon & " parts for " & Action & vbCrLf & vbCrLf &
-                        "There are " & dblJobs & " jobs with a total of " & dblParts & " parts for " & Action & " with a turnaround of " & cboUrgency.Text & "."
-                    If dblJobs > JobCon Or dblParts > PartCon Then cboUrgency.BackColor = Color.Pink
+                        "There are " & jobCount & " jobs with a total of " & partCount & " parts for " & Action & " with a turnaround of " & cboUrgency.Text & "."
+                    If jobCount > JobCon Or partCount > PartCon Then cboUrgency.BackColor = Color.Pink
                     MsgBox(ConstraintText, MsgBoxStyle.Information + MsgBoxStyle.OkCancel, cboUrgency.Text)
                 Else
                     ConstraintText = "There are no constraints for " & cboUrgency.Text & ". " & vbCrLf &
-                        "There are " & dblJobs & " jobs with a total of " & dblParts & " parts booked in for " & cboUrgency.Text & " turnaround."
+                        "There are " & jobCount & " jobs with a total of " & partCount & " parts booked in for " & cboUrgency.Text & " turnaround."
                     MsgBox(ConstraintText, MsgBoxStyle.Information + MsgBoxStyle.OkCancel, cboUrgency.Text)
                 End If
             End If

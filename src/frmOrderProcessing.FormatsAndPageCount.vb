@@ -115,7 +115,6 @@ Partial Public Class frmOrderProcessing
         Dim BL As Int32 = 0
         Dim LineStart As Int16 = 0
         Dim PassLine As String
-        Dim ProcLines(255) As String
         Dim ProcCounts(255) As Integer
         Dim ProcValue As Single
         Dim LS As Int32 = 0
@@ -199,7 +198,6 @@ SkipFormat:
                     Dim ColCount As Int32
                     Dim textlineLen As Int32 = 275
                     ' Clears both arrays for each OPER line.
-                    ReDim ProcLines(256)
                     ReDim ProcCounts(256)
                     'this section has an operation line from the Form definitions
                     OperLine = UCase(PassLine)
@@ -267,7 +265,6 @@ SkipFormat:
                                 ProcFFRecID = dgvTreatments.Rows(i).Cells(7).Value
                                 FreeFormDGV = dgvTreatments.Rows(i).Cells(10).Value + ""
                                 Call GetFreeform()
-                                ProcLines(ProcNo) = txtFF.Text
                                 ProcCounts(ProcNo) = ProcOpLines
                                 If ProcCounts(ProcNo) > 3 Then ProcCounts(ProcNo) -= 1
                                 If ProcCounts(ProcNo) = 0 Then ProcCounts(ProcNo) = 1
@@ -302,7 +299,7 @@ SkipFormat:
         Dim da As OleDbDataAdapter
         Dim cn As OleDbConnection
         Dim dt As DataTable
-        Dim Temp As Object
+        Dim freeformText As String
 
         ' Text over 250 characters is read in full from PROCESSES by record id; if no row matches,
         ' the box is left empty.
@@ -331,19 +328,19 @@ SkipFormat:
             txtFF.Text = FreeFormDGV
         End If
 
-        Temp = txtFF.Text
+        freeformText = txtFF.Text
         ProcOpLines = 1
         Dim DeltaLine As Integer = 0
         Dim i As Integer
 
         ' The count is 1, plus 1 for any text, plus 1 per carriage return, so "A" & vbCrLf & "B"
         ' gives 3. Text split only by line feeds counts as one line.
-        If Len(Temp) > 0 Then
+        If Len(freeformText) > 0 Then
             ProcOpLines += 1
         End If
 
-        For i = 1 To Len(Temp)
-            If Mid(Temp, i, 1) = vbCr Then
+        For i = 1 To Len(freeformText)
+            If Mid(freeformText, i, 1) = vbCr Then
                 ProcOpLines += 1
             End If
         Next

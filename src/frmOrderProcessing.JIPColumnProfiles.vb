@@ -239,28 +239,28 @@ Partial Public Class frmOrderProcessing
     Private Sub TmrProgress_Tick(sender As Object, e As EventArgs) Handles tmrProgress.Tick
         ' Runs once per start. The timer lets the grid fill before headers and bars are styled.
         tmrProgress.Enabled = False
-        Dim idx
+        Dim idx As Integer
         For idx = 0 To JIPProfileCols Step 1
             dgvJobsInProcess.Columns.Item(idx).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
             dgvJobsInProcess.Columns.Item(idx).HeaderCell.Style.Font = New Font("Ariel", 10, FontStyle.Bold)
         Next
 
-        Dim d As String = "||||||||||||||||||||||||||||||||||||||||||||||||||"
+        Dim fullBar As String = "||||||||||||||||||||||||||||||||||||||||||||||||||"
         Dim bar As String = ""
-        Dim holder As Integer = 0
+        Dim percent As Integer = 0
         For index = 0 To dgvJobsInProcess.Rows.Count - 1 Step 1
             ' Column 106 holds a percentage as text; "%" is stripped before Val, so "60%" gives
             ' 60. Text that Val cannot read gives 0 and shows red.
-            holder = Val(Replace(dgvJobsInProcess.Rows(index).Cells(106).Value + "", "%", ""))
+            percent = Val(Replace(dgvJobsInProcess.Rows(index).Cells(106).Value + "", "%", ""))
 
-            ' The bar is half the percentage in characters, so 100% fills all 50 bars of d and 60%
+            ' The bar is half the percentage in characters, so 100% fills all 50 bars of fullBar and 60%
             ' gives 30. Values over 100 still stop at 50 bars.
-            bar = Mid(d, 1, (holder * 0.5))
+            bar = Mid(fullBar, 1, (percent * 0.5))
             dgvJobsInProcess.Rows(index).Cells(107).Value = bar
 
-            ' holder is an Integer, so these three ranges cover every value: 24 is red, 25 and 75
+            ' percent is an Integer, so these three ranges cover every value: 24 is red, 25 and 75
             ' are orange, 76 is green.
-            Select Case holder
+            Select Case percent
                 Case Is < 25
                     'red
                     dgvJobsInProcess.Rows(index).Cells(107).Style.ForeColor = Color.Red

@@ -139,9 +139,7 @@ Partial Public Class frmOrderProcessing
 
         UpdatePartData()
 
-        Dim str1 As String
-        str1 = cboSubstrate.Text
-        cboSubstrate.Text = str1
+        cboSubstrate.Text = cboSubstrate.Text
         ' The current price becomes the new baseline. A later save then stamps PRICE_CHANGED only
         ' if the price changes again. Format "0.00##" keeps two to four decimals: 12.5 shows as
         ' "12.50" and 12.3456 stays "12.3456".
@@ -166,7 +164,7 @@ Partial Public Class frmOrderProcessing
         ' Removes the picture folder from the path, so only the part relative to PicturePath is
         ' stored. Replace removes every occurrence of PicturePath in the text, not only a leading
         ' one.
-        Dim str As String = Replace(txtPhotoFile.Text, PicturePath, "")
+        Dim relativePhotoFile As String = Replace(txtPhotoFile.Text, PicturePath, "")
 
         SQL = "UPDATE PARTS" &
             " SET PHOTO_FILE=?" &
@@ -179,7 +177,7 @@ Partial Public Class frmOrderProcessing
         SQLCon.Open()
 
         SQLDat = New OleDb.OleDbDataAdapter(SQL, SQLCon)
-        SQLDat.SelectCommand.Parameters.AddWithValue("@PHOTO_FILE", str & "")
+        SQLDat.SelectCommand.Parameters.AddWithValue("@PHOTO_FILE", relativePhotoFile & "")
         SQLDat.Fill(SQLDst)
         SQLDat.Update(SQLDst)
         SQLCon.Close()
@@ -414,7 +412,6 @@ Partial Public Class frmOrderProcessing
         cboPOC.Text = ""
         txtSpecNotes.Text = ""
 
-        Dim str As String = txtUserName.Text
 
         ClearTextBox(tabBookIn)
 
@@ -829,7 +826,7 @@ Partial Public Class frmOrderProcessing
         SQLDat.Fill(SQLDst)
 
         If SQLDst.Rows.Count > 0 Then
-            cboUrgency.Text = CStr(SQLDst.Rows(0).Item(0) + "")
+            cboUrgency.Text = SQLDst.Rows(0).Item(0) + ""
             ' The required date is recalculated from the turnaround just set.
             CalculateDateReq()
         Else
@@ -853,14 +850,13 @@ Partial Public Class frmOrderProcessing
 
         BatchInvQty = 0
 
-        Dim str1 As String = txtCustomer.Text
+        Dim keptCustomerName As String = txtCustomer.Text
         dtpOR.Value = Now
-        Dim str As String = txtMJCNo.Text
-        Dim str2 As String = txtUserName.Text
+        Dim savedUserName As String = txtUserName.Text
 
         ClearTextBox(tabBookIn)
 
-        txtUserName.Text = str2
+        txtUserName.Text = savedUserName
 
         ' NextJob runs after the tab is cleared, so it resets the job fields and fetches the next
         ' job number.
@@ -889,7 +885,7 @@ Partial Public Class frmOrderProcessing
         cboDept.Enabled = True
         ' The customer box can be edited only when no customer is kept. A kept customer stays
         ' locked.
-        If chkKeepCoy.Checked = False Or str1 = "" Then
+        If chkKeepCoy.Checked = False Or keptCustomerName = "" Then
             txtCustomer.Enabled = True
         Else
             txtCustomer.Enabled = False
@@ -956,7 +952,7 @@ Partial Public Class frmOrderProcessing
         If chkKeepCoy.Checked = False Then
             chkCertificate.Checked = False
         End If
-        If chkKeepCoy.Checked = True Then txtCustomer.Text = str1
+        If chkKeepCoy.Checked = True Then txtCustomer.Text = keptCustomerName
         ' CoyRecID is cleared only when no customer name remains, so a kept customer keeps its
         ' record ID for the next order.
         If txtCustomer.Text = "" Then CoyRecID = 0

@@ -219,15 +219,15 @@ Partial Public Class frmOrderProcessing
     ''' (500,400) and form (100,50) give (315,250).
     ''' </summary>
     Private Sub tmrPanelMove_Tick(sender As Object, e As EventArgs) Handles tmrPanelMove.Tick
-        Dim c As Point = New Point
-        Dim ppos As Point
-        Dim DMove As Point
+        Dim formLocation As Point = New Point
+        Dim cursorPos As Point
+        Dim dragOffset As Point
 
-        c = Me.Location
+        formLocation = Me.Location
 
-        ppos = Cursor.Position
-        DMove = New Point(85, 100)
-        pnlCustomerNotes.Location = ppos - c - DMove
+        cursorPos = Cursor.Position
+        dragOffset = New Point(85, 100)
+        pnlCustomerNotes.Location = cursorPos - formLocation - dragOffset
 
         ' Reaching any edge pins the panel just inside it and ends the drag, even while the button
         ' is still held.
@@ -321,20 +321,20 @@ Partial Public Class frmOrderProcessing
         SQL = "UPDATE JOBS SET PROCESSED_QTY= " & ProcessedQty & ", DATE_COMPLETE=NULL " & _
             "WHERE ID=" & JobID
 
-        Dim Con2 As New OleDbConnection
-        Dim da2 As New OleDbDataAdapter
-        Dim dt2 As New DataTable
+        Dim Con As New OleDbConnection
+        Dim da As New OleDbDataAdapter
+        Dim dt As New DataTable
 
-        Con2.ConnectionString = ValdaviaDBCS
+        Con.ConnectionString = ValdaviaDBCS
 
-        ' Con2 is never opened here. Fill opens a closed connection itself and closes it again
+        ' Con is never opened here. Fill opens a closed connection itself and closes it again
         ' afterwards.
-        da2 = New OleDbDataAdapter(SQL, Con2)
-        da2.Fill(dt2)
-        da2.Update(dt2)
+        da = New OleDbDataAdapter(SQL, Con)
+        da.Fill(dt)
+        da.Update(dt)
 
-        Con2.Close()
-        Con2.Dispose()
+        Con.Close()
+        Con.Dispose()
 
         ' The batch count is reset because a batch has just been removed.
         JobBatchCount = 0

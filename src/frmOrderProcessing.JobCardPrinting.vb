@@ -6,7 +6,7 @@ Partial Public Class frmOrderProcessing
     Inherits System.Windows.Forms.Form
 
     Private Sub GetPrinterSettings()
-        Dim FromPoint As Object
+        Dim bracketPos As Integer
         Dim ThisRec As String = ""
         Dim p As New PrintDocument
 
@@ -30,12 +30,12 @@ Partial Public Class frmOrderProcessing
             If ThisRec Is Nothing Then Exit While
             If Mid(UCase(ThisRec), 1, 4) = "PRIN" Then
                 If InStr(UCase(ThisRec), "TRAY") Then
-                    FromPoint = InStr(ThisRec, "{")
+                    bracketPos = InStr(ThisRec, "{")
                     ' ThisRec is overwritten with the bracketed text here, so the LANDSCAPE and
                     ' PORTRAIT tests below see only the tray text when the line held a tray. A
-                    ' line with no "{" gives FromPoint 0, and its first 50 characters become the
+                    ' line with no "{" gives bracketPos 0, and its first 50 characters become the
                     ' tray. Example: "PRINT TRAY {Tray 2}" gives "Tray 2".
-                    ThisRec = Mid(ThisRec, FromPoint + 1, 50)
+                    ThisRec = Mid(ThisRec, bracketPos + 1, 50)
                     ThisRec = Replace(ThisRec, "}", "")
                     PrinterTray = ThisRec
                 End If
@@ -47,8 +47,8 @@ Partial Public Class frmOrderProcessing
                 End If
             End If
             If Mid(UCase(ThisRec), 1, 4) = "RECO" Then
-                FromPoint = InStr(ThisRec, "(")
-                ThisRec = Mid(ThisRec, FromPoint + 1, 20)
+                bracketPos = InStr(ThisRec, "(")
+                ThisRec = Mid(ThisRec, bracketPos + 1, 20)
                 ThisRec = Replace(ThisRec, ")", "")
                 ' Val reads leading digits only. Example: "RECORDS (12)" gives 12.
                 RecordMax = Val(ThisRec)
@@ -78,18 +78,18 @@ Partial Public Class frmOrderProcessing
             Dim ThisRec As String = ""
             Dim PrintDoc As String = ""
             Dim thisPrinter As String = ""
-            Dim Tab As Short = 0
+            Dim equalsPos As Short = 0
             While Not UCase(ThisRec) = "END"
                 ThisRec = prFile.ReadLine
                 If ThisRec Is Nothing Then Exit While
-                Tab = InStr(ThisRec, "=")
+                equalsPos = InStr(ThisRec, "=")
                 PrintDoc = ""
                 thisPrinter = ""
-                If Tab > 0 Then
-                    PrintDoc = Mid(ThisRec, 1, Tab - 1)
+                If equalsPos > 0 Then
+                    PrintDoc = Mid(ThisRec, 1, equalsPos - 1)
                     ' Printer names are taken up to 100 characters. Lines without "=" give an
                     ' empty key and never match.
-                    thisPrinter = Mid(ThisRec, Tab + 1, 100)
+                    thisPrinter = Mid(ThisRec, equalsPos + 1, 100)
                 End If
                 ' Keys in Printer.inf are stored without the extension, so ".DXOF" is appended
                 ' before a case-insensitive compare. Example: "JOBCARD=Office Laser" matches
@@ -110,8 +110,6 @@ Partial Public Class frmOrderProcessing
     Private Sub btnPrintJobSheet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintJobSheet.Click
         GetContractReview()
         GetPages()
-        Dim FoundPrinter As Boolean
-        Dim paperSource As PaperSource
 
         ' Page and ListStart are form fields shared by every document printed here, so they are
         ' reset before each run.
@@ -171,8 +169,7 @@ Partial Public Class frmOrderProcessing
                     ' the last match wins. With no match, the document keeps its default source.
                     For Each ps As PaperSource In New PrinterSettings().PaperSources 'finds the tray in list of selectable trays
                         If ps.SourceName = PrinterTray Then
-                            paperSource = ps
-                            p.DefaultPageSettings.PaperSource = paperSource
+                            p.DefaultPageSettings.PaperSource = ps
                         End If
                     Next ps
                 End If
@@ -193,7 +190,6 @@ Partial Public Class frmOrderProcessing
         Catch ex As Exception
             MessageBox.Show(ex.ToString(), "There is a problem printing")
         End Try
-        FoundPrinter = False
 
 
         ' Part 2 still runs when part 1 raised an error, and in preview mode too. It does not run
@@ -212,7 +208,6 @@ Partial Public Class frmOrderProcessing
         ' CurrentPrinter and PageOrientation from part 1, with no printer lookup or dialog.
         PrintJC2 = False
         Dim jobCard As PrintDocument
-        Dim paperSource As PaperSource
 
         Try
 
@@ -243,8 +238,7 @@ Partial Public Class frmOrderProcessing
                 If PrinterTray <> "" Then
                     For Each ps As PaperSource In New PrinterSettings().PaperSources
                         If ps.SourceName = PrinterTray Then
-                            paperSource = ps
-                            jobCard.DefaultPageSettings.PaperSource = paperSource
+                            jobCard.DefaultPageSettings.PaperSource = ps
                         End If
                     Next ps
                 End If
@@ -267,18 +261,17 @@ Partial Public Class frmOrderProcessing
             strSql = "UPDATE JOBS SET PRINTED=1 WHERE REC_ID=" & JobRecID & " AND JOB_NO=?"
         End If
         Dim DBCon As New OleDbConnection
-        Dim DBAdaptor As New OleDbDataAdapter
         Dim DBTable As New DataTable
         DBCon.ConnectionString = ValdaviaDBCS
-        Dim cmd As New OleDbDataAdapter(strSql, DBCon)
+        Dim adapter As New OleDbDataAdapter(strSql, DBCon)
         If JobID = 0 Then
-            cmd.SelectCommand.Parameters.AddWithValue("@JOB_NO", txtJobNo.Text)
+            adapter.SelectCommand.Parameters.AddWithValue("@JOB_NO", txtJobNo.Text)
         End If
         ' Fill is what executes the UPDATE, through the adapter's select command. Update has no
         ' changed rows to send. The OLE DB "?" placeholder is positional, so the parameter name is
         ' not used.
-        cmd.Fill(DBTable)
-        cmd.Update(DBTable)
+        adapter.Fill(DBTable)
+        adapter.Update(DBTable)
         DBCon.Close()
         DBCon.Dispose()
     End Sub
@@ -291,7 +284,6 @@ Partial Public Class frmOrderProcessing
             GetDocPrinter()
         End If
 
-        Dim paperSource As PaperSource
 
         Dim Changed As Boolean = False
         Dim MJC As New PrintDocument
@@ -330,8 +322,7 @@ Partial Public Class frmOrderProcessing
             If PrinterTray <> "" Then
                 For Each ps As PaperSource In New PrinterSettings().PaperSources 'finds the tray in list of selectable trays
                     If ps.SourceName = PrinterTray Then
-                        paperSource = ps
-                        MJC.DefaultPageSettings.PaperSource = paperSource
+                        MJC.DefaultPageSettings.PaperSource = ps
                     End If
                 Next ps
 
@@ -364,8 +355,7 @@ Partial Public Class frmOrderProcessing
             Dim Batchcard As New PrintDocument
             ' Paper sources are appended on every click, and the combo is not cleared first.
             For intx As Integer = 0 To Batchcard.PrinterSettings.PaperSources.Count - 1
-                Dim PaperSize As PaperSource = Batchcard.PrinterSettings.PaperSources(intx)
-                cboPaperSource.Items.Add(PaperSize)
+                cboPaperSource.Items.Add(Batchcard.PrinterSettings.PaperSources(intx))
             Next
             AddHandler Batchcard.PrintPage, AddressOf PrintStuff
             If UCase(PageOrientation) = "LANDSCAPE" Then
@@ -458,14 +448,13 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub GetRecIDAttached()
         Dim DBCon As New OleDbConnection
-        Dim DBAdaptor As New OleDbDataAdapter
         Dim DBTable As New DataTable
         Dim RecCount As Short
         DBCon.ConnectionString = ValdaviaDBCS
         SQL = "SELECT COUNT(ID) FROM REFERENCE_TABLE WHERE ATTCODE='" & "BATCH" & "'" & " AND REC_ID=" & AttRecId
-        Dim cmd As New OleDbDataAdapter(SQL, DBCon)
-        cmd.Fill(DBTable)
-        cmd.Update(DBTable)
+        Dim adapter As New OleDbDataAdapter(SQL, DBCon)
+        adapter.Fill(DBTable)
+        adapter.Update(DBTable)
         ' COUNT always returns one row. The value must fit in a Short, which holds at most 32767.
         RecCount = DBTable.Rows(0)(0) + 0
         btnAttachments.Text = "Attachments (" & RecCount & ")"
@@ -506,7 +495,6 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub GetAlerts()
         Dim DBCon As New OleDbConnection
-        Dim DBAdaptor As New OleDbDataAdapter
         Dim DBTable As New DataTable
         DBCon.ConnectionString = ValdaviaDBCS
         DBCon.Open()
@@ -514,8 +502,8 @@ Partial Public Class frmOrderProcessing
         " WHERE MEMO_TYPE='QUALITY' AND ALERT_USERS=1 AND " &
         " (END_DATE IS NULL OR END_DATE>#" & Format(Now(), "MM/dd/yyyy") & "#) AND PART_ID=" & PartRecID &
         " ORDER BY ID"
-        Dim CMD As New OleDbDataAdapter(SQL, DBCon)
-        CMD.Fill(DBTable)
+        Dim adapter As New OleDbDataAdapter(SQL, DBCon)
+        adapter.Fill(DBTable)
         ' Notes are appended to whatever the box already holds. The alert label is shown when rows
         ' exist and is never hidden here.
         If DBTable.Rows.Count > 0 Then

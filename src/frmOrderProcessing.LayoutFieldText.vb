@@ -421,12 +421,6 @@ Partial Public Class frmOrderProcessing
                 If lblITAR.Visible = True Then TextItem = "" Else TextItem = "NO"
             Case "NADCAPFREEFORM"
                 TextItem = txtNadcapFreeForm.Text
-                Dim LineCount As Integer = 0
-                If Len(TextItem) > 0 Then
-                    For I = 1 To Len(TextItem)
-                        If Mid(TextItem, I, 1) = vbCr Then LineCount += 1
-                    Next
-                End If
             Case "PROFORMA"
                 ' The check ignores case, so any credit terms containing "proforma" print in full.
                 If InStr(UCase(CreditTerms), "PROFORMA") <> 0 Then TextItem = CreditTerms Else TextItem = ""

@@ -13,21 +13,21 @@ Partial Public Class frmOrderProcessing
         SQL = "SELECT REC_ID, FREEFORM, NOTES, ID FROM SPECIFICATIONS WHERE " _
               & " LCASE(SPECIFICATION)=? AND FINISH_ID=" & FinishRecID
 
-        Dim cnDP As New OleDbConnection
-        Dim daDP As New OleDbDataAdapter
-        Dim dsDP As New DataTable
+        Dim cnSpec As New OleDbConnection
+        Dim daSpec As New OleDbDataAdapter
+        Dim dsSpec As New DataTable
 
-        cnDP.ConnectionString = ValdaviaDBCS
-        daDP = New OleDbDataAdapter(SQL, cnDP)
-        daDP.SelectCommand.Parameters.AddWithValue("?", LCase(txtSpecification.Text))
-        daDP.Fill(dsDP)
-        If dsDP.Rows.Count > 0 Then
-            SpecRecID = dsDP.Rows(0).Item(0)
+        cnSpec.ConnectionString = ValdaviaDBCS
+        daSpec = New OleDbDataAdapter(SQL, cnSpec)
+        daSpec.SelectCommand.Parameters.AddWithValue("?", LCase(txtSpecification.Text))
+        daSpec.Fill(dsSpec)
+        If dsSpec.Rows.Count > 0 Then
+            SpecRecID = dsSpec.Rows(0).Item(0)
             ' Adding "" turns a null column into an empty string.
-            SpecFreeForm = dsDP.Rows(0).Item(1) + ""
-            txtSpecNotes.Text = dsDP.Rows(0).Item(2) + ""
+            SpecFreeForm = dsSpec.Rows(0).Item(1) + ""
+            txtSpecNotes.Text = dsSpec.Rows(0).Item(2) + ""
             ' Attachment counts for a specification are keyed on its ID column, not REC_ID.
-            SpecAttID = dsDP.Rows(0).Item(3)
+            SpecAttID = dsSpec.Rows(0).Item(3)
         Else
             ' No match clears the ID, free-form text, notes and attachment key, so no earlier
             ' specification lingers.
@@ -37,14 +37,14 @@ Partial Public Class frmOrderProcessing
             SpecAttID = 0
         End If
 
-        If dsDP.Rows.Count > 0 Then
-            SpecRecID = dsDP.Rows(0).Item(0)
+        If dsSpec.Rows.Count > 0 Then
+            SpecRecID = dsSpec.Rows(0).Item(0)
         Else
             SpecRecID = 0
         End If
 
-        cnDP.Close()
-        cnDP.Dispose()
+        cnSpec.Close()
+        cnSpec.Dispose()
         ' FinishFreeForm must be set before this runs, because both free-form texts are joined
         ' here.
         txtNadcapFreeForm.Text = FinishFreeForm & vbCrLf & SpecFreeForm
@@ -66,12 +66,12 @@ Partial Public Class frmOrderProcessing
         daT.Update(dsT)
         ' COUNT always returns exactly one row, so row 0 exists. A count above 32767 does not fit
         ' in a Short.
-        Dim CLX As Short = dsT.Rows(0)(0) + 0
+        Dim attachmentCount As Short = dsT.Rows(0)(0) + 0
 
         ' Blue underlined text with a count marks that documents are attached. Clearing the
         ' underline by masking keeps any bold or italic style.
-        If CLX > 0 Then
-            lblSpecification.Text = "Specification (" & CLX & ")"
+        If attachmentCount > 0 Then
+            lblSpecification.Text = "Specification (" & attachmentCount & ")"
             lblSpecification.ForeColor = Color.Blue
             lblSpecification.Font = New Font(lblSpecification.Font, FontStyle.Underline)
         Else
@@ -94,10 +94,10 @@ Partial Public Class frmOrderProcessing
         daT = New OleDbDataAdapter(SQL, cnT)
         daT.Fill(dsT)
         daT.Update(dsT)
-        Dim CLX As Short = dsT.Rows(0)(0) + 0
+        Dim attachmentCount As Short = dsT.Rows(0)(0) + 0
 
-        If CLX > 0 Then
-            lblCustomer.Text = "Customer (" & CLX & ")"
+        If attachmentCount > 0 Then
+            lblCustomer.Text = "Customer (" & attachmentCount & ")"
             lblCustomer.ForeColor = Color.Blue
             lblCustomer.Font = New Font(lblCustomer.Font, FontStyle.Underline)
         Else
@@ -120,10 +120,10 @@ Partial Public Class frmOrderProcessing
         daT = New OleDbDataAdapter(SQL, cnT)
         daT.Fill(dsT)
         daT.Update(dsT)
-        Dim CLX As Short = dsT.Rows(0)(0) + 0
+        Dim attachmentCount As Short = dsT.Rows(0)(0) + 0
 
-        If CLX > 0 Then
-            lblOrderNo.Text = "Order (" & CLX & ")"
+        If attachmentCount > 0 Then
+            lblOrderNo.Text = "Order (" & attachmentCount & ")"
             lblOrderNo.ForeColor = Color.Blue
             lblOrderNo.Font = New Font(lblOrderNo.Font, FontStyle.Underline)
         Else
@@ -146,10 +146,10 @@ Partial Public Class frmOrderProcessing
         daT = New OleDbDataAdapter(SQL, cnT)
         daT.Fill(dsT)
         daT.Update(dsT)
-        Dim CLX As Short = dsT.Rows(0)(0) + 0
+        Dim attachmentCount As Short = dsT.Rows(0)(0) + 0
 
-        If CLX > 0 Then
-            lblPart.Text = "Part (" & CLX & ")"
+        If attachmentCount > 0 Then
+            lblPart.Text = "Part (" & attachmentCount & ")"
             lblPart.ForeColor = Color.Blue
             lblPart.Font = New Font(lblPart.Font, FontStyle.Underline)
         Else
@@ -291,37 +291,37 @@ Partial Public Class frmOrderProcessing
         End If
 
 
-        Dim cnCus As New OleDbConnection
-        Dim daCus As New OleDbDataAdapter
-        Dim dsCus As New DataTable
+        Dim cnPart As New OleDbConnection
+        Dim daPart As New OleDbDataAdapter
+        Dim dsPart As New DataTable
 
-        cnCus.ConnectionString = ValdaviaDBCS
-        daCus = New OleDbDataAdapter(SQL, cnCus)
+        cnPart.ConnectionString = ValdaviaDBCS
+        daPart = New OleDbDataAdapter(SQL, cnPart)
         ' OleDb binds "?" placeholders by position, not name, so one value is added for each of
         ' the three INSTR placeholders. The counts must stay equal.
         If txtPart.Text <> "*" Then
-            daCus.SelectCommand.Parameters.AddWithValue("?", txtPart.Text)
-            daCus.SelectCommand.Parameters.AddWithValue("?", txtPart.Text)
-            daCus.SelectCommand.Parameters.AddWithValue("?", txtPart.Text)
+            daPart.SelectCommand.Parameters.AddWithValue("?", txtPart.Text)
+            daPart.SelectCommand.Parameters.AddWithValue("?", txtPart.Text)
+            daPart.SelectCommand.Parameters.AddWithValue("?", txtPart.Text)
         End If
-        daCus.Fill(dsCus)
-        If dsCus.Rows.Count > 0 Then
+        daPart.Fill(dsPart)
+        If dsPart.Rows.Count > 0 Then
             pnlRecList.Visible = True
         Else
             pnlRecList.Visible = False
         End If
-        If dsCus.Rows.Count < 10 Then
-            pnlRecList.Height = dsCus.Rows.Count * 20
+        If dsPart.Rows.Count < 10 Then
+            pnlRecList.Height = dsPart.Rows.Count * 20
         Else
             pnlRecList.Height = 200
         End If
 
-        For I As Integer = 0 To dsCus.Rows.Count - 1
+        For I As Integer = 0 To dsPart.Rows.Count - 1
             ' The list shows part number and name only. PART_REF is fetched but not displayed.
-            lstRecList.Items.Add(dsCus.Rows(I).Item(1) + " " + dsCus.Rows(I).Item(2))
+            lstRecList.Items.Add(dsPart.Rows(I).Item(1) + " " + dsPart.Rows(I).Item(2))
         Next
-        cnCus.Close()
-        cnCus.Dispose()
+        cnPart.Close()
+        cnPart.Dispose()
     End Sub
 
     Private Sub GetPOC()

@@ -5,10 +5,10 @@ Partial Public Class frmOrderProcessing
     Inherits System.Windows.Forms.Form
 
     Private Sub btnUpdateBatch_Click(sender As Object, e As EventArgs) Handles btnUpdateBatch.Click
-        Dim X As Single = Val(txtBookOutQty.Text)
-        Dim oqty As Single = 0
+        Dim newBatchQty As Single = Val(txtBookOutQty.Text)
+        Dim newProcessedQty As Single = 0
         ReplaceIllegalChar(Me.pnlBookOut)
-        If X <> OriginalBatchQty Then
+        If newBatchQty <> OriginalBatchQty Then
             Dim Reply As DialogResult
             Reply = MessageBox.Show("You have changed the batch qty. " & vbCrLf & "This will change the processed qty. Are you sure to want to do this?", "Batch Quantity", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             ' Cancel restores the qty and saves nothing. No restores the qty but still saves the
@@ -22,16 +22,16 @@ Partial Public Class frmOrderProcessing
                 ' The processed qty moves by the same amount as the batch. For example, a batch
                 ' going from 50 to 80 with 100 processed gives 130 processed, and an order of 200
                 ' leaves 70 remaining.
-                If X > OriginalBatchQty Then
+                If newBatchQty > OriginalBatchQty Then
                     ' Updating increased qty
-                    oqty = Val(txtProcessQty.Text) + (X - OriginalBatchQty)
-                    txtProcessQty.Text = oqty
-                    txtRemainingQty.Text = OriginalOrderQty - oqty
+                    newProcessedQty = Val(txtProcessQty.Text) + (newBatchQty - OriginalBatchQty)
+                    txtProcessQty.Text = newProcessedQty
+                    txtRemainingQty.Text = OriginalOrderQty - newProcessedQty
                 Else
                     'updating decreased qty
-                    oqty = Val(txtProcessQty.Text) - (OriginalBatchQty - X)
-                    txtProcessQty.Text = oqty
-                    txtRemainingQty.Text = OriginalOrderQty - oqty
+                    newProcessedQty = Val(txtProcessQty.Text) - (OriginalBatchQty - newBatchQty)
+                    txtProcessQty.Text = newProcessedQty
+                    txtRemainingQty.Text = OriginalOrderQty - newProcessedQty
                 End If
                 txtProcessedQty.Text = txtProcessQty.Text
                 UpdateProcessedQty()
@@ -44,8 +44,8 @@ Partial Public Class frmOrderProcessing
         Me.cboPacked.Enabled = False
         ' The qty is read again because No has restored it. The grid is refreshed only when the
         ' saved qty really changed.
-        X = Val(Me.txtBookOutQty.Text)
-        If X <> OriginalBatchQty Then
+        newBatchQty = Val(Me.txtBookOutQty.Text)
+        If newBatchQty <> OriginalBatchQty Then
             RefreshJobsInProcess()
         End If
     End Sub
@@ -59,8 +59,7 @@ Partial Public Class frmOrderProcessing
         ' These methods expect the grid to have a current row. Column 1 is used as the current
         ' cell, and the treatments grid is emptied after FillJob.
         If Me.dgvJobsInProcess.CurrentRow.Index < Me.dgvJobsInProcess.Rows.Count - 1 Then
-            Dim X As Integer = Me.dgvJobsInProcess.CurrentRow.Index + 1
-            Dim row As DataGridViewRow = Me.dgvJobsInProcess.Rows(X)
+            Dim row As DataGridViewRow = Me.dgvJobsInProcess.Rows(Me.dgvJobsInProcess.CurrentRow.Index + 1)
             Me.dgvJobsInProcess.CurrentCell = row.Cells(1)
             row.Selected = True
             Me.FillJob()
@@ -70,8 +69,7 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub PreviousJIP()
         If Me.dgvJobsInProcess.CurrentRow.Index > 0 Then
-            Dim X As Integer = Me.dgvJobsInProcess.CurrentRow.Index - 1
-            Dim row As DataGridViewRow = Me.dgvJobsInProcess.Rows(X)
+            Dim row As DataGridViewRow = Me.dgvJobsInProcess.Rows(Me.dgvJobsInProcess.CurrentRow.Index - 1)
             Me.dgvJobsInProcess.CurrentCell = row.Cells(1)
             row.Selected = True
             Me.FillJob()
@@ -104,9 +102,7 @@ Partial Public Class frmOrderProcessing
         ' The timer is switched off first so the reload runs once per move. An empty grid stops
         ' here with the timer left off.
         Me.tmrScroll.Enabled = False
-        Dim X As Integer
-        X = Me.dgvJobsInProcess.Rows.Count
-        If X = 0 Then Exit Sub
+        If Me.dgvJobsInProcess.Rows.Count = 0 Then Exit Sub
         EditMode = True
         EditDate = True
         Me.pnlBookOut.Visible = False
@@ -171,17 +167,16 @@ Partial Public Class frmOrderProcessing
     Private Sub UpdateJobOrder()
         Dim SQL As String
         SQL = "UPDATE JOBS SET ORDER_ID=" & OrderRecID & " WHERE ID=" & JobID
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
         CN.Open()
         Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-        ' Fill is what runs the UPDATE statement. It returns no rows, so DT4 stays empty and
+        ' Fill is what runs the UPDATE statement. It returns no rows, so DT stays empty and
         ' DA.Update has nothing to write.
-        DA.Fill(DT4)
-        DA.Update(DT4)
+        DA.Fill(DT)
+        DA.Update(DT)
         CN.Close()
         CN.Dispose()
     End Sub
@@ -192,15 +187,14 @@ Partial Public Class frmOrderProcessing
             ' Only jobs with MIN_CHARGE below 2 count. Splitting is enabled only when more than
             ' one such job is on the order, and any failure counts as 0.
             SQL = "SELECT COUNT(ID) FROM JOBS WHERE MIN_CHARGE<2 AND ORDER_ID=" & OrderRecID
-            Dim DA4 As New OleDbDataAdapter
-            Dim DT4 As DataTable = New DataTable
+            Dim DT As DataTable = New DataTable
             Dim CN As OleDbConnection = New OleDbConnection()
             CN.ConnectionString =
                 ValdaviaDBCS
             CN.Open()
             Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-            DA.Fill(DT4)
-            JobCount = DT4.Rows(0).Item(0)
+            DA.Fill(DT)
+            JobCount = DT.Rows(0).Item(0)
             CN.Close()
             CN.Dispose()
         Catch ex As Exception
@@ -234,14 +228,13 @@ Partial Public Class frmOrderProcessing
             Dim SQL As String
             ' This marks every unprinted job as printed, not only the selected one.
             SQL = "UPDATE JOBS SET PRINTED=1 WHERE PRINTED=0"
-            Dim DA4 As New OleDbDataAdapter
-            Dim DT4 As DataTable = New DataTable
+            Dim DT As DataTable = New DataTable
             Dim CN As OleDbConnection = New OleDbConnection()
             CN.ConnectionString =
                 ValdaviaDBCS
             Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-            DA.Fill(DT4)
-            DA.Update(DT4)
+            DA.Fill(DT)
+            DA.Update(DT)
             CN.Close()
             CN.Dispose()
             RefreshJobsInProcess()
@@ -323,10 +316,10 @@ Partial Public Class frmOrderProcessing
         Dim TotalTime As Single = LoadTime * LoadCount
         Dim Dte As New DateTime(TotalTime)
         ' Integer division splits the minutes, so 135 becomes "2 hours 15 mins".
-        Dim T1 As Integer = TotalTime \ 60
-        Dim T2 As Integer = TotalTime - (T1 * 60)
-        Dim T3 As String = T1 & " hours " & T2 & " mins"
-        Me.lblProcessingSummary.Text = JigCount & " jigs in " & LoadCount & " loads in " & TotalTime & " minutes (" & T3 & ")"
+        Dim hours As Integer = TotalTime \ 60
+        Dim minutes As Integer = TotalTime - (hours * 60)
+        Dim durationText As String = hours & " hours " & minutes & " mins"
+        Me.lblProcessingSummary.Text = JigCount & " jigs in " & LoadCount & " loads in " & TotalTime & " minutes (" & durationText & ")"
     End Sub
     Private Sub GetPartPhoto()
         Try
@@ -384,16 +377,15 @@ Partial Public Class frmOrderProcessing
         Me.cboSubCon.Items.Clear()
         ' DISTINCT lists each supplier name only once.
         SQL = "SELECT DISTINCT(COMPANY_NAME)FROM COMPANIES WHERE COMPANY_TYPE='SUPPLIER'  ORDER BY COMPANY_NAME "
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
         Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-        DA.Fill(DT4)
-        If DT4.Rows.Count > 0 Then
-            For I = 0 To DT4.Rows.Count - 1
-                Me.cboSubCon.Items.Add(DT4.Rows(I)(0) + "")
+        DA.Fill(DT)
+        If DT.Rows.Count > 0 Then
+            For I = 0 To DT.Rows.Count - 1
+                Me.cboSubCon.Items.Add(DT.Rows(I)(0) + "")
             Next
         End If
         CN.Close()
@@ -432,8 +424,7 @@ Partial Public Class frmOrderProcessing
         End If
 
 
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
@@ -445,8 +436,8 @@ Partial Public Class frmOrderProcessing
         DA.SelectCommand.Parameters.AddWithValue("@BatchText2", Me.txtSCText2.Text)
         ' PACKED stores the subcontractor name for subcontract batches.
         DA.SelectCommand.Parameters.AddWithValue("@Packed", Me.cboSubCon.Text)
-        DA.Fill(DT4)
-        DA.Update(DT4)
+        DA.Fill(DT)
+        DA.Update(DT)
         CN.Close()
         CN.Dispose()
         If UseSubConOps Then
@@ -457,35 +448,33 @@ Partial Public Class frmOrderProcessing
         SQL = "UPDATE JOBS SET " &
                 "SUBCON=" & JobSC &
                 " WHERE ID=" & JobID
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
         CN.Open()
         Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-        DA.Fill(DT4)
-        DA.Update(DT4)
+        DA.Fill(DT)
+        DA.Update(DT)
         CN.Close()
         CN.Dispose()
     End Sub
     Private Sub NewSC()
         GetSubConID()
         SQL = "SELECT MAX(REC_ID) FROM BATCH"
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
         CN.Open()
         Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-        DA.Fill(DT4)
+        DA.Fill(DT)
         ' MAX returns one null row on an empty table, so numbering then starts at 1.
-        If DT4.Rows(0).Item(0) Is DBNull.Value Then
+        If DT.Rows(0).Item(0) Is DBNull.Value Then
             BatchRecID = 1
         Else
-            If DT4.Rows.Count > 0 Then
-                BatchRecID = DT4.Rows(0).Item(0) + 1
+            If DT.Rows.Count > 0 Then
+                BatchRecID = DT.Rows(0).Item(0) + 1
             Else
                 BatchRecID = 1
             End If
@@ -493,7 +482,7 @@ Partial Public Class frmOrderProcessing
 
         ' The batch number is the job no plus the record id padded to five digits. For example,
         ' job J1234 with id 57 gives "J1234-00057".
-        Dim BN As String = Me.txtJobNo.Text & "-" & Format(BatchRecID, "00000")
+        Dim batchNo As String = Me.txtJobNo.Text & "-" & Format(BatchRecID, "00000")
         BatchType = 2
         If Me.chkSCRtn.Checked = True Then
             SQL = "INSERT INTO BATCH (BATCH_NO," &
@@ -563,16 +552,16 @@ Partial Public Class frmOrderProcessing
 
         End If
 
-        Dim DA5 As New OleDbDataAdapter(SQL, CN)
+        Dim insertAdapter As New OleDbDataAdapter(SQL, CN)
         ' The parameters follow the order of the ? markers in VALUES: batch no, packed, text1,
         ' text2, username.
-        DA5.SelectCommand.Parameters.AddWithValue("@BatchNo", BN)
-        DA5.SelectCommand.Parameters.AddWithValue("@Packed", Me.cboSubCon.Text)
-        DA5.SelectCommand.Parameters.AddWithValue("@BatchText1", Me.txtSCText1.Text)
-        DA5.SelectCommand.Parameters.AddWithValue("@BatchText2", Me.txtSCText2.Text)
-        DA5.SelectCommand.Parameters.AddWithValue("@UserName", Me.txtUserName.Text)
-        DA5.Fill(DT4)
-        DA5.Update(DT4)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchNo", batchNo)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@Packed", Me.cboSubCon.Text)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchText1", Me.txtSCText1.Text)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchText2", Me.txtSCText2.Text)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@UserName", Me.txtUserName.Text)
+        insertAdapter.Fill(DT)
+        insertAdapter.Update(DT)
         CN.Close()
         CN.Dispose()
         ' The batch list is reloaded from a timer rather than directly here.
@@ -584,16 +573,15 @@ Partial Public Class frmOrderProcessing
     Private Sub GetSubConID()
         'gets the id for the sub contractor
         SQL = "SELECT ID FROM COMPANIES WHERE COMPANY_TYPE='SUPPLIER' AND LCASE(COMPANY_NAME)=?"
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
         Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
         DA.SelectCommand.Parameters.AddWithValue("@CompanyName", LCase(Me.cboSubCon.Text))
-        DA.Fill(DT4)
-        If DT4.Rows.Count > 0 Then
-            SubConID = DT4.Rows(0)(0)
+        DA.Fill(DT)
+        If DT.Rows.Count > 0 Then
+            SubConID = DT.Rows(0)(0)
         Else
             SubConID = 0
         End If
@@ -634,15 +622,14 @@ Partial Public Class frmOrderProcessing
         ' Only Yes goes on to delete, because the box offers just Yes and No.
         If Reply = MsgBoxResult.No Then Exit Sub
         SQL = "DELETE FROM BATCH WHERE ID=" & SCBID
-        Dim DA4 As New OleDbDataAdapter
-        Dim DT4 As DataTable = New DataTable
+        Dim DT As DataTable = New DataTable
         Dim CN As OleDbConnection = New OleDbConnection()
         CN.ConnectionString =
             ValdaviaDBCS
         CN.Open()
         Dim DA As OleDbDataAdapter = New OleDbDataAdapter(SQL, CN)
-        DA.Fill(DT4)
-        DA.Update(DT4)
+        DA.Fill(DT)
+        DA.Update(DT)
         CN.Close()
         CN.Dispose()
         ' SCBID is reset after deleting so the next save inserts a new batch.

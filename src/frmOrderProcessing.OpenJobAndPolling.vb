@@ -51,13 +51,12 @@ Partial Public Class frmOrderProcessing
         'Get Highest Batch ID
         SQL = "SELECT MAX(REC_ID) FROM BATCH"
         Dim DBConn As New OleDbConnection
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
         Try
         DBConn.Open()
-        Dim DBCommand As New OleDbDataAdapter(SQL, DBConn)
-        DBCommand.Fill(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(SQL, DBConn)
+        DBAdapter.Fill(datTable)
         ' MAX over an empty BATCH table returns one row holding NULL, so the first batch gets 1.
         ' Otherwise it is the highest REC_ID plus one, e.g. 41 becomes 42.
         If datTable.Rows(0).Item(0) Is System.DBNull.Value Then
@@ -86,16 +85,16 @@ Partial Public Class frmOrderProcessing
         ' must stay in column order: BATCH_NO, BATCH_QTY, PACKED, BATCH_TEXT1, BATCH_TEXT2,
         ' USERNAME. The #MM/dd/yyyy# literal is month-first whatever the machine's locale.
         SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED,  BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, COC) VALUES(?, #" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, ?, " & txtRemainingQty.Text & ", ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & "," & CoyRecID & "," & lCertGen & ")"
-        Dim DBCommand2 As New OleDbDataAdapter(SQL, DBConn)
-        DBCommand2.SelectCommand.Parameters.AddWithValue("@BatchNo", lNewBatchNo)
-        DBCommand2.SelectCommand.Parameters.AddWithValue("@BatchQty", Val(txtBookOutQty.Text))
-        DBCommand2.SelectCommand.Parameters.AddWithValue("@Packed", cboPacked.Text & "")
-        DBCommand2.SelectCommand.Parameters.AddWithValue("@BatchText1", txtBatchText1.Text & "")
-        DBCommand2.SelectCommand.Parameters.AddWithValue("@BatchText2", txtBatchText2.Text & "")
-        DBCommand2.SelectCommand.Parameters.AddWithValue("@UserName", User & "")
+        Dim insertAdapter As New OleDbDataAdapter(SQL, DBConn)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchNo", lNewBatchNo)
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchQty", Val(txtBookOutQty.Text))
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@Packed", cboPacked.Text & "")
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchText1", txtBatchText1.Text & "")
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchText2", txtBatchText2.Text & "")
+        insertAdapter.SelectCommand.Parameters.AddWithValue("@UserName", User & "")
         ' The INSERT runs as the adapter's select command, so it executes during Fill.
-        DBCommand2.Fill(datTable)
-        DBCommand2.Update(datTable)
+        insertAdapter.Fill(datTable)
+        insertAdapter.Update(datTable)
         ' Only a completed job gets PRG=100 and DATE_COMPLETE. Otherwise just PROCESSED_QTY is
         ' written.
         If chkJobComplete.Checked = True Then
@@ -107,9 +106,9 @@ Partial Public Class frmOrderProcessing
         Else
             SQL = "UPDATE JOBS SET PROCESSED_QTY=" & lProcessedQty & " WHERE REC_ID=" & JobRecID
         End If
-        Dim DBCommand3 As New OleDbDataAdapter(SQL, DBConn)
-        DBCommand3.Fill(datTable)
-        DBCommand3.Update(datTable)
+        Dim updateAdapter As New OleDbDataAdapter(SQL, DBConn)
+        updateAdapter.Fill(datTable)
+        updateAdapter.Update(datTable)
         Finally
         DBConn.Close()
         DBConn.Dispose()
@@ -183,13 +182,12 @@ Partial Public Class frmOrderProcessing
     Private Sub UpIssue()
         SQL = "UPDATE JOBS SET ISS=" & Val(txtIss.Text) & " WHERE REC_ID=" & JobRecID
         Dim DBConn As New OleDbConnection
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
         DBConn.Open()
-        Dim DBCommand As New OleDbDataAdapter(SQL, DBConn)
-        DBCommand.Fill(datTable)
-        DBCommand.Update(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(SQL, DBConn)
+        DBAdapter.Fill(datTable)
+        DBAdapter.Update(datTable)
         DBConn.Close()
         DBConn.Dispose()
     End Sub
@@ -233,11 +231,10 @@ Partial Public Class frmOrderProcessing
         ' again afterwards.
         SQL = "SELECT COMPANY_NAME FROM COMPANIES WHERE ID=" & SubConID
         Dim DBConn As New OleDbConnection
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
-        Dim DBCommand As New OleDbDataAdapter(SQL, DBConn)
-        DBCommand.Fill(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(SQL, DBConn)
+        DBAdapter.Fill(datTable)
         If datTable.Rows.Count > 0 Then
             cboSubCon.Text = datTable.Rows(0).Item(0) & ""
         Else
@@ -355,27 +352,25 @@ Partial Public Class frmOrderProcessing
         locJIP = pubJIP + 1
         pubJIP = locJIP
         Dim lSql As String = "UPDATE SETTINGS SET JIP=" & pubJIP & " WHERE ID=1"
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         Dim DBConn As New OleDbConnection
         DBConn.ConnectionString = ValdaviaDBCS
         DBConn.Open()
-        Dim DBCommand As New OleDbDataAdapter(lSql, DBConn)
-        DBCommand.Fill(datTable)
-        DBCommand.Update(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(lSql, DBConn)
+        DBAdapter.Fill(datTable)
+        DBAdapter.Update(datTable)
         DBConn.Close()
         DBConn.Dispose()
     End Sub
     Private Sub GetPubJIP()
         'should probably be in frmMain but for ease: retrieves last refresh of the JobsInProcess List
         Dim lSql As String = "SELECT JIP FROM SETTINGS WHERE ID=1"
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         Dim DBConn As New OleDbConnection
         DBConn.ConnectionString = ValdaviaDBCS
         DBConn.Open()
-        Dim DBCommand As New OleDbDataAdapter(lSql, DBConn)
-        DBCommand.Fill(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(lSql, DBConn)
+        DBAdapter.Fill(datTable)
         ' SETTINGS must hold a row with ID=1, otherwise Rows(0) throws.
         pubJIP = datTable.Rows(0).Item(0)
         DBConn.Close()
@@ -383,13 +378,12 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub GetPriorityVal()
         Dim lSql As String = "SELECT PRIORITY_VAL, ALERTERS, JCI_TEXT FROM SETTINGS WHERE ID=1"
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         Dim DBConn As New OleDbConnection
         DBConn.ConnectionString = ValdaviaDBCS
         DBConn.Open()
-        Dim DBCommand As New OleDbDataAdapter(lSql, DBConn)
-        DBCommand.Fill(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(lSql, DBConn)
+        DBAdapter.Fill(datTable)
         PriorityVal = datTable.Rows(0).Item(0)
         TAAlerter = datTable.Rows(0).Item(1) & ""
         JCIText = datTable.Rows(0).Item(2) & ""
@@ -498,14 +492,13 @@ Partial Public Class frmOrderProcessing
                             ' The previous price is kept in OLD_PRICE and PRICE_CHANGED is
                             ' stamped. The screen fields are then updated to match.
                             lPriceSql = "UPDATE PARTS SET PRICE=" & Val(txtPrice.Text) & ", PRICE_PER=" & Val(txtPricePer.Text) & ", PRICE_CHANGED=#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, OLD_PRICE=" & OriginalPartPrice & " WHERE REC_ID=" & PartRecID
-                            Dim DBAdapter As New OleDbDataAdapter
                             Dim datTable As New DataTable
                             Dim DBConn As New OleDbConnection
                             DBConn.ConnectionString = ValdaviaDBCS
                             DBConn.Open()
-                            Dim DBCommand As New OleDbDataAdapter(lPriceSql, DBConn)
-                            DBCommand.Fill(datTable)
-                            DBCommand.Update(datTable)
+                            Dim DBAdapter As New OleDbDataAdapter(lPriceSql, DBConn)
+                            DBAdapter.Fill(datTable)
+                            DBAdapter.Update(datTable)
                             DBConn.Close()
                             DBConn.Dispose()
                             txtOriginalPrice.Text = Format(Val(txtPrice.Text), "0.00##")
@@ -551,13 +544,12 @@ Partial Public Class frmOrderProcessing
     Private Sub UpdateProcessedQty()
         SQL = "UPDATE JOBS SET PROCESSED_QTY=" & Val(txtProcessQty.Text) & "  WHERE ID=" & JobID
         Dim DBConn As New OleDbConnection
-        Dim DBAdapter As New OleDbDataAdapter
         Dim datTable As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
         DBConn.Open()
-        Dim DBCommand As New OleDbDataAdapter(SQL, DBConn)
-        DBCommand.Fill(datTable)
-        DBCommand.Update(datTable)
+        Dim DBAdapter As New OleDbDataAdapter(SQL, DBConn)
+        DBAdapter.Fill(datTable)
+        DBAdapter.Update(datTable)
         DBConn.Close()
         DBConn.Dispose()
     End Sub

@@ -23,8 +23,8 @@ Partial Public Class frmOrderProcessing
         DocumentType = "OrderConfirmation.dXof"
         Dim sr As StreamReader = New StreamReader(DPXOutputPath & DocumentType)
         Try
-        Dim t As String = ""
-        Dim bo, bt, cb As Short
+        Dim thisLine As String = ""
+        Dim lineType, listSpacing As Short
 
         Dim ItemValue As String = ""
         Dim TextValue As String = ""
@@ -34,16 +34,15 @@ Partial Public Class frmOrderProcessing
         Dim y As Integer = 0
         Dim w As Integer = 0
         Dim h As Integer = 0
-        Dim Mult As Short = 0
         Dim Pos As Short = 0
         ' Scale from template units to page units. Every coordinate, width and height read from
         ' the template is multiplied by it.
-        Dim LT As Single = 3.95
-        Dim fs As Short = 10
-        Dim fname As String = "Arial"
+        Dim printScale As Single = 3.95
+        Dim fontSize As Short = 10
+        Dim fontFace As String = "Arial"
         ' All text on the page is drawn with BoldFont, regular style included. It stays Arial 10
         ' bold until a FONT record replaces it.
-        Dim BoldFont As System.Drawing.Font = New Drawing.Font(fname, fs, FontStyle.Bold, GraphicsUnit.Point)
+        Dim BoldFont As System.Drawing.Font = New Drawing.Font(fontFace, fontSize, FontStyle.Bold, GraphicsUnit.Point)
         Dim p As Pen
         Dim Weight As Single = 1
         Dim imgFile As String = ""
@@ -56,7 +55,7 @@ Partial Public Class frmOrderProcessing
             Try
                 ' Drawn before the template records, so everything the template draws lands on top
                 ' of it. If the image cannot be drawn, the page prints without it.
-                ev.Graphics.DrawImage(mdiValdavia.picSample.Image, 10 * LT, 80 * LT, 180 * LT, 190 * LT)
+                ev.Graphics.DrawImage(mdiValdavia.picSample.Image, 10 * printScale, 80 * printScale, 180 * printScale, 190 * printScale)
             Catch
             End Try
         End If
@@ -72,105 +71,105 @@ Partial Public Class frmOrderProcessing
             Pages = 1
         End If
         ' The loop ends at an ENDF line or at the end of the template file.
-        Do Until UCase(t) = "ENDF" '       read orderentry artwork file
+        Do Until UCase(thisLine) = "ENDF" '       read orderentry artwork file
             ItemValue = ""
             TextValue = ""
             ' Reset for every record, so one LINE or BOX colour does not carry into the next.
             ' GetPenColor may set it again.
             PenColor = Color.Black
-            t = sr.ReadLine
-            If t Is Nothing Then Exit Do
-            ' Lines with none of the known prefixes keep bt at 0 and are skipped. Prefixes are
+            thisLine = sr.ReadLine
+            If thisLine Is Nothing Then Exit Do
+            ' Lines with none of the known prefixes keep lineType at 0 and are skipped. Prefixes are
             ' matched case-insensitively on their first four characters, or three for BOX.
-            bt = 0
-            If Mid(UCase(t), 1, 4) = "TEXT" Then bt = 1
-            If Mid(UCase(t), 1, 4) = "FIXE" Then bt = 2
-            If Mid(UCase(t), 1, 4) = "LINE" Then bt = 3
-            If Mid(UCase(t), 1, 4) = "PICT" Then bt = 4
-            If Mid(UCase(t), 1, 4) = "FONT" Then bt = 5
-            If Mid(UCase(t), 1, 4) = "LIST" Then bt = 6
-            If Mid(UCase(t), 1, 4) = "RECO" Then bt = 7
-            If Mid(UCase(t), 1, 4) = "ENDF" Then bt = 9
-            If Mid(UCase(t), 1, 3) = "BOX" Then bt = 10
-            If Mid(UCase(t), 1, 4) = "PARA" Then bt = 11
-            If Mid(UCase(t), 1, 4) = "EMAI" Then bt = 12
+            lineType = 0
+            If Mid(UCase(thisLine), 1, 4) = "TEXT" Then lineType = 1
+            If Mid(UCase(thisLine), 1, 4) = "FIXE" Then lineType = 2
+            If Mid(UCase(thisLine), 1, 4) = "LINE" Then lineType = 3
+            If Mid(UCase(thisLine), 1, 4) = "PICT" Then lineType = 4
+            If Mid(UCase(thisLine), 1, 4) = "FONT" Then lineType = 5
+            If Mid(UCase(thisLine), 1, 4) = "LIST" Then lineType = 6
+            If Mid(UCase(thisLine), 1, 4) = "RECO" Then lineType = 7
+            If Mid(UCase(thisLine), 1, 4) = "ENDF" Then lineType = 9
+            If Mid(UCase(thisLine), 1, 3) = "BOX" Then lineType = 10
+            If Mid(UCase(thisLine), 1, 4) = "PARA" Then lineType = 11
+            If Mid(UCase(thisLine), 1, 4) = "EMAI" Then lineType = 12
 
-            Select Case bt
+            Select Case lineType
                 Case 1 '      Set plate text item
-                    TextValue = UCase(t)
+                    TextValue = UCase(thisLine)
                     GetText(TextValue)
-                    t = sr.ReadLine
+                    thisLine = sr.ReadLine
                     ' Position lines have the form X###Y###: characters 2-4 give x and characters
                     ' 6-8 give y, in template units. "X050Y120" draws at 50 * 3.95 = 197.5 and 120
                     ' * 3.95 = 474. Val yields 0 for a missing or non-numeric field.
-                    x = Val(Mid(t, 2, 3))  'X
-                    y = Val(Mid(t, 6, 3))  'Y
-                    ev.Graphics.DrawString(TextItem, BoldFont, TextBrush, x * LT, y * LT)
+                    x = Val(Mid(thisLine, 2, 3))  'X
+                    y = Val(Mid(thisLine, 6, 3))  'Y
+                    ev.Graphics.DrawString(TextItem, BoldFont, TextBrush, x * printScale, y * printScale)
 
                 Case 2 'Fixed Text Item
                     ' Replace is case-sensitive here, so the prefix is only removed when written
                     ' exactly as "FixedText.".
-                    ItemValue = Replace(t, "FixedText.", "")
+                    ItemValue = Replace(thisLine, "FixedText.", "")
                     ' Lets templates write $ where a pound sign should print.
                     ItemValue = Replace(ItemValue, "$", ChrW(163))
-                    t = sr.ReadLine
-                    x = Val(Mid(t, 2, 3))  'X
-                    y = Val(Mid(t, 6, 3))  'Y
-                    ev.Graphics.DrawString(ItemValue, BoldFont, TextBrush, x * LT, y * LT)
+                    thisLine = sr.ReadLine
+                    x = Val(Mid(thisLine, 2, 3))  'X
+                    y = Val(Mid(thisLine, 6, 3))  'Y
+                    ev.Graphics.DrawString(ItemValue, BoldFont, TextBrush, x * printScale, y * printScale)
                 Case 3 ' LINES
                     'Set Pen Color from dXof
-                    GetPenColor(t)
+                    GetPenColor(thisLine)
 
                     ' The pen weight is up to five characters after the first "(", with ")"
                     ' removed, so "LINE(2.5)" gives 2.5.
-                    Pos = InStr(t, "(")
-                    t = Mid(t, Pos + 1, 5)
-                    t = Replace(t, ")", "")
-                    Weight = Val(t)
+                    Pos = InStr(thisLine, "(")
+                    thisLine = Mid(thisLine, Pos + 1, 5)
+                    thisLine = Replace(thisLine, ")", "")
+                    Weight = Val(thisLine)
                     p = New Drawing.Pen(PenColor, Weight)
-                    t = sr.ReadLine
-                    x = Val(Mid(t, 2, 3))  'x
-                    y = Val(Mid(t, 6, 3))  'y
-                    t = sr.ReadLine
-                    w = Val(Mid(t, 2, 3))  'w
-                    h = Val(Mid(t, 6, 3))  'h
+                    thisLine = sr.ReadLine
+                    x = Val(Mid(thisLine, 2, 3))  'x
+                    y = Val(Mid(thisLine, 6, 3))  'y
+                    thisLine = sr.ReadLine
+                    w = Val(Mid(thisLine, 2, 3))  'w
+                    h = Val(Mid(thisLine, 6, 3))  'h
                     ' DrawLine takes two points, so the second position line is the end point of
                     ' the line, not a width and height.
-                    ev.Graphics.DrawLine(p, x * LT, y * LT, w * LT, h * LT)
+                    ev.Graphics.DrawLine(p, x * printScale, y * printScale, w * printScale, h * printScale)
                     p.Dispose()
                 Case 4 ' PICTURE
                     Try
                         ' ONLY ADD CODE TO PROCESS AS WE GET PICTURE INFO
-                        If InStr(UCase(t), "LOGO(1)") <> 0 Then
+                        If InStr(UCase(thisLine), "LOGO(1)") <> 0 Then
                             imgFile = DPXOutputPath & L1
                         End If
 
                         ' Later matches overwrite earlier ones. If no tag matches, imgFile keeps
                         ' the path from the previous PICT record, or stays empty for the first
                         ' one.
-                        If InStr(UCase(t), "LOGO(2)") <> 0 Then imgFile = DPXOutputPath & L2
-                        If InStr(UCase(t), "LOGO(3)") <> 0 Then imgFile = DPXOutputPath & L3
-                        If InStr(UCase(t), "LOGO(4)") <> 0 Then imgFile = DPXOutputPath & L4
-                        If InStr(UCase(t), "LOGO(5)") <> 0 Then imgFile = DPXOutputPath & L5
-                        If InStr(UCase(t), "LOGO(6)") <> 0 Then imgFile = DPXOutputPath & L6
-                        If InStr(UCase(t), "LOGO(7)") <> 0 Then imgFile = DPXOutputPath & L7
-                        If InStr(UCase(t), "LOGO(8)") <> 0 Then imgFile = DPXOutputPath & L8
-                        If InStr(UCase(t), "LOGO(9)") <> 0 Then imgFile = DPXOutputPath & L9
+                        If InStr(UCase(thisLine), "LOGO(2)") <> 0 Then imgFile = DPXOutputPath & L2
+                        If InStr(UCase(thisLine), "LOGO(3)") <> 0 Then imgFile = DPXOutputPath & L3
+                        If InStr(UCase(thisLine), "LOGO(4)") <> 0 Then imgFile = DPXOutputPath & L4
+                        If InStr(UCase(thisLine), "LOGO(5)") <> 0 Then imgFile = DPXOutputPath & L5
+                        If InStr(UCase(thisLine), "LOGO(6)") <> 0 Then imgFile = DPXOutputPath & L6
+                        If InStr(UCase(thisLine), "LOGO(7)") <> 0 Then imgFile = DPXOutputPath & L7
+                        If InStr(UCase(thisLine), "LOGO(8)") <> 0 Then imgFile = DPXOutputPath & L8
+                        If InStr(UCase(thisLine), "LOGO(9)") <> 0 Then imgFile = DPXOutputPath & L9
 
                         For i = 1 To 32 ' process all 32 possible signatures and stamps....
-                            If InStr(UCase(t), "SIGN(" & i & ")") <> 0 Then imgFile = DPXOutputPath & "Sign" & i & ".jpg"
-                            If InStr(UCase(t), "STAMP(" & i & ")") <> 0 Then imgFile = DPXOutputPath & "Stamp" & i & ".jpg"
+                            If InStr(UCase(thisLine), "SIGN(" & i & ")") <> 0 Then imgFile = DPXOutputPath & "Sign" & i & ".jpg"
+                            If InStr(UCase(thisLine), "STAMP(" & i & ")") <> 0 Then imgFile = DPXOutputPath & "Stamp" & i & ".jpg"
                         Next
 
                         ' Both position lines are read inside the Try before the image is loaded.
                         ' A missing or unreadable image therefore skips only the drawing, and the
                         ' reader stays on the next record.
-                        t = sr.ReadLine
-                        x = Val(Mid(t, 2, 3))  'x
-                        y = Val(Mid(t, 6, 3))  'y
-                        t = sr.ReadLine
-                        w = Val(Mid(t, 2, 3))  'w
-                        h = Val(Mid(t, 6, 3))  'h
+                        thisLine = sr.ReadLine
+                        x = Val(Mid(thisLine, 2, 3))  'x
+                        y = Val(Mid(thisLine, 6, 3))  'y
+                        thisLine = sr.ReadLine
+                        w = Val(Mid(thisLine, 2, 3))  'w
+                        h = Val(Mid(thisLine, 6, 3))  'h
                         ' With AspectRatio set, the template height is replaced by one matching
                         ' the image proportions. A 400 x 200 image with w = 60 gives ratio 2 and h
                         ' = 30.
@@ -179,12 +178,12 @@ Partial Public Class frmOrderProcessing
                             Dim imgWidth As Integer = pImage.Width
                             Dim imgHeight As Integer = pImage.Height
 
-                            Dim imgRatio As Double = CDbl(imgWidth / imgHeight)
+                            Dim imgRatio As Double = imgWidth / imgHeight
                             h = CInt(w / imgRatio)
                             End Using
                         End If
                         Using img As System.Drawing.Image = System.Drawing.Image.FromFile(imgFile)
-                            ev.Graphics.DrawImage(img, x * LT, y * LT, w * LT, h * LT)
+                            ev.Graphics.DrawImage(img, x * printScale, y * printScale, w * printScale, h * printScale)
                         End Using
 
                     Catch ex As Exception
@@ -194,25 +193,25 @@ Partial Public Class frmOrderProcessing
 
 
                 Case 5 '       New font/size
-                    GetTextBrush(t)
+                    GetTextBrush(thisLine)
 
-                    Pos = InStr(t, "(")
-                    t = Mid(t, Pos + 1, 5)
-                    t = Replace(t, ")", "")
-                    ' fs is a Short, so a fractional size is rounded to a whole number of points.
-                    fs = Val(t)
+                    Pos = InStr(thisLine, "(")
+                    thisLine = Mid(thisLine, Pos + 1, 5)
+                    thisLine = Replace(thisLine, ")", "")
+                    ' fontSize is a Short, so a fractional size is rounded to a whole number of points.
+                    fontSize = Val(thisLine)
                     ' A FONT record is followed by the font name line, then by a line that makes
                     ' the font bold when it contains TRUE.
-                    t = sr.ReadLine
-                    fname = t
-                    t = sr.ReadLine
+                    thisLine = sr.ReadLine
+                    fontFace = thisLine
+                    thisLine = sr.ReadLine
                     ' If the font cannot be created, the previous font stays in use.
                     Try
                         Dim oldFont As System.Drawing.Font = BoldFont
-                        If InStr(UCase(t), "TRUE") <> 0 Then
-                            BoldFont = New Drawing.Font(fname, fs, FontStyle.Bold, GraphicsUnit.Point)
+                        If InStr(UCase(thisLine), "TRUE") <> 0 Then
+                            BoldFont = New Drawing.Font(fontFace, fontSize, FontStyle.Bold, GraphicsUnit.Point)
                         Else
-                            BoldFont = New Drawing.Font(fname, fs, FontStyle.Regular, GraphicsUnit.Point)
+                            BoldFont = New Drawing.Font(fontFace, fontSize, FontStyle.Regular, GraphicsUnit.Point)
                         End If
                         oldFont.Dispose()
                     Catch ex As Exception
@@ -220,26 +219,26 @@ Partial Public Class frmOrderProcessing
                     End Try
 
                 Case 6 'List Items
-                    ListValue = UCase(t)
+                    ListValue = UCase(thisLine)
 
-                    ' The bracketed number is the row spacing cb, in template units, added to y
-                    ' after each drawn entry. For "List.Qty[5]", t becomes "5". Removing the
+                    ' The bracketed number is the row spacing listSpacing, in template units, added to y
+                    ' after each drawn entry. For "List.Qty[5]", thisLine becomes "5". Removing the
                     ' brackets, the word LIST and every dot then leaves ListValue as "QTY". A key
                     ' that itself contains LIST or a dot would be changed by these removals.
-                    Pos = InStr(t, "[")
-                    t = Mid(t, Pos + 1, 5)
-                    t = Replace(t, "]", "")
+                    Pos = InStr(thisLine, "[")
+                    thisLine = Mid(thisLine, Pos + 1, 5)
+                    thisLine = Replace(thisLine, "]", "")
 
-                    ListValue = Replace(ListValue, "[" & t & "]", "") ' this removes extra elements.... hopefully
-                    cb = Val(t)
+                    ListValue = Replace(ListValue, "[" & thisLine & "]", "") ' this removes extra elements.... hopefully
+                    listSpacing = Val(thisLine)
 
                     ListValue = Replace(ListValue, "LIST", "") ' this removes extra elements.... hopefully
                     ListValue = Replace(ListValue, ".", "") ' this removes extra elements.... hopefully
                     ListValue = Trim(ListValue)
 
-                    t = sr.ReadLine
-                    x = Val(Mid(t, 2, 3))  'x
-                    y = Val(Mid(t, 6, 3))  'y
+                    thisLine = sr.ReadLine
+                    x = Val(Mid(thisLine, 2, 3))  'x
+                    y = Val(Mid(thisLine, 6, 3))  'y
 
                     LineCount = 0
                     ' Entries are stored from index 1, and index 0 stays unused. The array holds
@@ -418,32 +417,32 @@ Partial Public Class frmOrderProcessing
                         Case "COMPANYADDRESS", "DELIVERYADDRESS"
 
                             If CustomerAddress(1) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(1), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(1), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
                             If CustomerAddress(2) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(2), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(2), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
                             If CustomerAddress(3) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(3), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(3), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
                             If CustomerAddress(4) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(4), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(4), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
                             If CustomerAddress(5) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(5), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(5), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
                             If CustomerAddress(6) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(6), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(6), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
                             If CustomerAddress(7) <> "" Then
-                                ev.Graphics.DrawString(CustomerAddress(7), BoldFont, TextBrush, x * LT, y * LT)
-                                y = y + cb
+                                ev.Graphics.DrawString(CustomerAddress(7), BoldFont, TextBrush, x * printScale, y * printScale)
+                                y = y + listSpacing
                             End If
 
                         ' The checks run in a fixed order. Cell 23 equal to 2 blanks the price,
@@ -477,7 +476,7 @@ Partial Public Class frmOrderProcessing
                                 LineCount = LineCount + 1
                                 If dgvConfOrd.Rows(i).Cells(23).Value = 2 Then
                                     ' vbCrLf makes this entry two lines high, while y still moves
-                                    ' down by cb only once.
+                                    ' down by listSpacing only once.
                                     ListItem(LineCount) = "ORDER" & vbCrLf & "CHARGE"
                                 Else
                                     If dgvConfOrd.Rows(i).Cells(24).Value > 0 Then
@@ -524,8 +523,8 @@ Partial Public Class frmOrderProcessing
                         Case "MYADDRESS"
                             For i As Integer = 1 To 7
                                 If ThisCompany(i) <> "" Then
-                                    ev.Graphics.DrawString(ThisCompany(i), BoldFont, TextBrush, x * LT, y * LT)
-                                    y = y + cb
+                                    ev.Graphics.DrawString(ThisCompany(i), BoldFont, TextBrush, x * printScale, y * printScale)
+                                    y = y + listSpacing
                                 End If
                             Next
 
@@ -539,8 +538,8 @@ Partial Public Class frmOrderProcessing
                             ListFinish = LineCount
                         End If
                         For i As Short = ListStart To ListFinish
-                            ev.Graphics.DrawString(ListItem(i), BoldFont, TextBrush, x * LT, y * LT)
-                            y = y + cb
+                            ev.Graphics.DrawString(ListItem(i), BoldFont, TextBrush, x * printScale, y * printScale)
+                            y = y + listSpacing
                         Next
                     Else
                         ' for testing....
@@ -558,21 +557,21 @@ Partial Public Class frmOrderProcessing
 
                 Case 10
                     'Set Pen Color from dXof
-                    GetPenColor(t)
+                    GetPenColor(thisLine)
 
-                    Pos = InStr(t, "(")
-                    t = Mid(t, Pos + 1, 5)
-                    t = Replace(t, ")", "")
-                    Weight = Val(t)
+                    Pos = InStr(thisLine, "(")
+                    thisLine = Mid(thisLine, Pos + 1, 5)
+                    thisLine = Replace(thisLine, ")", "")
+                    Weight = Val(thisLine)
                     p = New Drawing.Pen(PenColor, Weight)
-                    t = sr.ReadLine
-                    x = Val(Mid(t, 2, 3))  'x
-                    y = Val(Mid(t, 6, 3))  'y
-                    t = sr.ReadLine
-                    w = Val(Mid(t, 2, 3))  'w
-                    h = Val(Mid(t, 6, 3))  'h
+                    thisLine = sr.ReadLine
+                    x = Val(Mid(thisLine, 2, 3))  'x
+                    y = Val(Mid(thisLine, 6, 3))  'y
+                    thisLine = sr.ReadLine
+                    w = Val(Mid(thisLine, 2, 3))  'w
+                    h = Val(Mid(thisLine, 6, 3))  'h
                     ' Here the second position line is a width and height, unlike LINE records.
-                    ev.Graphics.DrawRectangle(p, x * LT, y * LT, w * LT, h * LT)
+                    ev.Graphics.DrawRectangle(p, x * printScale, y * printScale, w * printScale, h * printScale)
                     p.Dispose()
 
                 Case 11 'Paragraph Text Item
@@ -581,34 +580,34 @@ Partial Public Class frmOrderProcessing
                     ' A paragraph runs until the first line with X in column 1 and Y in column 5.
                     ' That line is the position and is not printed, so any text line of that shape
                     ' ends the paragraph early. Lines keep their case and are joined with CRLF.
-                    Do While Not (Mid(UCase(t), 1, 1) = "X" And Mid(UCase(t), 5, 1) = "Y")  ' continue until X and Y coordinates so as not to store them in buffer....
-                        t = sr.ReadLine
-                        If t Is Nothing Then Exit Do
+                    Do While Not (Mid(UCase(thisLine), 1, 1) = "X" And Mid(UCase(thisLine), 5, 1) = "Y")  ' continue until X and Y coordinates so as not to store them in buffer....
+                        thisLine = sr.ReadLine
+                        If thisLine Is Nothing Then Exit Do
 
-                        If Mid(UCase(t), 1, 1) = "X" And Mid(UCase(t), 5, 1) = "Y" Then
+                        If Mid(UCase(thisLine), 1, 1) = "X" And Mid(UCase(thisLine), 5, 1) = "Y" Then
                             Exit Do
                         End If
-                        ItemValue = ItemValue & t & vbCrLf
+                        ItemValue = ItemValue & thisLine & vbCrLf
                     Loop
-                    x = Val(Mid(t, 2, 3))  'X
-                    y = Val(Mid(t, 6, 3))  'Y
-                    ev.Graphics.DrawString(ItemValue, BoldFont, TextBrush, x * LT, y * LT)
+                    x = Val(Mid(thisLine, 2, 3))  'X
+                    y = Val(Mid(thisLine, 6, 3))  'Y
+                    ev.Graphics.DrawString(ItemValue, BoldFont, TextBrush, x * printScale, y * printScale)
 
                 Case 12 ' Email body
                     EmailBody = ""
                     ' The email body runs until a line starting with "/\". It is stored in
                     ' EmailBody and nothing is drawn. The block is reread, and EmailBody rebuilt,
                     ' on every page.
-                    Do While Not Mid(UCase(t), 1, 2) = "/\"
+                    Do While Not Mid(UCase(thisLine), 1, 2) = "/\"
 
-                        t = sr.ReadLine
-                        If t Is Nothing Then Exit Do
+                        thisLine = sr.ReadLine
+                        If thisLine Is Nothing Then Exit Do
 
-                        If Mid(UCase(t), 1, 2) = "/\" Then
+                        If Mid(UCase(thisLine), 1, 2) = "/\" Then
                             Exit Do
                         End If
 
-                        EmailBody = EmailBody & t & vbCrLf
+                        EmailBody = EmailBody & thisLine & vbCrLf
 
                     Loop
 

@@ -21,16 +21,16 @@ Partial Public Class frmOrderProcessing
             "OR LCASE(PART_REF) & ' ' & LCASE(PART_NO) & ' ' & LCASE(PART_NAME)=?) " &
             "AND (COY_ID=" & CoyRecID & " OR COY_ID=0)"
         Dim DBConn As New OleDbConnection
-        Dim DBAxNSB As New OleDbDataAdapter
+        Dim DBDA As New OleDbDataAdapter
         Dim DBDS As New DataTable
         DBConn.ConnectionString = ValdaviaDBCS
-        DBAxNSB = New OleDbDataAdapter(SQL, DBConn)
+        DBDA = New OleDbDataAdapter(SQL, DBConn)
         ' OleDb binds ? placeholders by position, not by name, so these three must stay in the
         ' same order as the placeholders.
-        DBAxNSB.SelectCommand.Parameters.AddWithValue("@Part1", LCase(txtPart.Text))
-        DBAxNSB.SelectCommand.Parameters.AddWithValue("@Part2", LCase(txtPart.Text))
-        DBAxNSB.SelectCommand.Parameters.AddWithValue("@Part3", LCase(txtPart.Text))
-        DBAxNSB.Fill(DBDS)
+        DBDA.SelectCommand.Parameters.AddWithValue("@Part1", LCase(txtPart.Text))
+        DBDA.SelectCommand.Parameters.AddWithValue("@Part2", LCase(txtPart.Text))
+        DBDA.SelectCommand.Parameters.AddWithValue("@Part3", LCase(txtPart.Text))
+        DBDA.Fill(DBDS)
 
         ' The code after this block runs even when no row is found, using whatever the form-level
         ' fields already hold.
@@ -60,7 +60,6 @@ Partial Public Class frmOrderProcessing
             txtPartProcessNotes.Text = DBDS.Rows(0)(10) + ""
             txtPhotoFile.Text = DBDS.Rows(0)(11) + ""
             Dim LastProcessed As Date = Now
-            Dim ThisDate As Date = Now
 
             Try
                 ' An empty date shows "Never" and counts as 0 days. A value that is not a date

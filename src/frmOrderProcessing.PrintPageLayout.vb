@@ -40,7 +40,7 @@ Partial Public Class frmOrderProcessing
         Dim FixedTextItem As String = ""
         Dim ListControl As String = ""
 
-        Dim SingleID As String = ""
+        Dim textTag As String = ""
 
         Dim LineCount As Integer = 0
 
@@ -50,11 +50,11 @@ Partial Public Class frmOrderProcessing
         Dim ThisX2 As Integer = 0
         Dim ThisY2 As Integer = 0
 
-        Dim LineWidth As Short = 0
+        Dim bracketPos As Short = 0
         Dim ListDiff As Single = 0
-        Dim ListFF As Short = 0
+        Dim mjcJobColumn As Short = 0
 
-        Dim ListID As Single = 3.95 'Adjust this to scale A4 versions
+        Dim printScale As Single = 3.95 'Adjust this to scale A4 versions
 
         Dim FontSize As Short = 10
         Dim FontFace As String = "Arial"
@@ -62,12 +62,12 @@ Partial Public Class frmOrderProcessing
         Dim PrintFont As New Font(FontFace, FontSize, FontStyle.Bold, GraphicsUnit.Point)
         Dim MyPen As System.Drawing.Pen
         Dim PenSize As Single = 1
-        Dim SpecPicture As String = ""
+        Dim pictureFile As String = ""
         ' OnPage applies to every following directive until the next ONPAGE line, and it starts as
         ' All on each page.
         Dim OnPage As String = "All"
 
-        Dim LastInLastOut As Integer = 0
+        Dim firstUnfittedItem As Integer = 0
 
         'Print sprooler image if selected
 
@@ -77,7 +77,7 @@ Partial Public Class frmOrderProcessing
 
                 ' Drawn before any template item, so the template prints over it. The empty Catch
                 ' leaves it off when there is no image.
-                ev.Graphics.DrawImage(mdiValdavia.picSample.Image, 10 * ListID, 80 * ListID, 180 * ListID, 190 * ListID)
+                ev.Graphics.DrawImage(mdiValdavia.picSample.Image, 10 * printScale, 80 * printScale, 180 * printScale, 190 * printScale)
 
             Catch
 
@@ -88,7 +88,7 @@ Partial Public Class frmOrderProcessing
         Do
 
             FixedTextItem = ""
-            SingleID = ""
+            textTag = ""
 
             ' Every directive starts with a black pen. Only LINE, BOX and OPER border lines change
             ' it, through GetPenColor, and only for that directive.
@@ -187,8 +187,8 @@ Partial Public Class frmOrderProcessing
 
                     Case 1 'Text
 
-                        SingleID = UCase(ThisLine)
-                        GetText(SingleID)
+                        textTag = UCase(ThisLine)
+                        GetText(textTag)
                         ThisLine = fileReader.ReadLine
 
                         ' Coordinate lines are fixed-width: X in column 1, its value in columns 2
@@ -200,8 +200,8 @@ Partial Public Class frmOrderProcessing
                         ' PDFOffset shifts X only; Y is never offset.
                         ThisX = ThisX + PDFOffset
 
-                        ' Template units are scaled by ListID. Example: X 50 becomes 197.5.
-                        ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                        ' Template units are scaled by printScale. Example: X 50 becomes 197.5.
+                        ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                     Case 2 'FixedText
 
@@ -216,7 +216,7 @@ Partial Public Class frmOrderProcessing
 
                         ThisX = ThisX + PDFOffset
 
-                        ev.Graphics.DrawString(FixedTextItem, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                        ev.Graphics.DrawString(FixedTextItem, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                     Case 3 'Line
 
@@ -265,8 +265,8 @@ Partial Public Class frmOrderProcessing
                         ' The width is up to five characters after the first "(", with ")"
                         ' removed. Example: "(1.5)" gives 1.5. With no "(", the first five
                         ' characters of the line are read and give 0.
-                        LineWidth = InStr(ThisLine, "(")
-                        ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                        bracketPos = InStr(ThisLine, "(")
+                        ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                         ThisLine = Replace(ThisLine, ")", "")
                         PenSize = CSng(Val(ThisLine))
 
@@ -287,7 +287,7 @@ Partial Public Class frmOrderProcessing
                         ThisX = ThisX + PDFOffset
                         ThisX2 = ThisX2 + PDFOffset
 
-                        ev.Graphics.DrawLine(MyPen, ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                        ev.Graphics.DrawLine(MyPen, ThisX * printScale, ThisY * printScale, ThisX2 * printScale, ThisY2 * printScale)
                         MyPen.Dispose()
 
                     Case 4 'Picture
@@ -298,21 +298,21 @@ Partial Public Class frmOrderProcessing
 
                             If InStr(UCase(ThisLine), "PART") Then
 
-                                SpecPicture = ""
+                                pictureFile = ""
 
                                 If Not txtPhotoFile.Text = "" Then
 
-                                    SpecPicture = txtPhotoFile.Text
+                                    pictureFile = txtPhotoFile.Text
 
                                 Else
 
-                                    SpecPicture = ""
+                                    pictureFile = ""
 
                                 End If
 
                                 If Not txtAltPhoto.Text = "" Then
 
-                                    SpecPicture = txtAltPhoto.Text
+                                    pictureFile = txtAltPhoto.Text
 
                                 End If
 
@@ -320,11 +320,11 @@ Partial Public Class frmOrderProcessing
 
                             If InStr(UCase(ThisLine), "2NDPIC") Then
 
-                                SpecPicture = ""
+                                pictureFile = ""
 
                                 If Not txtPic2Img.Text = "" Then
 
-                                    SpecPicture = txtPic2Img.Text
+                                    pictureFile = txtPic2Img.Text
 
                                 End If
 
@@ -332,11 +332,11 @@ Partial Public Class frmOrderProcessing
 
                             If InStr(UCase(ThisLine), "3RDPIC") Then
 
-                                SpecPicture = ""
+                                pictureFile = ""
 
                                 If Not txtPic3Img.Text = "" Then
 
-                                    SpecPicture = txtPic3Img.Text
+                                    pictureFile = txtPic3Img.Text
 
                                 End If
 
@@ -344,11 +344,11 @@ Partial Public Class frmOrderProcessing
 
                             If InStr(UCase(ThisLine), "JIG") Then
 
-                                SpecPicture = ""
+                                pictureFile = ""
 
                                 If Not txtImgJig.Text = "" Then
 
-                                    SpecPicture = txtImgJig.Text
+                                    pictureFile = txtImgJig.Text
 
                                 End If
 
@@ -356,37 +356,37 @@ Partial Public Class frmOrderProcessing
 
                             If InStr(UCase(ThisLine), "PACK") Then
 
-                                SpecPicture = ""
+                                pictureFile = ""
 
                                 If Not txtImgPack.Text = "" Then
 
-                                    SpecPicture = txtImgPack.Text
+                                    pictureFile = txtImgPack.Text
 
                                 End If
 
                             End If
 
                             ' Later tests override earlier ones, so a line matching several
-                            ' sources uses the last. SpecPicture keeps its value for the rest of
+                            ' sources uses the last. pictureFile keeps its value for the rest of
                             ' the page, so a picture line that matches no source draws the
                             ' previous picture again.
-                            If InStr(UCase(ThisLine), "LOGO(1)") Then SpecPicture = DPXOutputPath & L1
-                            If InStr(UCase(ThisLine), "LOGO(2)") Then SpecPicture = DPXOutputPath & L2
-                            If InStr(UCase(ThisLine), "LOGO(3)") Then SpecPicture = DPXOutputPath & L3
-                            If InStr(UCase(ThisLine), "LOGO(4)") Then SpecPicture = DPXOutputPath & L4
-                            If InStr(UCase(ThisLine), "LOGO(5)") Then SpecPicture = DPXOutputPath & L5
-                            If InStr(UCase(ThisLine), "LOGO(6)") Then SpecPicture = DPXOutputPath & L6
-                            If InStr(UCase(ThisLine), "LOGO(7)") Then SpecPicture = DPXOutputPath & L7
-                            If InStr(UCase(ThisLine), "LOGO(8)") Then SpecPicture = DPXOutputPath & L8
-                            If InStr(UCase(ThisLine), "LOGO(9)") Then SpecPicture = DPXOutputPath & L9
+                            If InStr(UCase(ThisLine), "LOGO(1)") Then pictureFile = DPXOutputPath & L1
+                            If InStr(UCase(ThisLine), "LOGO(2)") Then pictureFile = DPXOutputPath & L2
+                            If InStr(UCase(ThisLine), "LOGO(3)") Then pictureFile = DPXOutputPath & L3
+                            If InStr(UCase(ThisLine), "LOGO(4)") Then pictureFile = DPXOutputPath & L4
+                            If InStr(UCase(ThisLine), "LOGO(5)") Then pictureFile = DPXOutputPath & L5
+                            If InStr(UCase(ThisLine), "LOGO(6)") Then pictureFile = DPXOutputPath & L6
+                            If InStr(UCase(ThisLine), "LOGO(7)") Then pictureFile = DPXOutputPath & L7
+                            If InStr(UCase(ThisLine), "LOGO(8)") Then pictureFile = DPXOutputPath & L8
+                            If InStr(UCase(ThisLine), "LOGO(9)") Then pictureFile = DPXOutputPath & L9
 
                             ' The closing bracket in the search keeps SIGN(1) from matching
                             ' SIGN(12). The files are Sign1.jpg to Sign32.jpg and Stamp1.jpg to
                             ' Stamp32.jpg in DPXOutputPath.
                             For SignID As Integer = 1 To 32
 
-                                If InStr(UCase(ThisLine), "SIGN(" & SignID & ")") Then SpecPicture = DPXOutputPath & "Sign" & CStr(SignID) & ".jpg"
-                                If InStr(UCase(ThisLine), "STAMP(" & SignID & ")") Then SpecPicture = DPXOutputPath & "Stamp" & CStr(SignID) & ".jpg"
+                                If InStr(UCase(ThisLine), "SIGN(" & SignID & ")") Then pictureFile = DPXOutputPath & "Sign" & SignID & ".jpg"
+                                If InStr(UCase(ThisLine), "STAMP(" & SignID & ")") Then pictureFile = DPXOutputPath & "Stamp" & SignID & ".jpg"
 
                             Next
 
@@ -394,13 +394,13 @@ Partial Public Class frmOrderProcessing
 
                                 If chkJCI.Checked Then
 
-                                    SpecPicture = DPXOutputPath & "JCI.jpg"
+                                    pictureFile = DPXOutputPath & "JCI.jpg"
 
                                 Else
 
                                     ' With the box unticked, loading Nothing fails and the empty
                                     ' Catch leaves the picture off the page.
-                                    SpecPicture = Nothing
+                                    pictureFile = Nothing
 
                                 End If
 
@@ -423,7 +423,7 @@ Partial Public Class frmOrderProcessing
 
                             If AspectRatio Then
 
-                                Using myImg As System.Drawing.Image = System.Drawing.Image.FromFile(SpecPicture)
+                                Using myImg As System.Drawing.Image = System.Drawing.Image.FromFile(pictureFile)
 
                                 Dim myWidth, myHeight As Integer
 
@@ -432,7 +432,7 @@ Partial Public Class frmOrderProcessing
 
                                 Dim ImgRatio As Double
 
-                                ImgRatio = CDbl(myWidth) / CDbl(myHeight)
+                                ImgRatio = myWidth / myHeight
                                 ' The height follows from the width and the image's shape, and the
                                 ' template height is ignored. Example: an 800 by 400 image with
                                 ' width 60 gets height 30.
@@ -441,8 +441,8 @@ Partial Public Class frmOrderProcessing
 
                             End If
 
-                            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(SpecPicture)
-                                ev.Graphics.DrawImage(img, ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(pictureFile)
+                                ev.Graphics.DrawImage(img, ThisX * printScale, ThisY * printScale, ThisX2 * printScale, ThisY2 * printScale)
                             End Using
 
                         Catch
@@ -455,8 +455,8 @@ Partial Public Class frmOrderProcessing
                         ' brackets as for LINE widths.
                         GetTextBrush(ThisLine)
 
-                        LineWidth = InStr(ThisLine, "(")
-                        ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                        bracketPos = InStr(ThisLine, "(")
+                        ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                         ThisLine = Replace(ThisLine, ")", "")
                         ' FontSize is a Short, so a fractional size is rounded to even: "10.5"
                         ' gives 10 and "11.5" gives 12.
@@ -487,8 +487,8 @@ Partial Public Class frmOrderProcessing
 
                         ' Example: "LIST.BATCH[4]" gives ListDiff 4 and ListControl "BATCH".
                         ' Without brackets the step is 0 and every item prints on the same Y.
-                        LineWidth = InStr(ThisLine, "[")
-                        ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                        bracketPos = InStr(ThisLine, "[")
+                        ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                         ThisLine = Replace(ThisLine, "]", "")
                         ListControl = Replace(ListControl, "[" & ThisLine & "]", "")
                         ListDiff = CSng(Val(ThisLine))
@@ -512,7 +512,7 @@ Partial Public Class frmOrderProcessing
                                     ' other batch lists print every row.
                                     If dgvBatches.Rows(ScanLoop).Cells(0).Value = 1 Then
 
-                                        ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ' ThisY is an Integer, so a fractional step is rounded at
                                         ' each add. Example: from 100, a step of 4.5 lands rows at
                                         ' 104, 108 and 112, while 5.5 gives 106 and 112.
@@ -530,7 +530,7 @@ Partial Public Class frmOrderProcessing
                                     ' instead of leaving gaps.
                                     If ThisCompany(ScanLoop) <> "" Then
 
-                                        ev.Graphics.DrawString(ThisCompany(ScanLoop), PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(ThisCompany(ScanLoop), PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                         ThisY = ThisY + ListDiff
 
@@ -544,7 +544,7 @@ Partial Public Class frmOrderProcessing
 
                                     If CustomerAddress(ScanLoop) <> "" Then
 
-                                        ev.Graphics.DrawString(CustomerAddress(ScanLoop), PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(CustomerAddress(ScanLoop), PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                         ThisY = ThisY + ListDiff
 
@@ -560,7 +560,7 @@ Partial Public Class frmOrderProcessing
                                     ' exactly, and rows with no name in column 2 are left out.
                                     If dgvTreatments.Rows(ScanLoop).Cells(5).Value = ListControl And dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -576,7 +576,7 @@ Partial Public Class frmOrderProcessing
                                     ' FINISHPROCESSNOTES picks up FINISHPROCESS rows.
                                     If Mid(dgvTreatments.Rows(ScanLoop).Cells(5).Value, 1, 3) = Mid(ListControl, 1, 3) And dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -589,7 +589,7 @@ Partial Public Class frmOrderProcessing
 
                                     If Mid(dgvTreatments.Rows(ScanLoop).Cells(5).Value, 1, 3) = Mid(ListControl, 1, 3) And dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -604,7 +604,7 @@ Partial Public Class frmOrderProcessing
 
                                         ' Only rows with column 13 equal to 1 print. Example: job
                                         ' "1234" with 57 in column 9 prints "*1234000057*".
-                                        ev.Graphics.DrawString("*" & txtJobNo.Text & Format(dgvTreatments.Rows(ScanLoop).Cells(9).Value, "000000") & "*", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString("*" & txtJobNo.Text & Format(dgvTreatments.Rows(ScanLoop).Cells(9).Value, "000000") & "*", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                         ThisY = ThisY + ListDiff
 
@@ -618,7 +618,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -631,7 +631,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -644,7 +644,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -657,7 +657,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(2).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(5).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(5).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -670,7 +670,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(1).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(1).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(1).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -683,7 +683,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(1).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -696,7 +696,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(1).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -709,7 +709,7 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(1).Value <> "" Then
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -725,7 +725,7 @@ Partial Public Class frmOrderProcessing
                                     ' Every job row prints and moves down one step, so job lists
                                     ' set side by side line up row for row. "[__]" prints a box to
                                     ' tick by hand.
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(1).Value + "" & " - " & dgvMJCJobs.Rows(ScanLoop).Cells(6).Value & " " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(9).Value + " [__] " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(4).Value + "" & " " & dgvMJCJobs.Rows(ScanLoop).Cells(5).Value + "" & " B/N: " & dgvMJCJobs.Rows(ScanLoop).Cells(15).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(1).Value + "" & " - " & dgvMJCJobs.Rows(ScanLoop).Cells(6).Value & " " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(9).Value + " [__] " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(4).Value + "" & " " & dgvMJCJobs.Rows(ScanLoop).Cells(5).Value + "" & " B/N: " & dgvMJCJobs.Rows(ScanLoop).Cells(15).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -734,135 +734,135 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(1).Value + "" & " - " & dgvMJCJobs.Rows(ScanLoop).Cells(6).Value & " " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(9).Value + " " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(4).Value + "" & " " & dgvMJCJobs.Rows(ScanLoop).Cells(5).Value + "" & " B/N: " & dgvMJCJobs.Rows(ScanLoop).Cells(15).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(1).Value + "" & " - " & dgvMJCJobs.Rows(ScanLoop).Cells(6).Value & " " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(9).Value + " " & " " & dgvMJCJobs.Rows(ScanLoop).Cells(4).Value + "" & " " & dgvMJCJobs.Rows(ScanLoop).Cells(5).Value + "" & " B/N: " & dgvMJCJobs.Rows(ScanLoop).Cells(15).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "JOBNO"
 
-                                ListFF = 1
+                                mjcJobColumn = 1
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "ORDERNO"
 
-                                ListFF = 2
+                                mjcJobColumn = 2
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PARTREF"
 
-                                ListFF = 3
+                                mjcJobColumn = 3
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PARTNO"
 
-                                ListFF = 4
+                                mjcJobColumn = 4
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PARTNAME"
 
-                                ListFF = 5
+                                mjcJobColumn = 5
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PARTS"
 
-                                ListFF = 4
+                                mjcJobColumn = 4
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value & " " & dgvMJCJobs.Rows(ScanLoop).Cells(ListFF + 1).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value & " " & dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn + 1).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "ORDERQTY"
 
-                                ListFF = 6
+                                mjcJobColumn = 6
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "QTY"
 
-                                ListFF = 6
+                                mjcJobColumn = 6
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTQTY"
 
-                                ListFF = 7
+                                mjcJobColumn = 7
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PROCESSEDQTY"
 
-                                ListFF = 8
+                                mjcJobColumn = 8
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "UNITS"
 
-                                ListFF = 9
+                                mjcJobColumn = 9
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PRICE"
 
-                                ListFF = 10
+                                mjcJobColumn = 10
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
@@ -871,11 +871,11 @@ Partial Public Class frmOrderProcessing
                                     ' gives "1.2346".
                                     If dgvMJCJobs.Rows(ScanLoop).Cells(30).Value > 0 Then
 
-                                        ev.Graphics.DrawString("FOC", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString("FOC", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                     Else
 
-                                        ev.Graphics.DrawString(Format(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, "0.00##"), PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(Format(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, "0.00##"), PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                     End If
 
@@ -885,13 +885,13 @@ Partial Public Class frmOrderProcessing
 
                             Case "PRICEREQ"
 
-                                ListFF = 10
+                                mjcJobColumn = 10
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    If dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value <= 0 Then
+                                    If dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value <= 0 Then
 
-                                        ev.Graphics.DrawString("Price Req", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString("Price Req", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                     End If
 
@@ -903,17 +903,17 @@ Partial Public Class frmOrderProcessing
 
                             Case "FOC"
 
-                                ListFF = 30
+                                mjcJobColumn = 30
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    If dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value > 0 Then
+                                    If dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value > 0 Then
 
-                                        ev.Graphics.DrawString("FOC", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString("FOC", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                     Else
 
-                                        ev.Graphics.DrawString("", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString("", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                     End If
 
@@ -925,209 +925,209 @@ Partial Public Class frmOrderProcessing
 
                             Case "PRICEPER"
 
-                                ListFF = 11
+                                mjcJobColumn = 11
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "FINISH"
 
-                                ListFF = 12
+                                mjcJobColumn = 12
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "SPECIFICATION"
 
-                                ListFF = 13
+                                mjcJobColumn = 13
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "DEPT"
 
-                                ListFF = 14
+                                mjcJobColumn = 14
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "BATCHNO"
 
-                                ListFF = 15
+                                mjcJobColumn = 15
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "SERIALNO"
 
-                                ListFF = 16
+                                mjcJobColumn = 16
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "RELEASENO"
 
-                                ListFF = 17
+                                mjcJobColumn = 17
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTLINE1", "LINE1"
 
-                                ListFF = 18
+                                mjcJobColumn = 18
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTLINE2", "LINE2"
 
-                                ListFF = 19
+                                mjcJobColumn = 19
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTLINE3", "LINE3"
 
-                                ListFF = 20
+                                mjcJobColumn = 20
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTLINE4", "LINE4"
 
-                                ListFF = 21
+                                mjcJobColumn = 21
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTLINE5", "LINE5"
 
-                                ListFF = 22
+                                mjcJobColumn = 22
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "TEXTLINE6", "LINE6"
 
-                                ListFF = 23
+                                mjcJobColumn = 23
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "DATEREQ"
 
-                                ListFF = 24
+                                mjcJobColumn = 24
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "DATESCHEDULED"
 
-                                ListFF = 25
+                                mjcJobColumn = 25
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "PRIORITYTEXT", "PRIORITYTXT"
 
-                                ListFF = 26
+                                mjcJobColumn = 26
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "DATECOMPLETE"
 
-                                ListFF = 27
+                                mjcJobColumn = 27
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "DELAYED"
 
-                                ListFF = 28
+                                mjcJobColumn = 28
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
 
                             Case "SUBSTRATE", "METAL"
 
-                                ListFF = 29
+                                mjcJobColumn = 29
 
                                 For ScanLoop = 0 To dgvMJCJobs.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(ListFF).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvMJCJobs.Rows(ScanLoop).Cells(mjcJobColumn).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1142,7 +1142,7 @@ Partial Public Class frmOrderProcessing
                                     ' prints, ticked or not.
                                     BatchText = dgvBatches.Rows(ScanLoop).Cells(1).Value & " " & dgvBatches.Rows(ScanLoop).Cells(2).Value & " " & dgvBatches.Rows(ScanLoop).Cells(3).Value
 
-                                    ev.Graphics.DrawString(BatchText, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(BatchText, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1151,7 +1151,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvBatches.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(5).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(5).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1160,7 +1160,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvBatches.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(6).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(6).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1169,7 +1169,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvBatches.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1178,7 +1178,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvBatches.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(4).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1187,7 +1187,7 @@ Partial Public Class frmOrderProcessing
 
                                 For ScanLoop = 0 To dgvBatches.Rows.Count - 1
 
-                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(6).Value + "", PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(dgvBatches.Rows(ScanLoop).Cells(6).Value + "", PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                     ThisY = ThisY + ListDiff
 
                                 Next
@@ -1198,8 +1198,8 @@ Partial Public Class frmOrderProcessing
 
                         GetPenColor(ThisLine)
 
-                        LineWidth = InStr(ThisLine, "(")
-                        ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                        bracketPos = InStr(ThisLine, "(")
+                        ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                         ThisLine = Replace(ThisLine, ")", "")
                         PenSize = CSng(Val(ThisLine))
 
@@ -1218,7 +1218,7 @@ Partial Public Class frmOrderProcessing
                         ThisX = ThisX + PDFOffset
                         ThisX2 = ThisX2 + PDFOffset
 
-                        ev.Graphics.DrawRectangle(MyPen, ThisX * ListID, ThisY * ListID, ThisX2 * ListID, ThisY2 * ListID)
+                        ev.Graphics.DrawRectangle(MyPen, ThisX * printScale, ThisY * printScale, ThisX2 * printScale, ThisY2 * printScale)
                         MyPen.Dispose()
 
                     Case 11
@@ -1251,7 +1251,7 @@ Partial Public Class frmOrderProcessing
                         ThisY = Val(Mid(ThisLine, 6, 3))
                         ThisX = ThisX + PDFOffset
 
-                        ev.Graphics.DrawString(FixedTextItem, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                        ev.Graphics.DrawString(FixedTextItem, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                     Case 13 'Column alignment
 
@@ -1261,8 +1261,8 @@ Partial Public Class frmOrderProcessing
 
                         ListControl = UCase(ThisLine)
 
-                        LineWidth = InStr(ThisLine, "[")
-                        ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                        bracketPos = InStr(ThisLine, "[")
+                        ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                         ThisLine = Replace(ThisLine, "]", "")
                         ListControl = Replace(ListControl, "[" & ThisLine & "]", "")
                         ListDiff = CSng(Val(ThisLine))
@@ -1284,7 +1284,7 @@ Partial Public Class frmOrderProcessing
 
                         ThisX = ThisX + PDFOffset
 
-                        Dim ListIDInc As Integer = 0
+                        Dim itemsInColumn As Integer = 0
 
                         Select Case ListControl
 
@@ -1295,22 +1295,22 @@ Partial Public Class frmOrderProcessing
                                     ' Column lists print only ticked treatment rows.
                                     If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
-                                        ListIDInc = ListIDInc + 1
+                                        itemsInColumn = itemsInColumn + 1
 
                                         ' After AlignLPC items the list starts a new column,
                                         ' AlignCW to the right. Example: with 3 per column, width
                                         ' 50 and X 20, items 1 to 3 sit at X 20 and item 4 at X
                                         ' 70. With 0 per column, every item moves one column
                                         ' right, the first included.
-                                        If ListIDInc > AlignLPC Then
+                                        If itemsInColumn > AlignLPC Then
 
-                                            ListIDInc = 1
+                                            itemsInColumn = 1
                                             ThisY = AlignVBP
                                             ThisX = ThisX + AlignCW
 
                                         End If
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(1).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(1).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -1323,17 +1323,17 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
-                                        ListIDInc = ListIDInc + 1
+                                        itemsInColumn = itemsInColumn + 1
 
-                                        If ListIDInc > AlignLPC Then
+                                        If itemsInColumn > AlignLPC Then
 
-                                            ListIDInc = 1
+                                            itemsInColumn = 1
                                             ThisY = AlignVBP
                                             ThisX = ThisX + AlignCW
 
                                         End If
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(2).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -1346,17 +1346,17 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
-                                        ListIDInc = ListIDInc + 1
+                                        itemsInColumn = itemsInColumn + 1
 
-                                        If ListIDInc > AlignLPC Then
+                                        If itemsInColumn > AlignLPC Then
 
-                                            ListIDInc = 1
+                                            itemsInColumn = 1
                                             ThisY = AlignVBP
                                             ThisX = ThisX + AlignCW
 
                                         End If
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(3).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -1369,17 +1369,17 @@ Partial Public Class frmOrderProcessing
 
                                     If dgvTreatments.Rows(ScanLoop).Cells(0).Value <> 0 Then
 
-                                        ListIDInc = ListIDInc + 1
+                                        itemsInColumn = itemsInColumn + 1
 
-                                        If ListIDInc > AlignLPC Then
+                                        If itemsInColumn > AlignLPC Then
 
-                                            ListIDInc = 1
+                                            itemsInColumn = 1
                                             ThisY = AlignVBP
                                             ThisX = ThisX + AlignCW
 
                                         End If
 
-                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value, PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                        ev.Graphics.DrawString(dgvTreatments.Rows(ScanLoop).Cells(4).Value, PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
                                         ThisY = ThisY + ListDiff
 
                                     End If
@@ -1400,8 +1400,8 @@ Partial Public Class frmOrderProcessing
 
                         ListControl = UCase(ThisLine)
 
-                        LineWidth = InStr(ThisLine, "[")
-                        ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                        bracketPos = InStr(ThisLine, "[")
+                        ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                         ThisLine = Replace(ThisLine, "]", "")
                         ListControl = Replace(ListControl, "[" & ThisLine & "]", "")
                         ListDiff = CSng(Val(ThisLine))
@@ -1433,7 +1433,7 @@ Partial Public Class frmOrderProcessing
 
                         LineCount = 0
                         ' Each OPER list starts with no overflow recorded.
-                        LastInLastOut = 0
+                        firstUnfittedItem = 0
 
                         Select Case ListControl
 
@@ -1798,10 +1798,10 @@ Partial Public Class frmOrderProcessing
                         ' the carried ListStart.
                         ListFinish = LineCount
 
-                        Dim ListLineWidth As Integer = 0
-                        Dim ListMidFix As Integer = 0
+                        Dim borderLeftX As Integer = 0
+                        Dim borderExtent As Integer = 0
 
-                        Dim GBBeforeBox As String = ""
+                        Dim borderStyleLine As String = ""
 
                         ' When no rows were listed, the style line and its position lines are not
                         ' read here. The main loop reads them next as directives, so a style line
@@ -1813,32 +1813,32 @@ Partial Public Class frmOrderProcessing
                             ' from the brackets as for LINE, and LINE and/or BOX in it choose what
                             ' is drawn for each item.
                             ThisLine = fileReader.ReadLine
-                            GBBeforeBox = UCase(ThisLine)
+                            borderStyleLine = UCase(ThisLine)
 
-                            ' InStr gives a position, and GBBeforeBox = "" gives True, which is -1
+                            ' InStr gives a position, and borderStyleLine = "" gives True, which is -1
                             ' in a bitwise Or. The result is 0 only when the style line is neither
                             ' empty nor contains NONE. Only then are the pen and the two position
                             ' lines read.
-                            If (InStr(GBBeforeBox, "NONE") Or GBBeforeBox = "") = 0 Then
+                            If (InStr(borderStyleLine, "NONE") Or borderStyleLine = "") = 0 Then
 
                                 GetPenColor(ThisLine)
 
-                                LineWidth = InStr(ThisLine, "(")
-                                ThisLine = Mid(ThisLine, LineWidth + 1, 5)
+                                bracketPos = InStr(ThisLine, "(")
+                                ThisLine = Mid(ThisLine, bracketPos + 1, 5)
                                 ThisLine = Replace(ThisLine, ")", "")
                                 PenSize = CSng(Val(ThisLine))
 
                                 ThisLine = fileReader.ReadLine
                                 ' The border's left X comes from columns 2 to 4; the PDF offset is
                                 ' added below.
-                                ListLineWidth = Val(Mid(ThisLine, 2, 3))
+                                borderLeftX = Val(Mid(ThisLine, 2, 3))
 
                                 ThisLine = fileReader.ReadLine
-                                ' ListMidFix, also from columns 2 to 4, is the rectangle width for
+                                ' borderExtent, also from columns 2 to 4, is the rectangle width for
                                 ' BOX and the end X for LINE.
-                                ListMidFix = Val(Mid(ThisLine, 2, 3))
+                                borderExtent = Val(Mid(ThisLine, 2, 3))
 
-                                ListLineWidth = ListLineWidth + PDFOffset
+                                borderLeftX = borderLeftX + PDFOffset
 
                             End If
 
@@ -1883,9 +1883,9 @@ Partial Public Class frmOrderProcessing
                                 ' stays 3. Example: ThisY 240, ListDiff 5 and height 8 give 280,
                                 ' which is not under 275. That item and every later one wait for
                                 ' the next page, even shorter ones that would fit.
-                                If ThisY + ListDiff * ListHeights(LineLoop) < BuildHeight And LastInLastOut = 0 Then
+                                If ThisY + ListDiff * ListHeights(LineLoop) < BuildHeight And firstUnfittedItem = 0 Then
 
-                                    ev.Graphics.DrawString(ListLines(LineLoop), PrintFont, TextBrush, ThisX * ListID, ThisY * ListID)
+                                    ev.Graphics.DrawString(ListLines(LineLoop), PrintFont, TextBrush, ThisX * printScale, ThisY * printScale)
 
                                     ' ThisY2 holds a height here, not an end Y.
                                     ThisY2 = ListDiff * ListHeights(LineLoop)
@@ -1897,29 +1897,29 @@ Partial Public Class frmOrderProcessing
                                     ' border at 113.
                                     TempListY = ThisY - 2
 
-                                    If InStr(GBBeforeBox, "LINE") Then
+                                    If InStr(borderStyleLine, "LINE") Then
 
                                         MyPen = New System.Drawing.Pen(PenColor, PenSize)
-                                        ev.Graphics.DrawLine(MyPen, ListLineWidth * ListID, TempListY * ListID, ListMidFix * ListID, ThisY2 * ListID)
+                                        ev.Graphics.DrawLine(MyPen, borderLeftX * printScale, TempListY * printScale, borderExtent * printScale, ThisY2 * printScale)
                                         MyPen.Dispose()
 
                                     End If
 
-                                    If InStr(GBBeforeBox, "BOX") Then
+                                    If InStr(borderStyleLine, "BOX") Then
 
                                         MyPen = New System.Drawing.Pen(PenColor, PenSize)
-                                        ev.Graphics.DrawRectangle(MyPen, ListLineWidth * ListID, TempListY * ListID, ListMidFix * ListID, ThisY2 * ListID)
+                                        ev.Graphics.DrawRectangle(MyPen, borderLeftX * printScale, TempListY * printScale, borderExtent * printScale, ThisY2 * printScale)
                                         MyPen.Dispose()
 
                                     End If
 
                                 Else
 
-                                    ' LastInLastOut keeps the index of the first item that did not
+                                    ' firstUnfittedItem keeps the index of the first item that did not
                                     ' fit, and later misses leave it unchanged. It is reset to 0
                                     ' by each OPER directive, so only the last OPER list on the
                                     ' page decides where the next page resumes.
-                                    If LastInLastOut = 0 Then LastInLastOut = LineLoop
+                                    If firstUnfittedItem = 0 Then firstUnfittedItem = LineLoop
 
                                 End If
 
@@ -1940,8 +1940,8 @@ Partial Public Class frmOrderProcessing
                         StringFormat.Trimming = StringTrimming.Word
                         StringFormat.FormatFlags = StringFormatFlags.LineLimit
 
-                        SingleID = UCase(ThisLine)
-                        GetText(SingleID)
+                        textTag = UCase(ThisLine)
+                        GetText(textTag)
                         ThisLine = fileReader.ReadLine
 
                         ThisX = Val(Mid(ThisLine, 2, 3))
@@ -1956,7 +1956,7 @@ Partial Public Class frmOrderProcessing
                         ThisX = ThisX + PDFOffset
 
                         ' PDFOffset shifts the box's X only; the width is used as written.
-                        Dim drawBox As New RectangleF(ThisX * ListID, ThisY * ListID, TextBoxX * ListID, TextBoxY * ListID)
+                        Dim drawBox As New RectangleF(ThisX * printScale, ThisY * printScale, TextBoxX * printScale, TextBoxY * printScale)
 
                         ev.Graphics.DrawString(TextItem, PrintFont, TextBrush, drawBox, StringFormat)
 
@@ -1983,10 +1983,10 @@ Partial Public Class frmOrderProcessing
             Page += 1
             ' The next page starts its list at the first item that did not fit. A value of 0 means
             ' every item fitted on this page.
-            ListStart = LastInLastOut
+            ListStart = firstUnfittedItem
             ' With OverPage set, a start of 0 or 1 is replaced by RecordMax.
             If OverPage And ListStart <= 1 Then ListStart = RecordMax
-            LastInLastOut = 0
+            firstUnfittedItem = 0
             ThisY = ListStartY
 
             ' HasMorePages makes the print document raise PrintPage again, and that call re-reads

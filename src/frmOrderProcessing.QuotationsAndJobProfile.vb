@@ -53,18 +53,18 @@ Partial Public Class frmOrderProcessing
 
     Private Sub QuotationToOrder()
         '------------------------------------------------------------------------
-        Dim sSql1 As String = "UPDATE QUOTATIONS SET TO_ORDER=1 WHERE ID=" & Q2O
-        Dim MyConn1 As New OleDbConnection
-        Dim MyDA1 As New OleDbDataAdapter
-        Dim DT1 As New DataTable
-        MyConn1.ConnectionString = ValdaviaDBCS
-        MyDA1 = New OleDbDataAdapter(sSql1, MyConn1)
+        Dim updateSql As String = "UPDATE QUOTATIONS SET TO_ORDER=1 WHERE ID=" & Q2O
+        Dim MyConn As New OleDbConnection
+        Dim MyDA As New OleDbDataAdapter
+        Dim DT As New DataTable
+        MyConn.ConnectionString = ValdaviaDBCS
+        MyDA = New OleDbDataAdapter(updateSql, MyConn)
         ' The adapter opens and closes the connection itself, and Fill is what runs the UPDATE
         ' here.
-        MyDA1.Fill(DT1)
-        MyDA1.Update(DT1)
-        MyConn1.Close()
-        MyConn1.Dispose()
+        MyDA.Fill(DT)
+        MyDA.Update(DT)
+        MyConn.Close()
+        MyConn.Dispose()
         ' Cleared after marking so this quotation is not attached to the next job saved from the
         ' form.
         Q2O = 0 'reset
@@ -123,17 +123,17 @@ Partial Public Class frmOrderProcessing
         "WHERE P.QUOTE_ID=Q.REC_ID " &
         "AND P.ID=" & PriceBookID
 
-        Dim MyConn5 As New OleDbConnection
-        Dim MyDA5 As New OleDbDataAdapter
-        Dim DT5 As New DataTable
-        MyConn5.ConnectionString = ValdaviaDBCS
-        MyDA5 = New OleDbDataAdapter(SQL, MyConn5)
-        MyDA5.Fill(DT5)
-        If DT5.Rows.Count > 0 Then
-            lblQuotation.Text = "Quotation: " & DT5.Rows(0).Item(1) & " " & Format(DT5.Rows(0).Item(2), SDF) + ""
+        Dim MyConn As New OleDbConnection
+        Dim MyDA As New OleDbDataAdapter
+        Dim DT As New DataTable
+        MyConn.ConnectionString = ValdaviaDBCS
+        MyDA = New OleDbDataAdapter(SQL, MyConn)
+        MyDA.Fill(DT)
+        If DT.Rows.Count > 0 Then
+            lblQuotation.Text = "Quotation: " & DT.Rows(0).Item(1) & " " & Format(DT.Rows(0).Item(2), SDF) + ""
         End If
-        MyConn5.Close()
-        MyConn5.Dispose()
+        MyConn.Close()
+        MyConn.Dispose()
     End Sub
 
     Private Sub GetPartLastJobData()
@@ -191,17 +191,17 @@ Partial Public Class frmOrderProcessing
         " AND J.ORDER_ID=O.REC_ID  " &
         "ORDER BY J.ID DESC"
 
-        Dim MyConn5 As New OleDbConnection
-        Dim MyDA5 As New OleDbDataAdapter
-        Dim DT5 As New DataTable
-        MyConn5.ConnectionString = ValdaviaDBCS
-        MyDA5 = New OleDbDataAdapter(SQL, MyConn5)
-        MyDA5.Fill(DT5)
+        Dim MyConn As New OleDbConnection
+        Dim MyDA As New OleDbDataAdapter
+        Dim DT As New DataTable
+        MyConn.ConnectionString = ValdaviaDBCS
+        MyDA = New OleDbDataAdapter(SQL, MyConn)
+        MyDA.Fill(DT)
 
-        If DT5.Rows.Count > 0 Then
-            LastOrThisJobRecID = DT5.Rows(0).Item(0)
-            LastPartJobIDForTreatment = DT5.Rows(0).Item(0)
-            dgvJobHistory.DataSource = DT5
+        If DT.Rows.Count > 0 Then
+            LastOrThisJobRecID = DT.Rows(0).Item(0)
+            LastPartJobIDForTreatment = DT.Rows(0).Item(0)
+            dgvJobHistory.DataSource = DT
             dgvJobHistory.Columns(0).Visible = False
             dgvJobHistory.Columns(1).Width = 60
             If MJCMode = 1 Then
@@ -212,32 +212,32 @@ Partial Public Class frmOrderProcessing
             dgvJobHistory.Columns(3).Width = 75
             dgvJobHistory.Columns(5).Width = 60
 
-            cboUnits.Text = DT5.Rows(0).Item(7) + ""
+            cboUnits.Text = DT.Rows(0).Item(7) + ""
             ' Always at least two decimals and at most four: 12.5 shows as 12.50, and 1.23456 as
             ' 1.2346.
-            txtPrice.Text = Format(DT5.Rows(0).Item(8), "0.00##")
-            txtPricePer.Text = DT5.Rows(0).Item(9)
-            LastJobPartPrice = DT5.Rows(0).Item(8)
-            LastPricePer = DT5.Rows(0).Item(9)
-            LastCharge = DT5.Rows(0).Item(25)
+            txtPrice.Text = Format(DT.Rows(0).Item(8), "0.00##")
+            txtPricePer.Text = DT.Rows(0).Item(9)
+            LastJobPartPrice = DT.Rows(0).Item(8)
+            LastPricePer = DT.Rows(0).Item(9)
+            LastCharge = DT.Rows(0).Item(25)
             '*************************************
             If MJCMode = 0 Or dgvMJCJobs.RowCount = 0 Then
-                txtFinish.Text = DT5.Rows(0).Item(10) & " " & DT5.Rows(0).Item(11) + ""
-                txtSpecification.Text = DT5.Rows(0).Item(12) + ""
-                cboDept.Text = DT5.Rows(0).Item(13) + ""
+                txtFinish.Text = DT.Rows(0).Item(10) & " " & DT.Rows(0).Item(11) + ""
+                txtSpecification.Text = DT.Rows(0).Item(12) + ""
+                cboDept.Text = DT.Rows(0).Item(13) + ""
             End If
             '*************************************
-            If JobSerialUsed = 0 Then txtSerialNo.Text = DT5.Rows(0).Item(15) + ""
-            If JobReleaseUsed = 0 Then txtReleaseNo.Text = DT5.Rows(0).Item(16) + ""
-            txtText1.Text = DT5.Rows(0).Item(17) + ""
-            txtText2.Text = DT5.Rows(0).Item(18) + ""
-            txtText3.Text = DT5.Rows(0).Item(19) + ""
-            txtText4.Text = DT5.Rows(0).Item(20) + ""
-            txtText5.Text = DT5.Rows(0).Item(21) + ""
-            txtText6.Text = DT5.Rows(0).Item(22) + ""
-            FinishRecID = DT5.Rows(0).Item(24)
-            SpecRecID = DT5.Rows(0).Item(23)
-            If CInt(DT5.Rows(0).Item(26)) = 1 Then
+            If JobSerialUsed = 0 Then txtSerialNo.Text = DT.Rows(0).Item(15) + ""
+            If JobReleaseUsed = 0 Then txtReleaseNo.Text = DT.Rows(0).Item(16) + ""
+            txtText1.Text = DT.Rows(0).Item(17) + ""
+            txtText2.Text = DT.Rows(0).Item(18) + ""
+            txtText3.Text = DT.Rows(0).Item(19) + ""
+            txtText4.Text = DT.Rows(0).Item(20) + ""
+            txtText5.Text = DT.Rows(0).Item(21) + ""
+            txtText6.Text = DT.Rows(0).Item(22) + ""
+            FinishRecID = DT.Rows(0).Item(24)
+            SpecRecID = DT.Rows(0).Item(23)
+            If CInt(DT.Rows(0).Item(26)) = 1 Then
                 chkRoHS.Checked = True
             Else
                 chkRoHS.Checked = False
@@ -250,8 +250,8 @@ Partial Public Class frmOrderProcessing
                 GetJobProfile()
             End If
         End If
-        MyConn5.Close()
-        MyConn5.Dispose()
+        MyConn.Close()
+        MyConn.Dispose()
         '------------------------------------------------------------------------
         If EditMode = False Then
             GetMJCMode = "PART"
@@ -295,31 +295,31 @@ Partial Public Class frmOrderProcessing
         " AND J.PART_ID=" & PartRecID &
         "    ORDER BY J.ID DESC"
 
-        Dim MyConn5 As New OleDbConnection
-        Dim MyDA5 As New OleDbDataAdapter
-        Dim DT5 As New DataTable
-        MyConn5.ConnectionString = ValdaviaDBCS
-        MyDA5 = New OleDbDataAdapter(SQL, MyConn5)
-        MyDA5.Fill(DT5)
+        Dim MyConn As New OleDbConnection
+        Dim MyDA As New OleDbDataAdapter
+        Dim DT As New DataTable
+        MyConn.ConnectionString = ValdaviaDBCS
+        MyDA = New OleDbDataAdapter(SQL, MyConn)
+        MyDA.Fill(DT)
         ' Reset so that 0 means no profile was found. The process load and the fallback below both
         ' test this.
         JobProfileID = 0
-        If DT5.Rows.Count > 0 Then
-            JobProfileID = DT5.Rows(0).Item(0)
-            txtFinish.Text = DT5.Rows(0).Item(2) + "" & " " & DT5.Rows(0).Item(3) + ""
-            txtSpecification.Text = DT5.Rows(0).Item(4) + ""
-            If JobSerialUsed = 0 Then txtSerialNo.Text = DT5.Rows(0).Item(6) + ""
-            If JobReleaseUsed = 0 Then txtReleaseNo.Text = DT5.Rows(0).Item(7) + ""
-            cboDept.Text = DT5.Rows(0).Item(5) + ""
-            txtText1.Text = DT5.Rows(0).Item(8) + ""
-            txtText2.Text = DT5.Rows(0).Item(9) + ""
-            txtText3.Text = DT5.Rows(0).Item(10) + ""
-            txtText4.Text = DT5.Rows(0).Item(11) + ""
-            txtText5.Text = DT5.Rows(0).Item(12) + ""
-            txtText6.Text = DT5.Rows(0).Item(13) + ""
-            FinishRecID = DT5.Rows(0).Item(15)
-            SpecRecID = DT5.Rows(0).Item(14)
-            If CInt(DT5.Rows(0).Item(16)) = 1 Then
+        If DT.Rows.Count > 0 Then
+            JobProfileID = DT.Rows(0).Item(0)
+            txtFinish.Text = DT.Rows(0).Item(2) + "" & " " & DT.Rows(0).Item(3) + ""
+            txtSpecification.Text = DT.Rows(0).Item(4) + ""
+            If JobSerialUsed = 0 Then txtSerialNo.Text = DT.Rows(0).Item(6) + ""
+            If JobReleaseUsed = 0 Then txtReleaseNo.Text = DT.Rows(0).Item(7) + ""
+            cboDept.Text = DT.Rows(0).Item(5) + ""
+            txtText1.Text = DT.Rows(0).Item(8) + ""
+            txtText2.Text = DT.Rows(0).Item(9) + ""
+            txtText3.Text = DT.Rows(0).Item(10) + ""
+            txtText4.Text = DT.Rows(0).Item(11) + ""
+            txtText5.Text = DT.Rows(0).Item(12) + ""
+            txtText6.Text = DT.Rows(0).Item(13) + ""
+            FinishRecID = DT.Rows(0).Item(15)
+            SpecRecID = DT.Rows(0).Item(14)
+            If CInt(DT.Rows(0).Item(16)) = 1 Then
                 chkRoHS.Checked = True
             Else
                 chkRoHS.Checked = False
@@ -332,8 +332,8 @@ Partial Public Class frmOrderProcessing
             End If
             '-----------------------------------------
         End If
-        MyConn5.Close()
-        MyConn5.Dispose()
+        MyConn.Close()
+        MyConn.Dispose()
         '------------------------------------------------------------------------
         If EditMode = False Then
             GetMJCMode = "PART"

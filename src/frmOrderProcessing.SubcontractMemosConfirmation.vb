@@ -26,7 +26,7 @@ Partial Public Class frmOrderProcessing
 
         ClearSC()
 
-        ' Every grid column index below and in FillSC and HLSCB follows this SELECT order (0 ID to
+        ' Every grid column index below and in FillSC and HighlightSubconBatches follows this SELECT order (0 ID to
         ' 15 SC_ID), so adding or reordering fields shifts them all. JOB_BATCH>1 keeps only
         ' sub-contractor rows, so TYPE always reads 'SUB CON' here.
         SQL = "SELECT ID, BATCH_NO as 'BATCH', BATCH_DATE AS 'DATE', BATCH_QTY as 'QTY', " _
@@ -72,7 +72,7 @@ Partial Public Class frmOrderProcessing
         CN.Close()
         CN.Dispose()
         ' Row colouring runs on the one-shot timer tick rather than here; the tick disables the
-        ' timer, so HLSCB runs once per load.
+        ' timer, so HighlightSubconBatches runs once per load.
         tmrSC.Enabled = True
     End Sub
 
@@ -80,7 +80,7 @@ Partial Public Class frmOrderProcessing
     ''' Colours each row: light green once a return date exists, pink when unreturned and past
     ''' expiry, yellow otherwise.
     ''' </summary>
-    Private Sub HLSCB()
+    Private Sub HighlightSubconBatches()
 
         Dim ExpDate As Date
 
@@ -170,7 +170,7 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub tmrSC_Tick(sender As Object, e As EventArgs) Handles tmrSC.Tick
         tmrSC.Enabled = False
-        HLSCB()
+        HighlightSubconBatches()
     End Sub
 #End Region
 
@@ -329,15 +329,15 @@ Partial Public Class frmOrderProcessing
             cboPaperSource.Text = ""
             Dim myDoc As PrintDocument = New PrintDocument()
 
-            Dim strprinter As String = ""
+            Dim sourceName As String = ""
 
             myDoc.PrinterSettings.PrinterName = pdgPrint.PrinterSettings.PrinterName
             CurrentPrinter = pdgPrint.PrinterSettings.PrinterName
 
             For y As Integer = 0 To myDoc.PrinterSettings.PaperSources.Count - 1
-                strprinter = myDoc.PrinterSettings.PaperSources(y).SourceName
+                sourceName = myDoc.PrinterSettings.PaperSources(y).SourceName
 
-                cboPaperSource.Items.Add(strprinter)
+                cboPaperSource.Items.Add(sourceName)
 
 
             Next
@@ -428,8 +428,7 @@ Partial Public Class frmOrderProcessing
                     Dim traySettings = New PrinterSettings()
                     For Each traySource As PaperSource In traySettings.PaperSources
                         If traySource.SourceName = PrinterTray Then
-                            Dim NewPaperTray As PaperSource = traySource
-                            printDoc.DefaultPageSettings.PaperSource = NewPaperTray
+                            printDoc.DefaultPageSettings.PaperSource = traySource
                         End If
                     Next
                 End If

@@ -74,7 +74,6 @@ Partial Public Class frmOrderProcessing
         Dim PartConnection As New OleDbConnection
         Dim PartDataAdapter As New OleDbDataAdapter
         Dim PartDataTable As New DataTable
-        Dim PartCommandBuilder As OleDbCommandBuilder
         PartConnection.ConnectionString = ValdaviaDBCS
         PartDataAdapter = New OleDbDataAdapter(SQL, PartConnection)
         PartDataAdapter.Fill(PartDataTable)
@@ -124,7 +123,6 @@ Partial Public Class frmOrderProcessing
         Dim MyConnection As New OleDbConnection
         Dim MyDataAdapter As New OleDbDataAdapter
         Dim MyDataTable As New DataTable
-        Dim MyCommandBuilder As OleDbCommandBuilder
         MyConnection.ConnectionString = ValdaviaDBCS
         MyDataAdapter = New OleDbDataAdapter(SQL, MyConnection)
         MyDataAdapter.Fill(MyDataTable)
@@ -183,7 +181,6 @@ Partial Public Class frmOrderProcessing
         Dim MyConnection As New OleDbConnection
         Dim MyDataAdapter As New OleDbDataAdapter
         Dim MyDataTable As New DataTable
-        Dim MyCommandBuilder As OleDbCommandBuilder
         MyConnection.ConnectionString = ValdaviaDBCS
         MyDataAdapter = New OleDbDataAdapter(SQL, MyConnection)
         MyDataAdapter.Fill(MyDataTable)
@@ -254,7 +251,6 @@ Partial Public Class frmOrderProcessing
         Dim MyConnection As New OleDbConnection
         Dim MyDataAdapter As New OleDbDataAdapter
         Dim MyDataTable As New DataTable
-        Dim MyCommandBuilder As OleDbCommandBuilder
         MyConnection.ConnectionString = ValdaviaDBCS
         MyDataAdapter = New OleDbDataAdapter(SQL, MyConnection)
         MyDataAdapter.SelectCommand.Parameters.AddWithValue("@CompanyName", LCase(txtCustomer.Text))
@@ -363,7 +359,6 @@ Partial Public Class frmOrderProcessing
         Dim EmailConnection As New OleDbConnection
         Dim EmailDataAdapter As New OleDbDataAdapter
         Dim EmailDataTable As New DataTable
-        Dim EmailCommandBuilder As OleDbCommandBuilder
         EmailConnection.ConnectionString = ValdaviaDBCS
         EmailDataAdapter = New OleDbDataAdapter(SQL, EmailConnection)
         EmailDataAdapter.Fill(EmailDataTable)
@@ -427,7 +422,6 @@ Partial Public Class frmOrderProcessing
         Dim CreditConnection As New OleDbConnection
         Dim CreditDataAdapter As New OleDbDataAdapter
         Dim CreditDataTable As New DataTable
-        Dim CreditCommandBuilder As OleDbCommandBuilder
         CreditConnection.ConnectionString = ValdaviaDBCS
         CreditDataAdapter = New OleDbDataAdapter(SQL, CreditConnection)
         CreditDataAdapter.Fill(CreditDataTable)
@@ -484,7 +478,6 @@ Partial Public Class frmOrderProcessing
         Dim FinishConnection As New OleDbConnection
         Dim FinishDataAdapter As New OleDbDataAdapter
         Dim FinishDataTable As New DataTable
-        Dim FinishCommandBuilder As OleDbCommandBuilder
         FinishConnection.ConnectionString = ValdaviaDBCS
         FinishDataAdapter = New OleDbDataAdapter(SQL, FinishConnection)
         FinishDataAdapter.SelectCommand.Parameters.AddWithValue("@Finish", LCase(txtFinish.Text))

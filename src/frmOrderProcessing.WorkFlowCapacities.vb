@@ -7,7 +7,7 @@ Partial Public Class frmOrderProcessing
     Inherits Form
 
     Private Sub GetOrdConfPrinterSettings()
-        Dim VBPosStr
+        Dim bracketPos As Integer
         Dim RecStr As String = ""
         Dim PrintSpecs As New PrintDocument
 
@@ -34,10 +34,10 @@ Partial Public Class frmOrderProcessing
                 ' format could contain just one of the two items in which case the default setting would apply
 
                 If InStr(UCase(RecStr), "TRAY") <> 0 Then
-                    VBPosStr = InStr(RecStr, "{")
+                    bracketPos = InStr(RecStr, "{")
                     ' Keeps at most 50 characters after the first brace, so PRINT{TRAY("Export
                     ' Tray A")} leaves TRAY("Export Tray A") as the tray text.
-                    RecStr = Mid(RecStr, VBPosStr + 1, 50)
+                    RecStr = Mid(RecStr, bracketPos + 1, 50)
                     RecStr = Replace(RecStr, "}", "")
                     PrinterTray = RecStr
                 End If
@@ -51,10 +51,10 @@ Partial Public Class frmOrderProcessing
 
             End If
             If UCase(Mid(RecStr, 1, 4)) = "RECO" Then
-                VBPosStr = InStr(RecStr, "(")
+                bracketPos = InStr(RecStr, "(")
                 ' A line such as RECORDS(40) gives 40. Val stops at the first non-numeric
                 ' character and gives 0 when no digits come first.
-                RecStr = Mid(RecStr, VBPosStr + 1, 20)
+                RecStr = Mid(RecStr, bracketPos + 1, 20)
 
                 RecStr = Replace(RecStr, ")", "")
                 RecordMax = Val(RecStr)
@@ -111,7 +111,7 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub GetJIP()
 
-        Dim StopFlag As String = "0"
+        Dim colourCode As String = "0"
 
         Try
             ' Finds the band whose VAL1 to VAL2 range contains JIP. If no band matches, Rows(0)
@@ -127,8 +127,8 @@ Partial Public Class frmOrderProcessing
 
             ' The second character of SETTING_STRING picks the colour, from 0 for black to 4 for
             ' dark red. Any other character leaves the colour unchanged.
-            StopFlag = Mid(dt.Rows(0)(4) + "", 2, 1)
-            Select Case StopFlag
+            colourCode = Mid(dt.Rows(0)(4) + "", 2, 1)
+            Select Case colourCode
                 Case "0"
                     lblJIP.ForeColor = Color.Black
 
@@ -157,7 +157,7 @@ Partial Public Class frmOrderProcessing
     End Sub
     Private Sub GetPIP()
 
-        Dim StopFlag As String = "0"
+        Dim colourCode As String = "0"
         Try
             SQL = "SELECT REF_TEXT , NOTES,  VAL1, VAL2, SETTING_STRING FROM REFERENCE_TABLE  WHERE REF_TYPE='TOTAL PART CAPACITY' AND " & PIP & ">=VAL1 AND " & PIP & "<=VAL2 "
 
@@ -168,9 +168,9 @@ Partial Public Class frmOrderProcessing
             da = New OleDb.OleDbDataAdapter(SQL, dbConnection)
             da.Fill(dt)
 
-            StopFlag = Mid(dt.Rows(0)(4) + "", 2, 1)
+            colourCode = Mid(dt.Rows(0)(4) + "", 2, 1)
 
-            Select Case StopFlag
+            Select Case colourCode
                 Case "0"
                     lblPIP.ForeColor = Color.Black
 
@@ -199,7 +199,7 @@ Partial Public Class frmOrderProcessing
 
     End Sub
     Private Sub GetPartCapacities()
-        Dim StopFlag As String = "0"
+        Dim colourCode As String = "0"
         Try
 
             If EditMode Then
@@ -217,9 +217,9 @@ Partial Public Class frmOrderProcessing
             dbConnection.ConnectionString = ValdaviaDBCS
             da = New OleDb.OleDbDataAdapter(SQL, dbConnection)
             da.Fill(dt)
-            StopFlag = Mid(dt.Rows(0)(4) + "", 2, 1)
+            colourCode = Mid(dt.Rows(0)(4) + "", 2, 1)
 
-            Select Case StopFlag
+            Select Case colourCode
                 Case "0"
                     lblWFP.ForeColor = Color.Black
 
@@ -265,7 +265,7 @@ Partial Public Class frmOrderProcessing
 
     End Sub
     Private Sub GetJobCapacities()
-        Dim StopFlag As String = ""
+        Dim colourCode As String = ""
 
         Try
             If EditMode Then
@@ -283,9 +283,9 @@ Partial Public Class frmOrderProcessing
             da = New OleDb.OleDbDataAdapter(SQL, dbConnection)
             da.Fill(dt)
 
-            StopFlag = Mid(dt.Rows(0)(4) + "", 2, 1)
+            colourCode = Mid(dt.Rows(0)(4) + "", 2, 1)
 
-            Select Case StopFlag
+            Select Case colourCode
                 Case "0"
                     lblWFJ.ForeColor = Color.Black
 
