@@ -29,7 +29,6 @@ Partial Public Class frmSettings
         '----------------------------------------------------------------------------------------------------------
 
         Dim MyConnection As New OleDbConnection
-        Dim MyDataAdapter As New OleDbDataAdapter
         Dim MyDataSet As New DataTable
 
         MyConnection.ConnectionString = ConnectionString
@@ -198,7 +197,6 @@ Partial Public Class frmSettings
 
         Call ReplaceIllegalChar(Me)
 
-        Dim OleDBDataAdapter1 As New OleDbDataAdapter
         Dim MyDataSet As New DataTable
         Dim OleDbConnection1 As New OleDbConnection
 
@@ -382,7 +380,7 @@ Partial Public Class frmSettings
             DPX_DataSource = "Data Source=" & txtDataSource.Text
             DPX_Provider = txtProvider.Text
             ' The workstation name always comes from the machine name.
-            WorkStation = Environment.MachineName.ToString
+            WorkStation = Environment.MachineName
 
             'THIS SECTION UPDATES THE IMPORT SECTIONS FACILITY
             CSVPath = txtCSVFile.Text
@@ -485,7 +483,6 @@ Partial Public Class frmSettings
         btnRefreshRef.Enabled = True
         btnAddUpdateRef.Enabled = True
 
-        Dim OLEDBDataAdapter As New OleDbDataAdapter
         Dim OLEDBDataTable As New DataTable
         Dim OleDBCon As New OleDbConnection
 
@@ -550,7 +547,6 @@ Partial Public Class frmSettings
         ' An empty name stops here, before any connection is opened.
         If txtRef.Text = "" Then MsgBox("A " & LCase(RefType) & " name is required", MsgBoxStyle.Exclamation, RefType) : txtRef.Focus() : Exit Sub
 
-        Dim OLEDBDataAdapter As New OleDbDataAdapter
         Dim OLEDBDataTable As New DataTable
         Dim OleDBCon As New OleDbConnection
 

@@ -60,12 +60,11 @@ Partial Public Class frmSettings
         DBCmd = "UPDATE COMPANIES SET CREDIT_TERMS=? WHERE COMPANY_TYPE='CUSTOMER'"
 
         Dim objConnection As New OleDb.OleDbConnection()
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter()
         Dim objDataTable As New DataTable()
 
         Try
             objConnection.ConnectionString = ValdaviaDBCS
-            objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
+            Dim objDataAdapter As New OleDb.OleDbDataAdapter(DBCmd, objConnection)
             objDataAdapter.SelectCommand.Parameters.AddWithValue("@CreditTerms", txtPaymentDue.Text)
             ' Fill executes the command text, so the UPDATE runs here and the table stays empty.
             ' OLE DB binds parameters by position, so the first added value fills the single "?"
@@ -183,12 +182,11 @@ Partial Public Class frmSettings
         DBCmd = "UPDATE SUPPLIED_PRODUCTS SET QTY_IN_STOCK=0"
 
         Dim objConnection As New OleDb.OleDbConnection()
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter()
         Dim objDataTable As New DataTable()
 
         Try
             objConnection.ConnectionString = ValdaviaDBCS
-            objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
+            Dim objDataAdapter As New OleDb.OleDbDataAdapter(DBCmd, objConnection)
             objDataAdapter.Fill(objDataTable)
             objDataAdapter.Update(objDataTable)
             objConnection.Close()
@@ -205,11 +203,10 @@ Partial Public Class frmSettings
         DBCmd = "UPDATE SETTINGS SET NOTELOCK='' WHERE ID=1"
 
         Dim objConnection As New OleDb.OleDbConnection()
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter()
         Dim objDataTable As New DataTable()
 
         objConnection.ConnectionString = ValdaviaDBCS
-        objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
+        Dim objDataAdapter As New OleDb.OleDbDataAdapter(DBCmd, objConnection)
         ' Fill alone executes the UPDATE, which clears the lock on settings row 1. There is no Try
         ' here, so a database error reaches the caller.
         objDataAdapter.Fill(objDataTable)
@@ -466,7 +463,6 @@ Partial Public Class frmSettings
 
     Private Sub JobProcesses()
         Dim objConnection As New OleDb.OleDbConnection()
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter()
         Dim objDataTable As New DataTable()
         Dim DBCmd As String
 
@@ -483,7 +479,7 @@ Partial Public Class frmSettings
           AND LINK_TABLE.REC3_ID = 0
           AND LINK_TABLE.REC4_ID = 0;"
 
-        objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
+        Dim objDataAdapter As New OleDb.OleDbDataAdapter(DBCmd, objConnection)
         objDataAdapter.Fill(objDataTable)
         objDataAdapter.Update(objDataTable)
         Finally
@@ -495,11 +491,10 @@ Partial Public Class frmSettings
 
     Private Sub GetJobRecID()
         ' JPRecID arrives here as a number of years and leaves as a job record ID. For example,
-        ' JPRecID = 2 gives JPDate = -24, so only jobs completed more than 24 months before today
+        ' JPRecID = 2 gives MonthOffset = -24, so only jobs completed more than 24 months before today
         ' qualify. Math.Abs keeps the offset in the past whatever the sign of the input.
-        Dim JPDate As Integer = 0 - Math.Abs(JPRecID * 12)
+        Dim MonthOffset As Integer = 0 - Math.Abs(JPRecID * 12)
         Dim objConnection As New OleDb.OleDbConnection()
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter()
         Dim objDataTable As New DataTable()
         Dim DBCmd As String
 
@@ -510,15 +505,15 @@ Partial Public Class frmSettings
         DBCmd = "SELECT TOP 1 REC_ID
                                 FROM JOBS
                                 WHERE DATE_COMPLETE IS NOT NULL
-                                  AND DATE_COMPLETE < DateAdd('m'," + CStr(JPDate) + ", Date())
+                                  AND DATE_COMPLETE < DateAdd('m'," + CStr(MonthOffset) + ", Date())
                                 ORDER BY DATE_COMPLETE DESC;"
 
-        objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
+        Dim objDataAdapter As New OleDb.OleDbDataAdapter(DBCmd, objConnection)
         objDataAdapter.Fill(objDataTable)
         ' Overwrites the year count with the REC_ID of the most recently completed qualifying job.
         ' Rows(0) throws when no job qualifies, and there is no catch here, so the caller gets the
         ' exception.
-        JPRecID = objDataTable.Rows(0).Item(0) + 0
+        JPRecID = objDataTable.Rows(0).Item(0)
         Finally
         objConnection.Close()
         objConnection.Dispose()
@@ -527,7 +522,6 @@ Partial Public Class frmSettings
 
     Private Sub DeleteOldLinks()
         Dim objConnection As New OleDb.OleDbConnection()
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter()
         Dim objDataTable As New DataTable()
         Dim DBCmd As String
 
@@ -539,7 +533,7 @@ Partial Public Class frmSettings
         ' JPRecID still holds the year count and the wrong links are deleted.
         DBCmd = "DELETE FROM LINK_TABLE WHERE LINK_TYPE='JOB' AND REC1_ID<" + CStr(JPRecID)
 
-        objDataAdapter = New OleDb.OleDbDataAdapter(DBCmd, objConnection)
+        Dim objDataAdapter As New OleDb.OleDbDataAdapter(DBCmd, objConnection)
         objDataAdapter.Fill(objDataTable)
         objDataAdapter.Update(objDataTable)
 

@@ -626,7 +626,6 @@ Partial Public Class frmSettings
             sqlstr = "SELECT ID, REF_NAME as 'Computer', REF_TEXT as 'Build version' , REF_PATH, NOTES as 'Valdavia Last Run', REF_VALUE as 'SysChk' FROM REFERENCE_TABLE WHERE (REF_TYPE='WORKSTATION' or REF_TYPE='OLD WORKSTATION') ORDER BY REF_NAME "
         End If
         Dim ODConn As New OleDbConnection
-        Dim ODDataAdapter As New OleDbDataAdapter
         Dim ODDataTable As New DataTable
         ODConn.ConnectionString = ValdaviaDBCS
         Try
@@ -673,7 +672,6 @@ Partial Public Class frmSettings
         Dim DefaultSQLCommand As String = "SELECT THIS_COMPANY FROM SETTINGS WHERE ID=1"
 
         Dim ODConn As New OleDbConnection
-        Dim ODDataAdapter As New OleDbDataAdapter
         Dim ODDataTable As New DataTable
 
         Dim DBCS As String

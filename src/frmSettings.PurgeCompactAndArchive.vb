@@ -80,21 +80,20 @@ Partial Public Class frmSettings
                 pnlStatus.Visible = False
                 Exit Sub
             End Try
-            Dim sFTPFolder As String = "ftp://files.vendor.example/data/pe_" & sArchiveDate & ".zip"
+            Dim sFTPFileURL As String = "ftp://files.vendor.example/data/pe_" & sArchiveDate & ".zip"
             Dim sFTPUser As String = "uploads@vendor.example"
             Dim sFTPPass As String = "YOUR_FTP_PASSWORD"
-            Dim sFTPDBPath = sArchivePath
 
             'start FTP of data
             Try
                 lblPEStatus.Text = "Archive complete. Now checking the data. Please wait..."
                 Application.DoEvents()
 
-                Dim request As System.Net.FtpWebRequest = DirectCast(System.Net.WebRequest.Create(sFTPFolder), System.Net.FtpWebRequest)
+                Dim request As System.Net.FtpWebRequest = DirectCast(System.Net.WebRequest.Create(sFTPFileURL), System.Net.FtpWebRequest)
                 request.Method = System.Net.WebRequestMethods.Ftp.UploadFile
                 request.Credentials = New System.Net.NetworkCredential(sFTPUser, sFTPPass)
                 ' The whole zip is read into memory so ContentLength can be set to its exact size.
-                Dim fileContents As Byte() = File.ReadAllBytes(sFTPDBPath)
+                Dim fileContents As Byte() = File.ReadAllBytes(sArchivePath)
                 request.ContentLength = fileContents.Length
                 Using requestStream As IO.Stream = request.GetRequestStream
                     requestStream.Write(fileContents, 0, fileContents.Length)
@@ -112,7 +111,6 @@ Partial Public Class frmSettings
             'STEP! Archive worked so now purge
 
             Dim OleConn As New OleDbConnection
-            Dim OleDaSQL As New OleDbDataAdapter
             Dim OleDtSQL As New DataTable
 
             Try

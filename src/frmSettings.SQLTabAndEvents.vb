@@ -11,17 +11,14 @@ Partial Public Class frmSettings
         Try
 
 
-            Dim aBackupFolder As DirectoryInfo
-            Dim aBackupFiles As FileInfo
-            Dim aBackupFileLength As Long
+            Dim BackgroundFolder As DirectoryInfo
+            Dim BackgroundFile As FileInfo
 
             'Make a list of all files in the folder
-            aBackupFolder = New DirectoryInfo(LocalPath + "Backgrounds\")
-            For Each aBackupFiles In aBackupFolder.GetFiles("*.*")
-                aBackupFileLength = aBackupFiles.Length / 1024
-                aBackupFileLength = aBackupFileLength.ToString
-                Dim OrigFileString = LocalPath + "Backgrounds\" + aBackupFiles.Name
-                Dim NewFileString = ServerPath + "Shared\ObmeRen\Backgrounds\" + aBackupFiles.Name
+            BackgroundFolder = New DirectoryInfo(LocalPath + "Backgrounds\")
+            For Each BackgroundFile In BackgroundFolder.GetFiles("*.*")
+                Dim OrigFileString = LocalPath + "Backgrounds\" + BackgroundFile.Name
+                Dim NewFileString = ServerPath + "Shared\ObmeRen\Backgrounds\" + BackgroundFile.Name
 
                 If File.Exists(OrigFileString) Then
                     File.Copy(OrigFileString, NewFileString, True)
@@ -229,7 +226,6 @@ Partial Public Class frmSettings
     Private Sub GetNextJRID()
         Dim MyNextID As Integer = 0
 
-        Dim AdoDataAdapter As New OleDb.OleDbDataAdapter
         Dim AdoDataTable As New DataTable
         Dim AdoConnection As New OleDb.OleDbConnection
 
@@ -252,7 +248,6 @@ Partial Public Class frmSettings
         AdoConnection.Close()
         AdoConnection.Dispose()
 
-        Dim AdoDataAdapter3 As New OleDb.OleDbDataAdapter
         Dim AdoDataTable3 As New DataTable
         Dim AdoConnection3 As New OleDb.OleDbConnection
 
@@ -268,8 +263,6 @@ Partial Public Class frmSettings
     End Sub
 
     Private Sub FixBatch()
-
-        Dim AdoDataAdapter As New OleDb.OleDbDataAdapter
 
         Dim AdoDataTable As New DataTable
 
@@ -290,8 +283,6 @@ Partial Public Class frmSettings
     End Sub
 
     Private Sub FixDeleteDispatch()
-
-        Dim AdoDataAdapter As New OleDb.OleDbDataAdapter
 
         Dim AdoDataTable As New DataTable
 
@@ -370,14 +361,13 @@ Partial Public Class frmSettings
         Try
             SQL = txtSQL.Text
             Dim dbcon As New OleDbConnection
-            Dim da As New OleDbDataAdapter
             Dim dt As New DataTable
 
 
             dbcon.ConnectionString = ValdaviaDBCS
             dbcon.Open()
 
-            da = New OleDbDataAdapter(SQL, dbcon)
+            Dim da As New OleDbDataAdapter(SQL, dbcon)
 
             If InStr(UCase(SQL), "SELECT") <> 0 Then
                 da.Fill(dt)
@@ -504,14 +494,13 @@ Partial Public Class frmSettings
             End If
 
             Dim dbcon As New OleDbConnection
-            Dim da As New OleDbDataAdapter
             Dim dt As New DataTable
 
 
             dbcon.ConnectionString = ValdaviaDBCS
             dbcon.Open()
 
-            da = New OleDbDataAdapter(SQL, dbcon)
+            Dim da As New OleDbDataAdapter(SQL, dbcon)
             da.Fill(dt)
             da.Update(dt)
 
@@ -528,13 +517,12 @@ Partial Public Class frmSettings
         Try
             SQL = "SELECT * FROM " & cboTable.Text
             Dim dbcon As New OleDbConnection
-            Dim da As New OleDbDataAdapter
             Dim dt As New DataTable
 
             dbcon.ConnectionString = ValdaviaDBCS
             dbcon.Open()
 
-            da = New OleDbDataAdapter(SQL, dbcon)
+            Dim da As New OleDbDataAdapter(SQL, dbcon)
             da.Fill(dt)
             dgvSQL.DataSource = dt
             dbcon.Close()
@@ -620,7 +608,6 @@ Partial Public Class frmSettings
 
             SmtpServer.DeliveryMethod = SmtpDeliveryMethod.Network
 
-            mail = New MailMessage()
             mail.From = New MailAddress(txtDefaultEmail.Text)
             mail.To.Add(txtTestEmail.Text)
 

@@ -14,8 +14,7 @@ Partial Public Class frmSettings
         If Val(txtPriorityVal.Text) > 9999 Then txtPriorityVal.Text = "9999"
         If Val(txtPriorityVal.Text) < 0.0 Then txtPriorityVal.Text = "0"
         PriorityVal = CShort(Val(txtPriorityVal.Text))
-        Dim dt As New OleDbDataAdapter
-        Dim ab As DataTable = New DataTable
+        Dim dt As DataTable = New DataTable
         Dim cn As OleDbConnection
 
         cn = New OleDbConnection
@@ -26,22 +25,22 @@ Partial Public Class frmSettings
         ' same order as the eleven "?" markers. PRIORITY_VAL is inlined, not a marker, so it has
         ' no parameter.
         SQL = "UPDATE SETTINGS SET CURR=?, CONV=?, VAT=?, NEXT_INV_NO=?, NEXT_CREDIT_NO=?, DEFAULT_CHARGE=?, ADMIN_PASSWORD=?, SETTINGS_STRING=?,  ACCOUNTS_PASSWORD=?,  PRIORITY_VAL=" & Val(txtPriorityVal.Text) & ",  JCI_TEXT=?,  EMAILBODY=?  WHERE ID=1"
-        dt = New OleDbDataAdapter(SQL, cn)
-        dt.SelectCommand.Parameters.AddWithValue("?", cboCurrency.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtConv.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtVatRate.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtNextInvoiceNo.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtNextCreditNo.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtDefaultCharge.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtAdminPassword.Text)
+        Dim da As New OleDbDataAdapter(SQL, cn)
+        da.SelectCommand.Parameters.AddWithValue("?", cboCurrency.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtConv.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtVatRate.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtNextInvoiceNo.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtNextCreditNo.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtDefaultCharge.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtAdminPassword.Text)
         ' A Nothing string is stored as an empty string.
-        dt.SelectCommand.Parameters.AddWithValue("?", If(NetworkSettingsString, ""))
-        dt.SelectCommand.Parameters.AddWithValue("?", txtAccountsPassword.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtJCIText.Text)
-        dt.SelectCommand.Parameters.AddWithValue("?", txtEmailBody.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", If(NetworkSettingsString, ""))
+        da.SelectCommand.Parameters.AddWithValue("?", txtAccountsPassword.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtJCIText.Text)
+        da.SelectCommand.Parameters.AddWithValue("?", txtEmailBody.Text)
         ' Fill is what executes the UPDATE statement held in SelectCommand.
-        dt.Fill(ab)
-        dt.Update(ab)
+        da.Fill(dt)
+        da.Update(dt)
         Catch
             cn.Dispose()
             Throw
@@ -61,22 +60,21 @@ Partial Public Class frmSettings
     Private Sub SaveEmailMessages()
         Dim cn As OleDbConnection = Nothing
         Try
-            Dim dt As New OleDbDataAdapter
-            Dim ab As DataTable = New DataTable
+            Dim dt As DataTable = New DataTable
 
             cn = New OleDbConnection
             cn.ConnectionString = ValdaviaDBCS
             cn.Open()
             ' Five markers, matched in order by the five parameters below.
             SQL = "UPDATE SETTINGS SET QUOTEEMAIL=?, DELIVERYEMAIL=?, CERTIFICATEEMAIL=?, PURCHASEEMAIL=?, EMAILBODY=?  WHERE ID=1"
-            dt = New OleDbDataAdapter(SQL, cn)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtQuoteEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtDeliveryEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtCertificateEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtPurchaseEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtEmailBody.Text)
-            dt.Fill(ab)
-            dt.Update(ab)
+            Dim da As New OleDbDataAdapter(SQL, cn)
+            da.SelectCommand.Parameters.AddWithValue("?", txtQuoteEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtDeliveryEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtCertificateEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtPurchaseEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtEmailBody.Text)
+            da.Fill(dt)
+            da.Update(dt)
             cn.Close()
             cn.Dispose()
         Catch ex As Exception
@@ -99,7 +97,7 @@ Partial Public Class frmSettings
     Private Sub SaveEmailSettings()
         Dim EMSt As String = ""
         Dim i As Integer
-        Dim Temp As String = "", TempCh As String = ""
+        Dim HexPassword As String = "", TempCh As String = ""
         If chkUseSMTPEmail.Checked = True Then EMSt += "1" Else EMSt += "0"
         If chkSSL.Checked = True Then EMSt += "1" Else EMSt += "0"
         If chkCCin.Checked = True Then EMSt += "1" Else EMSt += "0"
@@ -113,8 +111,7 @@ Partial Public Class frmSettings
             CanPDFAttach = 1
         End If
 
-        Dim dt As New OleDbDataAdapter
-        Dim ab As DataTable = New DataTable
+        Dim dt As DataTable = New DataTable
         Dim cn As OleDbConnection
         cn = New OleDbConnection
         Try
@@ -125,30 +122,30 @@ Partial Public Class frmSettings
             ' The password is stored as the concatenated hex of each character code, for example
             ' "Ab1" becomes "416231". Hex adds no leading zero, so a code below &H10 gives a
             ' single digit.
-            Temp = ""
+            HexPassword = ""
             For i = 1 To Len(txtSMTPPassword.Text)
                 TempCh = Mid(txtSMTPPassword.Text, i, 1)
                 TempCh = Hex(Asc(TempCh))
-                Temp += TempCh
+                HexPassword += TempCh
             Next i
 
             ' Port, PDF time, quote days and price days are inlined through Val, so non-numeric
             ' text is stored as 0. The ten "?" markers must stay in step with the ten parameters
             ' below.
             SQL = "UPDATE SETTINGS SET DEFAULT_EMAIL=?, EMAIL_SERVER=?,  EMAIL_UN=?,  EMAIL_PW=?,  EMAIL_PORT=" & Val(txtSMTPPort.Text) & ",  CC_EMAIL=?,  BCC_EMAIL=?,  TEST_EMAIL=?,  PDF_PRINTER=?,  EMAIL_SETTINGS=?,  PDF_TIME=" & Val(txtPDFWriteTime.Text) & ",  QUOTEDAYS=" & Val(txtQuoteDays.Text) & ",  PRICEDAYS=" & Val(txtPriceDays.Text) & ",  AI_API_KEY=?   WHERE ID=1"
-            dt = New OleDbDataAdapter(SQL, cn)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtDefaultEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtSMTP.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtSMTPUsername.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", Temp)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtCCEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtBCCEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtTestEmail.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", cboPDFPrinter.Text)
-            dt.SelectCommand.Parameters.AddWithValue("?", EMSt)
-            dt.SelectCommand.Parameters.AddWithValue("?", txtAIAPIKey.Text)
-            dt.Fill(ab)
-            dt.Update(ab)
+            Dim da As New OleDbDataAdapter(SQL, cn)
+            da.SelectCommand.Parameters.AddWithValue("?", txtDefaultEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtSMTP.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtSMTPUsername.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", HexPassword)
+            da.SelectCommand.Parameters.AddWithValue("?", txtCCEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtBCCEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", txtTestEmail.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", cboPDFPrinter.Text)
+            da.SelectCommand.Parameters.AddWithValue("?", EMSt)
+            da.SelectCommand.Parameters.AddWithValue("?", txtAIAPIKey.Text)
+            da.Fill(dt)
+            da.Update(dt)
             cn.Close()
             cn.Dispose()
             ' This is reached only if the database write succeeded.

@@ -72,7 +72,6 @@ Partial Public Class frmSettings
         Dim Sql As String = "UPDATE SETTINGS SET NOTES=? WHERE ID=1"
         Dim Notes As String = "Last accessed settings: " & Now() & " by " & User & " on " & WorkStation
         Dim DBCon As New OleDb.OleDbConnection
-        Dim DBadp As New OleDb.OleDbDataAdapter
         Dim MyDataTable As New DataTable
         Try 'Server Data base connection
             DBCon.ConnectionString = dbcs
@@ -86,9 +85,9 @@ Partial Public Class frmSettings
             Try
                 ValdaviaDBCS = DPX_Provider & ";Data source=" & LocalPath & "ObmeRen.accdb;" & DPX_SecurityInfo & ";"
                 DBCon.ConnectionString = ValdaviaDBCS
-                Dim MyComm As New OleDb.OleDbDataAdapter(Sql, DBCon)
-                MyComm.SelectCommand.Parameters.AddWithValue("@NOTES", Notes)
-                MyComm.Fill(MyDataTable)
+                Dim LocalAdapter As New OleDb.OleDbDataAdapter(Sql, DBCon)
+                LocalAdapter.SelectCommand.Parameters.AddWithValue("@NOTES", Notes)
+                LocalAdapter.Fill(MyDataTable)
                 mdiValdavia.tsmLocal.Visible = True
                 MsgBox("You are connected to a local copy of the database that may not be the live version.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Database Connection")
                 DBConnectionOK = False
@@ -185,17 +184,16 @@ Partial Public Class frmSettings
     End Sub
 
     Private Sub btnTestSage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestSage.Click
-        Dim DBCon As String = "DSN=" & cboSageDSN.Text & ";pwd=" & txtSagePassword.Text & ";uid=" & txtSageUser.Text
+        Dim SageConnString As String = "DSN=" & cboSageDSN.Text & ";pwd=" & txtSagePassword.Text & ";uid=" & txtSageUser.Text
         Dim Sql As String = "SELECT SALES_LEDGER.ACCOUNT_REF, SALES_LEDGER.NAME, SALES_LEDGER.BALANCE FROM SALES_LEDGER"
-        Dim DBCom As New Odbc.OdbcConnection
-        Dim DBAdap As New Odbc.OdbcDataAdapter
+        Dim SageConn As New Odbc.OdbcConnection
         Dim MyDataTable As New DataTable
         Try
-            DBCom.ConnectionString = DBCon
-            Dim MyOleDbAdapter As New Odbc.OdbcDataAdapter(Sql, DBCom)
-            MyOleDbAdapter.Fill(MyDataTable)
-            DBCom.Close()
-            DBCom.Dispose()
+            SageConn.ConnectionString = SageConnString
+            Dim SageAdapter As New Odbc.OdbcDataAdapter(Sql, SageConn)
+            SageAdapter.Fill(MyDataTable)
+            SageConn.Close()
+            SageConn.Dispose()
             MsgBox("Connection OK!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, cboSageDSN.Text & " Data Connection")
         Catch ex As Exception
             MsgBox("Unable to connect to Sage database", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, cboSageDSN.Text & " Data Connection")
@@ -243,14 +241,13 @@ Partial Public Class frmSettings
         Dim myOleDbConnection As New OleDb.OleDbConnection
         myOleDbConnection.ConnectionString = ValdaviaDBCS
         Dim MyDataTable As New DataTable
-        Dim MyOleDbAdapter As New OleDb.OleDbDataAdapter
         myOleDbConnection.Open()
         If UserID = 0 Then
             SQL = "INSERT INTO USERS (USERNAME, USER_PASSWORD, PERMISSIONS, LOGIN, USER_TYPE, SIGNATURE, STAMP, USER_EMAIL) VALUES (?,?,?,'NEVER LOGGED IN',?, ?, ?, ?)"
         Else
             SQL = "UPDATE USERS SET USERNAME=?, USER_PASSWORD=?, PERMISSIONS=?,USER_TYPE=?, SIGNATURE=?, STAMP=?, USER_EMAIL=? WHERE ID=" & UserID
         End If
-        MyOleDbAdapter = New OleDb.OleDbDataAdapter(SQL, myOleDbConnection)
+        Dim MyOleDbAdapter As New OleDb.OleDbDataAdapter(SQL, myOleDbConnection)
         With MyOleDbAdapter.SelectCommand.Parameters
             .AddWithValue("@USERNAME", txtUsername.Text)
             .AddWithValue("@USER_PASSWORD", txtPassword.Text)
@@ -297,7 +294,7 @@ Partial Public Class frmSettings
         Dim myOleDbConnection As New OleDb.OleDbConnection
         myOleDbConnection.ConnectionString = ValdaviaDBCS
         myOleDbConnection.Open()
-        Dim MyOleDbAdapter As Object = New OleDb.OleDbDataAdapter("DELETE FROM USERS WHERE ID=" & UserID, myOleDbConnection)
+        Dim MyOleDbAdapter As New OleDb.OleDbDataAdapter("DELETE FROM USERS WHERE ID=" & UserID, myOleDbConnection)
         Try
             MyOleDbAdapter.Fill(MyDataTable)
             MyOleDbAdapter.Update(MyDataTable)
@@ -383,7 +380,6 @@ Partial Public Class frmSettings
             Dim file As System.IO.FileInfo
             files = dir.GetFiles("*.dXof")
             For Each file In files
-                Dim i As String = Math.Round(file.Length() / 1024).ToString
                 Source = LocalPath & "Output\" & file.Name()
                 Dest = ServerPath & "Shared\ObmeRen\Output\" & file.Name
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)
@@ -402,7 +398,6 @@ Partial Public Class frmSettings
             Dim file As System.IO.FileInfo
             files = dir.GetFiles("*.bmp")
             For Each file In files
-                Dim i As String = Math.Round(file.Length() / 1024).ToString
                 Source = LocalPath & "Output\" & file.Name()
                 Dest = ServerPath & "Shared\ObmeRen\Output\" & file.Name
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)
@@ -421,7 +416,6 @@ Partial Public Class frmSettings
             Dim file As System.IO.FileInfo
             files = dir.GetFiles("*.rep")
             For Each file In files
-                Dim i As String = Math.Round(file.Length() / 1024).ToString
                 Source = LocalPath & "Reports\" & file.Name()
                 Dest = ServerPath & "Shared\ObmeRen\Reports\" & file.Name
                 If IO.File.Exists(Source) Then IO.File.Copy(Source, Dest, True)

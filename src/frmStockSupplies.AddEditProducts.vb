@@ -7,7 +7,6 @@ Partial Public Class frmStockSupplies
         Dim SQL As String
         Dim tempShelfLife As Long = Val(txtShelfDays.Text)
         Dim iCon As New OleDbConnection
-        Dim iDa As New OleDbDataAdapter
         Dim iDt As New DataTable
         Dim hide As Int16 = 0
         iCon.ConnectionString = ValdaviaDBCS
@@ -69,7 +68,6 @@ Partial Public Class frmStockSupplies
         'GET THE NEXT PRODUCT RECORD NUMBER
         SQL = "SELECT MAX(REC_ID) FROM SUPPLIED_PRODUCTS"
         Dim iCon As New OleDbConnection
-        Dim iDa As New OleDbDataAdapter
         Dim iDt As New DataTable
         iCon.ConnectionString = ValdaviaDBCS
 
@@ -181,7 +179,6 @@ Partial Public Class frmStockSupplies
         Dim SQL As String = "Select ID, REF_NAME FROM REFERENCE_TABLE WHERE REF_TYPE='CHEMICAL' AND PART_ID=" & AEProductRecID
 
         Dim oCon As New OleDbConnection
-        Dim oDa As New OleDbDataAdapter
         Dim oDt As New DataTable
         oCon.ConnectionString = ValdaviaDBCS
         Dim oCom As New OleDbDataAdapter(SQL, oCon)
@@ -211,7 +208,6 @@ Partial Public Class frmStockSupplies
             "'CHEMICAL',?,'',0," & AEProductRecID & ",'')"
 
         Dim oCon As New OleDbConnection
-        Dim oDa As New OleDbDataAdapter
         Dim oDt As New DataTable
         oCon.ConnectionString = ValdaviaDBCS
         Dim oCom As New OleDbDataAdapter(SQL, oCon)
@@ -228,7 +224,6 @@ Partial Public Class frmStockSupplies
         If chkChemical.Checked = True And txtRefName.Text = "" Then txtRefName.Text = UCase(txtProductName.Text)
 
         Dim oCon As New OleDbConnection
-        Dim oDa As New OleDbDataAdapter
         Dim oDt As New DataTable
         oCon.ConnectionString = ValdaviaDBCS
 
@@ -248,7 +243,7 @@ Partial Public Class frmStockSupplies
             Else
                 ' ANSWERING NO KEEPS THE REFERENCE ROW BUT DETACHES IT FROM THE PRODUCT WITH
                 ' PART_ID=0.
-                SQL = "UPDATE REFERENCE_TABLE SET PART_ID=" & 0 & ", " & _
+                SQL = "UPDATE REFERENCE_TABLE SET PART_ID=0, " & _
                " REF_NAME=?, " & _
                " REF_TYPE='CHEMICAL' " & _
                " WHERE ID=" & ChemicalRefID
@@ -341,19 +336,18 @@ Partial Public Class frmStockSupplies
 
         'GET RECORD ID
         Dim ADODbConnect As New OleDbConnection
-        Dim ADODbAdaptor As New OleDbDataAdapter
         Dim ADODbDataSet As New DataTable
         ADODbConnect.ConnectionString = ValdaviaDBCS
         ' THIS USES AEPRODUCTRECID AND THE ADD/EDIT TAB BUTTON. GETATTACHDOCS DOES THE SAME COUNT
         ' FOR PRODUCTRECID AND BTNATTACHDOCS.
         Dim SQL As String = "SELECT COUNT(ID) FROM REFERENCE_TABLE WHERE ATTCODE='PRODUCT' AND REC_ID=" & AttRecId
 
-        Dim ClubAdd As New OleDbDataAdapter(SQL, ADODbConnect)
-        ClubAdd.Fill(ADODbDataSet)
-        ClubAdd.Update(ADODbDataSet)
+        Dim CountAdapter As New OleDbDataAdapter(SQL, ADODbConnect)
+        CountAdapter.Fill(ADODbDataSet)
+        CountAdapter.Update(ADODbDataSet)
         ' COUNT ALWAYS RETURNS ONE ROW, SO ROW 0 EXISTS EVEN WHEN NOTHING IS ATTACHED.
-        Dim RecId As Int16 = ADODbDataSet.Rows(0)(0) + 0
-        btnAttachments.Text = "Attachments (" & RecId & ")"
+        Dim AttachmentCount As Int16 = ADODbDataSet.Rows(0)(0)
+        btnAttachments.Text = "Attachments (" & AttachmentCount & ")"
         ADODbConnect.Close()
         ADODbConnect.Dispose()
     End Sub
@@ -365,16 +359,15 @@ Partial Public Class frmStockSupplies
 
         'GET RECORD ID
         Dim ADODbConnect As New OleDbConnection
-        Dim ADODbAdaptor As New OleDbDataAdapter
         Dim ADODbDataSet As New DataTable
         ADODbConnect.ConnectionString = ValdaviaDBCS
         Dim SQL As String = "SELECT COUNT(ID) FROM REFERENCE_TABLE WHERE ATTCODE='PRODUCT' AND REC_ID=" & AttRecId
 
-        Dim ClubAdd As New OleDbDataAdapter(SQL, ADODbConnect)
-        ClubAdd.Fill(ADODbDataSet)
-        ClubAdd.Update(ADODbDataSet)
-        Dim RecId As Int16 = ADODbDataSet.Rows(0)(0) + 0
-        btnAttachDocs.Text = "Attachments (" & RecId & ")"
+        Dim CountAdapter As New OleDbDataAdapter(SQL, ADODbConnect)
+        CountAdapter.Fill(ADODbDataSet)
+        CountAdapter.Update(ADODbDataSet)
+        Dim AttachmentCount As Int16 = ADODbDataSet.Rows(0)(0)
+        btnAttachDocs.Text = "Attachments (" & AttachmentCount & ")"
         ADODbConnect.Close()
         ADODbConnect.Dispose()
     End Sub
@@ -491,7 +484,7 @@ Partial Public Class frmStockSupplies
     End Sub
 
     Private Sub txtQtyInOut_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQtyInOut.GotFocus
-        SVal = True
+        QtyInOutHasFocus = True
     End Sub
 
     Private Sub txtQtyInOut_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQtyInOut.KeyUp
@@ -501,12 +494,12 @@ Partial Public Class frmStockSupplies
     End Sub
 
     Private Sub txtQtyInOut_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQtyInOut.LostFocus
-        SVal = False
+        QtyInOutHasFocus = False
     End Sub
 
     Private Sub txtQtyInOut_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQtyInOut.TextChanged
         'TOTAL VALUE FOR THIS STOCK ITEM
-        If SVal = True And Val(txtQtyInOut.Text) > 0 Then
+        If QtyInOutHasFocus = True And Val(txtQtyInOut.Text) > 0 Then
             ItemQty = Val(txtQtyInOut.Text)
 
             ProductPrice = dgvStockLevel.CurrentRow.Cells(7).Value
@@ -635,7 +628,6 @@ Partial Public Class frmStockSupplies
         SQL = "SELECT DISTINCT(DOC_TYPE) FROM REFERENCE_TABLE WHERE REF_TYPE='PRODUCT DATA'"
 
         Dim iCon4 As New OleDbConnection
-        Dim iDa4 As New OleDbDataAdapter
         Dim iDt4 As New DataTable
         iCon4.ConnectionString = ValdaviaDBCS
         iCon4.Open()

@@ -65,9 +65,9 @@ Partial Public Class frmStockSupplies
             Params.Add(LCase(txtSearch.Text))
         End If
         SQL = SQL & " ORDER BY P.PRODUCT_NAME "
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         ' OleDb ignores parameter names and binds by position, so each filter above must add its
         ' values in the same order its ? placeholders appear in the SQL.
         For Each Param As String In Params
@@ -131,9 +131,9 @@ Partial Public Class frmStockSupplies
         cboSupplier.Text = ""
         Dim SQL As String
         SQL = "SELECT C.COMPANY_NAME FROM COMPANIES C WHERE C.COMPANY_TYPE='SUPPLIER' ORDER BY C.COMPANY_NAME"
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.Fill(myDT)
         For i = 0 To myDT.Rows.Count - 1
             cboSupplier.Items.Add(myDT.Rows(i).Item(0) + "")
@@ -224,7 +224,6 @@ Partial Public Class frmStockSupplies
         For i = 0 To dgvOrderedItems.Rows.Count - 1
             If dgvOrderedItems.Rows(i).Cells(0).Value <> 0 And dgvOrderedItems.Rows(i).Cells(8).Value > 0 Then
                 ProductRecID = Val(dgvOrderedItems.Rows(i).Cells(1).Value)
-                OrderRecID = Val(dgvOrderedItems.Rows(i).Cells(2).Value)
                 ItemQty = Val(dgvOrderedItems.Rows(i).Cells(8).Value)
                 OrderItemID = Val(dgvOrderedItems.Rows(i).Cells(16).Value)
                 BatchNo = dgvOrderedItems.Rows(i).Cells(11).Value + ""
@@ -232,7 +231,7 @@ Partial Public Class frmStockSupplies
                 GRN = dgvOrderedItems.Rows(i).Cells(13).Value + ""
                 ExDate = dgvOrderedItems.Rows(i).Cells(14).Value + ""
                 UbDate = dgvOrderedItems.Rows(i).Cells(15).Value + ""
-                poosl = dgvOrderedItems.Rows(i).Cells(17).Value
+                OpenShelfLife = dgvOrderedItems.Rows(i).Cells(17).Value
                 ' Only blank note cells take the header number, so rows that already have their
                 ' own note keep it.
                 If txtDeliveryNoteNo.Text <> "" And dgvOrderedItems.Rows(i).Cells(18).Value + "" = "" Then
@@ -261,9 +260,9 @@ Partial Public Class frmStockSupplies
         ' This matches the same DEPT plus NOTES text GetDepts lists, ignoring case. No match gives
         ' 0.
         SQL = "SELECT REC_ID FROM DEPARTMENTS WHERE  LCASE(DEPT & ' ' & NOTES)=?"
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.SelectCommand.Parameters.AddWithValue("?", LCase(cboDept.Text))
         myDA.Fill(myDT)
         If myDT.Rows.Count > 0 Then
@@ -279,9 +278,9 @@ Partial Public Class frmStockSupplies
         Dim SQL As String
         ' Departments with an empty name or a REC_ID of 0 or less are not offered.
         SQL = "SELECT DEPT & ' ' & NOTES FROM DEPARTMENTS WHERE LEN(DEPT)>0 AND REC_ID>0"
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.Fill(myDT)
         If myDT.Rows.Count > 0 Then
             For i = 0 To myDT.Rows.Count - 1
@@ -297,9 +296,9 @@ Partial Public Class frmStockSupplies
         ' The delivery note number is stored in ORDER_NO. A non-numeric order box gives REC_ID 0.
         SQL = "UPDATE ORDERS SET ORDER_NO=?, DATE_REC=FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss') WHERE ORDER_TYPE='PURCHASE' AND REC_ID=" & Val(txtPurchaseOrder.Text)
 
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.SelectCommand.Parameters.AddWithValue("?", txtDeliveryNoteNo.Text)
         myDA.Fill(myDT)
         myDA.Update(myDT)
@@ -309,9 +308,9 @@ Partial Public Class frmStockSupplies
     Private Sub GetCurrentStockQty()
         Dim SQL As String
         SQL = "SELECT QTY_IN_STOCK, PRICE, PRICE_PER, QTY_UNIT FROM SUPPLIED_PRODUCTS WHERE REC_ID=" & ProductRecID
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.Fill(myDT)
         If myDT.Rows.Count > 0 Then
             QtyInStock = myDT.Rows(0).Item(0)
@@ -338,9 +337,9 @@ Partial Public Class frmStockSupplies
     Private Sub UpdateStock()
         Dim SQL As String
         SQL = "UPDATE SUPPLIED_PRODUCTS SET QTY_IN_STOCK=" & QtyInStock & " WHERE REC_ID=" & ProductRecID
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.Fill(myDT)
         myDA.Update(myDT)
         myDB.Close()
@@ -354,9 +353,9 @@ Partial Public Class frmStockSupplies
     Private Sub Stocked()
         Dim SQL As String
         SQL = "UPDATE ORDERED_ITEMS SET STOCKED=STOCKED+" & ItemQty & " WHERE ID=" & OrderItemID
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.Fill(myDT)
         myDA.Update(myDT)
         myDB.Close()
@@ -395,7 +394,7 @@ Partial Public Class frmStockSupplies
         End If
         ' The ? placeholders are batch, username, certificate, GRN and delivery note, bound in
         ' that order below.
-        SQL = SQL & ") VALUES(FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & OrderItemID & ", " & StockValue & ", " & poosl & ", ?, ?, ?"
+        SQL = SQL & ") VALUES(FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & OrderItemID & ", " & StockValue & ", " & OpenShelfLife & ", ?, ?, ?"
         If IsDate(UbDate) Then
             SQL = SQL & ",#" & CDate(UbDate).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
@@ -404,9 +403,9 @@ Partial Public Class frmStockSupplies
         End If
         SQL = SQL & ")"
 
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.SelectCommand.Parameters.AddWithValue("?", BatchNo)
         myDA.SelectCommand.Parameters.AddWithValue("?", txtUserName.Text)
         myDA.SelectCommand.Parameters.AddWithValue("?", CertNo)
@@ -422,9 +421,9 @@ Partial Public Class frmStockSupplies
     Private Sub GetAddedStockID()
         Dim SQL As String
         SQL = "SELECT MAX(ID) FROM STOCK_TRANSACTIONS"
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.Fill(myDT)
         If myDT.Rows.Count > 0 Then
             StockedID = myDT.Rows(0).Item(0)
@@ -447,9 +446,9 @@ Partial Public Class frmStockSupplies
         SQL = "SELECT P.REC_ID FROM SUPPLIED_PRODUCTS P, COMPANIES C " _
             & " WHERE P.PRODUCT_NAME & ' ' & P.PRODUCT_CODE & ' ' & P.PACKAGED & ' ' & C.COMPANY_NAME=? " _
             & "AND P.COY_ID=C.REC_ID AND C.COMPANY_TYPE='SUPPLIER' "
-        Dim myDB As New OleDbConnection, myDA As New OleDbDataAdapter, myDT As New DataTable
+        Dim myDB As New OleDbConnection, myDT As New DataTable
         myDB.ConnectionString = ValdaviaDBCS
-        myDA = New OleDbDataAdapter(SQL, myDB)
+        Dim myDA As New OleDbDataAdapter(SQL, myDB)
         myDA.SelectCommand.Parameters.AddWithValue("?", cboStockItem.Text)
         myDA.Fill(myDT)
         If myDT.Rows.Count > 0 Then

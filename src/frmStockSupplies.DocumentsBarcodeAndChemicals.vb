@@ -5,27 +5,26 @@ Partial Public Class frmStockSupplies
     Inherits System.Windows.Forms.Form
 
     Private Sub GetAttachedDocuments()
-        Dim sqlURL As String = ""
+        Dim sqlDoc As String = ""
 
         If ProductRecID = Nothing Then Exit Sub
 
-        sqlURL = "SELECT ID, REF_PATH, REF_FILE, DOC_TYPE, NOTES FROM REFERENCE_TABLE " & _
+        sqlDoc = "SELECT ID, REF_PATH, REF_FILE, DOC_TYPE, NOTES FROM REFERENCE_TABLE " & _
                  " WHERE REF_TYPE='PRODUCT DATA' AND PART_ID=" & ProductRecID
 
         ' The connection is never opened here. Fill opens it and closes it again because it starts
         ' closed.
-        Dim cnnURL As New OleDbConnection
-        Dim daURL As New OleDbDataAdapter
-        Dim dtURL As New DataTable
+        Dim cnnDoc As New OleDbConnection
+        Dim dtDoc As New DataTable
 
-        cnnURL.ConnectionString = ValdaviaDBCS
+        cnnDoc.ConnectionString = ValdaviaDBCS
 
-        daURL = New OleDbDataAdapter(sqlURL, cnnURL)
-        daURL.Fill(dtURL)
-        dgvAttachedDocuments.DataSource = dtURL
+        Dim daDoc As New OleDbDataAdapter(sqlDoc, cnnDoc)
+        daDoc.Fill(dtDoc)
+        dgvAttachedDocuments.DataSource = dtDoc
 
-        cnnURL.Close()
-        cnnURL.Dispose()
+        cnnDoc.Close()
+        cnnDoc.Dispose()
 
         ' Indexes follow the SELECT order. ID and REF_PATH are hidden, while REF_FILE, DOC_TYPE
         ' and NOTES are shown.
@@ -55,13 +54,12 @@ Partial Public Class frmStockSupplies
                  " WHERE REF_TYPE='PRODUCT DATA' AND ID=" & DocumentID
 
         Dim cnnDoc As New OleDbConnection
-        Dim daDoc As New OleDbDataAdapter
         Dim dtDoc As New DataTable
 
         cnnDoc.ConnectionString = ValdaviaDBCS
         ' Opened explicitly, so Fill leaves it open and the Close below is needed.
         cnnDoc.Open()
-        daDoc = New OleDbDataAdapter(sqlDoc, cnnDoc)
+        Dim daDoc As New OleDbDataAdapter(sqlDoc, cnnDoc)
         ' The selected ID must still exist in REFERENCE_TABLE, otherwise row 0 below does not
         ' exist and this fails.
         daDoc.Fill(dtDoc)
@@ -103,13 +101,12 @@ Partial Public Class frmStockSupplies
         End If
 
         Dim cnnDoc As New OleDbConnection
-        Dim daDoc As New OleDbDataAdapter
         Dim dtDoc As New DataTable
 
         cnnDoc.ConnectionString = ValdaviaDBCS
         cnnDoc.Open()
 
-        daDoc = New OleDbDataAdapter(sqlDoc, cnnDoc)
+        Dim daDoc As New OleDbDataAdapter(sqlDoc, cnnDoc)
         ' OleDb binds ? markers by position and ignores the names, so these four must stay in the
         ' order REF_FILE, REF_PATH, DOC_TYPE, NOTES, which the INSERT and the UPDATE both use.
         daDoc.SelectCommand.Parameters.AddWithValue("@RefFile", txtDocument.Text)
@@ -154,7 +151,7 @@ Partial Public Class frmStockSupplies
             End If
 
             Dim sDocument As String = ""
-            Dim sPath As String = ""
+            Dim sFileName As String = ""
 
             sDocument = filAttachedDocuments.FileName
 
@@ -182,9 +179,9 @@ Partial Public Class frmStockSupplies
                 End If
             Next i
 
-            sPath = Mid(sDocument, StartOfFileName, Length + 1 - StartOfFileName)
+            sFileName = Mid(sDocument, StartOfFileName, Length + 1 - StartOfFileName)
 
-            FileNameLength = Len(sPath)
+            FileNameLength = Len(sFileName)
 
             ' The file name, extension included, is limited to 50 characters. The relative folder
             ' path is checked separately against 255.
@@ -196,12 +193,12 @@ Partial Public Class frmStockSupplies
                 Exit Sub
             End If
 
-            txtDocument.Text = sPath
+            txtDocument.Text = sFileName
             ' The stored path is relative to ServerPath with the file name removed, keeping the
             ' trailing backslash. With ServerPath "X:\Data\", the example above stores "Specs\"
             ' and "sheet.pdf", and ServerPath & path & file rebuilds the full name.
             txtDocumentPath.Text = Replace(sDocument, ServerPath, "")
-            txtDocumentPath.Text = Replace(txtDocumentPath.Text, sPath, "")
+            txtDocumentPath.Text = Replace(txtDocumentPath.Text, sFileName, "")
 
             Dim FilePathLength As Integer = Len(txtDocumentPath.Text)
 
@@ -230,13 +227,12 @@ Partial Public Class frmStockSupplies
         sqlDoc = "DELETE FROM REFERENCE_TABLE WHERE ID=" & DocumentID
 
         Dim cnnDoc As New OleDbConnection
-        Dim daDoc As New OleDbDataAdapter
         Dim dtDoc As New DataTable
 
         cnnDoc.ConnectionString = ValdaviaDBCS
         cnnDoc.Open()
 
-        daDoc = New OleDbDataAdapter(sqlDoc, cnnDoc)
+        Dim daDoc As New OleDbDataAdapter(sqlDoc, cnnDoc)
         daDoc.Fill(dtDoc)
         'Update the database
         daDoc.Update(dtDoc)
@@ -301,7 +297,7 @@ Partial Public Class frmStockSupplies
             End If
 
             Dim sDocument As String = ""
-            Dim sPath As String = ""
+            Dim sFileName As String = ""
 
             sDocument = filAttachedDocuments.FileName
 
@@ -325,11 +321,11 @@ Partial Public Class frmStockSupplies
                 End If
             Next i
 
-            sPath = Mid(sDocument, StartOfFileName, Length + 1 - StartOfFileName)
+            sFileName = Mid(sDocument, StartOfFileName, Length + 1 - StartOfFileName)
 
-            txtDocument.Text = sPath
+            txtDocument.Text = sFileName
             txtDocumentPath.Text = Replace(sDocument, ServerPath, "")
-            txtDocumentPath.Text = Replace(txtDocumentPath.Text, sPath, "")
+            txtDocumentPath.Text = Replace(txtDocumentPath.Text, sFileName, "")
 
             pnlAttachedDocuments.Visible = True
         End If
@@ -368,13 +364,12 @@ Partial Public Class frmStockSupplies
         sqlProduct = "DELETE FROM SUPPLIED_PRODUCTS WHERE REC_ID=" & ProductRecID
 
         Dim cnnProduct As New OleDbConnection
-        Dim daProduct As New OleDbDataAdapter
         Dim dtProduct As New DataTable
 
         cnnProduct.ConnectionString = ValdaviaDBCS
         cnnProduct.Open()
 
-        daProduct = New OleDbDataAdapter(sqlProduct, cnnProduct)
+        Dim daProduct As New OleDbDataAdapter(sqlProduct, cnnProduct)
         daProduct.Fill(dtProduct)
         'Update the database
         daProduct.Update(dtProduct)
@@ -526,24 +521,23 @@ Partial Public Class frmStockSupplies
             ' INSTR returns a position, so any non-zero result matches the typed text anywhere in
             ' the name.
             sqlChemicals = "SELECT DISTINCT(REF_NAME) FROM REFERENCE_TABLE " & _
-                             "WHERE REF_TYPE='" & "CHEMICAL" & "' AND INSTR(REF_NAME,?)" & _
+                             "WHERE REF_TYPE='CHEMICAL' AND INSTR(REF_NAME,?)" & _
                              " ORDER BY REF_NAME"
         Else
             ' Compares the first n characters of the name with the typed text, n being its length;
             ' typing "ace" gives LEFT(UCASE(REF_NAME),3).
             sqlChemicals = "SELECT DISTINCT(REF_NAME) FROM REFERENCE_TABLE " & _
-                             "WHERE REF_TYPE='" & "CHEMICAL" & "' AND LEFT(UCASE(REF_NAME)," & Len(txtChemical.Text) & ")=?" & _
+                             "WHERE REF_TYPE='CHEMICAL' AND LEFT(UCASE(REF_NAME)," & Len(txtChemical.Text) & ")=?" & _
                              " ORDER BY REF_NAME"
         End If
 
         Dim cnnChemicals As New OleDbConnection
-        Dim daChemicals As New OleDbDataAdapter
         Dim dtChemicals As New DataTable
-        Dim ChemicalNames As Integer = 0
+        Dim RowIndex As Integer = 0
 
         cnnChemicals.ConnectionString = ValdaviaDBCS
 
-        daChemicals = New OleDbDataAdapter(sqlChemicals, cnnChemicals)
+        Dim daChemicals As New OleDbDataAdapter(sqlChemicals, cnnChemicals)
         ' Both queries have one ?, bound to the typed text.
         daChemicals.SelectCommand.Parameters.AddWithValue("@Chemical", txtChemical.Text)
         daChemicals.Fill(dtChemicals)
@@ -563,8 +557,8 @@ Partial Public Class frmStockSupplies
             pnlRecList.Height = 200
         End If
 
-        For ChemicalNames = 0 To dtChemicals.Rows.Count - 1
-            lstRecList.Items.Add(dtChemicals.Rows(ChemicalNames)(0) + "")
+        For RowIndex = 0 To dtChemicals.Rows.Count - 1
+            lstRecList.Items.Add(dtChemicals.Rows(RowIndex)(0) + "")
         Next
 
         cnnChemicals.Close()
@@ -652,13 +646,12 @@ Partial Public Class frmStockSupplies
                           "WHERE ID=" & Val(txtLink.Text)
         End If
         Dim cnnChemical As New OleDbConnection
-        Dim daChemical As New OleDbDataAdapter
         Dim dtChemical As New DataTable
 
         cnnChemical.ConnectionString = ValdaviaDBCS
         cnnChemical.Open()
 
-        daChemical = New OleDbDataAdapter(sqlChemical, cnnChemical)
+        Dim daChemical As New OleDbDataAdapter(sqlChemical, cnnChemical)
         daChemical.SelectCommand.Parameters.AddWithValue("@Notes", txtLinkNotes.Text)
         daChemical.Fill(dtChemical)
         'Update the database
@@ -678,12 +671,11 @@ Partial Public Class frmStockSupplies
   "   AND   L.REC1_ID=" & AEProductRecID & "  ORDER BY   R.REF_NAME       " & _
   "    "
         Dim cnnReach As New OleDbConnection
-        Dim daReach As New OleDbDataAdapter
         Dim dtReach As New DataTable
 
         cnnReach.ConnectionString = ValdaviaDBCS
 
-        daReach = New OleDbDataAdapter(sqlReach, cnnReach)
+        Dim daReach As New OleDbDataAdapter(sqlReach, cnnReach)
         daReach.Fill(dtReach)
         dgvChemical.DataSource = dtReach
 

@@ -24,11 +24,9 @@ Partial Public Class frmStockSupplies
 
         Try
             Dim MyConnection As System.Data.OleDb.OleDbConnection
-            Dim MyCommand As System.Data.OleDb.OleDbDataAdapter
             Dim DtSet As System.Data.DataTable
 
             MyConnection = New System.Data.OleDb.OleDbConnection
-            MyCommand = New System.Data.OleDb.OleDbDataAdapter
             DtSet = New System.Data.DataTable
 
             MyConnection.ConnectionString = ValdaviaDBCS
@@ -79,7 +77,7 @@ Partial Public Class frmStockSupplies
         ' Otherwise the signed-in user is shown locked.
         If User = "" Then
             txtUserName.Enabled = True
-            txtUserName.Text = Environment.UserName.ToString
+            txtUserName.Text = Environment.UserName
         Else
             txtUserName.Enabled = False
             txtUserName.Text = User
@@ -103,11 +101,9 @@ Partial Public Class frmStockSupplies
                                   "FROM SUPPLIED_PRODUCTS P,  COMPANIES C WHERE P.COY_ID=C.REC_ID AND C.COMPANY_TYPE='SUPPLIER' ORDER BY P.PRODUCT_NAME"
 
         Dim MyConnection As System.Data.OleDb.OleDbConnection
-        Dim MyCommand As System.Data.OleDb.OleDbDataAdapter
         Dim DtSet As System.Data.DataTable
 
         MyConnection = New System.Data.OleDb.OleDbConnection
-        MyCommand = New System.Data.OleDb.OleDbDataAdapter
         DtSet = New System.Data.DataTable
 
         MyConnection.ConnectionString = ValdaviaDBCS
@@ -134,11 +130,9 @@ Partial Public Class frmStockSupplies
         SQLInventryCode = "SELECT MAX(REC_ID) FROM SUPPLIED_PRODUCTS"
 
         Dim MyConnection As System.Data.OleDb.OleDbConnection
-        Dim MyCommand As System.Data.OleDb.OleDbDataAdapter
         Dim DtSet As System.Data.DataTable
 
         MyConnection = New System.Data.OleDb.OleDbConnection
-        MyCommand = New System.Data.OleDb.OleDbDataAdapter
         DtSet = New System.Data.DataTable
 
         MyConnection.ConnectionString = ValdaviaDBCS

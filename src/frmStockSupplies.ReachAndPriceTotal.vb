@@ -26,7 +26,6 @@ Partial Public Class frmStockSupplies
 
 
         Dim SQLDB As New OleDb.OleDbConnection
-        Dim SQLDA As New OleDb.OleDbDataAdapter
         Dim SQLDT As New DataTable
 
         SQLDB.ConnectionString = ValdaviaDBCS

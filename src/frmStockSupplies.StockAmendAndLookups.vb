@@ -43,10 +43,9 @@ Partial Public Class frmStockSupplies
         Dim strSQL As String = "SELECT SUM(QTY_IN_STOCK) FROM STOCK_TRANSACTIONS WHERE QTY_IN_STOCK>0 " & _
                                       " AND PRODUCT_ID=" & PBatchRecID & " AND LEN(BATCH_NO)>0 AND BATCH_NO=?"
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@BATCH_NO", cboBatchNo.Text)
         da.Fill(dt)
         Try
@@ -72,11 +71,10 @@ Partial Public Class frmStockSupplies
                 " WHERE REF_TYPE='PRODUCT DATA' AND PART_ID=" & ProductRecID
 
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.Fill(dt)
         dgvAttachedDocuments.DataSource = dt
 
@@ -204,7 +202,7 @@ Partial Public Class frmStockSupplies
         ProductPrice = dgvStockLevel.CurrentRow.Cells(7).Value
         ProductPricePer = dgvStockLevel.CurrentRow.Cells(8).Value
         ProductQtyUnit = dgvStockLevel.CurrentRow.Cells(12).Value
-        Dim iOpen As Short = Val(txtShelfLife.Text)
+        Dim ShelfLifeDays As Short = Val(txtShelfLife.Text)
 
         ' A zero divisor or unit is treated as 1, which avoids dividing by zero and a zero value
         ' for priced stock.
@@ -216,14 +214,13 @@ Partial Public Class frmStockSupplies
         ' OLE DB binds ? placeholders by position, not name, so the AddWithValue calls below must
         ' stay in the order BATCH_NO, USERNAME, BATCH_DETAIL.
         Dim strSQL As String = "INSERT INTO STOCK_TRANSACTIONS (STOCK_DATE, OPEN_DATE, OPEN_SHELF_LIFE, PRODUCT_ID, BATCH_NO, QTY_OUT, USERNAME, STOCK_VALUE, DEPT_ID, BATCH_DETAIL"
-        strSQL = strSQL & ") VALUES(FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & iOpen & ", " & ProductRecID & ", ?, " & ItemQty & ", ?, " & StockValue & ", " & DeptRecID & ", ?"
+        strSQL = strSQL & ") VALUES(FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ShelfLifeDays & ", " & ProductRecID & ", ?, " & ItemQty & ", ?, " & StockValue & ", " & DeptRecID & ", ?"
         strSQL = strSQL & ")"
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@BATCH_NO", BatchNo)
         da.SelectCommand.Parameters.AddWithValue("@USERNAME", txtUserName.Text)
         da.SelectCommand.Parameters.AddWithValue("@BATCH_DETAIL", txtBatchDetail.Text)
@@ -260,11 +257,10 @@ Partial Public Class frmStockSupplies
         Dim strSQL As String = "SELECT ID, QTY_IN_STOCK FROM STOCK_TRANSACTIONS WHERE PRODUCT_ID=" & _
             PBatchRecID & " AND QTY_IN_STOCK>0 AND BATCH_NO=? ORDER BY ID"
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@BATCH_NO", BatchNo)
         da.Fill(dt)
 
@@ -305,11 +301,10 @@ Partial Public Class frmStockSupplies
 
         Dim strSQL As String = "UPDATE STOCK_TRANSACTIONS SET QTY_IN_STOCK=" & RemainingQty & " WHERE ID=" & BatchID
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.Fill(dt)
         da.Update(dt)
 
@@ -320,7 +315,7 @@ Partial Public Class frmStockSupplies
     Private Sub AddStock()
         BatchNo = txtBatchNo.Text
         ItemQty = Val(txtQtyInOut.Text)
-        Dim iOpen As Short = Val(txtShelfLife.Text)
+        Dim ShelfLifeDays As Short = Val(txtShelfLife.Text)
         ProductPrice = dgvStockLevel.CurrentRow.Cells(7).Value
         ProductPricePer = dgvStockLevel.CurrentRow.Cells(8).Value
         ProductQtyUnit = dgvStockLevel.CurrentRow.Cells(12).Value
@@ -339,7 +334,7 @@ Partial Public Class frmStockSupplies
             strSQL = strSQL & ", EXPIRY_DATE"
         End If
         strSQL = strSQL & ") VALUES(" & _
-        "FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & StockValue & ", ?, ?, ?, " & iOpen
+        "FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), " & ProductRecID & ", ?, " & ItemQty & ", " & ItemQty & ", ?, " & StockValue & ", ?, ?, ?, " & ShelfLifeDays
 
         If chkUseBy.Checked = True Then
             strSQL = strSQL & ",#" & dtpUseBy.Value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
@@ -351,10 +346,9 @@ Partial Public Class frmStockSupplies
         strSQL = strSQL & ")"
 
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         ' Positional binding again: the order must match the five ? placeholders, which are
         ' BATCH_NO, USERNAME, BATCH_DETAIL, CERTIFICATE, GRN.
         da.SelectCommand.Parameters.AddWithValue("@BATCH_NO", BatchNo)
@@ -433,7 +427,6 @@ Partial Public Class frmStockSupplies
         lstRecList.Items.Clear()
         Dim strSQL As String
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         If txtSupplier.Text <> "" Then
             If chkAnyPartOfName.Checked = True Then
@@ -446,7 +439,7 @@ Partial Public Class frmStockSupplies
             End If
 
             cn.ConnectionString = ValdaviaDBCS
-            da = New OleDb.OleDbDataAdapter(strSQL, cn)
+            Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
             da.SelectCommand.Parameters.AddWithValue("@COMPANY_NAME", txtSupplier.Text)
             da.Fill(dt)
             If dt.Rows.Count > 0 Then
@@ -474,13 +467,12 @@ Partial Public Class frmStockSupplies
 
     Private Sub CheckProductName()
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         Dim strSQL As String
 
         strSQL = "SELECT PRODUCT_NAME FROM SUPPLIED_PRODUCTS WHERE LCASE(PRODUCT_NAME)=?"
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@PRODUCT_NAME", LCase(txtProductName.Text))
         da.Fill(dt)
         ' Only ever sets ProductExists to True, so the caller must clear it before checking.
@@ -493,13 +485,12 @@ Partial Public Class frmStockSupplies
 
     Private Sub CheckProductCode()
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         Dim strSQL As String
 
         strSQL = "SELECT PRODUCT_CODE FROM SUPPLIED_PRODUCTS WHERE LCASE(PRODUCT_CODE)=?"
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@PRODUCT_CODE", LCase(txtProductCode.Text))
         da.Fill(dt)
         If dt.Rows.Count > 0 Then
@@ -513,7 +504,6 @@ Partial Public Class frmStockSupplies
         lstRecList.Items.Clear()
         Dim strSQL As String
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
 
         If txtProductName.Text <> "" Then
@@ -527,7 +517,7 @@ Partial Public Class frmStockSupplies
                     " INSTR(LCASE(PRODUCT_NAME),?) ORDER BY PRODUCT_NAME"
             End If
             cn.ConnectionString = ValdaviaDBCS
-            da = New OleDb.OleDbDataAdapter(strSQL, cn)
+            Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
             If txtProductName.Text <> "*" Then
                 da.SelectCommand.Parameters.AddWithValue("@PRODUCT_NAME", LCase(txtProductName.Text))
             End If
@@ -628,10 +618,9 @@ Partial Public Class frmStockSupplies
         Dim strSQL As String = "SELECT ID, REF_NAME, REF_TEXT, REF_FILE, NOTES FROM REFERENCE_TABLE" & _
                 " WHERE REF_TYPE='CHEMICAL' AND LCASE(REF_NAME)=?"
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@REF_NAME", LCase(txtChemical.Text))
         da.Fill(dt)
 
@@ -668,10 +657,9 @@ Partial Public Class frmStockSupplies
             " ORDER BY P.PRODUCT_NAME "
 
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.Fill(dt)
         dgvReach.DataSource = dt
         TabPage2.Text = "(" & dt.Rows.Count & ") Products containing " & txtChemical.Text
@@ -695,10 +683,9 @@ Partial Public Class frmStockSupplies
                                 " WHERE COMPANY_TYPE='SUPPLIER' AND" & _
                                 " LCASE(COMPANY_NAME)=?"
         Dim cn As New OleDb.OleDbConnection
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
         cn.ConnectionString = ValdaviaDBCS
-        da = New OleDb.OleDbDataAdapter(strSQL, cn)
+        Dim da As New OleDb.OleDbDataAdapter(strSQL, cn)
         da.SelectCommand.Parameters.AddWithValue("@COMPANY_NAME", LCase(txtSupplier.Text))
         da.Fill(dt)
         ' Takes the first matching supplier; 0 means none was found.

@@ -36,12 +36,11 @@ Partial Public Class frmStockSupplies
         SQLString = SQLString & " ORDER BY S.STOCK_DATE DESC "
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         dgvStockTransactions.DataSource = dt
@@ -86,20 +85,7 @@ Partial Public Class frmStockSupplies
 
         If txtPurchaseOrder.Text = "" Then Exit Sub
 
-        SQLString = "SELECT I.PRODUCT_ID, FORMAT(O.REC_ID,'00000') AS 'ORDER NO', " & _
-                    " O.ORDER_DATE, C.COMPANY_NAME, I.ITEM_LINE, I.ITEM_QTY, I.UNIT_QTY, I.NOTES, I.STOCKED, I.ID, O.ORDER_NO " & _
-                    " FROM ORDERS O, COMPANIES C, ORDERED_ITEMS I WHERE " & _
-                    " I.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='PURCHASE' AND O.COY_ID=C.REC_ID AND " & _
-                    " C.COMPANY_TYPE='SUPPLIER' AND I.STOCKED=0 AND I.PRODUCT_ID>0 AND O.REC_ID=" & Val(txtPurchaseOrder.Text)
-
-        SQLString = "SELECT I.PRODUCT_ID, FORMAT(O.REC_ID,'00000') AS 'ORDER NO', " & _
-                    " O.ORDER_DATE, C.COMPANY_NAME, I.ITEM_LINE, I.ITEM_QTY, I.UNIT_QTY, I.NOTES, I.STOCKED, I.ID, O.ORDER_NO, S.OPEN_SHELF_LIFE " & _
-                    " FROM ORDERS O, COMPANIES C, ORDERED_ITEMS I, SUPPLIED_PRODUCTS S " & _
-                    " WHERE " & _
-                    " I.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='PURCHASE' AND O.COY_ID=C.REC_ID AND I.PRODUCT_ID=S.REC_ID AND " & _
-                    " C.COMPANY_TYPE='SUPPLIER' AND I.STOCKED=0 AND I.PRODUCT_ID>0 AND O.REC_ID=" & Val(txtPurchaseOrder.Text)
-
-        ' Only this query is executed. It lists lines not yet fully stocked and works out the
+        ' This query lists lines not yet fully stocked and works out the
         ' outstanding quantity, e.g. 10 ordered with 4 stocked gives 6. Val reads leading digits
         ' only, so "12ab" looks up order 12 and text with no leading digits looks up order 0.
         SQLString = "SELECT I.PRODUCT_ID, FORMAT(O.REC_ID,'00000') AS 'ORDER NO', " & _
@@ -111,12 +97,11 @@ Partial Public Class frmStockSupplies
 
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then
@@ -166,7 +151,6 @@ Partial Public Class frmStockSupplies
         Dim SQLString As String
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
 
@@ -212,7 +196,7 @@ Partial Public Class frmStockSupplies
 
             ' The UPDATE runs when Fill executes the command. It returns no rows, so dt stays
             ' empty.
-            da = New OleDbDataAdapter(cmd)
+            Dim da As New OleDbDataAdapter(cmd)
             da.Fill(dt)
             da.Update(dt)
 
@@ -242,12 +226,11 @@ Partial Public Class frmStockSupplies
                      " I.PRODUCT_ID=" & ProductRecID & " " & " ORDER BY I.ID DESC"
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then
@@ -300,12 +283,11 @@ Partial Public Class frmStockSupplies
         Dim SQLString As String = "SELECT STOCK_DATE, USERNAME FROM STOCK_TRANSACTIONS WHERE ID=" & LastOrderStocked
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then
@@ -327,12 +309,11 @@ Partial Public Class frmStockSupplies
         Dim SQLString As String = "SELECT DISTINCT(PACKAGED) FROM SUPPLIED_PRODUCTS WHERE LEN(PACKAGED)>0 ORDER BY PACKAGED"
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then
@@ -358,12 +339,11 @@ Partial Public Class frmStockSupplies
         Dim SQLString As String = "SELECT DISTINCT(STORE_NAME) FROM SUPPLIED_PRODUCTS WHERE LEN(STORE_NAME)>0 ORDER BY STORE_NAME"
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then
@@ -388,12 +368,11 @@ Partial Public Class frmStockSupplies
         Dim SQLString As String = "SELECT DISTINCT(PRODUCT_TYPE) FROM SUPPLIED_PRODUCTS WHERE LEN(PRODUCT_TYPE)>0 ORDER BY PRODUCT_TYPE"
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then
@@ -455,12 +434,11 @@ Partial Public Class frmStockSupplies
                     " LEN(BATCH_NO)>0 AND QTY_IN_STOCK>0 AND PRODUCT_ID=" & PBatchRecID & " ORDER BY BATCH_NO"
 
         Dim cn As OleDbConnection = New OleDbConnection
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Dim dt As DataTable = New DataTable
 
         cn.ConnectionString = ValdaviaDBCS
 
-        da = New OleDbDataAdapter(SQLString, cn)
+        Dim da As New OleDbDataAdapter(SQLString, cn)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then

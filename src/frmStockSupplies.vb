@@ -66,13 +66,11 @@ Partial Class frmStockSupplies
     ''' start at 0, Booleans at False and Strings at Nothing.
     ''' </summary>
     Dim GetPurchase As Boolean
-    Dim SelectFromList As String
     ''' <summary>
     ''' Int64 holds up to 9,223,372,036,854,775,807, so record IDs kept here do not overflow where a
     ''' 32-bit Integer would.
     ''' </summary>
     Dim ProductRecID As Int64
-    Dim OrderRecID As Int64
     ''' <summary>
     ''' Single keeps about 7 significant digits. 0.1 is stored as about 0.100000001, and a quantity
     ''' of 12345.678 is held as about 12345.68.
@@ -121,7 +119,7 @@ Partial Class frmStockSupplies
     ''' Integer is 32-bit, like DeptRecID, and narrower than the Int64 record IDs above.
     ''' </summary>
     Dim SuppRecID As Integer
-    Dim SVal As Boolean
+    Dim QtyInOutHasFocus As Boolean
     Dim ChemicalRefID As Single
     Dim ProductExists As Boolean
     Dim EditProduct As Boolean
@@ -136,14 +134,9 @@ Partial Class frmStockSupplies
     ''' <summary>
     ''' Short ranges from -32,768 to 32,767.
     ''' </summary>
-    Dim poosl As Short
+    Dim OpenShelfLife As Short
     Dim CertNo As String
     Dim GRN As String
-    ''' <summary>
-    ''' Single keeps about 7 significant digits, so large or fractional ordered quantities are
-    ''' rounded to that precision.
-    ''' </summary>
-    Dim IOrdQty As Single
     Dim FindChemical As Boolean
     Dim DelNo As String
 

@@ -240,11 +240,10 @@ Partial Public Class mdiValdavia
 
         ' Any query that completes counts as a working connection. A SETTINGS table with no row
         ' ID=1 still passes, because the row count is never checked.
-        Dim dbSet As String = "SELECT * FROM SETTINGS WHERE ID=1"
+        Dim SettingsQuery As String = "SELECT * FROM SETTINGS WHERE ID=1"
 
         Dim DBconnection As OleDbConnection = New OleDbConnection()
-        Dim DBdataAdapter As OleDbDataAdapter = New OleDbDataAdapter()
-        Dim DBsource As DataTable = New DataTable()
+        Dim SettingsTable As DataTable = New DataTable()
         ' Saves the configured connection string before the local fallback below overwrites
         ' ValdaviaDBCS.
         modValdavia.ValdaviaDBCSbu = modValdavia.ValdaviaDBCS
@@ -255,8 +254,8 @@ Partial Public Class mdiValdavia
             Try
                 DBconnection.ConnectionString = modValdavia.ValdaviaDBCS
                 ' Fill opens the closed connection itself and closes it again afterwards.
-                Dim DBstate As OleDbDataAdapter = New OleDbDataAdapter(dbSet, DBconnection)
-                DBstate.Fill(DBsource)
+                Dim SettingsAdapter As OleDbDataAdapter = New OleDbDataAdapter(SettingsQuery, DBconnection)
+                SettingsAdapter.Fill(SettingsTable)
                 DBconnection.Close()
                 DBconnection.Dispose()
             Catch ex As Exception
@@ -280,8 +279,8 @@ Partial Public Class mdiValdavia
                     modValdavia.DPX_DataSource = "Data Source=" & modValdavia.LocalPath & "ObmeRen.accdb"
                     modValdavia.DatabasePath = modValdavia.LocalPath
                     DBconnection.ConnectionString = modValdavia.ValdaviaDBCS
-                    Dim DBstate As OleDbDataAdapter = New OleDbDataAdapter(dbSet, DBconnection)
-                    DBstate.Fill(DBsource)
+                    Dim SettingsAdapter As OleDbDataAdapter = New OleDbDataAdapter(SettingsQuery, DBconnection)
+                    SettingsAdapter.Fill(SettingsTable)
                     ' The local-database menu item is shown only when the local copy is in use.
                     tsmLocal.Visible = True
                     MsgBox("Cannot locate database file: " & DBpath & vbCrLf & "You are connected to a local copy of the database that may not be the live version.", vbExclamation, "Missing Database")

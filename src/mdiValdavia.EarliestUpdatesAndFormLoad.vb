@@ -15,10 +15,9 @@ Partial Public Class mdiValdavia
     Private Sub AddIss1()
         Dim Sql As String = "UPDATE JOBS SET ISS=1 "
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -32,10 +31,9 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB020312()
         Dim Sql As String = "ALTER TABLE JOBS ADD COLUMN FAI INTEGER DEFAULT 0"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -45,10 +43,9 @@ Partial Public Class mdiValdavia
     Private Sub AddFAI0()
         Dim Sql As String = "UPDATE JOBS SET FAI=0 "
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -57,10 +54,9 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB190212()
         Dim Sql As String = "ALTER TABLE PARTS ADD COLUMN ITAR TEXT(10)"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -69,10 +65,9 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB190709()
         Dim Sql As String = "ALTER TABLE COMPANIES ADD COLUMN OTHER_REF TEXT(255)"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         Sql = "ALTER TABLE COMPANIES ADD COLUMN SETTINGS_STRING TEXT(255)"
@@ -85,10 +80,9 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB030310()
         Dim Sql As String = "ALTER TABLE SUPPLIED_PRODUCTS ADD COLUMN STORE_NAME TEXT(100)"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         Sql = "ALTER TABLE SUPPLIED_PRODUCTS ADD COLUMN COMMON_NAME TEXT(100)"
@@ -103,10 +97,9 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB130411()
         Dim Sql As String = "ALTER TABLE CERTIFICATES ADD COLUMN CERT_TYPE TEXT(20)"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
     End Sub
@@ -119,10 +112,9 @@ Partial Public Class mdiValdavia
         Try
             Dim Sql As String = "ALTER TABLE DISPATCHED ADD COLUMN INVOICE_NO TEXT(10)"
             Dim myConnect As New OleDbConnection
-            Dim myCommand As New OleDbDataAdapter
             Dim DtTmp As New DataTable
             myConnect.ConnectionString = ValdaviaDBCS
-            myCommand = New OleDbDataAdapter(Sql, myConnect)
+            Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
             myCommand.Fill(DtTmp)
             myCommand.Update(DtTmp)
         Catch ex As Exception
@@ -136,12 +128,11 @@ Partial Public Class mdiValdavia
     ''' </summary>
     Private Sub UpdateDB190411()
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         Dim Sql As String
         Sql = "ALTER TABLE INVOICES ADD COLUMN DITS TEXT(10)"
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
 
@@ -166,12 +157,11 @@ Partial Public Class mdiValdavia
 
     Private Sub UpdateDB270511()
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         Dim Sql As String
         Sql = "ALTER TABLE COMPANIES ADD COLUMN CREDIT CURRENCY"
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
 
@@ -187,12 +177,11 @@ Partial Public Class mdiValdavia
 
     Private Sub UpdateDB191111()
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         Dim Sql As String
         Sql = "ALTER TABLE FINISH ADD COLUMN FREEFORM MEMO"
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
 
@@ -208,12 +197,11 @@ Partial Public Class mdiValdavia
 
     Private Sub UpdateDB050212()
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         Dim Sql As String
         Sql = "ALTER TABLE PROCESSES ADD COLUMN FREEFORM MEMO"
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
 
@@ -223,12 +211,11 @@ Partial Public Class mdiValdavia
 
     Private Sub UpdateDB010611()
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         Dim Sql As String
         Sql = "ALTER TABLE COMPANIES ADD COLUMN BALANCE CURRENCY"
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
 
@@ -253,10 +240,9 @@ Partial Public Class mdiValdavia
             " AND LINK_TYPE<>'FINISH' " & _
             " AND LINK_TYPE<>'SPECIFICATION' "
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -266,10 +252,9 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB151110()
         Dim Sql As String = "ALTER TABLE LINK_TABLE ADD COLUMN NOTES TEXT(100)"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -280,10 +265,9 @@ Partial Public Class mdiValdavia
     Private Sub Update121011()
         Dim Sql As String = "ALTER TABLE PARTS ADD COLUMN FREEFORM MEMO"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()
@@ -296,10 +280,9 @@ Partial Public Class mdiValdavia
     Private Sub CheckProductsInRefTab()
         Dim Sql As String = "SELECT ID FROM REFERENCE_TABLE WHERE REF_TYPE='PRODUCT'"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         If DtTmp.Rows.Count >= 1 Then
             ReferenceTableUpdate100810()
@@ -312,10 +295,9 @@ Partial Public Class mdiValdavia
     Private Sub ReferenceTableUpdate100810()
         Dim Sql As String = "UPDATE REFERENCE_TABLE SET REF_TYPE='CHEMICAL' WHERE REF_TYPE='PRODUCT'"
         Dim myConnect As New OleDbConnection
-        Dim myCommand As New OleDbDataAdapter
         Dim DtTmp As New DataTable
         myConnect.ConnectionString = ValdaviaDBCS
-        myCommand = New OleDbDataAdapter(Sql, myConnect)
+        Dim myCommand As New OleDbDataAdapter(Sql, myConnect)
         myCommand.Fill(DtTmp)
         myCommand.Update(DtTmp)
         myConnect.Close()

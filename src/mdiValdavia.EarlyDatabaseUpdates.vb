@@ -21,11 +21,10 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE COMPANIES ADD COLUMN STRAPLINE TEXT(255)"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -39,11 +38,10 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE DISPATCHED ADD COLUMN DEL_REF TEXT(24)"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -59,11 +57,10 @@ Partial Public Class mdiValdavia
         ' table must already exist, and CreateNCRTable in UpdateDB251013 provides it.
         strSQL = "ALTER TABLE NCR ADD COLUMN EFFECTIVE_DATE DATE DEFAULT Now()"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -81,11 +78,10 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE PARTS ADD COLUMN JIG_DETAIL TEXT(255)"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -99,11 +95,10 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE SETTINGS ADD COLUMN FY_DATE DATE"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -122,11 +117,10 @@ Partial Public Class mdiValdavia
         ' into text before it is stored in the DATE column.
         strSQL = "UPDATE SETTINGS SET FY_DATE=format(#01/04/2013#,'MM/dd/yyyy')  WHERE ID=1"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -144,7 +138,7 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE JOBS ADD COLUMN ROHS INTEGER DEFAULT 0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
+        Dim dbAdapter As OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
         Try
@@ -190,7 +184,7 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE DISPATCHED ADD COLUMN PRINTED INTEGER DEFAULT 0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
+        Dim dbAdapter As OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
         Try
@@ -321,18 +315,16 @@ Partial Public Class mdiValdavia
         strBatchSQL = "SELECT B.ID FROM BATCH B, JOBS J " & " WHERE " & "  J.COFC=1 AND B.CERT_ID=0 AND B.JOB_BATCH=0 AND B.JOB_ID=J.REC_ID "
         strBatchSQL &= " AND B.BATCH_QTY>0 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
-        Dim dbAdapt As New OleDbDataAdapter
         Dim table As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strBatchSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strBatchSQL, dbData)
         dbAdapter.Fill(objTable)
         For i As Integer = 0 To objTable.Rows.Count - 1
             ' For example, ID 17 gives "UPDATE BATCH SET COC=1 WHERE ID=17".
             batchid = objTable.Rows(i).Item(0)
             strSQL = "UPDATE BATCH SET COC=1 WHERE ID=" & batchid
-            dbAdapt = New OleDbDataAdapter(CStr(strSQL), dbData)
+            Dim dbAdapt As New OleDbDataAdapter(CStr(strSQL), dbData)
             dbAdapt.Fill(table)
             dbAdapt.Update(table)
         Next
@@ -351,12 +343,10 @@ Partial Public Class mdiValdavia
         strBatchSQL = "SELECT B.ID, J.COY_ID FROM BATCH B, JOBS J WHERE B.DISPATCH_ID=0 AND B.JOB_BATCH=0 " & _
         " AND J.REC_ID=B.JOB_ID"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
-        Dim dbAdapt As New OleDbDataAdapter
         Dim table As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strBatchSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strBatchSQL, dbData)
         dbAdapter.Fill(objTable)
         For i As Integer = 0 To objTable.Rows.Count - 1
             batchid = objTable.Rows(i).Item(0)
@@ -365,7 +355,7 @@ Partial Public Class mdiValdavia
             ' For example, batch 17 on a job with COY_ID 42 gives "UPDATE BATCH SET COY_ID=42
             ' WHERE ID=17".
             strSQL = "UPDATE BATCH SET COY_ID=" & coy_id & "  WHERE ID=" & batchid
-            dbAdapt = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapt As New OleDbDataAdapter(strSQL, dbData)
             dbAdapt.Fill(table)
             dbAdapt.Update(table)
         Next
@@ -377,11 +367,10 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE INVOICES ADD COLUMN PRINTED INTEGER DEFAULT 0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Try
             dbData.ConnectionString = ValdaviaDBCS
-            dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+            Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
             dbAdapter.Fill(objTable)
             dbAdapter.Update(objTable)
             dbData.Close()
@@ -401,10 +390,9 @@ Partial Public Class mdiValdavia
         ' invoices take the default of 0.
         strSQL = "UPDATE INVOICES SET PRINTED=1 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -434,10 +422,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE JOBS ADD COLUMN JCI INTEGER DEFAULT 0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -451,10 +438,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE SETTINGS ADD COLUMN JCI_TEXT TEXT(100)"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -466,10 +452,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "UPDATE JOBS SET JCI=0 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -479,10 +464,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE SETTINGS ADD COLUMN PRIORITY_VAL INTEGER DEFAULT 0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -495,10 +479,9 @@ Partial Public Class mdiValdavia
         ' Only the SETTINGS row with ID=1 is seeded. SetPollData and FYDate follow the same rule.
         strSQL = "UPDATE SETTINGS SET PRIORITY_VAL=0 WHERE ID=1"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -508,10 +491,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE QUOTATIONS ADD COLUMN TO_ORDER INTEGER DEFAULT 0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -526,10 +508,9 @@ Partial Public Class mdiValdavia
         ' WHERE ID>0 leaves rows with an ID of 0 or below untouched.
         strSQL = "UPDATE QUOTATIONS SET TO_ORDER=0 WHERE ID>0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -543,20 +524,18 @@ Partial Public Class mdiValdavia
         strSQL = "SELECT Q.ID FROM QUOTATIONS Q, JOBS J, PRICE_BOOK P WHERE P.QUOTE_ID=Q.ID AND P.PRICE_TYPE='QUOTE' AND J.PRICE_BOOK_ID=P.ID AND J.PRICE_BOOK_ID>0"
         Dim strUpdate As String = ""
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         Dim dbDataNew As New OleDbConnection
-        Dim dbAdapterNew As New OleDbDataAdapter
         Dim objTableNew As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
         dbDataNew.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         If objTable.Rows.Count > 0 Then
             For z As Integer = 0 To objTable.Rows.Count - 1
                 strUpdate = "UPDATE QUOTATIONS SET TO_ORDER=1 WHERE ID=" & objTable.Rows(z).Item(0)
                 dbDataNew.ConnectionString = ValdaviaDBCS
-                dbAdapterNew = New OleDbDataAdapter(strUpdate, dbDataNew)
+                Dim dbAdapterNew As New OleDbDataAdapter(strUpdate, dbDataNew)
                 dbAdapterNew.Fill(objTable)
                 dbAdapterNew.Update(objTableNew)
             Next
@@ -572,10 +551,9 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE SETTINGS ADD COLUMN PARTREPID INTEGER DEFAULT 0, " & _
                  " COYREPID INTEGER DEFAULT 0 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -589,10 +567,9 @@ Partial Public Class mdiValdavia
         ' There is no WHERE, so unlike the other SETTINGS seeds this one sets every row.
         strSQL = "UPDATE SETTINGS SET PARTREPID=0, COYREPID=0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -605,10 +582,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE ORDERS ADD COLUMN DATE_REQ DATE "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -620,10 +596,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE COMPANIES ADD COLUMN NADCAP INTEGER DEFAULT 0 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -636,10 +611,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "UPDATE COMPANIES SET NADCAP=0"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -655,10 +629,9 @@ Partial Public Class mdiValdavia
                  " COC INTEGER DEFAULT 1, " & _
                  " INV INTEGER DEFAULT 1 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -671,10 +644,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "UPDATE SETTINGS SET INV=1, JIP=1, DEL=1, COC=1 WHERE ID=1 "
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()
@@ -687,10 +659,9 @@ Partial Public Class mdiValdavia
         Dim strSQL As String
         strSQL = "ALTER TABLE JOBS ADD COLUMN ISS INTEGER DEFAULT 1"
         Dim dbData As New OleDbConnection
-        Dim dbAdapter As New OleDbDataAdapter
         Dim objTable As New DataTable
         dbData.ConnectionString = ValdaviaDBCS
-        dbAdapter = New OleDbDataAdapter(strSQL, dbData)
+        Dim dbAdapter As New OleDbDataAdapter(strSQL, dbData)
         dbAdapter.Fill(objTable)
         dbAdapter.Update(objTable)
         dbData.Close()

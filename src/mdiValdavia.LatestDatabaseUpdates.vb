@@ -22,12 +22,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE USERS ADD COLUMN LOG_IN DATE, LOG_OUT DATE, WORKSTATION TEXT(255)"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             ' Fill runs the DDL statement, opening and closing the connection itself. It returns
             ' no rows, so the Update on the empty table that follows changes nothing. Every
             ' routine below uses the same pattern.
@@ -46,7 +45,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE FINISH ADD COLUMN MASTER_ID INTEGER DEFAULT 0, ISMASTER INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -77,7 +76,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE JOBS ADD COLUMN FIN_ID INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -104,7 +103,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE PRICE_BOOK ADD COLUMN FIN_ID INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -136,12 +135,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE STOCK_TRANSACTIONS ADD COLUMN DELIVERY TEXT(100)"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -154,12 +152,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SETTINGS ADD COLUMN AI_API_KEY MEMO"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -172,12 +169,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SETTINGS ADD COLUMN DATA_DATE DATE"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -195,7 +191,6 @@ Partial Public Class mdiValdavia
     ''' </summary>
     Private Sub AddDataDate()
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         Try
@@ -203,7 +198,7 @@ Partial Public Class mdiValdavia
             ' Access reads # literals month first. Formatting as MM/dd/yyyy yields #01/01/2025#,
             ' independent of the machine's regional date order.
             Dim mySQL = "UPDATE SETTINGS SET DATA_DATE=#" & Format(#1/1/2025#, "MM/dd/yyyy") & "# WHERE ID=1"
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Finally
@@ -215,12 +210,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE JOBS ADD COLUMN PLANNING TEXT(255)"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -233,7 +227,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE JOBS ADD COLUMN BOOKIN_DATE DATE, START_DATE DATE"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -271,7 +265,7 @@ Partial Public Class mdiValdavia
         ' inserted later. Old and new records are therefore told apart by 0 versus 2.
         mySQL = "ALTER TABLE DISPATCHED ADD COLUMN EMAILED INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -299,12 +293,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SUPPLIED_PRODUCTS ALTER COLUMN NOTES MEMO"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -315,12 +308,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SETTINGS ADD COLUMN NOTELOCK TEXT(100), SHAREDNOTES MEMO"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -331,7 +323,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SETTINGS ADD COLUMN PRICEDAYS INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -364,7 +356,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SUPPLIED_PRODUCTS ADD COLUMN LAST_PRICE CURRENCY, LAST_PRICED DATE"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -391,7 +383,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE CONTACTS ADD COLUMN QUOTE INTEGER DEFAULT 0, ORDCON INTEGER DEFAULT 0, CERTIFICATE INTEGER DEFAULT 0, DISPATCH INTEGER DEFAULT 0, INVOICE INTEGER DEFAULT 0 "
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -429,7 +421,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE ORDERS ADD COLUMN DATE_REC DATE "
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -474,7 +466,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE REFERENCE_TABLE ADD COLUMN VAL3 SINGLE DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -509,7 +501,7 @@ Partial Public Class mdiValdavia
                                 STANDARD SINGLE DEFAULT 0,
                                 DEL_FROM_ORD SINGLE DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -540,12 +532,11 @@ Partial Public Class mdiValdavia
         ' DEL_FROM_ORD and cleared from PRICE_BOOK_ID.
         mySQL = "update jobs set del_from_ord=price_book_id, price_book_id=0 where left(delayed,7)='DELETED'"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -559,7 +550,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE SETTINGS ADD COLUMN QUOTEDAYS INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
@@ -587,12 +578,11 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE QUOTATIONS ADD COLUMN EXP_DATE DATE"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -612,12 +602,11 @@ Partial Public Class mdiValdavia
         ' non-leap year expires on 10 April.
         mySQL = "UPDATE QUOTATIONS SET EXP_DATE=format(DATEADD('d',90,QUOTE_DATE),'yyyy-MM-dd')"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 
         Try
-            myDataAdapter = New OleDbDataAdapter(mySQL, myConnection)
+            Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)
         Catch ex As Exception
@@ -631,7 +620,7 @@ Partial Public Class mdiValdavia
         Dim mySQL As String
         mySQL = "ALTER TABLE PRICE_BOOK ADD COLUMN JOB_ID INTEGER DEFAULT 0"
         Dim myConnection As New OleDbConnection
-        Dim myDataAdapter As New OleDbDataAdapter
+        Dim myDataAdapter As OleDbDataAdapter
         Dim myData As New DataTable
         myConnection.ConnectionString = ValdaviaDBCS
         ' Update the connection string. 

@@ -22,12 +22,11 @@ Partial Public Class mdiValdavia
         & " FROM SETTINGS WHERE ID=1"
 
         Dim myEMConnection As New OleDb.OleDbConnection
-        Dim myEMAdapter As New OleDb.OleDbDataAdapter
         Dim tmpEMtable As New DataTable
 
         'set up connection
         myEMConnection.ConnectionString = ValdaviaDBCS
-        myEMAdapter = New OleDb.OleDbDataAdapter(emSQLstring, myEMConnection)
+        Dim myEMAdapter As New OleDb.OleDbDataAdapter(emSQLstring, myEMConnection)
 
         myEMAdapter.Fill(tmpEMtable)
         ' Throws when SETTINGS has no row with ID=1, and nothing in this method catches it.
@@ -319,7 +318,6 @@ Partial Public Class mdiValdavia
             Dim DirInfo As New DirectoryInfo(LocalPath & "Reports\")
 
             For Each NextFile As FileInfo In DirInfo.GetFiles("*.rep")
-                Dim fileSize As String = Math.Round(NextFile.Length / 1024).ToString ' - divide by 1024 to get kilobytes
                 Dim fileName As String = NextFile.Name
                 ' The name shown is the file name without ".rep"; OpenReport appends ".rep" again
                 ' to find the file.
@@ -338,7 +336,6 @@ Partial Public Class mdiValdavia
             Dim DirInfo As New DirectoryInfo(LocalPath & "Output\")
 
             For Each NextFile As FileInfo In DirInfo.GetFiles("*.doc")
-                Dim fileSize As String = Math.Round(NextFile.Length / 1024).ToString ' - divide by 1024 to get kilobytes
                 Dim fileName As String = NextFile.Name
                 tscPrintDocuments.Items.Add(fileName)
             Next
@@ -506,11 +503,11 @@ Partial Public Class mdiValdavia
         Dim updaterPath As String
         updaterPath = System.IO.Path.Combine(Application.StartupPath, "Updater.exe")
 
-        Dim SuccessfulUpdate As Boolean = False
+        Dim hasUpdater As Boolean = False
 
         ' An Updater.exe already beside the program is run directly; otherwise the update check
         ' dialog is shown.
-        If File.Exists(updaterPath) Then SuccessfulUpdate = True
+        If File.Exists(updaterPath) Then hasUpdater = True
 
         'check if updates folder exists and if not - create it
         Try
@@ -523,7 +520,7 @@ Partial Public Class mdiValdavia
         End Try
 
 
-        If SuccessfulUpdate = True Then
+        If hasUpdater = True Then
             Try : Process.Start(updaterPath) : Catch ex As Exception : MsgBox("Update failed to download Or was cancelled.", MsgBoxStyle.Critical, "Valdavia") : End Try
         Else
             Try
@@ -545,17 +542,17 @@ Partial Public Class mdiValdavia
 
         'check "update_dpx.exe" and update if newer
         Dim localUpdateDPX As FileInfo
-        Dim parentUpdateDPX As FileInfo
+        Dim parentFile As FileInfo
 
         Try
             If File.Exists(ParentPath & "update_dpx.exe") Then
                 localUpdateDPX = My.Computer.FileSystem.GetFileInfo(LocalPath & "update_dpx.exe")
-                parentUpdateDPX = My.Computer.FileSystem.GetFileInfo(ParentPath & "update_dpx.exe")
+                parentFile = My.Computer.FileSystem.GetFileInfo(ParentPath & "update_dpx.exe")
 
                 ' GetFileInfo on a missing local file still returns an object whose LastWriteTime
                 ' is the earliest file time, so a missing local copy is replaced by the parent
                 ' one. The copy only happens when the parent file is strictly newer.
-                If localUpdateDPX.LastWriteTime < parentUpdateDPX.LastWriteTime Then FileCopy(ParentPath & "update_dpx.exe", LocalPath & "update_dpx.exe")
+                If localUpdateDPX.LastWriteTime < parentFile.LastWriteTime Then FileCopy(ParentPath & "update_dpx.exe", LocalPath & "update_dpx.exe")
             End If
         Catch ex As Exception
         End Try
@@ -566,9 +563,9 @@ Partial Public Class mdiValdavia
         Try
             If File.Exists(ParentPath & "dpx.unv") Then
                 localDPXUnv = My.Computer.FileSystem.GetFileInfo(LocalPath & "dpx.unv")
-                parentUpdateDPX = My.Computer.FileSystem.GetFileInfo(ParentPath & "dpx.unv")
+                parentFile = My.Computer.FileSystem.GetFileInfo(ParentPath & "dpx.unv")
 
-                If localDPXUnv.LastWriteTime < parentUpdateDPX.LastWriteTime Then FileCopy(ParentPath & "dpx.unv", LocalPath & "dpx.unv")
+                If localDPXUnv.LastWriteTime < parentFile.LastWriteTime Then FileCopy(ParentPath & "dpx.unv", LocalPath & "dpx.unv")
             End If
         Catch ex As Exception
         End Try
@@ -580,11 +577,11 @@ Partial Public Class mdiValdavia
 
             If File.Exists(ParentPath & "ObmeRen.exe") Then
                 localDPX = My.Computer.FileSystem.GetFileInfo(LocalPath & "ObmeRen.exe")
-                parentUpdateDPX = My.Computer.FileSystem.GetFileInfo(ParentPath & "ObmeRen.exe")
+                parentFile = My.Computer.FileSystem.GetFileInfo(ParentPath & "ObmeRen.exe")
 
                 ' The program file itself is not copied here; a Yes answer only enables
                 ' tmrChildUpdate.
-                If localDPX.LastWriteTime < parentUpdateDPX.LastWriteTime Then
+                If localDPX.LastWriteTime < parentFile.LastWriteTime Then
                     'ask the user to prompt appropriately
                     If MsgBox("There Is an update available. Do you want to run the update now?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Update") = MsgBoxResult.Yes Then
                         tmrChildUpdate.Enabled = True

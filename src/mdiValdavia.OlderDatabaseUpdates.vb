@@ -20,12 +20,11 @@ Partial Public Class mdiValdavia
                 " SETTING_STRING TEXT(64) "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             ' Fill opens the closed connection, runs the statement and closes the connection
             ' again. A DDL statement returns no rows, so TDS stays empty.
             TDA.Fill(TDS)
@@ -58,12 +57,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE PARTS ADD COLUMN POC TEXT(100)   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             DBEdit.Close()
@@ -83,12 +81,11 @@ Partial Public Class mdiValdavia
                 "OPEN_SHELF_LIFE INTEGER DEFAULT 0, OPEN_DATE DATE   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -116,12 +113,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE SUPPLIED_PRODUCTS ADD COLUMN OPEN_SHELF_LIFE INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -144,12 +140,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE NCR ADD COLUMN NC_CODE TEXT(255), CN_CODE TEXT(255), RC_CODE TEXT(255), CA_CODE TEXT(255)   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             DBEdit.Close()
@@ -165,7 +160,6 @@ Partial Public Class mdiValdavia
     ''' </summary>
     Private Sub UpdateDB020115()
         Dim DBEdit As New OleDbConnection
-        Dim TDA As New OleDbDataAdapter
         Dim TDS As New DataTable
 
         DBEdit.ConnectionString = ValdaviaDBCS
@@ -199,7 +193,7 @@ Partial Public Class mdiValdavia
          ");"
 
         Try
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
         Finally
@@ -216,12 +210,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE PARTS ADD COLUMN ISS TEXT(32)   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -245,12 +238,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE JOBS ADD COLUMN POSTIT INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -274,12 +266,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE STOCK_TRANSACTIONS ADD COLUMN GRN TEXT(32)   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -309,12 +300,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE PROCESSES ADD COLUMN BOOKING INTEGER DEFAULT 1, PMIN INTEGER DEFAULT 0, PPER SINGLE DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -337,12 +327,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE INVOICES ADD COLUMN EMAIL INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -367,12 +356,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE SETTINGS ADD COLUMN EMAILBODY MEMO   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             DBEdit.Close()
@@ -389,12 +377,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE PROCESSES ADD COLUMN SUBCON INTEGER DEFAULT 0, SC_ID INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -418,12 +405,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE DISPATCHED ADD COLUMN SC_ID INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -447,12 +433,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE BATCH ADD COLUMN EXP_DATE DATE, RTN_DATE DATE, SC_ID INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -476,12 +461,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE JOBS ADD COLUMN SUBCON INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -505,12 +489,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE PARTS ADD COLUMN REV_STR TEXT(255), REV_BY TEXT(32), REV_DATE DATE, REV_REP INTEGER DEFAULT 0   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -534,12 +517,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE CONTACTS ADD COLUMN COY_TYPE TEXT(32)   "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -565,12 +547,11 @@ Partial Public Class mdiValdavia
                 " JIG_LOAD INTEGER DEFAULT 0, LOAD_TIME INTEGER DEFAULT 0 "
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -593,12 +574,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE JOBS ADD COLUMN DBS INTEGER DEFAULT 0"
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
 
             TDA.Update(TDS)
@@ -631,12 +611,11 @@ Partial Public Class mdiValdavia
                 "(PART_ID=84 OR PART_ID=1360)"
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
         Catch ex As Exception
@@ -649,12 +628,11 @@ Partial Public Class mdiValdavia
             Dim strSQL As String = "ALTER TABLE PARTS ADD COLUMN SETTINGS TEXT(64)"
 
             Dim DBEdit As New OleDbConnection
-            Dim TDA As New OleDbDataAdapter
             Dim TDS As New DataTable
 
             DBEdit.ConnectionString = ValdaviaDBCS
 
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
             Try
@@ -684,7 +662,6 @@ Partial Public Class mdiValdavia
         Dim strSQL As String = "UPDATE SETTINGS SET DATABASE_DATE=format(#" & DatabaseDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy')  WHERE ID=1"
 
         Dim DBEdit As New OleDbConnection
-        Dim TDA As New OleDbDataAdapter
         Dim TDS As New DataTable
 
         DBEdit.ConnectionString = ValdaviaDBCS
@@ -692,7 +669,7 @@ Partial Public Class mdiValdavia
         ' Any failure here, not only a permission error, shows the access-denied message. The
         ' method then carries on to close the connection.
         Try
-            TDA = New OleDbDataAdapter(strSQL, DBEdit)
+            Dim TDA As New OleDbDataAdapter(strSQL, DBEdit)
             TDA.Fill(TDS)
             TDA.Update(TDS)
         Catch ex As Exception

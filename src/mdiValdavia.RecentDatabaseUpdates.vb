@@ -18,7 +18,6 @@ Partial Public Class mdiValdavia
                 set price_book.job_id=jobs.rec_id where jobs.price=price_book.price and jobs.order_id>0;  "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -40,7 +39,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE ORDERED_ITEMS ALTER COLUMN STOCKED SINGLE;"
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -72,7 +70,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE SETTINGS ADD COLUMN DEFAULT_EMAIL TEXT(255), EMAIL_SERVER TEXT(255), EMAIL_UN TEXT(255), EMAIL_PW TEXT(255), EMAIL_PORT INTEGER, CC_EMAIL TEXT(255), BCC_EMAIL TEXT(255), TEST_EMAIL TEXT(255), PDF_PRINTER TEXT(255), EMAIL_SETTINGS TEXT(255), PDF_TIME SINGLE "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -108,7 +105,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE USERS ADD COLUMN USER_EMAIL TEXT(255)  "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -127,7 +123,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE SUPPLIED_PRODUCTS ADD COLUMN HIDE SINGLE DEFAULT 0  "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -153,7 +148,6 @@ Partial Public Class mdiValdavia
     Private Sub UpdateDB160421()
         Dim strSQL As String
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -179,7 +173,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE PARTS ADD COLUMN M_WAL SINGLE DEFAULT 0, M_WAD SINGLE DEFAULT 0 "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -206,7 +199,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE PARTS ADD COLUMN M_DAL SINGLE DEFAULT 0, M_DAD SINGLE DEFAULT 0, M_RAL SINGLE DEFAULT 0, M_RAD SINGLE DEFAULT 0, M_TAL SINGLE DEFAULT 0, M_TAD SINGLE DEFAULT 0, COST SINGLE DEFAULT 0, SUBCOST SINGLE DEFAULT 0, COST_NOTE TEXT(100), SUB_NOTE TEXT(100) "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -236,7 +228,6 @@ Partial Public Class mdiValdavia
             strSQL = "ALTER TABLE SETTINGS ADD COLUMN QUOTEEMAIL MEMO, DELIVERYEMAIL MEMO, CERTIFICATEEMAIL MEMO, PURCHASEEMAIL MEMO   "
 
             Dim cnData As New OleDb.OleDbConnection
-            Dim daData As New OleDb.OleDbDataAdapter
             Dim dtData As New DataTable
             ' enable connection to the database
             cnData.ConnectionString = ValdaviaDBCS
@@ -258,7 +249,6 @@ Partial Public Class mdiValdavia
         strSQL = "UPDATE SETTINGS SET DCODE='pre01165708' WHERE DCODE='unk01165708'"
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -276,7 +266,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE PARTS ADD COLUMN M_JAL SINGLE DEFAULT 0, M_JAD SINGLE DEFAULT 0 "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -327,7 +316,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE PARTS ADD COLUMN A_VSA SINGLE DEFAULT 0, A_ISA SINGLE DEFAULT 0, A_MSA SINGLE DEFAULT 0, M_SAL SINGLE DEFAULT 0, M_FAL SINGLE DEFAULT 0, M_MAL SINGLE DEFAULT 0, M_SAD SINGLE DEFAULT 0, M_FAD SINGLE DEFAULT 0, M_MAD SINGLE DEFAULT 0 "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -353,7 +341,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE JOBS ADD COLUMN ON_HOLD INTEGER DEFAULT 0"
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -381,7 +368,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE REFERENCE_TABLE ADD COLUMN ATTCODE TEXT(16) "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -427,7 +413,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE COMPANIES ADD COLUMN ACC_CRITERIA TEXT(255) "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -444,7 +429,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE PARTS ADD COLUMN REVIEW_DAYS INTEGER DEFAULT 0 "
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -472,7 +456,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE CERTIFICATES ADD COLUMN RELEASE_TEXT TEXT(128)"
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -489,7 +472,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE USERS ADD COLUMN SIGNATURE TEXT(255), STAMP TEXT(255)"
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -514,7 +496,6 @@ Partial Public Class mdiValdavia
         strSQL = "ALTER TABLE FINISH ALTER COLUMN FINISH_DESC TEXT(200)"
 
         Dim cnData As New OleDb.OleDbConnection
-        Dim daData As New OleDb.OleDbDataAdapter
         Dim dtData As New DataTable
         ' enable connection to the database
         cnData.ConnectionString = ValdaviaDBCS
@@ -535,7 +516,6 @@ Partial Public Class mdiValdavia
             strSQL = "ALTER TABLE JOBS ADD COLUMN PRG INTEGER DEFAULT 0"
 
             Dim cnData As New OleDb.OleDbConnection
-            Dim daData As New OleDb.OleDbDataAdapter
             Dim dtData As New DataTable
             ' enable connection to the database
             cnData.ConnectionString = ValdaviaDBCS
@@ -594,7 +574,6 @@ Partial Public Class mdiValdavia
             strSQL = "ALTER TABLE COMPANIES ADD COLUMN ACC_TYPE TEXT(64) "
 
             Dim cnData As New OleDb.OleDbConnection
-            Dim daData As New OleDb.OleDbDataAdapter
             Dim dtData As New DataTable
             ' enable connection to the database
             cnData.ConnectionString = ValdaviaDBCS
@@ -617,7 +596,6 @@ Partial Public Class mdiValdavia
             strSQL = "ALTER TABLE COMPANIES ADD COLUMN C_RISK TEXT(64), C_CAT TEXT(64), C_SCOPE TEXT(255) "
 
             Dim cnData As New OleDb.OleDbConnection
-            Dim daData As New OleDb.OleDbDataAdapter
             Dim dtData As New DataTable
             ' enable connection to the database
             cnData.ConnectionString = ValdaviaDBCS
@@ -644,7 +622,6 @@ Partial Public Class mdiValdavia
             Dim strSQL As String
             strSQL = "SELECT JOB_ID, JIMG FROM REFERENCE_TABLE"
             Dim cnData As New OleDb.OleDbConnection
-            Dim daData As New OleDb.OleDbDataAdapter
             Dim dtData As New DataTable
             ' enable connection to the database
             cnData.ConnectionString = ValdaviaDBCS
@@ -666,7 +643,6 @@ Partial Public Class mdiValdavia
             ' shown.
             strSQL = "ALTER TABLE REFERENCE_TABLE ADD COLUMN JOB_ID INTEGER DEFAULT 0, JIMG INTEGER DEFAULT 0"
             Dim cnData As New OleDb.OleDbConnection
-            Dim daData As New OleDb.OleDbDataAdapter
             Dim dtData As New DataTable
             ' enable connection to the database
             cnData.ConnectionString = ValdaviaDBCS

@@ -90,7 +90,6 @@ Partial Public Class mdiValdavia
     Private Sub CheckRecDate()
         'check sql file - datetime fields
         Dim strSQL2 As String = "SELECT DATE_REC FROM ORDERS "
-        Dim DatDTA As New OleDbDataAdapter
         Dim minTable As New DataTable
         Dim DBConn As New OleDbConnection
         DBConn.ConnectionString = modValdavia.ValdaviaDBCS
@@ -100,7 +99,7 @@ Partial Public Class mdiValdavia
         Try
             ' Retrieve records from the minitable.
 
-            DatDTA = New OleDbDataAdapter(strSQL2, DBConn)
+            Dim DatDTA As New OleDbDataAdapter(strSQL2, DBConn)
 
             DatDTA.Fill(minTable)
 
@@ -127,11 +126,10 @@ Partial Public Class mdiValdavia
         "   "
 
         Dim DBConn As New OleDbConnection
-        Dim DatDTA As New OleDbDataAdapter
         Dim minTable As New DataTable
 
         DBConn.ConnectionString = modValdavia.ValdaviaDBCS
-        DatDTA = New OleDbDataAdapter(strSQL, DBConn)
+        Dim DatDTA As New OleDbDataAdapter(strSQL, DBConn)
         ' Fill is used to run the UPDATE; the table stays empty. Moved rows no longer have
         ' REF_TYPE 'PRODUCT DATA', so a rerun changes nothing further.
         DatDTA.Fill(minTable)    'fill table containing latest results from query.
@@ -160,12 +158,11 @@ Partial Public Class mdiValdavia
     Private Sub FirstSysChk()
         ' WorkstationID is 0 if never assigned, which looks up ID=0.
         Dim strSQL As String = "SELECT REF_VALUE FROM REFERENCE_TABLE WHERE ID=" & WorkstationID
-        Dim DatDTA As New OleDbDataAdapter
         Dim minTable As New DataTable
         Dim DBConn As New OleDbConnection
         DBConn.ConnectionString = modValdavia.ValdaviaDBCS
         DBConn.Open()
-        DatDTA = New OleDbDataAdapter(strSQL, DBConn)
+        Dim DatDTA As New OleDbDataAdapter(strSQL, DBConn)
         DatDTA.Fill(minTable)
         If minTable.Rows.Count > 0 Then
             ' A REF_VALUE of 0 marks the first-off check as not yet run; only the first row is
@@ -173,7 +170,7 @@ Partial Public Class mdiValdavia
             If minTable.Rows(0)(0) = 0 Then
                 'This is First Check
                 If MsgBox("There is a 'first off' System Check available for this workstation." & vbNewLine &
-                          "Do you want to run it now?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Environment.MachineName.ToString & " SysChk") = MsgBoxResult.Yes Then
+                          "Do you want to run it now?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Environment.MachineName & " SysChk") = MsgBoxResult.Yes Then
                     frmPerformance.MdiParent = Me
                     frmPerformance.Show()
                 End If
@@ -365,7 +362,6 @@ Partial Public Class mdiValdavia
     Private Sub CheckDuplicateSpec()
         'delete duplicate spec records
         Dim strSQL2 As String = "SELECT ID, SPECIFICATION FROM SPECIFICATIONS WHERE REC_ID=0"
-        Dim DatDTA As New OleDbDataAdapter
         Dim minTable As New DataTable
         Dim DBConn As New OleDbConnection
 
@@ -374,7 +370,7 @@ Partial Public Class mdiValdavia
         'open database connection
         DBConn.ConnectionString = modValdavia.ValdaviaDBCS
         DBConn.Open()
-        DatDTA = New OleDbDataAdapter(strSQL2, DBConn)
+        Dim DatDTA As New OleDbDataAdapter(strSQL2, DBConn)
         DatDTA.Fill(minTable)    'fill table containing latest results from query.
 
         ' Zero or one template row needs no clean-up. The kept row is whichever the query returns
@@ -398,13 +394,12 @@ Partial Public Class mdiValdavia
     Private Sub GetAccountsPassword()
 
         Dim strSQL As String = "SELECT ACCOUNTS_PASSWORD FROM SETTINGS WHERE ID=1"
-        Dim DatDTA As New OleDbDataAdapter
         Dim minTable As New DataTable
         Dim DBConn As New OleDbConnection
         DBConn.ConnectionString = modValdavia.ValdaviaDBCS
         DBConn.Open()
 
-        DatDTA = New OleDbDataAdapter(strSQL, DBConn)
+        Dim DatDTA As New OleDbDataAdapter(strSQL, DBConn)
         DatDTA.Fill(minTable)    'fill table containing latest results from query.
 
         If minTable.Rows.Count > 0 Then
