@@ -292,8 +292,6 @@ Partial Public Class frmChemical
 
 
 NextReportLine:
-        sr.Close()
-        sr.Dispose()
         End Using
 
         ' The whole report always fits one page.

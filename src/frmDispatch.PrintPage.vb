@@ -701,8 +701,6 @@ Partial Public Class frmDispatch
             sr.Dispose()
         End Try
 ExitProc:
-        sr.Close()
-        sr.Dispose()
         ' Pages, not the row count, decides when printing stops. The reset lets the next print or
         ' preview start again at page 1 and row 1.
         If Page = Pages Then

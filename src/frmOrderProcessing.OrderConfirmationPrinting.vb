@@ -617,8 +617,6 @@ Partial Public Class frmOrderProcessing
             End Select
         Loop
 
-        sr.Close()
-        sr.Dispose()
         BoldFont.Dispose()
 
         ' On the last page the paging fields go back to their start values, so the next print run

@@ -70,7 +70,6 @@ Partial Public Class frmPrint
 	Private Sub PrintJobcards()
 
 		DocumentType = OutPutFile(2)
-		GetPrinterSettings()
 		Jobcards = True
 		Certificates = False
 		DeliveryNotes = False
