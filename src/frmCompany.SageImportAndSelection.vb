@@ -44,23 +44,23 @@ Partial Public Class frmCompany
                     ' stay in the same order as the column list above.
                     With DPAdapter.SelectCommand.Parameters
                         .AddWithValue("?", dgvCTA.Rows(S1).Cells(1).Value + "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(2).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(3).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(4).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(5).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(6).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(7).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(8).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(9).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(10).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(11).Value, "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(2).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(3).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(4).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(5).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(6).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(7).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(8).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(9).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(10).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(11).Value & "", "'", "") & "")
                         ' The accounts address fields take the main address cells 3 to 7 again, so
                         ' an imported company starts with both addresses the same.
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(3).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(4).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(5).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(6).Value, "'", "") & "")
-                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(7).Value, "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(3).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(4).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(5).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(6).Value & "", "'", "") & "")
+                        .AddWithValue("?", Replace(dgvCTA.Rows(S1).Cells(7).Value & "", "'", "") & "")
                         ' Cell 13 goes to CREDIT_LIMIT and cell 12 to BALANCE, the reverse of the
                         ' grid order.
                         .AddWithValue("?", dgvCTA.Rows(S1).Cells(13).Value)
@@ -74,7 +74,7 @@ Partial Public Class frmCompany
                     ' not use up a REC_ID and the next row gets this value.
                     CoyRecID += 1
                 Catch ex As Exception
-
+                    MessageBox.Show("Account " & dgvCTA.Rows(S1).Cells(1).Value & " was not imported." & vbCrLf & ex.Message, "There is a problem importing customers")
                 End Try
 
             End If

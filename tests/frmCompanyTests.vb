@@ -295,6 +295,34 @@ Public Class frmCompanyTests
     End Sub
 
     <Fact>
+    Public Sub ASageCustomerWithoutAnAddressIsImported()
+        Dim dir As String = NewDatabase()
+        Dim sage As String = dir & "/sage.db"
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & sage)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "CREATE TABLE SALES_LEDGER (ACCOUNT_REF VARCHAR(8), NAME VARCHAR(60), ADDRESS_1 VARCHAR(60), ADDRESS_2 VARCHAR(60), ADDRESS_3 VARCHAR(60), ADDRESS_4 VARCHAR(60), ADDRESS_5 VARCHAR(60), TELEPHONE VARCHAR(30), FAX VARCHAR(30), E_MAIL VARCHAR(255), WEB_ADDRESS VARCHAR(255), BALANCE DOUBLE, CREDIT_LIMIT DOUBLE);" &
+                    "INSERT INTO SALES_LEDGER (ACCOUNT_REF, NAME, BALANCE, CREDIT_LIMIT) VALUES ('NEW01', 'New Anodisers', 0, 500)"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        CoyType = "CUSTOMER" : AddCompanyTo = "" : DlbClkCustomer = 0 : Login = False
+        SageDSN = "Driver=SQLite3;Database=" & sage : SageDSNInstalled = True
+        Dim f As New frmCompany
+        f.Show()
+        Pump()
+        f.tabCompany.SelectedTab = f.tabSageTransfer
+        ' The ledger account's address fields are empty (null): it comes in with a blank address.
+        Answer()
+        f.btnAddSageCustomers.PerformClick()
+        Assert.Empty(Messages)
+        Dim c = Query("SELECT COMPANY_NAME, MAIN_ADD1, ACC_TOWN FROM COMPANIES WHERE ACC_REF='NEW01'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(New Object() {"New Anodisers", "", ""}, c.ItemArray)
+        f.Dispose()
+        SageDSN = "" : SageDSNInstalled = False
+    End Sub
+
+    <Fact>
     Public Sub TheAnalysisReportIsSetForTheCompany()
         Dim f = NewCompany()
         Assert.False(f.btnReport.Enabled)
@@ -371,6 +399,32 @@ Public Class frmCompanyTests
         Assert.Equal(3, lines.Length)
         Assert.StartsWith("Company,Acc No,Terms,Stop,", lines(0))
         Assert.StartsWith("Brass Works,BRAS01,,1,", lines(2))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub NotesOnSeveralLinesStayInTheirCompanysCSVRecord()
+        Dim f = NewCompany()
+        Query("UPDATE COMPANIES SET NOTES=? WHERE ACC_REF='ACME01'", "Call first" & vbCrLf & "Gate 2")
+        Dim csv As String = LocalPath & "customers.csv"
+        Dim saver As New Timer With {.Interval = 200}
+        AddHandler saver.Tick, Sub()
+                                   For Each d As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If d.Visible AndAlso d.GetType().Name = "DialogForm" Then
+                                           saver.Stop()
+                                           d.Controls.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".csv")).Text = csv
+                                           d.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        saver.Start()
+        Answer(DialogResult.No)
+        f.btnCSV.PerformClick()
+        Pump()
+        Dim lines = File.ReadAllLines(csv)
+        Assert.Equal(3, lines.Length)
+        Assert.EndsWith(",Call first Gate 2", lines(1))
+        Assert.StartsWith("Brass Works,BRAS01,", lines(2))
         f.Dispose()
     End Sub
 
