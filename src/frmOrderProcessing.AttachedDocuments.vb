@@ -11,6 +11,8 @@ Partial Public Class frmOrderProcessing
 		' ServerPath ends with "\"; the dialog gives the file name with this system's separator ("/" under Mono).
 		Dim Server As String = ServerPath.Replace("\"c, IO.Path.DirectorySeparatorChar)
 		filAttachedDocuments.InitialDirectory = Server
+		' A cancelled dialog keeps the name it was given, so it starts with none.
+		filAttachedDocuments.FileName = ""
 		filAttachedDocuments.ShowDialog()
 		If filAttachedDocuments.FileName <> "" Then   '  Check file name
 			' Only files under ServerPath are accepted, because just the part of the path after
@@ -109,6 +111,8 @@ Partial Public Class frmOrderProcessing
 		' ServerPath ends with "\"; the dialog gives the file name with this system's separator ("/" under Mono).
 		Dim Server As String = ServerPath.Replace("\"c, IO.Path.DirectorySeparatorChar)
 		filAttachedDocuments.InitialDirectory = Server
+		' A cancelled dialog keeps the name it was given, so it starts with none.
+		filAttachedDocuments.FileName = ""
 		filAttachedDocuments.ShowDialog()
 		If filAttachedDocuments.FileName <> "" Then   '  Check file name
 			If InStr(filAttachedDocuments.FileName, Server) = 0 Then
@@ -418,12 +422,12 @@ Partial Public Class frmOrderProcessing
 		Else
 			If radAttPart.Checked = True Then
 				SQL = "UPDATE REFERENCE_TABLE " & "SET REF_FILE=?, REF_PATH=?, DOC_TYPE=?," &
-					  " NOTES=?, JOB_ID=0, PART_ID=" & PartRecID & ", JIMG=" & Img & ", ATTCODE='PART'" &
+					  " NOTES=?, JOB_ID=0, REC_ID=0, PART_ID=" & PartRecID & ", JIMG=" & Img & ", ATTCODE='PART'" &
 					  " WHERE ID=" & DocumentID
 			End If
 			If radAttJob.Checked = True Then
 				SQL = "UPDATE REFERENCE_TABLE " & "SET REF_FILE=?, REF_PATH=?, DOC_TYPE=?," &
-					  " NOTES=?, PART_ID=0, JOB_ID=" & JobRecID & ", JIMG=" & Img & ", ATTCODE='JOB'" &
+					  " NOTES=?, PART_ID=0, REC_ID=0, JOB_ID=" & JobRecID & ", JIMG=" & Img & ", ATTCODE='JOB'" &
 					  " WHERE ID=" & DocumentID
 			End If
 			If radPO.Checked = True Then

@@ -416,8 +416,8 @@ Partial Public Class frmOrderProcessing
                             ThisX2 = Val(Mid(ThisLine, 2, 3))
                             ThisY2 = Val(Mid(ThisLine, 6, 3))
 
+                            ' PDFOffset shifts the picture's X only; the width is used as written.
                             ThisX = ThisX + PDFOffset
-                            ThisX2 = ThisX2 + PDFOffset
 
                             'Adjust image height to aspect ratio if flag set
 
@@ -1215,8 +1215,8 @@ Partial Public Class frmOrderProcessing
                         ThisX2 = Val(Mid(ThisLine, 2, 3))
                         ThisY2 = Val(Mid(ThisLine, 6, 3))
 
+                        ' PDFOffset shifts the box's X only; the width is used as written.
                         ThisX = ThisX + PDFOffset
-                        ThisX2 = ThisX2 + PDFOffset
 
                         ev.Graphics.DrawRectangle(MyPen, ThisX * printScale, ThisY * printScale, ThisX2 * printScale, ThisY2 * printScale)
                         MyPen.Dispose()
@@ -1900,7 +1900,7 @@ Partial Public Class frmOrderProcessing
                                     If InStr(borderStyleLine, "LINE") Then
 
                                         MyPen = New System.Drawing.Pen(PenColor, PenSize)
-                                        ev.Graphics.DrawLine(MyPen, borderLeftX * printScale, TempListY * printScale, borderExtent * printScale, ThisY2 * printScale)
+                                        ev.Graphics.DrawLine(MyPen, borderLeftX * printScale, TempListY * printScale, borderExtent * printScale, TempListY * printScale)
                                         MyPen.Dispose()
 
                                     End If

@@ -1035,4 +1035,87 @@ Public Class frmOrderProcessingTests
         Assert.Equal({"drawing1.pdf", "Docs/Old/"}, {f.txtDocument.Text, f.txtDocumentPath.Text})
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ACancelledFileDialogAttachesNoFile()
+        Seed()
+        Dim f = OpenOrders()
+        Directory.CreateDirectory(ServerPath & "Docs")
+        File.WriteAllText(ServerPath & "Docs/drawing.pdf", "%PDF")
+        FillBookIn(f, "PO-1", "20")
+        f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
+        ChooseInDialog(f.filAttachedDocuments, ServerPath & "Docs/drawing.pdf")
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal("drawing.pdf", f.txtDocument.Text)
+        ' The next time the user closes the dialog with Cancel.
+        WhenShown("DialogForm", Sub(d) d.DialogResult = DialogResult.Cancel)
+        f.btnAttachNewDocument.PerformClick()
+        Assert.Equal({"", ""}, {f.txtDocument.Text, f.txtDocumentPath.Text})
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderDocumentMovedToThePartIsNoLongerTheOrders()
+        Seed()
+        Dim f = OpenOrders()
+        OpenJob(f, BookIn(f))
+        f.tabBookInOut.SelectTab(1)
+        f.btnEditJob.PerformClick()
+        f.tabJobDetails.SelectTab(f.tabAttachedDocuments)
+        f.pnlAttachedDocuments.Visible = True
+        f.txtDocument.Text = "order.pdf" : f.txtDocumentPath.Text = "Docs\"
+        f.radPO.Checked = True
+        Answer(DialogResult.Yes)
+        f.btnAddUpdateDocument.PerformClick()
+        Pump(300)
+        Fire(f.dgvAttachedDocuments, "Click")
+        Assert.True(f.radPO.Checked)
+        f.btnEditDocument.PerformClick()
+        f.radAttPart.Checked = True
+        Answer(DialogResult.Yes)
+        f.btnAddUpdateDocument.PerformClick()
+        Pump(300)
+        Assert.Equal({"PART", "1", "0"}, Query("SELECT ATTCODE, PART_ID, REC_ID FROM REFERENCE_TABLE").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Fire(f.dgvAttachedDocuments, "Click")
+        Assert.True(f.radAttPart.Checked)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheJobCardsBoxAndItemLinesAreDrawnWhereTheTemplatePutsThem()
+        Seed()
+        Dim f = OpenOrders()
+        BookIn(f)
+        ' A box 100 wide at X 10, and a line from X 20 to 180 over each process; the PDF offset
+        ' moves the box and the start of the line 20 to the right.
+        Dim dir As String = LocalPath & "Layout/"
+        Directory.CreateDirectory(dir)
+        File.WriteAllLines(dir & "JobSheet.dXof", {"BOX (1)", "X010Y010", "X100Y030", "OPER.PROCESS [10]", "X020Y100", "LINE (1)", "X020", "X180", "ENDF"})
+        DPXOutputPath = dir
+        PDFOffset = 20
+        Dim page As Bitmap = Nothing, paperWidth As Integer = 0
+        WhenShown("PrintPreviewDialog", Sub(d)
+                                            Pump(1000)
+                                            Dim ppc = CType(d, PrintPreviewDialog).PrintPreviewControl
+                                            Dim infos = CType(ppc.GetType().GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ppc), Printing.PreviewPageInfo())
+                                            page = New Bitmap(infos(0).Image)
+                                            paperWidth = ppc.Document.DefaultPageSettings.PaperSize.Width
+                                            d.Close()
+                                        End Sub)
+        f.chkPrintPreview.Checked = True
+        Answer()
+        f.btnPrintJobSheet.PerformClick()
+        Pump()
+        PDFOffset = 0
+        Assert.Empty(Messages)
+        ' One template unit in pixels, and the dark pixels of each row from top to bottom.
+        Dim u As Double = 3.95 * page.Width / paperWidth
+        Dim dark = Enumerable.Range(0, page.Height).Select(Function(y) Enumerable.Range(0, page.Width).Where(Function(x) page.GetPixel(x, y).GetBrightness() < 0.5).ToList()).ToList()
+        ' The box spans X 30 to 130.
+        Dim boxRight = Enumerable.Range(CInt(5 * u), CInt(40 * u)).Where(Function(y) dark(y).Count > 0).Max(Function(y) dark(y).Max())
+        Assert.InRange(boxRight / u, 125, 135)
+        ' The line over the first process lies across the page at Y 98, from X 40 to 180.
+        Assert.InRange(Enumerable.Range(CInt(95 * u), CInt(6 * u)).Max(Function(y) dark(y).Count) / u, 130, 145)
+        f.Dispose()
+    End Sub
 End Class
