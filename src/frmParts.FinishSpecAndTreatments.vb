@@ -243,13 +243,13 @@ Partial Public Class frmParts
         ' Chooses the target from the box that last lost focus.
         Select Case SelectFromList
             Case "FINISH"
+                ' The list row is read before the specification is cleared, because a lookup
+                ' rerun by either text change clears the list.
+                txtFinish.Text = lstRecList2.Text
                 ' Specifications are filtered by FINISH_ID, so a new finish clears the old
                 ' specification.
                 txtSpecification.Text = ""
                 SpecRecID = 0
-                ' The list row is read before this assignment, because a lookup rerun by the text
-                ' change clears the list.
-                txtFinish.Text = lstRecList2.Text
                 Call GetFinishRecID()
                 ' Pink marks text that matches no finish record.
                 If FinishRecID = 0 And txtFinish.Text <> "" Then

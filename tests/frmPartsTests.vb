@@ -267,6 +267,19 @@ Public Class frmPartsTests
     End Sub
 
     <Fact>
+    Public Sub PickingAFinishOverASpecificationKeepsThePickedFinish()
+        Seed()
+        Dim f = OpenParts()
+        f.tabParts.SelectTab(2)
+        TypeAndPick(f.txtFinish, "ANOD", f.lstRecList2)
+        TypeAndPick(f.txtSpecification, "DEF", f.lstRecList2)
+        TypeAndPick(f.txtFinish, "SULPH", f.lstRecList2)
+        Assert.Equal({"ANODISE SULPHURIC ANODISE", ""}, {f.txtFinish.Text, f.txtSpecification.Text})
+        Assert.Equal(Color.White, f.txtFinish.BackColor)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ContractReviewIsStoredAndReadBackPerPart()
         Seed()
         Dim f = OpenParts()
