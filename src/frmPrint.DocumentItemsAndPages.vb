@@ -128,7 +128,7 @@ Partial Public Class frmPrint
         Dim TotalPrice As Single
 
         ' Column 26 of the invoice grid picks the query. MISC INVOICE, CREDIT NOTE and any other
-        ' value leave SqlString empty.
+        ' value leave SqlString empty and load no items.
         InvoiceType = dgvInvoices.Rows(Row).Cells(26).Value
 
         Select Case InvoiceType
@@ -196,7 +196,7 @@ Partial Public Class frmPrint
 
         SqlDataAdapt = New OleDbDataAdapter(SqlString, MyDataConnection)
 
-        SqlDataAdapt.Fill(ResultTable)
+        If SqlString <> "" Then SqlDataAdapt.Fill(ResultTable)
 
         Dim MinCharge As Short
 

@@ -11,7 +11,7 @@ Partial Public Class frmPrint
         ItemType = ""
 
         ' Row must point at the chosen invoice in dgvEmails; its column 26 holds the invoice kind
-        ' that picks the query.
+        ' that picks the query. A kind with no query here loads no items.
         InvoiceType = dgvEmails.Rows(Row).Cells(26).Value
 
         Select Case InvoiceType
@@ -73,7 +73,7 @@ Partial Public Class frmPrint
         ' OleDb binds ? placeholders by position, so the parameter name is not used; the id comes
         ' from column 0 of the chosen invoice row.
         oleDbDataAdapter.SelectCommand.Parameters.AddWithValue("INVOICE_ID", CLng(dgvEmails.Rows(Row).Cells(0).Value))
-        oleDbDataAdapter.Fill(ResultTable)
+        If sSQL <> "" Then oleDbDataAdapter.Fill(ResultTable)
         Dim iCount As Integer
 
         For iCount = 0 To ResultTable.Rows.Count - 1

@@ -121,6 +121,27 @@ Public Class frmPrintTests
         inv.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub PrintsAndEmailsAMachineInvoiceThatHasNoItems()
+        Dim f = NewPrint()
+        Query("INSERT INTO INVOICES (REC_ID, INV_NO, COY_ID, INV_TYPE, EMAIL, PRINTED) VALUES (2, 2, 1, 'MACHINE INVOICE', 0, 0)")
+        Query("INSERT INTO INVOICES (REC_ID, INV_NO, COY_ID, INV_TYPE, EMAIL, PRINTED) VALUES (3, 3, 2, 'MACHINE INVOICE', 1, 10)")
+        f.tmrRefresh.Interval = 100
+        Pump(300)
+        Assert.Equal({"Print 2 invoices", "Email 1 invoices"}, {f.chkPrintInvoices.Text, f.chkEmailInvoices.Text})
+        f.chkEmailInvoices.Checked = True
+        f.tmrStartEmail.Interval = 100 : f.tmrEmail.Interval = 100 : f.tmrSendEmail.Interval = 500
+        Answer()
+        f.btnPrint.PerformClick()
+        For i As Integer = 1 To 100
+            If f.lblEmailing.Text = "" Then Exit For
+            Pump(100)
+        Next
+        Assert.Equal("1,1,11", Printed("INVOICES"))
+        Assert.Empty(Messages)
+        f.Dispose()
+    End Sub
+
     Private Function MailWith(ByVal Text As String) As String
         Dim MailDir As String = If(Environment.GetEnvironmentVariable("VALDAVIA_MAIL_DIR"), "/tmp/valdavia-mail")
         For i As Integer = 1 To 50
