@@ -211,6 +211,7 @@ Partial Public Class frmDispatch
                 End If
                 If InStr(UCase(ReadString), "LANDSCAPE") <> 0 Then PageOrientation = "Landscape"
                 If InStr(UCase(ReadString), "PORTRAIT") <> 0 Then
+                    PageOrientation = "Portrait"
                 End If
             End If
             If Mid(UCase(ReadString), 1, 4) = "RECO" Then

@@ -510,9 +510,9 @@ Partial Public Class frmInvoice
                         strS = Replace(strS, "}", "")
                         PrinterTray = strS
                     End If
-                    ' Only LANDSCAPE changes PageOrientation here.
                     If InStr(UCase(strS), "LANDSCAPE") Then PageOrientation = "Landscape"
                     If InStr(UCase(strS), "PORTRAIT") Then
+                        PageOrientation = "Portrait"
                     End If
                 End If
                 ' A line starting RECO gives the lines per page from the brackets, for example

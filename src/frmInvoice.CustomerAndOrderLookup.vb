@@ -30,9 +30,9 @@ Partial Public Class frmInvoice
         Dim TotalInvoiceValue As Single
 
         ' An aggregate without GROUP BY always returns exactly one row, so Rows(0) exists even
-        ' when no job matches.
+        ' when no job matches. The SUM is then a database null, which leaves the value at 0.
         JobCount = CInt(DRAdoDataTable.Rows(0).Item(0))
-        TotalInvoiceValue = CSng(DRAdoDataTable.Rows(0).Item(1))
+        If DRAdoDataTable.Rows(0).Item(1) IsNot DBNull.Value Then TotalInvoiceValue = CSng(DRAdoDataTable.Rows(0).Item(1))
         DRAdoDataConnect.Close()
         DRAdoDataConnect.Dispose()
         lblMultiInvoiceTotal.Text = JobCount & " jobs ready for invoicing at a value of " & Format(TotalInvoiceValue, "0.00")

@@ -156,6 +156,24 @@ Public Class frmDispatchTests
     End Sub
 
     <Fact>
+    Public Sub APortraitTemplateReadAfterALandscapeOnePreviewsPortrait()
+        Dim f = NewDispatch()
+        PickCustomer(f, "Acme Engineering")
+        Tick(f, "101/1")
+        f.chkPrintPreview.Checked = True
+        Dim portrait As String = File.ReadAllText(DPXOutputPath & "DeliveryNote.dXof")
+        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", portrait.Replace("PRINTER PORTRAIT", "PRINTER LANDSCAPE"))
+        f.btnPrint.PerformClick()
+        Pump()
+        Assert.True(ObmeRen.My.MyProject.Forms.frmPrintPreview.docToPrint.DefaultPageSettings.Landscape)
+        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", portrait)
+        f.btnPrint.PerformClick()
+        Pump()
+        Assert.False(ObmeRen.My.MyProject.Forms.frmPrintPreview.docToPrint.DefaultPageSettings.Landscape)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub EmailsTheNoteAsAPdfToTheDispatchContacts()
         Dim f = NewDispatch()
         SaveAcmeNote(f)

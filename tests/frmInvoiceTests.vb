@@ -509,6 +509,19 @@ Public Class frmInvoiceTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub TheMultiInvoiceTotalFallsToNoneWhenNoJobIsLeftReady()
+        Dim f = NewInvoice()
+        f.tabInvoicing.SelectedTab = f.tabMultiInvoice
+        Pump()
+        Assert.Equal("2 jobs ready for invoicing at a value of 75.00", f.lblMultiInvoiceTotal.Text)
+        Query("UPDATE JOBS SET INVOICE_ID=1")
+        f.btnGetMICustomers.PerformClick()
+        Assert.Equal("0 jobs ready for invoicing at a value of 0.00", f.lblMultiInvoiceTotal.Text)
+        Assert.False(f.btnInvoiceSelected.Enabled)
+        f.Dispose()
+    End Sub
+
     ''' <summary>
     ''' The dark pixels a preview control drew on its first page between the lines table's
     ''' heading box and the next rule across the page: the invoice's lines.
