@@ -121,6 +121,7 @@ Partial Public Class frmQuality
         If dt.Rows.Count > 0 Then
             ' Several companies may share a name; only the first is used.
             NCRCoyID = dt.Rows(0).Item(0) 'Get first customer ID found
+            btnFindPart.Enabled = True
             If radCust.Checked = True Then
                 btnFindPart.Visible = True
             Else

@@ -254,7 +254,6 @@ Partial Public Class frmStockSupplies
         txtDeliveryNoteNo.Text = ""
     End Sub
     Private Sub GetDeptRecID()
-        cboDept.Items.Clear()
         Dim SQL As String
 
         ' This matches the same DEPT plus NOTES text GetDepts lists, ignoring case. No match gives

@@ -235,8 +235,8 @@ Partial Public Class frmStockSupplies
 
         If dt.Rows.Count > 0 Then
             dgvOrders.DataSource = dt
-            ' Row 0 is the newest order line because of ORDER BY I.ID DESC. Its STOCKED value is
-            ' later used as a STOCK_TRANSACTIONS ID by GetStockedDetail.
+            ' Row 0 is the newest order line because of ORDER BY I.ID DESC. Its ID is later used
+            ' by GetStockedDetail to find the stock transaction that booked it in.
             LastOrderStocked = dt.Rows(0).Item(5)
             lblReOrder.Text = "Item last ordered " & dt.Rows(0).Item(2) & " (PO No.: " & dt.Rows(0).Item(1) & ")" & " order placed by " & (dt.Rows(0).Item(4) + "") & " qty ordered=" & dt.Rows(0).Item(3)
             dgvOrders.Columns(0).Visible = False
@@ -266,7 +266,7 @@ Partial Public Class frmStockSupplies
             pnlOrders.Visible = False
         End If
         If LastOrderStocked > 0 Then
-            GetStockedDetail()
+            GetStockedDetail(dt.Rows(0).Item(0))
         End If
         ' Both conditions must hold. For example, min 10 with quantity 4 flags only if the newest
         ' line's STOCKED is above 0. Val of an empty box is 0.
@@ -279,8 +279,8 @@ Partial Public Class frmStockSupplies
 
     End Sub
 
-    Private Sub GetStockedDetail()
-        Dim SQLString As String = "SELECT STOCK_DATE, USERNAME FROM STOCK_TRANSACTIONS WHERE ID=" & LastOrderStocked
+    Private Sub GetStockedDetail(ByVal OrderLineID As Integer)
+        Dim SQLString As String = "SELECT STOCK_DATE, USERNAME FROM STOCK_TRANSACTIONS WHERE ORDER_ITEM_ID=?"
 
         Dim cn As OleDbConnection = New OleDbConnection
         Dim dt As DataTable = New DataTable
@@ -288,6 +288,7 @@ Partial Public Class frmStockSupplies
         cn.ConnectionString = ValdaviaDBCS
 
         Dim da As New OleDbDataAdapter(SQLString, cn)
+        da.SelectCommand.Parameters.AddWithValue("?", OrderLineID)
         da.Fill(dt)
 
         If dt.Rows.Count > 0 Then

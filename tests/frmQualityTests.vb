@@ -412,6 +412,18 @@ Public Class frmQualityTests
     End Sub
 
     <Fact>
+    Public Sub AfterPickingACustomerItsPartsCanBeSearched()
+        Dim f = NewQuality()
+        PickCompany(f, "ACME")
+        f.btnFindPart.PerformClick()
+        f.txtFind.Text = "BRA"
+        f.lstFind.SelectedIndex = 0
+        Raise(f.lstFind, "OnClick", EventArgs.Empty)
+        Assert.Equal("P100 BRACKET", f.txtNCRPart.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ASupplierNcrIsRecordedAgainstTheSupplier()
         Dim f = NewQuality()
         f.radSupp.Checked = True

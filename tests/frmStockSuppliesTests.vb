@@ -112,6 +112,22 @@ Public Class frmStockSuppliesTests
     End Sub
 
     <Fact>
+    Public Sub AfterAnUnknownDepartmentTheListStillOffersTheDepartments()
+        Dim f = OpenWithProduct()
+        ClickCell(f.dgvStockLevel, 0, 2)
+        f.btnRemoveStock.PerformClick()
+        f.txtQtyInOut.Text = "1"
+        f.cboDept.Text = "STORES"
+        Answer()
+        f.btnAmendStock.PerformClick()
+        Assert.Equal({"Department not recognised!"}, Messages)
+        f.cboDept.SelectedIndex = 0
+        f.btnAmendStock.PerformClick()
+        Assert.Equal("1|1", Row("SELECT QTY_OUT, DEPT_ID FROM STOCK_TRANSACTIONS WHERE QTY_OUT>0"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub SaveTheEditedStockGrid()
         Dim f = OpenWithProduct()
         ClickCell(f.dgvStockLevel, 0, 2)
@@ -152,6 +168,16 @@ Public Class frmStockSuppliesTests
         Assert.Equal("B9|6|DN-77", Row("SELECT BATCH_NO, QTY_IN, DELIVERY FROM STOCK_TRANSACTIONS"))
         Assert.Equal("DN-77", Value("SELECT ORDER_NO FROM ORDERS"))
         Assert.Equal(0, f.dgvUnbookedIn.Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheNewestOrderLineShowsTheTransactionThatBookedItIn()
+        Dim f = OpenOnOrder()
+        Query("INSERT INTO STOCK_TRANSACTIONS (ID, STOCK_DATE, PRODUCT_ID, QTY_IN, USERNAME, ORDER_ITEM_ID) VALUES (3, '2026-01-07 00:00:00', 42, 4, 'ANNE', 1), (4, '2026-02-01 00:00:00', 42, 1, 'BEN', 0)")
+        f.tabStockSupplies.SelectedTab = f.tabProductStock
+        ClickCell(f.dgvStockLevel, 0, 2)
+        Assert.Contains(" by ANNE", f.lblReOrder.Text)
         f.Dispose()
     End Sub
 
