@@ -35,7 +35,7 @@ Partial Public Class frmCompany
                     ' Access date literals need the # delimiters and month-first order whatever
                     ' the machine's locale, so keep the MM/dd/yyyy pattern.
                     SQL += " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?," &
-                       " #" & Format(Now(), "MM/dd/yyyy HH:mm") & "#," &
+                       " #" & Format(Now(), "MM\/dd\/yyyy HH:mm") & "#," &
                        "'CUSTOMER'," &
                        "" & CoyRecID & ")"
 

@@ -256,10 +256,10 @@ Partial Public Class frmInvoice
             strSQLStatement =
           "UPDATE PARTS P " &
           "SET P.OLD_PRICE = P.PRICE, " &
-          "    P.PRICE_CHANGED = #" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, " &
+          "    P.PRICE_CHANGED = #" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, " &
           "    P.PRICE = ROUND(P.PRICE * " & pv & ", " & Rn & ") " &
           "WHERE P.PRICE IS NOT NULL " &
-          "  AND (P.PRICE_CHANGED IS NULL OR P.PRICE_CHANGED <= #" & Format(ageDate, "MM/dd/yyyy HH:mm:ss") & "#) " &
+          "  AND (P.PRICE_CHANGED IS NULL OR P.PRICE_CHANGED <= #" & Format(ageDate, "MM\/dd\/yyyy HH:mm:ss") & "#) " &
           "  AND EXISTS ( " &
           "      SELECT 1 " &
           "      FROM JOBS J " &
@@ -270,7 +270,7 @@ Partial Public Class frmInvoice
             strSQLStatement =
           "UPDATE PARTS P " &
           "SET P.OLD_PRICE = P.PRICE, " &
-          "    P.PRICE_CHANGED = #" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, " &
+          "    P.PRICE_CHANGED = #" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, " &
           "    P.PRICE = ROUND(P.PRICE * " & pv & ", " & Rn & ") " &
           "WHERE P.PRICE IS NOT NULL " &
           "  AND EXISTS ( " &

@@ -182,10 +182,10 @@ Partial Public Class frmInvoice
         Revert = cboRevertPrices.Text
         ' Jet date literals between # are read month-first, hence the MM/dd/yyyy format. The stamp
         ' is matched to the second.
-        strSQL = "SELECT P.ID, P.PART_NO AS 'Part No', P.PART_NAME AS 'Name', FORMAT(P.PRICE,'0.00##') AS 'Price', P.LAST_PROCESSED AS 'Last Processed', P.PRICE_CHANGED AS 'Last Price Change', FORMAT(P.OLD_PRICE,'0.00##') AS 'Old Price', C.COMPANY_NAME as 'Customer' FROM PARTS P, COMPANIES C WHERE C.COMPANY_TYPE='CUSTOMER' AND P.COY_ID=C.REC_ID AND P.PRICE>0   AND PRICE_CHANGED=#" & Format(Revert, "MM/dd/yyyy HH:mm:ss") & "# "
+        strSQL = "SELECT P.ID, P.PART_NO AS 'Part No', P.PART_NAME AS 'Name', FORMAT(P.PRICE,'0.00##') AS 'Price', P.LAST_PROCESSED AS 'Last Processed', P.PRICE_CHANGED AS 'Last Price Change', FORMAT(P.OLD_PRICE,'0.00##') AS 'Old Price', C.COMPANY_NAME as 'Customer' FROM PARTS P, COMPANIES C WHERE C.COMPANY_TYPE='CUSTOMER' AND P.COY_ID=C.REC_ID AND P.PRICE>0   AND PRICE_CHANGED=#" & Format(Revert, "MM\/dd\/yyyy HH:mm:ss") & "# "
         ' Universal parts have COY_ID=0 and no COMPANIES row to join, so they need their own UNION
         ' branch with a fixed customer label.
-        strSQL = strSQL & " UNION SELECT P.ID, P.PART_NO AS 'Part No', P.PART_NAME AS 'Name', FORMAT(P.PRICE,'0.00##') AS 'Price', P.LAST_PROCESSED AS 'Last Processed', P.PRICE_CHANGED AS 'Last Price Change', FORMAT(P.OLD_PRICE,'0.00##') AS 'Old Price', 'N/A - Universal part' as 'Customer' FROM PARTS P WHERE  P.COY_ID=0 AND P.PRICE>0   AND PRICE_CHANGED=#" & Format(Revert, "MM/dd/yyyy HH:mm:ss") & "# "
+        strSQL = strSQL & " UNION SELECT P.ID, P.PART_NO AS 'Part No', P.PART_NAME AS 'Name', FORMAT(P.PRICE,'0.00##') AS 'Price', P.LAST_PROCESSED AS 'Last Processed', P.PRICE_CHANGED AS 'Last Price Change', FORMAT(P.OLD_PRICE,'0.00##') AS 'Old Price', 'N/A - Universal part' as 'Customer' FROM PARTS P WHERE  P.COY_ID=0 AND P.PRICE>0   AND PRICE_CHANGED=#" & Format(Revert, "MM\/dd\/yyyy HH:mm:ss") & "# "
         dst = New DataTable
         dst.Rows.Clear()
         cn = New OleDbConnection
@@ -237,7 +237,7 @@ Partial Public Class frmInvoice
         PartDS = PriceChangeDateStamp
         ' Reverting copies OLD_PRICE back and nulls PRICE_CHANGED for every part carrying this
         ' stamp, so the batch no longer appears in GetPriceRevert.
-        strSQL = "UPDATE PARTS Set PRICE=OLD_PRICE, PRICE_CHANGED = null WHERE PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "# "
+        strSQL = "UPDATE PARTS Set PRICE=OLD_PRICE, PRICE_CHANGED = null WHERE PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "# "
         CancelPriceChange = False
         btnCancelPriceChange.Enabled = True
         btnCancelPriceChange.Text = "Cancel"

@@ -644,10 +644,10 @@ Partial Public Class frmInvoice
         strSQL = "INSERT INTO INVOICES (INV_NO, INV_DATE, INV_TYPE, COY_ID,   " &
                  "GOODS_VALUE, INV_VALUE,  INV_VAT, INV_TOTAL, CSV_TRANS, CURR, CONV, TAX_CODE,  " &
                  "DEPT_CODE, TRANS_TYPE, NOM_REF, PAYMENT_DUE, REC_ID, EMAIL, PRINTED) " &
-                  "VALUES(" & InvoiceNo & ", #" & Format(dtpMIDate.Value, "MM/dd/yyyy") & "#, " &
+                  "VALUES(" & InvoiceNo & ", #" & Format(dtpMIDate.Value, "MM\/dd\/yyyy") & "#, " &
                  "'INVOICE', " & MICoyRecID & ", " & MINetVal & ", " & MINetVal & ", " & MIVat & ", " &
                  "" & MITotal & ", 1, ?, " & Val(txtCurrencyConvertionValue.Text) & ", ?, ?, ?, ?, " &
-                 "#" & Format(dtpInvoicePaymentBy.Value, "MM/dd/yyyy") & "#, " & MIInvoiceRecID & "," & intEmailInv & "," & intEmailInv * 10 & ")"
+                 "#" & Format(dtpInvoicePaymentBy.Value, "MM\/dd\/yyyy") & "#, " & MIInvoiceRecID & "," & intEmailInv & "," & intEmailInv * 10 & ")"
 
 
         dadInvoices = New OleDbDataAdapter(strSQL, oleDbConn)
@@ -703,7 +703,7 @@ Partial Public Class frmInvoice
                  "DISSUR, DISSUR_VALUE, INV_VALUE,  INV_VAT, INV_TOTAL, CSV_TRANS, INVOICE_TEXT, CURR, " &
                  "CONV, TAX_CODE,  DEPT_CODE, TRANS_TYPE, NOM_REF, " &
                  "PAYMENT_DUE, NOTES, REC_ID, DITS, EMAIL, PRINTED) " &
-                  "VALUES(" & InvoiceNo & ", #" & Format(dtpInvoiceDate.Value, "MM/dd/yyyy") & "#, " &
+                  "VALUES(" & InvoiceNo & ", #" & Format(dtpInvoiceDate.Value, "MM\/dd\/yyyy") & "#, " &
                  "?, " & CoyRecID & ", " & Val(txtAdditionalValue.Text) & ", " &
                  "?, ?, ?, " &
                  "" & Val(txtDisSur.Text) & ", " & DisSur & ", ?, " &
@@ -711,7 +711,7 @@ Partial Public Class frmInvoice
                  "?, " & Val(txtCurrencyConvertionValue.Text) & ", " &
                   "?, " &
                  "?, ?, ?, " &
-                 "#" & Format(dtpInvoicePaymentBy.Value, "MM/dd/yyyy") & "#, " &
+                 "#" & Format(dtpInvoicePaymentBy.Value, "MM\/dd\/yyyy") & "#, " &
                  "?, " & InvoiceRecId & ", ?," & intEmailInv & "," & intEmailInv * 10 & ")"
 
         dadInvoices = New OleDbDataAdapter(strSQL, oleDbConn)
@@ -760,14 +760,14 @@ Partial Public Class frmInvoice
         ' The WHERE clause matches on INV_TYPE as well as REC_ID. If the stored type differs from
         ' the current InvoiceType, no row changes and no error is raised. INV_NO, COY_ID and
         ' TRANS_TYPE are left as stored.
-        strSQL = "UPDATE INVOICES SET INV_DATE=#" & Format(dtpInvoiceDate.Value, "MM/dd/yyyy") & "#, " &
+        strSQL = "UPDATE INVOICES SET INV_DATE=#" & Format(dtpInvoiceDate.Value, "MM\/dd\/yyyy") & "#, " &
                  "ADD_VALUE=" & Val(txtAdditionalValue.Text) & ", ADD_TEXT=?, " &
                  "GOODS_VALUE=?, PER_DESC=?, " &
                  "PER_VALUE=" & Val(txtDisSur.Text) & ", DISSUR=" & DisSur & ", DISSUR_VALUE=?, " &
                  "INV_VALUE=?, INV_VAT=?, INV_TOTAL=?, " &
                  "INVOICE_TEXT=?, CURR=?, CONV=" & Val(txtCurrencyConvertionValue.Text) & ", " &
                  "TAX_CODE=?, " &
-                 "DEPT_CODE=?, NOM_REF=?, PAYMENT_DUE=#" & Format(dtpInvoicePaymentBy.Value, "MM/dd/yyyy") & "#, NOTES=? " &
+                 "DEPT_CODE=?, NOM_REF=?, PAYMENT_DUE=#" & Format(dtpInvoicePaymentBy.Value, "MM\/dd\/yyyy") & "#, NOTES=? " &
                  " WHERE INV_TYPE=? AND REC_ID=" & InvoiceRecId
 
 

@@ -135,10 +135,10 @@ Partial Public Class frmInvoice
         ' Only parts whose PRICE_CHANGED equals PartDS to the second are listed. Both halves of
         ' the UNION carry this filter, so customer parts and universal parts from the same run
         ' appear together. Access reads #...# date literals month first.
-        sql = sql & " AND PRICE_CHANGED=#" & Format(PartDS, "MM/dd/yyyy HH:mm:ss") & "# "
+        sql = sql & " AND PRICE_CHANGED=#" & Format(PartDS, "MM\/dd\/yyyy HH:mm:ss") & "# "
 
         sql = (sql) & " UNION SELECT P.ID, P.PART_NO AS 'Part No', P.PART_NAME AS 'Name', FORMAT(P.PRICE,'0.00##') AS 'Price', P.LAST_PROCESSED AS 'Last Processed', P.PRICE_CHANGED AS 'Last Price Change', FORMAT(P.OLD_PRICE,'0.00##') AS 'Old Price', 'N/A - Universal part' as 'Customer' FROM PARTS P WHERE  P.COY_ID=0 AND P.PRICE>0  "
-        sql = sql & " AND PRICE_CHANGED=#" & Format(PartDS, "MM/dd/yyyy HH:mm:ss") & "# "
+        sql = sql & " AND PRICE_CHANGED=#" & Format(PartDS, "MM\/dd\/yyyy HH:mm:ss") & "# "
 
 
         ds.Rows.Clear()
@@ -195,7 +195,7 @@ Partial Public Class frmInvoice
                     ' it, so only the price from just before the latest change is kept.
                     sql = "UPDATE PARTS SET OLD_PRICE=PRICE, "
 
-                    sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, "
+                    sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, "
 
                     ' Example: PRICE 12.40, pv 1.05, Rn 2 gives ROUND(13.02, 2) = 13.02. With Rn 0
                     ' the result is 13.
@@ -203,12 +203,12 @@ Partial Public Class frmInvoice
                     ' Parts that were never changed (NULL), or were last changed on or before
                     ' filterdate, are updated. With txtDayAgo at 30, parts changed in the last 30
                     ' days are skipped.
-                    sql = (sql) & " WHERE PRICE IS NOT NULL AND (PRICE_CHANGED IS NULL OR PRICE_CHANGED <= #" & Format(filterdate, "MM/dd/yyyy HH:mm:ss") & "#) AND COY_ID=" & custNum
+                    sql = (sql) & " WHERE PRICE IS NOT NULL AND (PRICE_CHANGED IS NULL OR PRICE_CHANGED <= #" & Format(filterdate, "MM\/dd\/yyyy HH:mm:ss") & "#) AND COY_ID=" & custNum
 
                 Else
                     sql = "UPDATE PARTS SET OLD_PRICE=PRICE, "
 
-                    sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, "
+                    sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, "
 
                     sql = (sql) & " PRICE=ROUND(PRICE*" & pv & "," & Rn & ") "
                     sql = (sql) & " WHERE PRICE IS NOT NULL AND COY_ID=" & custNum
@@ -246,14 +246,14 @@ Partial Public Class frmInvoice
 
         If Val(txtDayAgo.Text) > 0 Then
             sql = "UPDATE PARTS SET OLD_PRICE=PRICE, "
-            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, "
+            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, "
             sql = (sql) & " PRICE=ROUND(PRICE*" & pv & "," & Rn & ") "
-            sql = (sql) & " WHERE PRICE IS NOT NULL AND (PRICE_CHANGED IS NULL OR PRICE_CHANGED <= #" & Format(filterdate, "MM/dd/yyyy HH:mm:ss") & "#)"
+            sql = (sql) & " WHERE PRICE IS NOT NULL AND (PRICE_CHANGED IS NULL OR PRICE_CHANGED <= #" & Format(filterdate, "MM\/dd\/yyyy HH:mm:ss") & "#)"
 
         Else
             sql = "UPDATE PARTS SET OLD_PRICE=PRICE, "
 
-            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, "
+            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, "
 
             sql = (sql) & " PRICE=ROUND(PRICE*" & pv & "," & Rn & ") "
             sql = (sql) & " WHERE PRICE IS NOT NULL "
@@ -286,14 +286,14 @@ Partial Public Class frmInvoice
 
         If Val(txtDayAgo.Text) > 0 Then
             sql = "UPDATE PARTS SET OLD_PRICE=PRICE, "
-            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, "
+            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, "
             sql = (sql) & " PRICE=ROUND(PRICE*" & pv & "," & Rn & ") "
-            sql = (sql) & " WHERE COY_ID=0 AND PRICE IS NOT NULL AND (PRICE_CHANGED IS NULL OR PRICE_CHANGED <= #" & Format(filterdate, "MM/dd/yyyy HH:mm:ss") & "#)"
+            sql = (sql) & " WHERE COY_ID=0 AND PRICE IS NOT NULL AND (PRICE_CHANGED IS NULL OR PRICE_CHANGED <= #" & Format(filterdate, "MM\/dd\/yyyy HH:mm:ss") & "#)"
 
         Else
             sql = "UPDATE PARTS SET OLD_PRICE=PRICE, "
 
-            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM/dd/yyyy HH:mm:ss") & "#, "
+            sql = (sql) & " PRICE_CHANGED=#" & Format(PriceChangeDateStamp, "MM\/dd\/yyyy HH:mm:ss") & "#, "
 
             sql = (sql) & " PRICE=ROUND(PRICE*" & pv & "," & Rn & ") "
             sql = (sql) & " WHERE COY_ID=0 AND PRICE IS NOT NULL "

@@ -200,12 +200,12 @@ Partial Public Class frmOrderProcessing
                 "'" & Replace(txtText4.Text, "'", "''") & "', '" & Replace(txtText5.Text, "'", "''") & "', '" & Replace(txtText6.Text, "'", "''") & "', " & CertOfConformity & ", " & MinCharge & ", " &
                 PriceToUse & ", " & Val(txtPricePer.Text) & ", " & FOC & ", " & CallOff & ", " & Val(txtOrderQty.Text) & ", " &
                     "'" & Replace(txtTextQty.Text, "'", "''") & "', '" & Replace(cboUnits.Text, "'", "''") & "', " & FinishRecID & ", " & SpecRecID & ", " & DeptRecID & ", " &
-                    "'" & Replace(txtUserName.Text, "'", "''") & "', " & JobRecID & ", FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
-                    "FORMAT(#" & Format(dtpDateScheduled.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
+                    "'" & Replace(txtUserName.Text, "'", "''") & "', " & JobRecID & ", FORMAT(#" & Format(dtpDateReq.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
+                    "FORMAT(#" & Format(dtpDateScheduled.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
                     "'" & Replace(cboUrgency.Text, "'", "''") & "','" & Replace(cboDelayed.Text, "'", "''") & "', " & FAI & ", " &
                     Val(txtPriority.Text) & "," & PriceBookID & "," & JCI & "," & RoHS & ", " &
                     "'" & Replace(txtPartIss.Text, "'", "''") & "', " & PostIt & ", " & JobSubCon & ", " &
-                    OnHold & ", " & AOGPrice & ", " & StandardPrice & ", FORMAT(#" & Format(dtpStartDate.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy'), FORMAT(#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss'),'" & Replace(txtPlan.Text, "'", "''") & "')"
+                    OnHold & ", " & AOGPrice & ", " & StandardPrice & ", FORMAT(#" & Format(dtpStartDate.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy'), FORMAT(#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss'),'" & Replace(txtPlan.Text, "'", "''") & "')"
         Else
             If txtMemo.Text <> "" Then
                 SaveMemo()
@@ -246,8 +246,8 @@ Partial Public Class frmOrderProcessing
                         ", ORDER_QTY= " & Val(txtOrderQty.Text) & ", TEXT_QTY= '" & Replace(txtTextQty.Text, "'", "''") &
                         "', UNITS= '" & Replace(cboUnits.Text, "'", "''") & "', " &
                     "FINISH_ID= " & FinishRecID & ", SPECIFICATION_ID= " & SpecRecID & ", DEPT_ID= " & DeptRecID & ", " &
-                        "DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
-                        "DATE_SCHEDULED=FORMAT(#" & Format(dtpDateScheduled.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
+                        "DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
+                        "DATE_SCHEDULED=FORMAT(#" & Format(dtpDateScheduled.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy HH:mm'), " &
                         "PRIORITY_TEXT='" & Replace(cboUrgency.Text, "'", "''") & "',DELAYED='" & Replace(cboDelayed.Text, "'", "''") & "', " &
                         "FAI=" & FAI & ", PRIORITY_VALUE=" & Val(txtPriority.Text) & ", " &
                         "ISS=" & Val(txtIss.Text) & ", " & "PRICE_BOOK_ID=" & PriceBookID & ", " &
@@ -255,7 +255,7 @@ Partial Public Class frmOrderProcessing
                         "PART_ISS='" & Replace(txtPartIss.Text, "'", "''") & "', " &
                         "POSTIT=" & PostIt & ", ON_HOLD=" & OnHold & ", " &
                         "PREMIUM=" & AOGPrice & ", STANDARD=" & StandardPrice & ", " &
-                    "START_DATE=FORMAT(#" & Format(dtpStartDate.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy'),PLANNING='" & Replace(txtPlan.Text, "'", "''") & "' "
+                    "START_DATE=FORMAT(#" & Format(dtpStartDate.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy'),PLANNING='" & Replace(txtPlan.Text, "'", "''") & "' "
             ' Edits match on ID, while the new-job path allocates REC_ID. ISS is written only
             ' here, and SUBCON and BOOKIN_DATE only on insert.
             SQL &= " WHERE ID=" & JobID

@@ -67,7 +67,7 @@ Partial Public Class frmOrderProcessing
 
         ' Access SQL reads #...# date literals month first whatever the locale, so the cutoff is
         ' formatted MM/dd/yyyy. AddMonths clamps the day, e.g. 31 May gives 28 or 29 Feb.
-        SQL = "SELECT DISTINCT(PACKED) FROM BATCH WHERE JOB_BATCH=0 AND LEN(PACKED)>0 AND BATCH_DATE>=#" & Format(Last3Months, "MM/dd/yyyy HH:mm:ss") & "#"
+        SQL = "SELECT DISTINCT(PACKED) FROM BATCH WHERE JOB_BATCH=0 AND LEN(PACKED)>0 AND BATCH_DATE>=#" & Format(Last3Months, "MM\/dd\/yyyy HH:mm:ss") & "#"
 
         Dim cn As New OleDbConnection
         Dim dt As New DataTable
@@ -99,7 +99,7 @@ Partial Public Class frmOrderProcessing
         ' Unlike GetPacked, this lists packing from rows with JOB_BATCH above zero.
         SQL = "SELECT DISTINCT(PACKED) FROM BATCH WHERE JOB_BATCH>0 AND LEN(PACKED)>0"
 
-        SQL = "SELECT DISTINCT(PACKED) FROM BATCH WHERE JOB_BATCH>0 AND LEN(PACKED)>0 AND BATCH_DATE>=#" & Format(Last3Months, "MM/dd/yyyy HH:mm:ss") & "#"
+        SQL = "SELECT DISTINCT(PACKED) FROM BATCH WHERE JOB_BATCH>0 AND LEN(PACKED)>0 AND BATCH_DATE>=#" & Format(Last3Months, "MM\/dd\/yyyy HH:mm:ss") & "#"
 
         Dim cn As New OleDbConnection
         Dim dt As New DataTable
@@ -260,7 +260,7 @@ Partial Public Class frmOrderProcessing
         'Insert batch into file
         SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED, " & _
             " BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, COC) VALUES(" & _
-            "?, #" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#,?, " & txtRemainingQty.Text & ", " & _
+            "?, #" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#,?, " & txtRemainingQty.Text & ", " & _
             "?,?, " & _
             "?,?," & _
             JobRecID & "," & CallOff & "," & BatchRecID & "," & CoyRecID & "," & CofC & ")"
@@ -279,7 +279,7 @@ Partial Public Class frmOrderProcessing
         ' Only a completed job gets PRG=100 and DATE_COMPLETE; otherwise DBS is written only when
         ' DBBatch is set, else it is reset to 0.
         If chkJobComplete.Checked = True Then
-            SQL = "UPDATE JOBS SET PRG=100, PROCESSED_QTY=" & ProcessedQty & ", DATE_COMPLETE=#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, DBS=" & DBS & " WHERE REC_ID=" & JobRecID
+            SQL = "UPDATE JOBS SET PRG=100, PROCESSED_QTY=" & ProcessedQty & ", DATE_COMPLETE=#" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#, DBS=" & DBS & " WHERE REC_ID=" & JobRecID
             txtDateComplete.Text = Now()
             prg = 100
             Me.prbPRG.Value = prg
@@ -516,7 +516,7 @@ Partial Public Class frmOrderProcessing
             DBS = 0
         End If
 
-        SQL = "UPDATE JOBS SET DATE_COMPLETE=#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, DBS=" & DBS & " WHERE REC_ID=" & JobRecID
+        SQL = "UPDATE JOBS SET DATE_COMPLETE=#" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#, DBS=" & DBS & " WHERE REC_ID=" & JobRecID
         Dim Cn As New OleDbConnection
         Dim dt As New DataTable
         Cn.ConnectionString = ValdaviaDBCS

@@ -211,7 +211,7 @@ Partial Public Class frmOrderProcessing
                 SQL = "UPDATE JOBS SET ORDER_ID=0, DEL_FROM_ORD=" & OrderRecID & ", DELAYED=?"  '        JOBS TABLE
                 ' The date literal inside # is written month-first, as Jet/ACE SQL reads #
                 ' literals in US order whatever the display format.
-                SQL = SQL & ", DATE_SCHEDULED=#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#, FOC=99, USERNAME=? WHERE ID=" & JobID
+                SQL = SQL & ", DATE_SCHEDULED=#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#, FOC=99, USERNAME=? WHERE ID=" & JobID
                 Dim JobConnection As New OleDbConnection
                 Dim JobAdapter As New OleDbDataAdapter
                 Dim JobTable As New DataTable

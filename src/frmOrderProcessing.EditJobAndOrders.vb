@@ -417,7 +417,7 @@ Partial Public Class frmOrderProcessing
                 " AND J.ORDER_ID=O.REC_ID " & _
   " AND J.PART_ID=P.REC_ID " & _
   " AND J.FINISH_ID=F.REC_ID " & _
-  " AND O.ORDER_DATE >=#" & Format(Now.Date.AddMonths(-1), "MM/dd/yyyy HH:mm:ss") & "# ORDER BY J.ID DESC "
+  " AND O.ORDER_DATE >=#" & Format(Now.Date.AddMonths(-1), "MM\/dd\/yyyy HH:mm:ss") & "# ORDER BY J.ID DESC "
         ' Access # date literals are read month-first, hence the MM/dd/yyyy format above.
         Dim Conn As New OleDb.OleDbConnection
         Dim ADpt As New OleDbDataAdapter
@@ -490,7 +490,7 @@ Partial Public Class frmOrderProcessing
         End If
         'Insert a record in the ORDERS table 
         SQL = "INSERT INTO ORDERS(ORDER_NO, ORDER_DATE, ORDER_TYPE, COY_ID, REC_ID, ORDER_VALUE, ORDER_METHOD, MIN_ORDER, DATE_REQ) "
-        SQL += ("VALUES(?,FORMAT(#" & Format(OrderDate, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'),'SALES', " & CoyRecID & ", " & OrderRecID & ", " & OrderValue & ", ?, " & MinOrder & ", FORMAT(#" & Format(dtpOR.Value, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss')) ")
+        SQL += ("VALUES(?,FORMAT(#" & Format(OrderDate, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'),'SALES', " & CoyRecID & ", " & OrderRecID & ", " & OrderValue & ", ?, " & MinOrder & ", FORMAT(#" & Format(dtpOR.Value, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss')) ")
         ADpt = New OleDbDataAdapter(SQL, Conn)
         ' OLE DB parameters are positional. They must be added in the order of the ? marks:
         ' ORDER_NO, then ORDER_METHOD.
@@ -547,7 +547,7 @@ Partial Public Class frmOrderProcessing
         ' The card number is shown zero-padded, so 42 becomes 00042.
         txtMJCNo.Text = Format(MJCRecID, "00000")
         SQL = "INSERT INTO MULTI_JOBCARD(MJC_DATE, COY_ID, USERNAME, MJC_TEXT, NOTES, MJC) "
-        SQL += "VALUES(#" & Format(CDate(txtOrderDate.Text), "MM/dd/yyyy HH:mm:ss") & "#," & CoyRecID & ", ?, ?, ?, " & MJCRecID & ")"
+        SQL += "VALUES(#" & Format(CDate(txtOrderDate.Text), "MM\/dd\/yyyy HH:mm:ss") & "#," & CoyRecID & ", ?, ?, ?, " & MJCRecID & ")"
         ADpt = New OleDbDataAdapter(SQL, Conn)
         ' Values are matched by position: USERNAME, MJC_TEXT, NOTES.
         ADpt.SelectCommand.Parameters.AddWithValue("?", User & "")
@@ -584,7 +584,7 @@ Partial Public Class frmOrderProcessing
         ' Zero means no part is loaded, so no PARTS row is touched.
         If PartRecID <> 0 Then
             txtLastProcessed.Text = Now
-            SQL = "UPDATE PARTS SET LAST_PROCESSED= FORMAT(#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
+            SQL = "UPDATE PARTS SET LAST_PROCESSED= FORMAT(#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
                     " WHERE REC_ID=" & PartRecID
             Dim Conn As New OleDb.OleDbConnection
             Dim ADpt As New OleDbDataAdapter
@@ -602,7 +602,7 @@ Partial Public Class frmOrderProcessing
     Private Sub UpdateLastOrdered()
         ' Only CUSTOMER companies get LAST_ORDER updated. Zero skips the update.
         If CoyRecID <> 0 Then
-            SQL = "UPDATE COMPANIES SET LAST_ORDER= FORMAT(#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
+            SQL = "UPDATE COMPANIES SET LAST_ORDER= FORMAT(#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/yyyy HH:mm:ss') " & _
                     " WHERE COMPANY_TYPE='CUSTOMER' AND REC_ID=" & CoyRecID
             Dim Conn As New OleDb.OleDbConnection
             Dim ADpt As New OleDbDataAdapter
@@ -623,7 +623,7 @@ Partial Public Class frmOrderProcessing
             ' ORDER_NO.
             If txtOrderNo.Text <> "" Then OriginalOrdernumber = txtOrderNo.Text
             SQL = "UPDATE ORDERS SET ORDER_NO= ?, ORDER_VALUE= " & JobOrderValue & _
-                    ", MIN_ORDER=" & MinOrder & ", ORDER_METHOD=?, DATE_REQ = FORMAT(#" & Format(dtpOR.Value, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss') " & _
+                    ", MIN_ORDER=" & MinOrder & ", ORDER_METHOD=?, DATE_REQ = FORMAT(#" & Format(dtpOR.Value, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss') " & _
                     " WHERE ORDER_TYPE='SALES' AND REC_ID=" & OrderRecID
             Dim Conn As New OleDb.OleDbConnection
             Dim ADpt As New OleDbDataAdapter

@@ -131,7 +131,7 @@ Partial Public Class frmOrderProcessing
             If Mid(ConSettingString, 1, 1) = "0" Then
                 SQL = "SELECT  COUNT(J.ID), SUM(J.ORDER_QTY) FROM JOBS J, ORDERS O WHERE J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' " &
                         " And J.DATE_COMPLETE IS NULL AND J.PRIORITY_TEXT=? AND " &
-                        "O.ORDER_DATE>=#" & Format(Now, "MM/dd/yyyy") & "# "
+                        "O.ORDER_DATE>=#" & Format(Now, "MM\/dd\/yyyy") & "# "
                 Action = "jobs booked in today"
             End If
             If Mid(ConSettingString, 1, 1) = "1" Then
@@ -180,7 +180,7 @@ Partial Public Class frmOrderProcessing
             If Mid(ConSettingString, 1, 1) = "0" Then
                 SQL = "SELECT COUNT(J.ID), SUM(J.ORDER_QTY) FROM JOBS J, ORDERS O WHERE J.ORDER_ID=O.REC_ID AND O.ORDER_TYPE='SALES' " &
                         " And J.DATE_COMPLETE IS NULL AND J.PRIORITY_TEXT=? AND " &
-                        "O.ORDER_DATE>=#" & Format(Now, "MM/dd/yyyy") & "# "
+                        "O.ORDER_DATE>=#" & Format(Now, "MM\/dd\/yyyy") & "# "
                 Action = "jobs booked in today"
             End If
             If Mid(ConSettingString, 1, 1) = "1" Then

@@ -84,7 +84,7 @@ Partial Public Class frmOrderProcessing
 
                 ' Access/Jet date literals go between # signs and are read month first. OLD_PRICE
                 ' keeps the price as it was before this save.
-                SQL &= ", PRICE_CHANGED=#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#, " &
+                SQL &= ", PRICE_CHANGED=#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#, " &
                 "OLD_PRICE=" & Val(txtOriginalPrice.Text) & " "
 
                 txtLastPriceReview.Text = Now

@@ -154,7 +154,7 @@ Partial Public Class frmOrderProcessing
         ' The date literal is built month-first inside # delimiters, the form the OLE DB SQL
         ' dialect expects for date literals.
         SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED, " & _
-        " BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, JOB_BATCH, COC) VALUES(?, #" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#, ?, ?, ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & ",1, " & NewCoC & ")"
+        " BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, JOB_BATCH, COC) VALUES(?, #" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#, ?, ?, ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & ",1, " & NewCoC & ")"
 
         da = New OleDbDataAdapter(SQL, Con)
         ' OLE DB binds the ? placeholders by position and ignores these names, so the AddWithValue

@@ -500,7 +500,7 @@ Partial Public Class frmOrderProcessing
         DBCon.Open()
         SQL = "SELECT ID, MEMO_DATE, MEMO_SUBJECT, MEMO_BY, NOTES FROM MEMOS " &
         " WHERE MEMO_TYPE='QUALITY' AND ALERT_USERS=1 AND " &
-        " (END_DATE IS NULL OR END_DATE>#" & Format(Now(), "MM/dd/yyyy") & "#) AND PART_ID=" & PartRecID &
+        " (END_DATE IS NULL OR END_DATE>#" & Format(Now(), "MM\/dd\/yyyy") & "#) AND PART_ID=" & PartRecID &
         " ORDER BY ID"
         Dim adapter As New OleDbDataAdapter(SQL, DBCon)
         adapter.Fill(DBTable)

@@ -171,7 +171,7 @@ Partial Public Class frmOrderProcessing
                 ' as an Access #MM/dd/yyyy HH:mm:ss# literal.
                 SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED, " _
                     & " BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, COC) VALUES(" _
-                    & "?, #" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#," & BatchQty & ", 0, ' ',' ', ' ', " _
+                    & "?, #" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#," & BatchQty & ", 0, ' ',' ', ' ', " _
                     & "?," & dgvMJCOrderJobs.Rows(lp).Cells(0).Value & ",0 ," _
                     & BatchNumber & "," & dgvMJCOrderJobs.Rows(lp).Cells(12).Value & "," & dgvMJCOrderJobs.Rows(lp).Cells(11).Value & ")"
                 da = New OleDbDataAdapter(SQL, cn)
@@ -195,7 +195,7 @@ Partial Public Class frmOrderProcessing
                 End If
                 ' Setting DATE_COMPLETE removes the job from every list here, since each query
                 ' keeps only jobs where DATE_COMPLETE IS NULL.
-                SQL = "UPDATE JOBS SET PRG=100, PROCESSED_QTY=" & ProcessedQty & ", DBS=" & DBS & ", DATE_COMPLETE=#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "# WHERE REC_ID=" & dgvMJCOrderJobs.Rows(lp).Cells(0).Value
+                SQL = "UPDATE JOBS SET PRG=100, PROCESSED_QTY=" & ProcessedQty & ", DBS=" & DBS & ", DATE_COMPLETE=#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "# WHERE REC_ID=" & dgvMJCOrderJobs.Rows(lp).Cells(0).Value
                 da = New OleDbDataAdapter(SQL, cn)
                 da.Fill(ds)
                 da.Update(ds)

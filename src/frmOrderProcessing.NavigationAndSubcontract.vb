@@ -400,11 +400,11 @@ Partial Public Class frmOrderProcessing
                 ",  BATCH_TEXT2=?" &
                 ",  BATCH_QTY=" & Val(Me.txtSCQty.Text) &
                 ",  PACKED=?" &
-                ",  EXP_DATE=FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
+                ",  EXP_DATE=FORMAT(#" & Format(Me.dtpExpDate.Value, "MM\/dd\/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
-                ",  RTN_DATE=FORMAT(#" & Format(Me.dtpReturn.Value, "MM/dd/yyyy HH:mm:ss") &
+                ",  RTN_DATE=FORMAT(#" & Format(Me.dtpReturn.Value, "MM\/dd\/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
-                ",  BATCH_DATE=FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
+                ",  BATCH_DATE=FORMAT(#" & Format(Me.dtpSent.Value, "MM\/dd\/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
                 ",  SC_ID=" & SubConID &
                 "  WHERE ID=" & SCBID
@@ -414,9 +414,9 @@ Partial Public Class frmOrderProcessing
                 ",  BATCH_TEXT2=?" &
                 ",  BATCH_QTY=" & Val(Me.txtSCQty.Text) &
                 ",  PACKED=?" &
-                ",  EXP_DATE=FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
+                ",  EXP_DATE=FORMAT(#" & Format(Me.dtpExpDate.Value, "MM\/dd\/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
-                ",  BATCH_DATE=FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
+                ",  BATCH_DATE=FORMAT(#" & Format(Me.dtpSent.Value, "MM\/dd\/yyyy HH:mm:ss") &
                 "#,'MM/dd/yyyy HH:mm')" &
                 ",  SC_ID=" & SubConID &
                 "  WHERE ID=" & SCBID
@@ -501,11 +501,11 @@ Partial Public Class frmOrderProcessing
                     " JOB_BATCH," &
                     " SC_ID) VALUES(" &
                     "?" &
-                    ", FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
+                    ", FORMAT(#" & Format(Me.dtpSent.Value, "MM\/dd\/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')" &
-                    ", FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
+                    ", FORMAT(#" & Format(Me.dtpExpDate.Value, "MM\/dd\/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')" &
-                    ",FORMAT(#" & Format(Me.dtpReturn.Value, "MM/dd/yyyy HH:mm:ss") &
+                    ",FORMAT(#" & Format(Me.dtpReturn.Value, "MM\/dd\/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')," &
                     Val(Me.txtSCQty.Text) &
                     ", " & CoyRecID &
@@ -534,9 +534,9 @@ Partial Public Class frmOrderProcessing
                     " JOB_BATCH," &
                     " SC_ID) VALUES(" &
                     "?" &
-                    ", FORMAT(#" & Format(Me.dtpSent.Value, "MM/dd/yyyy HH:mm:ss") &
+                    ", FORMAT(#" & Format(Me.dtpSent.Value, "MM\/dd\/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')" &
-                    ",FORMAT(#" & Format(Me.dtpExpDate.Value, "MM/dd/yyyy HH:mm:ss") &
+                    ",FORMAT(#" & Format(Me.dtpExpDate.Value, "MM\/dd\/yyyy HH:mm:ss") &
                     "#,'MM/dd/yyyy HH:mm:ss')," &
                     Val(Me.txtSCQty.Text) &
                     ", " & CoyRecID &

@@ -84,7 +84,7 @@ Partial Public Class frmOrderProcessing
         ' OLE DB binds "?" placeholders by position, not by name. The AddWithValue calls below
         ' must stay in column order: BATCH_NO, BATCH_QTY, PACKED, BATCH_TEXT1, BATCH_TEXT2,
         ' USERNAME. The #MM/dd/yyyy# literal is month-first whatever the machine's locale.
-        SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED,  BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, COC) VALUES(?, #" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, ?, " & txtRemainingQty.Text & ", ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & "," & CoyRecID & "," & lCertGen & ")"
+        SQL = "INSERT INTO BATCH (BATCH_NO, BATCH_DATE, BATCH_QTY, REMAINING_QTY, PACKED,  BATCH_TEXT1, BATCH_TEXT2, USERNAME, JOB_ID, CALL_OFF, REC_ID, COY_ID, COC) VALUES(?, #" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#, ?, " & txtRemainingQty.Text & ", ?, ?, ?, ?," & JobRecID & "," & CallOff & "," & BatchRecID & "," & CoyRecID & "," & lCertGen & ")"
         Dim insertAdapter As New OleDbDataAdapter(SQL, DBConn)
         insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchNo", lNewBatchNo)
         insertAdapter.SelectCommand.Parameters.AddWithValue("@BatchQty", Val(txtBookOutQty.Text))
@@ -98,7 +98,7 @@ Partial Public Class frmOrderProcessing
         ' Only a completed job gets PRG=100 and DATE_COMPLETE. Otherwise just PROCESSED_QTY is
         ' written.
         If chkJobComplete.Checked = True Then
-            SQL = "UPDATE JOBS SET PROCESSED_QTY=" & lProcessedQty & ", PRG=100, DATE_COMPLETE=#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "# WHERE REC_ID=" & JobRecID
+            SQL = "UPDATE JOBS SET PROCESSED_QTY=" & lProcessedQty & ", PRG=100, DATE_COMPLETE=#" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "# WHERE REC_ID=" & JobRecID
             txtDateComplete.Text = Now()
             prg = 100
             prbPRG.Value = prg
@@ -491,7 +491,7 @@ Partial Public Class frmOrderProcessing
                             Dim lPriceSql As String
                             ' The previous price is kept in OLD_PRICE and PRICE_CHANGED is
                             ' stamped. The screen fields are then updated to match.
-                            lPriceSql = "UPDATE PARTS SET PRICE=" & Val(txtPrice.Text) & ", PRICE_PER=" & Val(txtPricePer.Text) & ", PRICE_CHANGED=#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, OLD_PRICE=" & OriginalPartPrice & " WHERE REC_ID=" & PartRecID
+                            lPriceSql = "UPDATE PARTS SET PRICE=" & Val(txtPrice.Text) & ", PRICE_PER=" & Val(txtPricePer.Text) & ", PRICE_CHANGED=#" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#, OLD_PRICE=" & OriginalPartPrice & " WHERE REC_ID=" & PartRecID
                             Dim datTable As New DataTable
                             Dim DBConn As New OleDbConnection
                             DBConn.ConnectionString = ValdaviaDBCS

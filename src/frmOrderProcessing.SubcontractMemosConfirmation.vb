@@ -236,7 +236,7 @@ Partial Public Class frmOrderProcessing
         PostIt = 1
         If MemoId = 0 Then
             SQL = "INSERT INTO MEMOS(MEMO_DATE, MEMO_SUBJECT, MEMO_BY, NOTES, MEMO_TYPE, JOB_ID, COY_ID, PART_ID, FINISH_ID ) "
-            SQL &= "VALUES(FORMAT(#" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'), ?, ?, ?, 'JOB', " & JobRecID & ", " & CoyRecID & ", "
+            SQL &= "VALUES(FORMAT(#" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'), ?, ?, ?, 'JOB', " & JobRecID & ", " & CoyRecID & ", "
             SQL &= "" & PartRecID & ", " & FinishRecID & ")"
         Else
             SQL = "UPDATE MEMOS SET MEMO_BY=?, NOTES=?, COY_ID=" & CoyRecID & ", PART_ID=" & PartRecID _

@@ -332,7 +332,7 @@ Partial Public Class frmOrderProcessing
         pnlWF.Visible = False
         Try
             'WORK FLOW vars = DJIP and DPIP
-            SQL = "SELECT COUNT(ID), SUM(ORDER_QTY-PROCESSED_QTY) FROM JOBS WHERE DATE_COMPLETE Is NULL And INSTR(DELAYED,'DELETED')=0  AND DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy') AND JOB_NO<>?"
+            SQL = "SELECT COUNT(ID), SUM(ORDER_QTY-PROCESSED_QTY) FROM JOBS WHERE DATE_COMPLETE Is NULL And INSTR(DELAYED,'DELETED')=0  AND DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy') AND JOB_NO<>?"
 
             Dim dbConnection As New OleDb.OleDbConnection
             Dim da As New OleDb.OleDbDataAdapter
@@ -403,7 +403,7 @@ Partial Public Class frmOrderProcessing
             Exit Sub
         End If
         'if yes then update the job order date and REQ date
-        SQL = "UPDATE ORDERS SET DATE_REQ = FORMAT(#" & Format(dtpOR.Value, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'), ORDER_DATE = FORMAT(#" & Format(dtpOR.Value, "MM/dd/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss') " &
+        SQL = "UPDATE ORDERS SET DATE_REQ = FORMAT(#" & Format(dtpOR.Value, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss'), ORDER_DATE = FORMAT(#" & Format(dtpOR.Value, "MM\/dd\/yyyy HH:mm:ss") & "#,'MM/dd/YYYY HH:mm:ss') " &
 " WHERE ORDER_TYPE='SALES' AND REC_ID=" & OrderRecID
 
         Dim dbConnection As New OleDb.OleDbConnection

@@ -265,7 +265,7 @@ Partial Public Class frmParts
                 Val(txtJigQty.Text) & ", " & _
                 Val(txtJigLoad.Text) & ", " & _
                 Val(txtLoadTime.Text) & ", ?, ?, ?, ?, " & _
-                "#" & Format(dtpContractReview.Value, "MM/dd/yyyy HH:mm:ss") & "#, " & _
+                "#" & Format(dtpContractReview.Value, "MM\/dd\/yyyy HH:mm:ss") & "#, " & _
                 Val(txtPriceReview.Text) & ", " & _
                 Val(txtVSA.Text) & ", " & _
                 Val(txtISA.Text) & ", " & _
@@ -314,7 +314,7 @@ Partial Public Class frmParts
                 " REV_STR=?, " & _
                 " REV_BY=?, " & _
                 " POC=?, " & _
-                " REV_DATE=#" & Format(dtpContractReview.Value, "MM/dd/yyyy HH:mm:ss") & "#, " & _
+                " REV_DATE=#" & Format(dtpContractReview.Value, "MM\/dd\/yyyy HH:mm:ss") & "#, " & _
                 " REVIEW_DAYS=" & Val(txtPriceReview.Text) & ", " & _
                 " A_VSA= " & Val(txtVSA.Text) & ", " & _
                 " A_ISA= " & Val(txtISA.Text) & ", " & _
@@ -345,7 +345,7 @@ Partial Public Class frmParts
             ' keeps the previous price in OLD_PRICE. This clause must be appended before the WHERE
             ' below.
             If Val(txtPrice.Text) <> OriginalPrice Then
-                SQL = SQL & ", PRICE_CHANGED=#" & Format(Now, "MM/dd/yyyy HH:mm:ss") & "#, OLD_PRICE=" & OriginalPrice & " "
+                SQL = SQL & ", PRICE_CHANGED=#" & Format(Now, "MM\/dd\/yyyy HH:mm:ss") & "#, OLD_PRICE=" & OriginalPrice & " "
                 lblLastPriced.Text = "Priced: " & Now
             End If
             SQL = SQL & " WHERE REC_ID= " & PartRecID

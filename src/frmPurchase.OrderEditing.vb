@@ -270,7 +270,7 @@ Partial Public Class frmPurchase
         ReplaceIllegalChar(tabPurcahseOrder)
         Dim sSQL As String
         sSQL = "UPDATE ORDERS SET ORDER_VALUE=" & Val(txtOrderValue.Text) & ", VAT=" & Val(txtVatRate.Text) & ", ORDER_METHOD=?, ORDER_PLACED_BY=?," & _
-            " ORDER_NO=?, NOTES=?, ORDER_TYPE=?, DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
+            " ORDER_NO=?, NOTES=?, ORDER_TYPE=?, DATE_REQ=FORMAT(#" & Format(dtpDateReq.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy') WHERE ORDER_TYPE<>'SALES' AND ORDER_TYPE<>'DELETED' AND REC_ID=" & OrderRecID
 
         Dim Conn As New OleDbConnection
         Dim dt As New DataTable
@@ -347,7 +347,7 @@ Partial Public Class frmPurchase
         ' The parameters bind in column order: type, method, placed by, notes, then ORDER_NO,
         ' which is filled from txtOrderRef.
         sSQL = "INSERT INTO ORDERS" & "(REC_ID, ORDER_DATE, ORDER_TYPE, COY_ID, ORDER_VALUE, VAT, ORDER_METHOD, ORDER_PLACED_BY, NOTES, ORDER_NO, DATE_REQ) " & "" & _
-            "VALUES(" & OrderRecID & ", FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & Format(dtpDateReq.Value, "MM/dd/yyyy") & "#,'MM/dd/yyyy HH:mm'))"
+            "VALUES(" & OrderRecID & ", FORMAT(#" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#,'MM/dd/yyyy HH:mm:ss'), ?, " & CoyRecID & ", " & Val(txtOrderValue.Text) & ", " & Val(txtVatRate.Text) & ", ?, ?, ?, ?, FORMAT(#" & Format(dtpDateReq.Value, "MM\/dd\/yyyy") & "#,'MM/dd/yyyy HH:mm'))"
 
         ' This reuses the same connection and table. Fill opens and closes the connection itself.
         da = New OleDbDataAdapter(sSQL, Conn)

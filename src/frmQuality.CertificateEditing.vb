@@ -213,7 +213,7 @@ Partial Public Class frmQuality
         CreateSQL = "INSERT INTO CERTIFICATES" & _
             "(CERT_ID, CERT_DATE, COY_ID, CERT_TEXT, NOTES, DITS, USERNAME, SIGNATURE, STAMP, RELEASE_TEXT) VALUES" & _
             "(" & CertRecID & ", " & _
-            "#" & Format(CertandDate, "MM/dd/yyyy HH:mm:ss") & "#, " & _
+            "#" & Format(CertandDate, "MM\/dd\/yyyy HH:mm:ss") & "#, " & _
             "" & CoyRecID & ", " & _
             "?, " & _
             "?, " & _
@@ -256,14 +256,14 @@ Partial Public Class frmQuality
         If chkKeepOriginalUser.Checked Then
             UpdateSQL = "UPDATE CERTIFICATES " & _
                 "SET CERT_TEXT=?, " & _
-                " CERT_DATE=#" & Format(CertandDate, "MM/dd/yyyy HH:mm:ss") & "#, " & _
+                " CERT_DATE=#" & Format(CertandDate, "MM\/dd\/yyyy HH:mm:ss") & "#, " & _
                 " NOTES=?, " & _
                 " RELEASE_TEXT=? " & _
                 " WHERE CERT_ID=" & CertRecID
         Else
             UpdateSQL = "UPDATE CERTIFICATES " & _
                 "SET CERT_TEXT=?, " & _
-                " CERT_DATE=#" & Format(CertandDate, "MM/dd/yyyy HH:mm:ss") & "#, " & _
+                " CERT_DATE=#" & Format(CertandDate, "MM\/dd\/yyyy HH:mm:ss") & "#, " & _
                 " NOTES=?, " & _
                 "USERNAME=?, " & _
                 "SIGNATURE =?, " & _

@@ -241,14 +241,14 @@ Partial Public Class frmQuality
                     & "?, " _
                     & "?, " _
                     & "?, #" _
-                    & Format(dtpNCRDate.Value, "MM/dd/yyyy HH:mm:ss") & "#, " _
+                    & Format(dtpNCRDate.Value, "MM\/dd\/yyyy HH:mm:ss") & "#, " _
                    & "?, #" _
-                   & Format(dtpEffectiveDate.Value, "MM/dd/yyyy HH:mm:ss") & "#, " _
+                   & Format(dtpEffectiveDate.Value, "MM\/dd\/yyyy HH:mm:ss") & "#, " _
                    & "?, '" _
                    & Format(Now(), "dd/MM/yyyy HH:mm:ss") & " (CREATED)'," _
                    & "?, " _
                 & "?, " _
-               & "?, #" & Format(dtpLastReview.Value, "MM/dd/yyyy HH:mm:ss") & "#, #" & Format(dtpNextReview.Value, "MM/dd/yyyy HH:mm:ss") & "# )"
+               & "?, #" & Format(dtpLastReview.Value, "MM\/dd\/yyyy HH:mm:ss") & "#, #" & Format(dtpNextReview.Value, "MM\/dd\/yyyy HH:mm:ss") & "# )"
         Dim objDBConnection1 As New OleDb.OleDbConnection
         Dim objDBAdapter1 As New OleDb.OleDbDataAdapter
         Dim dt As New DataTable
@@ -312,14 +312,14 @@ Partial Public Class frmQuality
             & ", CORRECTIVE_ACTION= ?" _
             & ", STATUS= ?" _
             & ", REVIEW_DATE= #" _
-             & Format(dtpLastReview.Value, "MM/dd/yyyy HH:mm:ss") & "#, REVIEW_NOTES=?" _
+             & Format(dtpLastReview.Value, "MM\/dd\/yyyy HH:mm:ss") & "#, REVIEW_NOTES=?" _
               & ", REVIEW_FREQ=?" _
             & ", NEXT_REVIEW=#" _
-           & Format(dtpNextReview.Value, "MM/dd/yyyy HH:mm:ss") _
+           & Format(dtpNextReview.Value, "MM\/dd\/yyyy HH:mm:ss") _
            & "#, NCR_DATE=#" _
-          & Format(dtpNCRDate.Value, "MM/dd/yyyy HH:mm:ss") _
+          & Format(dtpNCRDate.Value, "MM\/dd\/yyyy HH:mm:ss") _
           & "#, EFFECTIVE_DATE=#" _
-          & Format(dtpEffectiveDate.Value, "MM/dd/yyyy HH:mm:ss") _
+          & Format(dtpEffectiveDate.Value, "MM\/dd\/yyyy HH:mm:ss") _
           & "#, NC_CODE=?" _
          & ", RC_CODE=?" _
           & ", CA_CODE=?" _

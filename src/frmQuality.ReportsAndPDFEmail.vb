@@ -510,7 +510,7 @@ Partial Public Class frmQuality
         End If
         ' Jet date literals are read month first, so 3 April is written #04/03/yyyy ...#. Val
         ' turns non-numeric quantity text into 0, and "12abc" into 12.
-        sSQL = sSQL & ") VALUES(" & sAlert & ", #" & Format(Now(), "MM/dd/yyyy HH:mm:ss") & "#, " _
+        sSQL = sSQL & ") VALUES(" & sAlert & ", #" & Format(Now(), "MM\/dd\/yyyy HH:mm:ss") & "#, " _
             & ReportCoyID & ", " & ReportPartRecID & ", " & ReportJobRecID & ", " _
             & "?, " _
             & "?, " _
@@ -518,7 +518,7 @@ Partial Public Class frmQuality
             & "?, " _
             & Val(txtQty.Text)
         If chkExpire.Checked = True Then
-            sSQL = sSQL & ", #" & Format(dtpExpire.Value, "MM/dd/yyyy HH:mm:ss") & "# "
+            sSQL = sSQL & ", #" & Format(dtpExpire.Value, "MM\/dd\/yyyy HH:mm:ss") & "# "
         End If
         sSQL = sSQL & ")"
 
@@ -616,7 +616,7 @@ Partial Public Class frmQuality
             & " QTY=" & Val(txtQty.Text)
 
         If chkExpire.Checked = True Then
-            sSQL = sSQL & ", END_DATE=#" & Format(dtpExpire.Value, "MM/dd/yyyy HH:mm:ss") & "# "
+            sSQL = sSQL & ", END_DATE=#" & Format(dtpExpire.Value, "MM\/dd\/yyyy HH:mm:ss") & "# "
         Else
             ' Unticking expiry clears any saved end date rather than leaving the old one.
             sSQL = sSQL & ", END_DATE=NULL "

@@ -54,7 +54,7 @@ Partial Public Class frmQuotation
         ' The four ? placeholders are positional under OLE DB and bind in the order the parameters
         ' are added below: FAO, QUOTE_BY, QUOTE_TEXT, NOTES. Keep both lists in the same order.
         ' Date literals in # marks are read month first, so 3 April goes in as #04/03/...#.
-        SQL = "INSERT INTO QUOTATIONS(QUOTE_NO, QUOTE_DATE, COY_ID, FAO, QUOTE_BY, QUOTE_TEXT, NOTES, EXP_DATE, REC_ID, DATE_RFQ) VALUES( " & QuoteRecID & ", #" & Format(QuoteDate, "MM/dd/yyyy HH:mm:ss") & "#, " & CoyRecID & ", ?, ?, ?, ?, #" & Format(Me.dtpValidtoDate.Value, "MM/dd/yyyy") & "#," & QuoteRecID & ", #" & Format(Me.dtpRFQ.Value, "MM/dd/yyyy") & "#)"
+        SQL = "INSERT INTO QUOTATIONS(QUOTE_NO, QUOTE_DATE, COY_ID, FAO, QUOTE_BY, QUOTE_TEXT, NOTES, EXP_DATE, REC_ID, DATE_RFQ) VALUES( " & QuoteRecID & ", #" & Format(QuoteDate, "MM\/dd\/yyyy HH:mm:ss") & "#, " & CoyRecID & ", ?, ?, ?, ?, #" & Format(Me.dtpValidtoDate.Value, "MM\/dd\/yyyy") & "#," & QuoteRecID & ", #" & Format(Me.dtpRFQ.Value, "MM\/dd\/yyyy") & "#)"
         Dim cmd As New OleDbCommand(SQL, conn)
         cmd.Parameters.AddWithValue("?", cboFAO.Text)
         cmd.Parameters.AddWithValue("?", txtQuoteBy.Text)
@@ -124,7 +124,7 @@ Partial Public Class frmQuotation
         conn.ConnectionString = ValdaviaDBCS
         ' QUOTE_DATE is written as a month-first literal, and every row matching QuoteRecID is
         ' rewritten. The placeholders bind in the order FAO, QUOTE_BY, QUOTE_TEXT, NOTES.
-        SQL = "UPDATE QUOTATIONS SET QUOTE_NO=" & QuoteRecID & ", FAO=?, QUOTE_BY=?, QUOTE_TEXT=?, QUOTE_DATE=#" & Format(QuoteDate, "MM/dd/yyyy HH:mm:ss") & "#, NOTES=?, EXP_DATE=#" & Format(Me.dtpValidtoDate.Value, "MM/dd/yyyy") & "#, DATE_RFQ=#" & Format(Me.dtpRFQ.Value, "MM/dd/yyyy") & "#  WHERE REC_ID=" & QuoteRecID
+        SQL = "UPDATE QUOTATIONS SET QUOTE_NO=" & QuoteRecID & ", FAO=?, QUOTE_BY=?, QUOTE_TEXT=?, QUOTE_DATE=#" & Format(QuoteDate, "MM\/dd\/yyyy HH:mm:ss") & "#, NOTES=?, EXP_DATE=#" & Format(Me.dtpValidtoDate.Value, "MM\/dd\/yyyy") & "#, DATE_RFQ=#" & Format(Me.dtpRFQ.Value, "MM\/dd\/yyyy") & "#  WHERE REC_ID=" & QuoteRecID
         Dim cmd As New OleDbCommand(SQL, conn)
         cmd.Parameters.AddWithValue("?", cboFAO.Text)
         cmd.Parameters.AddWithValue("?", txtQuoteBy.Text)

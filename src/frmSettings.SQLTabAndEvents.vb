@@ -484,11 +484,11 @@ Partial Public Class frmSettings
                 End If
                 Select Case mylen
                     Case Is < 13
-                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
+                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM\/dd\/yyyy") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
                     Case 13, 14, 15, 16
-                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy HH:mm") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
+                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM\/dd\/yyyy HH:mm") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
                     Case Is > 16
-                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM/dd/yyyy HH:mm:ss") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
+                        SQL = "UPDATE " & cboTable.Text & " SET " & dgvSQL.CurrentCell.OwningColumn.Name & "=#" & Format(dgvSQL.CurrentCell.Value, "MM\/dd\/yyyy HH:mm:ss") & "# WHERE ID=" & dgvSQL.CurrentRow.Cells(0).Value
                 End Select
 
             End If

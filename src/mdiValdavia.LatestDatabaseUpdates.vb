@@ -197,7 +197,7 @@ Partial Public Class mdiValdavia
             myConnection.Open()
             ' Access reads # literals month first. Formatting as MM/dd/yyyy yields #01/01/2025#,
             ' independent of the machine's regional date order.
-            Dim mySQL = "UPDATE SETTINGS SET DATA_DATE=#" & Format(#1/1/2025#, "MM/dd/yyyy") & "# WHERE ID=1"
+            Dim mySQL = "UPDATE SETTINGS SET DATA_DATE=#" & Format(#1/1/2025#, "MM\/dd\/yyyy") & "# WHERE ID=1"
             Dim myDataAdapter As New OleDbDataAdapter(mySQL, myConnection)
             myDataAdapter.Fill(myData)
             myDataAdapter.Update(myData)

@@ -75,9 +75,18 @@ Public Class frmOrderProcessingTests
         Dim f = OpenOrders()
         FillBookIn(f, "PO-1", "20")
         f.dtpDateReq.Value = New Date(2026, 3, 4)
+        ' The machine writes its dates with dots.
+        Dim Machine = Threading.Thread.CurrentThread.CurrentCulture
+        Dim Dotted = CType(Globalization.CultureInfo.GetCultureInfo("en-GB").Clone(), Globalization.CultureInfo)
+        Dotted.DateTimeFormat.DateSeparator = "."
+        Threading.Thread.CurrentThread.CurrentCulture = Dotted
         Answer()
-        f.btnBookIn.PerformClick()
-        Pump(300)
+        Try
+            f.btnBookIn.PerformClick()
+            Pump(300)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Machine
+        End Try
         Assert.Empty(Messages)
         Dim jobs = Query("SELECT J.JOB_NO, J.ORDER_QTY, O.ORDER_NO, J.DATE_REQ, C.LAST_ORDER FROM JOBS J, ORDERS O, COMPANIES C WHERE J.ORDER_ID=O.REC_ID AND C.REC_ID=J.COY_ID")
         Assert.Equal(1, jobs.Rows.Count)
