@@ -196,6 +196,7 @@ Partial Public Class frmDispatch
         Dim ReadString As String = "" : Dim Index
         Dim Pdoc As New PrintDocument
         Dim Reader As New StreamReader(DPXOutputPath & DocumentType)
+        PrinterTray = ""
         ' The template is read up to its ENDF line or its end. A PRIN line containing TRAY gives
         ' the tray between braces, so {Tray 2} gives Tray 2. A RECO line gives lines per page
         ' between brackets, so (12) gives 12.

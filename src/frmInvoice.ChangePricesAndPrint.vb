@@ -498,6 +498,7 @@ Partial Public Class frmInvoice
             Dim pd As New System.Drawing.Printing.PrintDocument
             Dim fileReader As System.IO.StreamReader
             fileReader = New System.IO.StreamReader(DPXOutputPath & DocumentType)
+            PrinterTray = ""
             While (UCase(strS) <> "ENDF") AndAlso Not fileReader.EndOfStream
                 strS = fileReader.ReadLine()
                 ' Template header lines are read until ENDF. A line starting PRIN that contains

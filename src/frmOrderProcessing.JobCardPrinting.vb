@@ -23,6 +23,7 @@ Partial Public Class frmOrderProcessing
 
 
         Dim dxof As New StreamReader(DPXOutputPath & DocumentType)
+        PrinterTray = ""
         ' Reading stops at a line equal to ENDF in any case. PRIN lines carry tray and
         ' orientation, and RECO lines carry the lines-per-page limit.
         While Not UCase(ThisRec) = "ENDF"
@@ -42,8 +43,8 @@ Partial Public Class frmOrderProcessing
                 If InStr(UCase(ThisRec), "LANDSCAPE") Then
                     PageOrientation = "Landscape"
                 End If
-                ' Portrait sets nothing, so PageOrientation keeps any earlier value.
                 If InStr(UCase(ThisRec), "PORTRAIT") Then
+                    PageOrientation = "Portrait"
                 End If
             End If
             If Mid(UCase(ThisRec), 1, 4) = "RECO" Then
@@ -330,13 +331,18 @@ Partial Public Class frmOrderProcessing
             If CurrentPrinter = "" Or CurrentPrinter = "<Default>" Then
                 CurrentPrinter = MJC.PrinterSettings.PrinterName
             End If
-            MJC.PrinterSettings.PrinterName = CurrentPrinter
-            MJC.PrintController = New MonoPrintController
-            MJC.Print()
+            Try
+                MJC.PrinterSettings.PrinterName = CurrentPrinter
+                MJC.PrintController = New MonoPrintController
+                MJC.Print()
+            Catch ex As Exception
+                MessageBox.Show(ex.ToString(), "There is a problem printing")
+                Exit Sub
+            End Try
 
         End If
         ' Set after preview as well as printing, and without the JOBS update that the job sheet
-        ' does. Cancelling the dialog exits before this line.
+        ' does. Cancelling the dialog or a failed print exits before this line.
         Printed = True
     End Sub
     Private Sub btnPrintBatchCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintBatchCard.Click
@@ -350,6 +356,10 @@ Partial Public Class frmOrderProcessing
         Page = 1
         If chkPrintPreview.Checked = False Then
             GetDocPrinter()
+        End If
+        If CurrentPrinter = "<Printer Dialog>" Or CurrentPrinter = "<Select>" Then
+            If pdgPrint.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            CurrentPrinter = pdgPrint.PrinterSettings.PrinterName
         End If
         Try
             Dim Batchcard As New PrintDocument

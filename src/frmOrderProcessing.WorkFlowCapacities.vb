@@ -17,6 +17,7 @@ Partial Public Class frmOrderProcessing
 
         ' Reading stops at a line reading ENDF, in any case, or at the end of the file.
         Dim objReader As New System.IO.StreamReader(DPXOutputPath & DocumentType)
+        PrinterTray = ""
 
 
         Do While UCase(RecStr) <> "ENDF"
@@ -47,6 +48,7 @@ Partial Public Class frmOrderProcessing
                     PageOrientation = "Landscape"
                 End If
                 If InStr(UCase(RecStr), "PORTRAIT") <> 0 Then
+                    PageOrientation = "Portrait"
                 End If
 
             End If

@@ -108,6 +108,7 @@ Partial Public Class frmPurchase
         Dim Buffer As String = ""
         Dim PDoc As New Printing.PrintDocument
         SR = New StreamReader(DPXOutputPath & DocumentType)
+        PrinterTray = ""
         ' Reading stops at a line that is exactly "ENDF" in any case, or at end of file.
         Do While UCase(Buffer) <> "ENDF"
             Buffer = SR.ReadLine
@@ -119,8 +120,6 @@ Partial Public Class frmPurchase
                     ' TRAY {Tray 2}" gives "Tray 2".
                     Buffer = Mid(Buffer, Start + 1, 50)
                     Buffer = Replace(Buffer, "}", "")
-                    ' PrinterTray and PageOrientation are only ever set here, never cleared, so a
-                    ' file without these entries keeps the values from an earlier read.
                     PrinterTray = Buffer
                 End If
                 ' When the line carries a tray, Buffer now holds only the text after "{", so the
@@ -129,6 +128,7 @@ Partial Public Class frmPurchase
                     PageOrientation = "Landscape"
                 End If
                 If InStr(UCase(Buffer), "PORTRAIT") <> 0 Then
+                    PageOrientation = "Portrait"
                 End If
             End If
             If Mid(UCase(Buffer), 1, 4) = "RECO" Then

@@ -174,6 +174,24 @@ Public Class frmDispatchTests
     End Sub
 
     <Fact>
+    Public Sub ATemplateWithoutATrayLineDoesNotKeepTheTrayOfTheOneReadBefore()
+        Dim f = NewDispatch()
+        PickCustomer(f, "Acme Engineering")
+        Tick(f, "101/1")
+        f.chkPrintPreview.Checked = True
+        Dim NoTray As String = File.ReadAllText(DPXOutputPath & "DeliveryNote.dXof")
+        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", "PRINTER TRAY {Tray 2}" & vbLf & NoTray)
+        f.btnPrint.PerformClick()
+        Pump()
+        Assert.EndsWith(" - Tray 2", ObmeRen.My.MyProject.Forms.mdiValdavia.tssPrinter.Text)
+        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", NoTray)
+        f.btnPrint.PerformClick()
+        Pump()
+        Assert.DoesNotContain("Tray 2", ObmeRen.My.MyProject.Forms.mdiValdavia.tssPrinter.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub EmailsTheNoteAsAPdfToTheDispatchContacts()
         Dim f = NewDispatch()
         SaveAcmeNote(f)

@@ -385,7 +385,16 @@ Public Class frmOrderProcessingTests
         Directory.CreateDirectory(LocalPath & "Shared/ObmeRen/Output")
         Query("INSERT INTO CONTACTS (EMAIL, COY_TYPE, COY_ID, ORDCON) VALUES ('buyer@acme.test','CUSTOMER',1,1)")
         OrderConfirmation = 1 : PDFPrinterName = "PDF995"
-        Dim f = OpenOrders()
+        ' The window reads the job sheet's layout as it opens: here landscape, on tray 2.
+        Dim JobSheet As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Output", "JobSheet.dXof")
+        Dim Portrait As String = File.ReadAllText(JobSheet)
+        File.WriteAllText(JobSheet, Portrait.Replace("PRINTER PORTRAIT", "PRINTER TRAY {Tray 2}" & vbLf & "PRINTER LANDSCAPE"))
+        Dim f As frmOrderProcessing
+        Try
+            f = OpenOrders()
+        Finally
+            File.WriteAllText(JobSheet, Portrait)
+        End Try
         BookIn(f)
         Answer()
         f.btnOrderConfirmation.PerformClick()
@@ -402,6 +411,9 @@ Public Class frmOrderProcessingTests
         ' The first confirmation after the window opens once printed "Page 0 of 1", then a page without job lines.
         Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & LocalPath & "Shared/ObmeRen/Output/OrderConfirmationPO-1.pdf""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Assert.Equal({"Page 1 of 1"}, Text.RegularExpressions.Regex.Matches(gs.StandardOutput.ReadToEnd(), "Page \d+ of \d+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value).ToArray())
+        ' The confirmation's own layout is portrait, with no tray (the file is PostScript under Mono).
+        Assert.Contains("%%DocumentMedia: A4 595 842", File.ReadAllText(LocalPath & "Shared/ObmeRen/Output/OrderConfirmationPO-1.pdf"))
+        Assert.DoesNotContain("Tray 2", ObmeRen.My.MyProject.Forms.mdiValdavia.tssPrinter.Text)
         mail.Close()
         OrderConfirmation = 0
         f.Dispose()
@@ -775,7 +787,14 @@ Public Class frmOrderProcessingTests
         Pump(500)
         Assert.Empty(Messages)
         Assert.True(LastJob("Valdavia") > before)
-        MJCMode = 0 : SwitchMode = 0
+
+        ' A printer that is not installed is reported.
+        File.WriteAllLines(LocalPath & "Output\Printer.inf", {"MultiJobCard=Gone Laser", "END"})
+        Answer()
+        f.btnPrintMJC.PerformClick()
+        Pump(500)
+        Assert.Single(Messages)
+        MJCMode = 0 : SwitchMode = 0 : CurrentPrinter = ""
         f.Dispose()
     End Sub
 
@@ -799,6 +818,17 @@ Public Class frmOrderProcessingTests
         Assert.True(LastJob("Valdavia") > before)
         ' The first card after the window opens once came out twice, its page counter starting at 0.
         Assert.Equal(1, Text.RegularExpressions.Regex.Matches(PrintedText("Valdavia"), "BATCH CARD").Count)
+
+        ' Printer.inf can leave the choice to the user: the print dialog asks, and the card goes
+        ' to the printer picked there (the default, Valdavia).
+        File.WriteAllLines(LocalPath & "Output\Printer.inf", {"BatchIDCard=<Printer Dialog>", "END"})
+        before = LastJob("Valdavia")
+        WhenShown("DialogForm", Sub(d) d.DialogResult = DialogResult.OK)
+        Answer()
+        f.btnPrintBatchCard.PerformClick()
+        Pump(500)
+        Assert.Empty(Messages)
+        Assert.True(LastJob("Valdavia") > before)
         f.Dispose()
     End Sub
 
