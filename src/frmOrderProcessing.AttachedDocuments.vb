@@ -72,7 +72,7 @@ Partial Public Class frmOrderProcessing
 			Try
 				' Image.FromFile throws OutOfMemoryException for a file GDI+ cannot read as an
 				' image. The photo check boxes are usable only for pictures.
-				Image.FromFile(FileToOpen)
+				Image.FromFile(FileToOpen).Dispose()
 				chkMainPhoto.Enabled = True
 				chkJigging.Enabled = True
 				chkPacking.Enabled = True
@@ -96,6 +96,7 @@ Partial Public Class frmOrderProcessing
 				chkPic2.Checked = False
 				chkPic3.Checked = False
 
+				If picJimg.Image IsNot Nothing Then picJimg.Image.Dispose()
 				picJimg.Image = Nothing
 				picJimg.Visible = False
 			End Try
@@ -158,7 +159,7 @@ Partial Public Class frmOrderProcessing
 			pnlAttachedDocuments.Visible = True
 
 			Try
-				Image.FromFile(FileToOpen)
+				Image.FromFile(FileToOpen).Dispose()
 				chkMainPhoto.Enabled = True
 				chkJigging.Enabled = True
 				chkPacking.Enabled = True
@@ -175,6 +176,7 @@ Partial Public Class frmOrderProcessing
 				chkPacking.Enabled = False
 				chkPic2.Checked = False
 				chkPic3.Checked = False
+				If picJimg.Image IsNot Nothing Then picJimg.Image.Dispose()
 				picJimg.Image = Nothing
 				picJimg.Visible = False
 			End Try
@@ -285,7 +287,7 @@ Partial Public Class frmOrderProcessing
 		DatConn.Dispose()
 
 		Try
-			Image.FromFile(DocumentToOpen)
+			Image.FromFile(DocumentToOpen).Dispose()
 			chkMainPhoto.Enabled = True
 			chkJigging.Enabled = True
 			chkPacking.Enabled = True
@@ -308,6 +310,7 @@ Partial Public Class frmOrderProcessing
 			chkPic2.Checked = False
 			chkPic3.Checked = False
 
+			If picJimg.Image IsNot Nothing Then picJimg.Image.Dispose()
 			picJimg.Image = Nothing
 			picJimg.Visible = False
 		End Try
