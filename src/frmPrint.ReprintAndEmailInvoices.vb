@@ -398,7 +398,7 @@ Partial Public Class frmPrint
                 Else
 
                     pbrRePrint.Minimum = Val(ValueString)
-                    pbrRePrint.Maximum = Val(ValueString2)
+                    pbrRePrint.Maximum = Math.Max(Val(ValueString), Val(ValueString2))
                     pbrRePrint.Value = Val(ValueString)
 
                     ' Both ends of a range are included. DoEvents lets the progress bar repaint

@@ -171,6 +171,15 @@ Public Class frmPrintTests
         Assert.Equal("", f.txtReprint.Text)
         Assert.Equal("Print 2 invoices", f.chkPrintInvoices.Text)
 
+        ' A range typed high to low, or with no end, sets nothing.
+        f.btnRPrint.PerformClick()
+        f.radToPrint.Checked = True
+        f.txtReprint.Text = "4-3, 5-"
+        Answer(DialogResult.Yes)
+        f.btnRePrint.PerformClick()
+        Assert.Equal("0,0,0,1,1,1", Printed("INVOICES"))
+        Assert.Equal(350, f.Width)
+
         f.radCerts.Checked = True : f.radToPrint.Checked = True
         Query("UPDATE CERTIFICATES SET PRINTED=1")
         f.txtReprint.Text = "1"
