@@ -240,6 +240,7 @@ Partial Public Class frmStockSupplies
             If ans = MsgBoxResult.Yes Then
                 SQL = "DELETE FROM REFERENCE_TABLE WHERE ID=" & ChemicalRefID
                 txtRefName.Text = ""
+                ChemicalRefID = 0
             Else
                 ' ANSWERING NO KEEPS THE REFERENCE ROW BUT DETACHES IT FROM THE PRODUCT WITH
                 ' PART_ID=0.

@@ -347,11 +347,13 @@ Partial Public Class frmStockSupplies
         txtTotalStock.Text = Val(txtInitialStock.Text) * Val(txtQtyUnit.Text)
     End Sub
     Private Sub txtTotalStock_KeyUp(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles txtTotalStock.KeyUp
-        ' Writing txtInitialStock raises its TextChanged, which recomputes txtTotalStock. Handling
-        ' KeyUp here rather than TextChanged stops the two boxes from updating each other in a
-        ' loop. Example: a total of 48 with 12 per pack gives 4 packs. Val returns Double, so a
-        ' blank or zero units box gives Infinity or NaN instead of an error.
+        ' Handling KeyUp here rather than TextChanged stops the two boxes from updating each other
+        ' in a loop, and the pack box's TextChanged is held off so the total being typed stays.
+        ' Example: a total of 48 with 12 per pack gives 4 packs. Val returns Double, so a blank or
+        ' zero units box gives Infinity or NaN instead of an error.
+        RemoveHandler txtInitialStock.TextChanged, AddressOf txtInitialStock_TextChanged
         txtInitialStock.Text = Val(txtTotalStock.Text) / Val(txtQtyUnit.Text)
+        AddHandler txtInitialStock.TextChanged, AddressOf txtInitialStock_TextChanged
     End Sub
     Private Sub btnDeleteProduct_Click(sender As System.Object, e As System.EventArgs) Handles btnDeleteProduct.Click
         Dim sqlProduct As String = ""

@@ -215,6 +215,14 @@ Public Class frmStockSuppliesTests
         f.txtProductName.Text = "GLOVES"
         f.cboProductType.Text = "PPE"
         f.txtPrice.Text = "3.50"
+        ' A total typed key by key, not a whole number of packs, stays as typed.
+        f.txtQtyUnit.Text = "3"
+        For Each typed As String In {"1", "10"}
+            f.txtTotalStock.Text = typed
+            Raise(f.txtTotalStock, "OnKeyUp", New KeyEventArgs(Keys.D0))
+        Next
+        Assert.Equal("10", f.txtTotalStock.Text)
+        Assert.Equal(10 / 3, Val(f.txtInitialStock.Text), 6)
         Answer(DialogResult.No)
         f.btnSaveProduct.PerformClick()
         Assert.Equal("7|PPE|3.5", Row("SELECT COY_ID, PRODUCT_TYPE, PRICE FROM SUPPLIED_PRODUCTS WHERE REC_ID=43"))
@@ -233,6 +241,22 @@ Public Class frmStockSuppliesTests
         Answer(DialogResult.Yes)
         f.btnDeleteProduct.PerformClick()
         Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM SUPPLIED_PRODUCTS WHERE REC_ID=43")))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AChemicalReferenceDeletedThenTickedAgainIsMadeAnew()
+        Dim f = OpenWithProduct("INSERT INTO REFERENCE_TABLE (ID, REF_TYPE, REF_NAME, PART_ID) VALUES (5, 'CHEMICAL', 'NICKEL SULPHATE', 42)")
+        ClickCell(f.dgvStockLevel, 0, 2)
+        f.btnEditProduct.PerformClick()
+        Assert.True(f.chkChemical.Checked)
+        Answer(DialogResult.Yes)
+        f.chkChemical.Checked = False
+        Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM REFERENCE_TABLE")))
+        f.chkChemical.Checked = True
+        Answer()
+        f.btnSaveProduct.PerformClick()
+        Assert.Equal("CHEMICAL|NICKEL SULPHATE|42", Row("SELECT REF_TYPE, REF_NAME, PART_ID FROM REFERENCE_TABLE"))
         f.Dispose()
     End Sub
 
