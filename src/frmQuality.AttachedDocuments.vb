@@ -483,6 +483,7 @@ Partial Public Class frmQuality
     End Sub
 
     Private Sub dgvReports_Click(sender As Object, e As EventArgs) Handles dgvReports.Click
+        If dgvReports.CurrentRow Is Nothing Then Exit Sub
         ' Val returns 0 for an empty or non-numeric cell.
         ReportIDNo = Val(dgvReports.CurrentRow.Cells(0).Value)
         GetRecordAttachments()

@@ -440,7 +440,8 @@ Partial Public Class frmSettings
             SagePassword = txtSagePassword.Text
 
         Catch ex As Exception
-
+            If SW IsNot Nothing Then SW.Dispose()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Local Data")
         End Try
 
     End Sub
@@ -533,6 +534,7 @@ Partial Public Class frmSettings
 
     Private Sub RefSelected()
 
+        If dgvRef.CurrentRow Is Nothing Then Exit Sub
         RefID = dgvRef.CurrentRow.Cells(0).Value
         txtRef.Text = dgvRef.CurrentRow.Cells(1).Value & ""
         txtRefVal.Text = dgvRef.CurrentRow.Cells(2).Value

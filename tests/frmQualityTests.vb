@@ -358,6 +358,9 @@ Public Class frmQualityTests
         Answer(DialogResult.Yes)
         f.btnDeleteReport.PerformClick()
         Assert.Equal(0, Query("SELECT * FROM MEMOS").Rows.Count)
+        ' A click on the emptied list picks nothing.
+        Assert.Equal(0, f.dgvReports.Rows.Count)
+        Raise(f.dgvReports, "OnClick", EventArgs.Empty)
         f.Close()
     End Sub
 

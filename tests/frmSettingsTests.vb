@@ -60,6 +60,9 @@ Public Class frmSettingsTests
         Dim f = OpenSettings()
         f.tabSettings.SelectedTab = f.tabAccountSettings
         f.radTaxCodes.PerformClick()
+        ' A click on the list while it is empty picks nothing.
+        f.dgvRef.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.dgvRef, {EventArgs.Empty})
+        Assert.Equal("Add", f.btnAddUpdateRef.Text)
         f.txtRef.Text = "T1"
         f.txtRefVal.Text = "20"
         f.btnAddUpdateRef.PerformClick()
@@ -98,6 +101,14 @@ Public Class frmSettingsTests
         Assert.Equal("Data Source=" & db, lines(3))
         Assert.Equal("Invoice CSV=C:\Accounts\trans.csv", lines(6))
         Assert.Equal("Data Source=" & db, DPX_DataSource)
+
+        ' A file that cannot be written is reported.
+        LocalInf = "Unwritable.inf"
+        Directory.CreateDirectory(LocalPath & LocalInf)
+        Answer()
+        f.btnSaveLocal.PerformClick()
+        Assert.Single(Messages)
+        LocalInf = "Local.inf"
         f.Dispose()
     End Sub
 
