@@ -156,37 +156,21 @@ Public Class frmDispatchTests
     End Sub
 
     <Fact>
-    Public Sub APortraitTemplateReadAfterALandscapeOnePreviewsPortrait()
+    Public Sub APortraitTemplateWithoutATrayReadAfterALandscapeOneOnATrayKeepsNeither()
         Dim f = NewDispatch()
         PickCustomer(f, "Acme Engineering")
         Tick(f, "101/1")
         f.chkPrintPreview.Checked = True
         Dim portrait As String = File.ReadAllText(DPXOutputPath & "DeliveryNote.dXof")
-        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", portrait.Replace("PRINTER PORTRAIT", "PRINTER LANDSCAPE"))
+        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", "PRINTER TRAY {Tray 2}" & vbLf & portrait.Replace("PRINTER PORTRAIT", "PRINTER LANDSCAPE"))
         f.btnPrint.PerformClick()
         Pump()
         Assert.True(ObmeRen.My.MyProject.Forms.frmPrintPreview.docToPrint.DefaultPageSettings.Landscape)
+        Assert.EndsWith(" - Tray 2", ObmeRen.My.MyProject.Forms.mdiValdavia.tssPrinter.Text)
         File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", portrait)
         f.btnPrint.PerformClick()
         Pump()
         Assert.False(ObmeRen.My.MyProject.Forms.frmPrintPreview.docToPrint.DefaultPageSettings.Landscape)
-        f.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub ATemplateWithoutATrayLineDoesNotKeepTheTrayOfTheOneReadBefore()
-        Dim f = NewDispatch()
-        PickCustomer(f, "Acme Engineering")
-        Tick(f, "101/1")
-        f.chkPrintPreview.Checked = True
-        Dim NoTray As String = File.ReadAllText(DPXOutputPath & "DeliveryNote.dXof")
-        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", "PRINTER TRAY {Tray 2}" & vbLf & NoTray)
-        f.btnPrint.PerformClick()
-        Pump()
-        Assert.EndsWith(" - Tray 2", ObmeRen.My.MyProject.Forms.mdiValdavia.tssPrinter.Text)
-        File.WriteAllText(DPXOutputPath & "DeliveryNote.dXof", NoTray)
-        f.btnPrint.PerformClick()
-        Pump()
         Assert.DoesNotContain("Tray 2", ObmeRen.My.MyProject.Forms.mdiValdavia.tssPrinter.Text)
         f.Dispose()
     End Sub
